@@ -1,0 +1,333 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frm_sys_cities_master
+    Inherits myform
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frm_sys_cities_master))
+        Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
+        Me.btn_clear_record = New System.Windows.Forms.ToolStripButton()
+        Me.btn_update_record = New System.Windows.Forms.ToolStripButton()
+        Me.btn_delete_record = New System.Windows.Forms.ToolStripButton()
+        Me.btn_find_record = New System.Windows.Forms.ToolStripButton()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.lable = New System.Windows.Forms.Label()
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox()
+        Me.cmb_branch_master = New System.Windows.Forms.ComboBox()
+        Me.Label4 = New System.Windows.Forms.Label()
+        Me.btn_add_country = New System.Windows.Forms.Button()
+        Me.cmb_country = New System.Windows.Forms.ComboBox()
+        Me.Label3 = New System.Windows.Forms.Label()
+        Me.LinkLabel1 = New System.Windows.Forms.LinkLabel()
+        Me.chk_active = New System.Windows.Forms.CheckBox()
+        Me.txt_phone_prefix = New MelriLio.STextBox()
+        Me.txt_other_name = New MelriLio.STextBox()
+        Me.txt_city_name = New MelriLio.STextBox()
+        Me.DataGridView1 = New System.Windows.Forms.DataGridView()
+        Me.GroupBox2 = New System.Windows.Forms.GroupBox()
+        Me.ToolStrip1.SuspendLayout()
+        Me.GroupBox1.SuspendLayout()
+        CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.GroupBox2.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'ToolStrip1
+        '
+        Me.ToolStrip1.BackgroundImage = CType(resources.GetObject("ToolStrip1.BackgroundImage"), System.Drawing.Image)
+        Me.ToolStrip1.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.ToolStrip1.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btn_clear_record, Me.btn_update_record, Me.btn_delete_record, Me.btn_find_record})
+        Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
+        Me.ToolStrip1.Name = "ToolStrip1"
+        Me.ToolStrip1.Size = New System.Drawing.Size(553, 63)
+        Me.ToolStrip1.TabIndex = 0
+        Me.ToolStrip1.Text = "ToolStrip1"
+        '
+        'btn_clear_record
+        '
+        Me.btn_clear_record.AutoSize = False
+        Me.btn_clear_record.Image = CType(resources.GetObject("btn_clear_record.Image"), System.Drawing.Image)
+        Me.btn_clear_record.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.btn_clear_record.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btn_clear_record.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btn_clear_record.Name = "btn_clear_record"
+        Me.btn_clear_record.Size = New System.Drawing.Size(80, 60)
+        Me.btn_clear_record.Text = "&Clear"
+        Me.btn_clear_record.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.btn_clear_record.TextImageRelation = System.Windows.Forms.TextImageRelation.Overlay
+        '
+        'btn_update_record
+        '
+        Me.btn_update_record.AutoSize = False
+        Me.btn_update_record.Image = CType(resources.GetObject("btn_update_record.Image"), System.Drawing.Image)
+        Me.btn_update_record.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.btn_update_record.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btn_update_record.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btn_update_record.Name = "btn_update_record"
+        Me.btn_update_record.Size = New System.Drawing.Size(80, 60)
+        Me.btn_update_record.Text = "&Save"
+        Me.btn_update_record.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.btn_update_record.TextImageRelation = System.Windows.Forms.TextImageRelation.Overlay
+        '
+        'btn_delete_record
+        '
+        Me.btn_delete_record.AutoSize = False
+        Me.btn_delete_record.Image = CType(resources.GetObject("btn_delete_record.Image"), System.Drawing.Image)
+        Me.btn_delete_record.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.btn_delete_record.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btn_delete_record.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btn_delete_record.Name = "btn_delete_record"
+        Me.btn_delete_record.Size = New System.Drawing.Size(80, 60)
+        Me.btn_delete_record.Text = "&Delete"
+        Me.btn_delete_record.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.btn_delete_record.TextImageRelation = System.Windows.Forms.TextImageRelation.Overlay
+        '
+        'btn_find_record
+        '
+        Me.btn_find_record.AutoSize = False
+        Me.btn_find_record.Image = CType(resources.GetObject("btn_find_record.Image"), System.Drawing.Image)
+        Me.btn_find_record.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.btn_find_record.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btn_find_record.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btn_find_record.Name = "btn_find_record"
+        Me.btn_find_record.Size = New System.Drawing.Size(80, 60)
+        Me.btn_find_record.Text = "&Find"
+        Me.btn_find_record.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.btn_find_record.TextImageRelation = System.Windows.Forms.TextImageRelation.Overlay
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Location = New System.Drawing.Point(14, 58)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(55, 13)
+        Me.Label1.TabIndex = 1
+        Me.Label1.Text = "City Name"
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.Location = New System.Drawing.Point(14, 84)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(64, 13)
+        Me.Label2.TabIndex = 3
+        Me.Label2.Text = "Other Name"
+        '
+        'lable
+        '
+        Me.lable.AutoSize = True
+        Me.lable.Location = New System.Drawing.Point(14, 110)
+        Me.lable.Name = "lable"
+        Me.lable.Size = New System.Drawing.Size(67, 13)
+        Me.lable.TabIndex = 5
+        Me.lable.Text = "Phone Prefix"
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.GroupBox1.Controls.Add(Me.cmb_branch_master)
+        Me.GroupBox1.Controls.Add(Me.Label4)
+        Me.GroupBox1.Controls.Add(Me.btn_add_country)
+        Me.GroupBox1.Controls.Add(Me.cmb_country)
+        Me.GroupBox1.Controls.Add(Me.Label3)
+        Me.GroupBox1.Controls.Add(Me.LinkLabel1)
+        Me.GroupBox1.Controls.Add(Me.chk_active)
+        Me.GroupBox1.Controls.Add(Me.txt_phone_prefix)
+        Me.GroupBox1.Controls.Add(Me.lable)
+        Me.GroupBox1.Controls.Add(Me.txt_other_name)
+        Me.GroupBox1.Controls.Add(Me.Label2)
+        Me.GroupBox1.Controls.Add(Me.txt_city_name)
+        Me.GroupBox1.Controls.Add(Me.Label1)
+        Me.GroupBox1.Location = New System.Drawing.Point(12, 73)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(529, 228)
+        Me.GroupBox1.TabIndex = 1
+        Me.GroupBox1.TabStop = False
+        Me.GroupBox1.Text = "City Details"
+        '
+        'cmb_branch_master
+        '
+        Me.cmb_branch_master.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmb_branch_master.FormattingEnabled = True
+        Me.cmb_branch_master.Location = New System.Drawing.Point(157, 132)
+        Me.cmb_branch_master.Name = "cmb_branch_master"
+        Me.cmb_branch_master.Size = New System.Drawing.Size(240, 21)
+        Me.cmb_branch_master.TabIndex = 10
+        '
+        'Label4
+        '
+        Me.Label4.AutoSize = True
+        Me.Label4.Location = New System.Drawing.Point(14, 136)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(57, 13)
+        Me.Label4.TabIndex = 12
+        Me.Label4.Text = "Zone Area"
+        '
+        'btn_add_country
+        '
+        Me.btn_add_country.Image = CType(resources.GetObject("btn_add_country.Image"), System.Drawing.Image)
+        Me.btn_add_country.Location = New System.Drawing.Point(372, 26)
+        Me.btn_add_country.Name = "btn_add_country"
+        Me.btn_add_country.Size = New System.Drawing.Size(25, 23)
+        Me.btn_add_country.TabIndex = 1
+        Me.btn_add_country.UseVisualStyleBackColor = True
+        '
+        'cmb_country
+        '
+        Me.cmb_country.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmb_country.FormattingEnabled = True
+        Me.cmb_country.Location = New System.Drawing.Point(157, 27)
+        Me.cmb_country.Name = "cmb_country"
+        Me.cmb_country.Size = New System.Drawing.Size(215, 21)
+        Me.cmb_country.TabIndex = 0
+        '
+        'Label3
+        '
+        Me.Label3.AutoSize = True
+        Me.Label3.Location = New System.Drawing.Point(14, 31)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(74, 13)
+        Me.Label3.TabIndex = 9
+        Me.Label3.Text = "Country Name"
+        '
+        'LinkLabel1
+        '
+        Me.LinkLabel1.Image = CType(resources.GetObject("LinkLabel1.Image"), System.Drawing.Image)
+        Me.LinkLabel1.ImageAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.LinkLabel1.Location = New System.Drawing.Point(14, 197)
+        Me.LinkLabel1.Name = "LinkLabel1"
+        Me.LinkLabel1.Size = New System.Drawing.Size(164, 25)
+        Me.LinkLabel1.TabIndex = 8
+        Me.LinkLabel1.TabStop = True
+        Me.LinkLabel1.Text = "Modify All Area"
+        Me.LinkLabel1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'chk_active
+        '
+        Me.chk_active.AutoSize = True
+        Me.chk_active.Location = New System.Drawing.Point(341, 201)
+        Me.chk_active.Name = "chk_active"
+        Me.chk_active.Size = New System.Drawing.Size(56, 17)
+        Me.chk_active.TabIndex = 5
+        Me.chk_active.Text = "Active"
+        Me.chk_active.UseVisualStyleBackColor = True
+        '
+        'txt_phone_prefix
+        '
+        Me.txt_phone_prefix.Location = New System.Drawing.Point(157, 106)
+        Me.txt_phone_prefix.Mode = MelriLio.STextBox.TextMode.Numbers
+        Me.txt_phone_prefix.Name = "txt_phone_prefix"
+        Me.txt_phone_prefix.Size = New System.Drawing.Size(240, 20)
+        Me.txt_phone_prefix.TabIndex = 4
+        Me.txt_phone_prefix.Text = "0"
+        Me.txt_phone_prefix.Value = "0"
+        '
+        'txt_other_name
+        '
+        Me.txt_other_name.Location = New System.Drawing.Point(157, 80)
+        Me.txt_other_name.Name = "txt_other_name"
+        Me.txt_other_name.Size = New System.Drawing.Size(240, 20)
+        Me.txt_other_name.TabIndex = 3
+        Me.txt_other_name.Value = ""
+        '
+        'txt_city_name
+        '
+        Me.txt_city_name.Location = New System.Drawing.Point(157, 54)
+        Me.txt_city_name.Name = "txt_city_name"
+        Me.txt_city_name.Size = New System.Drawing.Size(240, 20)
+        Me.txt_city_name.TabIndex = 2
+        Me.txt_city_name.Value = ""
+        '
+        'DataGridView1
+        '
+        Me.DataGridView1.AllowUserToAddRows = False
+        Me.DataGridView1.AllowUserToDeleteRows = False
+        Me.DataGridView1.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.DataGridView1.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
+        Me.DataGridView1.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.DataGridView1.Location = New System.Drawing.Point(7, 18)
+        Me.DataGridView1.Name = "DataGridView1"
+        Me.DataGridView1.ReadOnly = True
+        Me.DataGridView1.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
+        Me.DataGridView1.Size = New System.Drawing.Size(514, 148)
+        Me.DataGridView1.TabIndex = 0
+        '
+        'GroupBox2
+        '
+        Me.GroupBox2.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.GroupBox2.Controls.Add(Me.DataGridView1)
+        Me.GroupBox2.Location = New System.Drawing.Point(12, 307)
+        Me.GroupBox2.Name = "GroupBox2"
+        Me.GroupBox2.Size = New System.Drawing.Size(529, 175)
+        Me.GroupBox2.TabIndex = 2
+        Me.GroupBox2.TabStop = False
+        Me.GroupBox2.Text = "All City Master"
+        '
+        'frm_sys_cities_master
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(553, 488)
+        Me.Controls.Add(Me.GroupBox2)
+        Me.Controls.Add(Me.GroupBox1)
+        Me.Controls.Add(Me.ToolStrip1)
+        Me.KeyPreview = True
+        Me.Name = "frm_sys_cities_master"
+        Me.Text = "Cities Master"
+        Me.ToolStrip1.ResumeLayout(False)
+        Me.ToolStrip1.PerformLayout()
+        Me.GroupBox1.ResumeLayout(False)
+        Me.GroupBox1.PerformLayout()
+        CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.GroupBox2.ResumeLayout(False)
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents btn_find_record As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_clear_record As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_update_record As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_delete_record As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents txt_city_name As MelriLio.STextBox
+    Friend WithEvents txt_other_name As MelriLio.STextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents txt_phone_prefix As MelriLio.STextBox
+    Friend WithEvents lable As System.Windows.Forms.Label
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents chk_active As System.Windows.Forms.CheckBox
+    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
+    Friend WithEvents cmb_country As System.Windows.Forms.ComboBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents btn_add_country As System.Windows.Forms.Button
+    Friend WithEvents cmb_branch_master As ComboBox
+    Friend WithEvents Label4 As Label
+End Class

@@ -1,0 +1,348 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frm_sys_country_master
+    Inherits myform
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
+        Me.btn_clear_record = New System.Windows.Forms.ToolStripButton()
+        Me.btn_update_record = New System.Windows.Forms.ToolStripButton()
+        Me.btn_delete_record = New System.Windows.Forms.ToolStripButton()
+        Me.btn_find_record = New System.Windows.Forms.ToolStripButton()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.lable = New System.Windows.Forms.Label()
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox()
+        Me.Label6 = New System.Windows.Forms.Label()
+        Me.Label5 = New System.Windows.Forms.Label()
+        Me.Label4 = New System.Windows.Forms.Label()
+        Me.btn_add_country = New System.Windows.Forms.Button()
+        Me.cmb_currency = New System.Windows.Forms.ComboBox()
+        Me.Label3 = New System.Windows.Forms.Label()
+        Me.LinkLabel1 = New System.Windows.Forms.LinkLabel()
+        Me.chk_active = New System.Windows.Forms.CheckBox()
+        Me.txt_phone_prefix = New MelriLio.STextBox()
+        Me.txt_other_name = New MelriLio.STextBox()
+        Me.txt_country_name = New MelriLio.STextBox()
+        Me.DataGridView1 = New System.Windows.Forms.DataGridView()
+        Me.GroupBox2 = New System.Windows.Forms.GroupBox()
+        Me.ToolStrip1.SuspendLayout()
+        Me.GroupBox1.SuspendLayout()
+        CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.GroupBox2.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'ToolStrip1
+        '
+        Me.ToolStrip1.BackgroundImage = Global.MelriLio.My.Resources.Resources.toolstrip_background
+        Me.ToolStrip1.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.ToolStrip1.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btn_clear_record, Me.btn_update_record, Me.btn_delete_record, Me.btn_find_record})
+        Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
+        Me.ToolStrip1.Name = "ToolStrip1"
+        Me.ToolStrip1.Size = New System.Drawing.Size(553, 63)
+        Me.ToolStrip1.TabIndex = 0
+        Me.ToolStrip1.Text = "ToolStrip1"
+        '
+        'btn_clear_record
+        '
+        Me.btn_clear_record.AutoSize = False
+        Me.btn_clear_record.Image = Global.MelriLio.My.Resources.Resources.clear_copmonents
+        Me.btn_clear_record.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.btn_clear_record.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btn_clear_record.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btn_clear_record.Name = "btn_clear_record"
+        Me.btn_clear_record.Size = New System.Drawing.Size(80, 60)
+        Me.btn_clear_record.Text = "&Clear"
+        Me.btn_clear_record.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.btn_clear_record.TextImageRelation = System.Windows.Forms.TextImageRelation.Overlay
+        '
+        'btn_update_record
+        '
+        Me.btn_update_record.AutoSize = False
+        Me.btn_update_record.Image = Global.MelriLio.My.Resources.Resources.save_record
+        Me.btn_update_record.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.btn_update_record.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btn_update_record.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btn_update_record.Name = "btn_update_record"
+        Me.btn_update_record.Size = New System.Drawing.Size(80, 60)
+        Me.btn_update_record.Text = "&Save"
+        Me.btn_update_record.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.btn_update_record.TextImageRelation = System.Windows.Forms.TextImageRelation.Overlay
+        '
+        'btn_delete_record
+        '
+        Me.btn_delete_record.AutoSize = False
+        Me.btn_delete_record.Image = Global.MelriLio.My.Resources.Resources.delete_record
+        Me.btn_delete_record.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.btn_delete_record.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btn_delete_record.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btn_delete_record.Name = "btn_delete_record"
+        Me.btn_delete_record.Size = New System.Drawing.Size(80, 60)
+        Me.btn_delete_record.Text = "&Delete"
+        Me.btn_delete_record.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.btn_delete_record.TextImageRelation = System.Windows.Forms.TextImageRelation.Overlay
+        '
+        'btn_find_record
+        '
+        Me.btn_find_record.AutoSize = False
+        Me.btn_find_record.Image = Global.MelriLio.My.Resources.Resources.find_record
+        Me.btn_find_record.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.btn_find_record.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btn_find_record.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btn_find_record.Name = "btn_find_record"
+        Me.btn_find_record.Size = New System.Drawing.Size(80, 60)
+        Me.btn_find_record.Text = "&Find"
+        Me.btn_find_record.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.btn_find_record.TextImageRelation = System.Windows.Forms.TextImageRelation.Overlay
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Location = New System.Drawing.Point(14, 31)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(74, 13)
+        Me.Label1.TabIndex = 1
+        Me.Label1.Text = "Country Name"
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.Location = New System.Drawing.Point(14, 57)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(64, 13)
+        Me.Label2.TabIndex = 3
+        Me.Label2.Text = "Other Name"
+        '
+        'lable
+        '
+        Me.lable.AutoSize = True
+        Me.lable.Location = New System.Drawing.Point(14, 83)
+        Me.lable.Name = "lable"
+        Me.lable.Size = New System.Drawing.Size(67, 13)
+        Me.lable.TabIndex = 5
+        Me.lable.Text = "Phone Prefix"
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.GroupBox1.Controls.Add(Me.Label6)
+        Me.GroupBox1.Controls.Add(Me.Label5)
+        Me.GroupBox1.Controls.Add(Me.Label4)
+        Me.GroupBox1.Controls.Add(Me.btn_add_country)
+        Me.GroupBox1.Controls.Add(Me.cmb_currency)
+        Me.GroupBox1.Controls.Add(Me.Label3)
+        Me.GroupBox1.Controls.Add(Me.LinkLabel1)
+        Me.GroupBox1.Controls.Add(Me.chk_active)
+        Me.GroupBox1.Controls.Add(Me.txt_phone_prefix)
+        Me.GroupBox1.Controls.Add(Me.lable)
+        Me.GroupBox1.Controls.Add(Me.txt_other_name)
+        Me.GroupBox1.Controls.Add(Me.Label2)
+        Me.GroupBox1.Controls.Add(Me.txt_country_name)
+        Me.GroupBox1.Controls.Add(Me.Label1)
+        Me.GroupBox1.Location = New System.Drawing.Point(12, 73)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(529, 199)
+        Me.GroupBox1.TabIndex = 9
+        Me.GroupBox1.TabStop = False
+        Me.GroupBox1.Text = "Country Details"
+        '
+        'Label6
+        '
+        Me.Label6.AutoSize = True
+        Me.Label6.Font = New System.Drawing.Font("Microsoft Sans Serif", 10.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label6.ForeColor = System.Drawing.Color.Red
+        Me.Label6.Location = New System.Drawing.Point(403, 81)
+        Me.Label6.Name = "Label6"
+        Me.Label6.Size = New System.Drawing.Size(13, 17)
+        Me.Label6.TabIndex = 18
+        Me.Label6.Text = "*"
+        '
+        'Label5
+        '
+        Me.Label5.AutoSize = True
+        Me.Label5.Font = New System.Drawing.Font("Microsoft Sans Serif", 10.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label5.ForeColor = System.Drawing.Color.Red
+        Me.Label5.Location = New System.Drawing.Point(403, 55)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(13, 17)
+        Me.Label5.TabIndex = 17
+        Me.Label5.Text = "*"
+        '
+        'Label4
+        '
+        Me.Label4.AutoSize = True
+        Me.Label4.Font = New System.Drawing.Font("Microsoft Sans Serif", 10.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label4.ForeColor = System.Drawing.Color.Red
+        Me.Label4.Location = New System.Drawing.Point(403, 29)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(13, 17)
+        Me.Label4.TabIndex = 15
+        Me.Label4.Text = "*"
+        '
+        'btn_add_country
+        '
+        Me.btn_add_country.Image = Global.MelriLio.My.Resources.Resources.add
+        Me.btn_add_country.Location = New System.Drawing.Point(372, 104)
+        Me.btn_add_country.Name = "btn_add_country"
+        Me.btn_add_country.Size = New System.Drawing.Size(25, 23)
+        Me.btn_add_country.TabIndex = 12
+        Me.btn_add_country.UseVisualStyleBackColor = True
+        '
+        'cmb_currency
+        '
+        Me.cmb_currency.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmb_currency.FormattingEnabled = True
+        Me.cmb_currency.Location = New System.Drawing.Point(157, 105)
+        Me.cmb_currency.Name = "cmb_currency"
+        Me.cmb_currency.Size = New System.Drawing.Size(215, 21)
+        Me.cmb_currency.TabIndex = 11
+        '
+        'Label3
+        '
+        Me.Label3.AutoSize = True
+        Me.Label3.Location = New System.Drawing.Point(14, 109)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(49, 13)
+        Me.Label3.TabIndex = 13
+        Me.Label3.Text = "Currency"
+        '
+        'LinkLabel1
+        '
+        Me.LinkLabel1.Image = Global.MelriLio.My.Resources.Resources.attention
+        Me.LinkLabel1.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.LinkLabel1.Location = New System.Drawing.Point(14, 157)
+        Me.LinkLabel1.Name = "LinkLabel1"
+        Me.LinkLabel1.Size = New System.Drawing.Size(145, 28)
+        Me.LinkLabel1.TabIndex = 8
+        Me.LinkLabel1.TabStop = True
+        Me.LinkLabel1.Text = "Modify All City"
+        Me.LinkLabel1.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'chk_active
+        '
+        Me.chk_active.AutoSize = True
+        Me.chk_active.Location = New System.Drawing.Point(157, 134)
+        Me.chk_active.Name = "chk_active"
+        Me.chk_active.Size = New System.Drawing.Size(56, 17)
+        Me.chk_active.TabIndex = 7
+        Me.chk_active.Text = "Active"
+        Me.chk_active.UseVisualStyleBackColor = True
+        '
+        'txt_phone_prefix
+        '
+        Me.txt_phone_prefix.Location = New System.Drawing.Point(157, 79)
+        Me.txt_phone_prefix.Mode = MelriLio.STextBox.TextMode.Numbers
+        Me.txt_phone_prefix.Name = "txt_phone_prefix"
+        Me.txt_phone_prefix.Size = New System.Drawing.Size(240, 20)
+        Me.txt_phone_prefix.TabIndex = 6
+        Me.txt_phone_prefix.Text = "0"
+        Me.txt_phone_prefix.Value = "0"
+        '
+        'txt_other_name
+        '
+        Me.txt_other_name.Location = New System.Drawing.Point(157, 53)
+        Me.txt_other_name.Name = "txt_other_name"
+        Me.txt_other_name.Size = New System.Drawing.Size(240, 20)
+        Me.txt_other_name.TabIndex = 4
+        Me.txt_other_name.Value = ""
+        '
+        'txt_country_name
+        '
+        Me.txt_country_name.Location = New System.Drawing.Point(157, 27)
+        Me.txt_country_name.Name = "txt_country_name"
+        Me.txt_country_name.Size = New System.Drawing.Size(240, 20)
+        Me.txt_country_name.TabIndex = 2
+        Me.txt_country_name.Value = ""
+        '
+        'DataGridView1
+        '
+        Me.DataGridView1.AllowUserToAddRows = False
+        Me.DataGridView1.AllowUserToDeleteRows = False
+        Me.DataGridView1.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.DataGridView1.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
+        Me.DataGridView1.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.DataGridView1.Location = New System.Drawing.Point(7, 18)
+        Me.DataGridView1.Name = "DataGridView1"
+        Me.DataGridView1.ReadOnly = True
+        Me.DataGridView1.Size = New System.Drawing.Size(514, 170)
+        Me.DataGridView1.TabIndex = 10
+        '
+        'GroupBox2
+        '
+        Me.GroupBox2.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.GroupBox2.Controls.Add(Me.DataGridView1)
+        Me.GroupBox2.Location = New System.Drawing.Point(12, 278)
+        Me.GroupBox2.Name = "GroupBox2"
+        Me.GroupBox2.Size = New System.Drawing.Size(529, 197)
+        Me.GroupBox2.TabIndex = 11
+        Me.GroupBox2.TabStop = False
+        Me.GroupBox2.Text = "All Country Master"
+        '
+        'frm_sys_country_master
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(553, 481)
+        Me.Controls.Add(Me.GroupBox2)
+        Me.Controls.Add(Me.GroupBox1)
+        Me.Controls.Add(Me.ToolStrip1)
+        Me.KeyPreview = True
+        Me.Name = "frm_sys_country_master"
+        Me.Text = "Country Master"
+        Me.ToolStrip1.ResumeLayout(False)
+        Me.ToolStrip1.PerformLayout()
+        Me.GroupBox1.ResumeLayout(False)
+        Me.GroupBox1.PerformLayout()
+        CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.GroupBox2.ResumeLayout(False)
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents btn_find_record As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_clear_record As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_update_record As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_delete_record As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents txt_country_name As MelriLio.STextBox
+    Friend WithEvents txt_other_name As MelriLio.STextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents txt_phone_prefix As MelriLio.STextBox
+    Friend WithEvents lable As System.Windows.Forms.Label
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents chk_active As System.Windows.Forms.CheckBox
+    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
+    Friend WithEvents btn_add_country As System.Windows.Forms.Button
+    Friend WithEvents cmb_currency As System.Windows.Forms.ComboBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+End Class

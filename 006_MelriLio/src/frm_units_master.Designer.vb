@@ -1,0 +1,257 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frm_units_master
+    Inherits myform
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
+        Me.btn_clear_record = New System.Windows.Forms.ToolStripButton()
+        Me.btn_update_record = New System.Windows.Forms.ToolStripButton()
+        Me.btn_delete_record = New System.Windows.Forms.ToolStripButton()
+        Me.btn_find_record = New System.Windows.Forms.ToolStripButton()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.lable = New System.Windows.Forms.Label()
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox()
+        Me.chk_active = New System.Windows.Forms.CheckBox()
+        Me.txt_description = New MelriLio.STextBox()
+        Me.txt_other_name = New MelriLio.STextBox()
+        Me.txt_unit_name = New MelriLio.STextBox()
+        Me.DataGridView1 = New System.Windows.Forms.DataGridView()
+        Me.GroupBox2 = New System.Windows.Forms.GroupBox()
+        Me.ToolStrip1.SuspendLayout()
+        Me.GroupBox1.SuspendLayout()
+        CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.GroupBox2.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'ToolStrip1
+        '
+        Me.ToolStrip1.BackgroundImage = My.Resources.Resources.toolstrip_background
+        Me.ToolStrip1.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.ToolStrip1.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btn_clear_record, Me.btn_update_record, Me.btn_delete_record, Me.btn_find_record})
+        Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
+        Me.ToolStrip1.Name = "ToolStrip1"
+        Me.ToolStrip1.Size = New System.Drawing.Size(564, 63)
+        Me.ToolStrip1.TabIndex = 0
+        Me.ToolStrip1.Text = "ToolStrip1"
+        '
+        'btn_clear_record
+        '
+        Me.btn_clear_record.AutoSize = False
+        Me.btn_clear_record.Image = My.Resources.Resources.clear_copmonents
+        Me.btn_clear_record.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.btn_clear_record.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btn_clear_record.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btn_clear_record.Name = "btn_clear_record"
+        Me.btn_clear_record.Size = New System.Drawing.Size(80, 60)
+        Me.btn_clear_record.Text = "&Clear"
+        Me.btn_clear_record.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.btn_clear_record.TextImageRelation = System.Windows.Forms.TextImageRelation.Overlay
+        '
+        'btn_update_record
+        '
+        Me.btn_update_record.AutoSize = False
+        Me.btn_update_record.Image = My.Resources.Resources.save_record
+        Me.btn_update_record.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.btn_update_record.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btn_update_record.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btn_update_record.Name = "btn_update_record"
+        Me.btn_update_record.Size = New System.Drawing.Size(80, 60)
+        Me.btn_update_record.Text = "&Save"
+        Me.btn_update_record.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.btn_update_record.TextImageRelation = System.Windows.Forms.TextImageRelation.Overlay
+        '
+        'btn_delete_record
+        '
+        Me.btn_delete_record.AutoSize = False
+        Me.btn_delete_record.Image = My.Resources.Resources.delete_record
+        Me.btn_delete_record.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.btn_delete_record.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btn_delete_record.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btn_delete_record.Name = "btn_delete_record"
+        Me.btn_delete_record.Size = New System.Drawing.Size(80, 60)
+        Me.btn_delete_record.Text = "&Delete"
+        Me.btn_delete_record.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.btn_delete_record.TextImageRelation = System.Windows.Forms.TextImageRelation.Overlay
+        '
+        'btn_find_record
+        '
+        Me.btn_find_record.AutoSize = False
+        Me.btn_find_record.Image = My.Resources.Resources.find_record
+        Me.btn_find_record.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.btn_find_record.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btn_find_record.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btn_find_record.Name = "btn_find_record"
+        Me.btn_find_record.Size = New System.Drawing.Size(80, 60)
+        Me.btn_find_record.Text = "&Find"
+        Me.btn_find_record.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.btn_find_record.TextImageRelation = System.Windows.Forms.TextImageRelation.Overlay
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Location = New System.Drawing.Point(14, 31)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(57, 13)
+        Me.Label1.TabIndex = 1
+        Me.Label1.Text = "Unit Name"
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.Location = New System.Drawing.Point(14, 57)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(64, 13)
+        Me.Label2.TabIndex = 3
+        Me.Label2.Text = "Other Name"
+        '
+        'lable
+        '
+        Me.lable.AutoSize = True
+        Me.lable.Location = New System.Drawing.Point(14, 83)
+        Me.lable.Name = "lable"
+        Me.lable.Size = New System.Drawing.Size(60, 13)
+        Me.lable.TabIndex = 5
+        Me.lable.Text = "Description"
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.GroupBox1.Controls.Add(Me.chk_active)
+        Me.GroupBox1.Controls.Add(Me.txt_description)
+        Me.GroupBox1.Controls.Add(Me.lable)
+        Me.GroupBox1.Controls.Add(Me.txt_other_name)
+        Me.GroupBox1.Controls.Add(Me.Label2)
+        Me.GroupBox1.Controls.Add(Me.txt_unit_name)
+        Me.GroupBox1.Controls.Add(Me.Label1)
+        Me.GroupBox1.Location = New System.Drawing.Point(12, 73)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(540, 136)
+        Me.GroupBox1.TabIndex = 9
+        Me.GroupBox1.TabStop = False
+        Me.GroupBox1.Text = "Unit Details"
+        '
+        'chk_active
+        '
+        Me.chk_active.AutoSize = True
+        Me.chk_active.Location = New System.Drawing.Point(157, 105)
+        Me.chk_active.Name = "chk_active"
+        Me.chk_active.Size = New System.Drawing.Size(56, 17)
+        Me.chk_active.TabIndex = 7
+        Me.chk_active.Text = "Active"
+        Me.chk_active.UseVisualStyleBackColor = True
+        '
+        'txt_description
+        '
+        Me.txt_description.Location = New System.Drawing.Point(157, 79)
+        Me.txt_description.Mode = MelriLio.STextBox.TextMode.Text
+        Me.txt_description.Name = "txt_description"
+        Me.txt_description.Size = New System.Drawing.Size(240, 20)
+        Me.txt_description.TabIndex = 6
+        Me.txt_description.Value = ""
+        '
+        'txt_other_name
+        '
+        Me.txt_other_name.Location = New System.Drawing.Point(157, 53)
+        Me.txt_other_name.Mode = MelriLio.STextBox.TextMode.Text
+        Me.txt_other_name.Name = "txt_other_name"
+        Me.txt_other_name.Size = New System.Drawing.Size(240, 20)
+        Me.txt_other_name.TabIndex = 4
+        Me.txt_other_name.Value = ""
+        '
+        'txt_unit_name
+        '
+        Me.txt_unit_name.Location = New System.Drawing.Point(157, 27)
+        Me.txt_unit_name.Mode = MelriLio.STextBox.TextMode.Text
+        Me.txt_unit_name.Name = "txt_unit_name"
+        Me.txt_unit_name.Size = New System.Drawing.Size(240, 20)
+        Me.txt_unit_name.TabIndex = 2
+        Me.txt_unit_name.Value = ""
+        '
+        'DataGridView1
+        '
+        Me.DataGridView1.AllowUserToAddRows = False
+        Me.DataGridView1.AllowUserToDeleteRows = False
+        Me.DataGridView1.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.DataGridView1.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
+        Me.DataGridView1.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.DataGridView1.Location = New System.Drawing.Point(7, 18)
+        Me.DataGridView1.Name = "DataGridView1"
+        Me.DataGridView1.ReadOnly = True
+        Me.DataGridView1.Size = New System.Drawing.Size(525, 232)
+        Me.DataGridView1.TabIndex = 10
+        '
+        'GroupBox2
+        '
+        Me.GroupBox2.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.GroupBox2.Controls.Add(Me.DataGridView1)
+        Me.GroupBox2.Location = New System.Drawing.Point(12, 216)
+        Me.GroupBox2.Name = "GroupBox2"
+        Me.GroupBox2.Size = New System.Drawing.Size(540, 259)
+        Me.GroupBox2.TabIndex = 11
+        Me.GroupBox2.TabStop = False
+        Me.GroupBox2.Text = "All Units Master"
+        '
+        'frm_units_master
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(564, 481)
+        Me.Controls.Add(Me.GroupBox2)
+        Me.Controls.Add(Me.GroupBox1)
+        Me.Controls.Add(Me.ToolStrip1)
+        Me.KeyPreview = True
+        Me.Name = "frm_units_master"
+        Me.Text = "Units Master"
+        Me.ToolStrip1.ResumeLayout(False)
+        Me.ToolStrip1.PerformLayout()
+        Me.GroupBox1.ResumeLayout(False)
+        Me.GroupBox1.PerformLayout()
+        CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.GroupBox2.ResumeLayout(False)
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents btn_find_record As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_clear_record As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_update_record As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_delete_record As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents txt_unit_name As MelriLio.STextBox
+    Friend WithEvents txt_other_name As MelriLio.STextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents txt_description As MelriLio.STextBox
+    Friend WithEvents lable As System.Windows.Forms.Label
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents chk_active As System.Windows.Forms.CheckBox
+    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+End Class
