@@ -28,9 +28,9 @@ Public Class frm_server
 
             dst_servers.Rows.Add(r("InstanceName"))
         Next
-        cmbServer.DataSource = dst_servers
         cmbServer.DisplayMember = "InstanceName"
         cmbServer.ValueMember = "InstanceName"
+        cmbServer.DataSource = dst_servers
 
 
         If cmbServer.Items.Count > 0 Then
