@@ -20,6 +20,7 @@ Public Class MyRegistery
         Public Version As String
         Public License_Type As String
         Public App_Path As String
+        Public Report_Path As String
     End Structure
     Public Enum OsBit
         _64
@@ -147,7 +148,7 @@ Public Class MyRegistery
                     Catch EX As Exception
 
                     End Try
-                    reg_key = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\WOW6432Node", True)
+                    reg_key = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\WOW6432Node")
                     If IsNothing(reg_key.OpenSubKey(MainName)) Then reg_key.CreateSubKey(MainName)
 
                     reg_key = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\WOW6432Node\" + MainName, True)
@@ -196,6 +197,7 @@ Public Class MyRegistery
                         ' the result depends on where the process was started.
                         subkey_value.App_Path = Environment.CurrentDirectory
                     End If
+                    If IsNothing(k.GetValue("report_path")) = False Then subkey_value.Report_Path = k.GetValue("report_path").ToString()
                     listgreen.Add(subkey_value)
                 End If
             Next
@@ -210,6 +212,10 @@ Public Class MyRegistery
     ''' structure carries the plain password.
     ''' </summary>
     Public Function Update_Connection(ByVal Connection_Name As String, ByVal Server_Name As String, ByVal Database_Name As String, ByVal User As String, ByVal Password As String, ByVal [Version] As String, ByVal app_path As String, ByVal License_Type As String) As SolviLorConnection
+        ' The call without report_path keeps the stored report path.
+        Return Update_Connection(Connection_Name, Server_Name, Database_Name, User, Password, [Version], app_path, Nothing, License_Type)
+    End Function
+    Public Function Update_Connection(ByVal Connection_Name As String, ByVal Server_Name As String, ByVal Database_Name As String, ByVal User As String, ByVal Password As String, ByVal [Version] As String, ByVal app_path As String, ByVal report_path As String, ByVal License_Type As String) As SolviLorConnection
         Try
 
             Dim reg_key As Microsoft.Win32.RegistryKey = Get_Connection_Registery_Key()
@@ -226,6 +232,7 @@ Public Class MyRegistery
                 End Try
                 reg_key.OpenSubKey(Connection_Name, True).SetValue("License_Type", License_Type)
                 reg_key.OpenSubKey(Connection_Name, True).SetValue("app_path", app_path)
+                If Not IsNothing(report_path) Then reg_key.OpenSubKey(Connection_Name, True).SetValue("report_path", report_path)
                 Dim connection As New SolviLorConnection
                 connection.Connection_Name = Connection_Name
                 connection.Server_Name = Server_Name
@@ -235,6 +242,7 @@ Public Class MyRegistery
                 connection.Version = [Version]
                 connection.License_Type = License_Type
                 connection.App_Path = app_path
+                connection.Report_Path = report_path
                 Return connection
             Else
                 Return Nothing
@@ -269,6 +277,9 @@ Public Class MyRegistery
     ''' The subkey is created first, then each value is written through its own writable handle.
     ''' </summary>
     Public Function Add_New_Connection(ByVal Connection_Name As String, ByVal Server_Name As String, ByVal Database_Name As String, ByVal User As String, ByVal Password As String, ByVal [Version] As String, ByVal License_Type As String, ByVal app_path As String, Optional ByVal AutoRename As Boolean = False) As SolviLorConnection
+        Return Add_New_Connection(Connection_Name, Server_Name, Database_Name, User, Password, [Version], License_Type, app_path, Nothing, AutoRename)
+    End Function
+    Public Function Add_New_Connection(ByVal Connection_Name As String, ByVal Server_Name As String, ByVal Database_Name As String, ByVal User As String, ByVal Password As String, ByVal [Version] As String, ByVal License_Type As String, ByVal app_path As String, ByVal report_path As String, ByVal AutoRename As Boolean) As SolviLorConnection
         Try
             Dim reg_key As Microsoft.Win32.RegistryKey = Get_Connection_Registery_Key()
             If Array.FindIndex(reg_key.GetSubKeyNames(), Function(x) x = Connection_Name) = -1 Then
@@ -280,6 +291,7 @@ Public Class MyRegistery
                 reg_key.OpenSubKey(Connection_Name, True).SetValue("Version", [Version])
                 reg_key.OpenSubKey(Connection_Name, True).SetValue("License_Type", License_Type)
                 reg_key.OpenSubKey(Connection_Name, True).SetValue("app_path", app_path)
+                If Not IsNothing(report_path) Then reg_key.OpenSubKey(Connection_Name, True).SetValue("report_path", report_path)
                 Dim connection As New SolviLorConnection
                 connection.Connection_Name = Connection_Name
                 connection.Server_Name = Server_Name
@@ -289,6 +301,7 @@ Public Class MyRegistery
                 connection.Version = [Version]
                 connection.License_Type = License_Type
                 connection.App_Path = app_path
+                connection.Report_Path = report_path
                 Return connection
             Else
                 If AutoRename Then
@@ -296,7 +309,7 @@ Public Class MyRegistery
                     Connection_Name = Generate_Name()
                     ' Generate_Name returns a name not yet present, so this call takes the create
                     ' branch and does not recurse again.
-                    Return Add_New_Connection(Connection_Name, Server_Name, Database_Name, User, Password, [Version], License_Type, app_path, AutoRename)
+                    Return Add_New_Connection(Connection_Name, Server_Name, Database_Name, User, Password, [Version], License_Type, app_path, report_path, AutoRename)
                 Else
                     MsgBox("already used same connection name,please change new connection name!")
                     Return Nothing

@@ -25,8 +25,8 @@ Public Class frm_choose_connection
 
 
     ''' <summary>
-    ''' Shared click handler for every connection button. Remove is checked before Edit, and a
-    ''' confirmed delete reloads the list and stops there.
+    ''' Shared click handler for every connection button. Remove is checked before Edit, and in
+    ''' Remove mode it stops there: a confirmed delete reloads the list, a declined one does nothing.
     ''' </summary>
     Public Sub GetConnection(sender As Object, e As EventArgs)
         Dim btn As Button = TryCast(sender, Button)
@@ -49,9 +49,9 @@ Public Class frm_choose_connection
 
                 Load_Connections(cmb_license_type.Text)
 
-                Exit Sub
-
             End If
+
+            Exit Sub
 
         End If
 
@@ -96,9 +96,10 @@ Public Class frm_choose_connection
     End Sub
     ''' <summary>
     ''' Does nothing until connection holds a value, set either by the caller or by adding a
-    ''' connection.
+    ''' connection. "All" (the filter's text) lists every type.
     ''' </summary>
     Public Sub Load_Connections(License_type As String)
+        If License_type = "All" Then License_type = Nothing
         If Not IsNothing(connection) Then
 
             FlowLayoutPanel1.Controls.Clear()

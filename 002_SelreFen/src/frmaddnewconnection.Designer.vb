@@ -42,6 +42,8 @@ Partial Class frmaddnewconnection
         Me.Label6 = New System.Windows.Forms.Label()
         Me.cmb_license_type = New System.Windows.Forms.ComboBox()
         Me.Label7 = New System.Windows.Forms.Label()
+        Me.Label8 = New System.Windows.Forms.Label()
+        Me.txt_report_path = New System.Windows.Forms.TextBox()
         Me.grp_new_database.SuspendLayout()
         Me.grp_users.SuspendLayout()
         Me.SuspendLayout()
@@ -52,6 +54,8 @@ Partial Class frmaddnewconnection
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.grp_new_database.BackColor = System.Drawing.Color.Transparent
+        Me.grp_new_database.Controls.Add(Me.Label8)
+        Me.grp_new_database.Controls.Add(Me.txt_report_path)
         Me.grp_new_database.Controls.Add(Me.Label7)
         Me.grp_new_database.Controls.Add(Me.Label6)
         Me.grp_new_database.Controls.Add(Me.cmb_license_type)
@@ -108,6 +112,24 @@ Partial Class frmaddnewconnection
         Me.ComboBox2.Name = "ComboBox2"
         Me.ComboBox2.Size = New System.Drawing.Size(249, 24)
         Me.ComboBox2.TabIndex = 6
+        '
+        'Label8
+        '
+        Me.Label8.AutoSize = True
+        Me.Label8.Location = New System.Drawing.Point(38, 316)
+        Me.Label8.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.Label8.Name = "Label8"
+        Me.Label8.Size = New System.Drawing.Size(83, 17)
+        Me.Label8.TabIndex = 14
+        Me.Label8.Text = "Report Path"
+        '
+        'txt_report_path
+        '
+        Me.txt_report_path.Location = New System.Drawing.Point(169, 312)
+        Me.txt_report_path.Margin = New System.Windows.Forms.Padding(4, 4, 4, 4)
+        Me.txt_report_path.Name = "txt_report_path"
+        Me.txt_report_path.Size = New System.Drawing.Size(249, 22)
+        Me.txt_report_path.TabIndex = 7
         '
         'grp_users
         '
@@ -309,4 +331,6 @@ Partial Class frmaddnewconnection
     Friend WithEvents Label6 As Label
     Friend WithEvents cmb_license_type As ComboBox
     Friend WithEvents Label7 As Label
+    Friend WithEvents Label8 As Label
+    Friend WithEvents txt_report_path As TextBox
 End Class

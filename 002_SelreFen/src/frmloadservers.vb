@@ -17,9 +17,6 @@ Public Class frmloadservers
 
             ' DoEvents lets the wait message paint while the scan blocks the UI thread.
             Application.DoEvents()
-            Dim fi As DataTable
-            Dim sqlConnectionInstanceEnumerator As SqlDataSourceEnumerator = SqlClientFactory.Instance.CreateDataSourceEnumerator()
-            fi = sqlConnectionInstanceEnumerator.GetDataSources()
 
             Me.dst_servers.Rows.Clear()
             ' The local machine is always the first row.
