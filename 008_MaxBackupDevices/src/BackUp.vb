@@ -140,8 +140,8 @@ Public Class BackUp
             Dim rk As RegistryKey
             While True
 2:              rk = sofHKCU.OpenSubKey("SOFTWARE", True)
-                If IsNothing(My.Computer.Registry.CurrentUser.OpenSubKey(filename)) Then
-                    My.Computer.Registry.CurrentUser.CreateSubKey(filename)
+                If IsNothing(rk.OpenSubKey(filename)) Then
+                    rk.CreateSubKey(filename)
                 Else
 
                     Exit While
@@ -308,6 +308,7 @@ Public Class BackUp
         ' selected name.
         Dim rows() As DataRow = dst_device_list.Tables(0).Select("name='" & Replace(lst_devices.Text, "'", "''") & "'")
         If rows.Length > 0 Then
+            Registry.LocalMachine.OpenSubKey("SOFTWARE\" & filename, True).DeleteSubKeyTree(rows(0)("name"))
             dst_device_list.Tables(0).Rows.Remove(rows(0))
             Save()
         End If
@@ -420,6 +421,14 @@ Public Class BackUp
             End If
 
         Next
+    End Sub
+
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        Call (New frm_backupnow).ShowDialog()
+    End Sub
+
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
+        Call (New frm_restorenow).ShowDialog()
     End Sub
 
     Private Sub btn_stop_Click(sender As Object, e As EventArgs) Handles btn_stop.Click
