@@ -3,7 +3,7 @@ Imports System.Data.SqlClient
 Public Class frm_driver_managment
     Public pos_shift_id As Integer
     Public open_drawer_master_id As Integer
-    Private WithEvents Usr_bill1
+    Private WithEvents Usr_bill1 As usr_bill
     Dim dst_order As DataSet
     Dim dst_drivers As New DataSet
     ''' <summary>

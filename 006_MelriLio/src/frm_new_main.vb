@@ -105,7 +105,7 @@ Public Class frm_new_main
     End Sub
 
     Private Async Sub btn_about_us_ClickAsync(sender As Object, e As EventArgs) Handles btn_about_us.Click
-        Dim lic As New solvilor(conn.selectedConnection, "REST")
+        Dim lic As New syslic.solvilor(conn.selectedConnection, "REST")
         Dim tt As String = frmsplash.Get_POS_License_ref.ToString
         lic.Is_Licened_DeviceAsync(tt)
         Await lic.Register_New()

@@ -1,4 +1,4 @@
-Imports System.Xml.Serialization
+﻿Imports System.Xml.Serialization
 Imports System.IO
 Imports System.Data.SqlClient
 Imports System.Management
@@ -56,7 +56,9 @@ Partial Public Class frm_pos
     Private Sub NewCall_Favorit(ByVal e As String) Handles NewCall.Favorit
         NewCall.Visible = False
     End Sub
+#If False Then ' repeat of frm_pos.vb WM_USBLINEMSG
     Public Const WM_USBLINEMSG As Integer = &H4B4
+#End If
     Protected Overrides Sub DefWndProc(ByRef m As System.Windows.Forms.Message)
 
         ' Messages with this id go to the caller device and are not passed on to the base handler;
@@ -543,7 +545,8 @@ Partial Public Class frm_pos
                 Me.DialogResult = Windows.Forms.DialogResult.Cancel
                 Exit Sub
             End If
-            Dim p As New frm_pleasewait
+            frmwait = New frm_pleasewait
+            Dim p As frm_pleasewait = frmwait
             p.Show()
             Set_POS_Design()
 

@@ -90,7 +90,7 @@ Partial Public Class frm_pos
                     If dst.Tables(1).Rows.Count > 0 Then
                         ' open_drawer_master_id is assigned only when a drawer row is found.
                         open_drawer_master_id = IsNull(dst.Tables(1).Rows(0)("open_drawer_master_id"), 0)
-                        Current_shift_emp_id = dst.Tables(1).Rows(0)("emp_id")
+                        mymodule.Current_shift_emp_id = dst.Tables(1).Rows(0)("emp_id")
 
                         If Day_Mode = "0" Then
                             Sales_Date = Format(CDate(Sales_Date), date_frmt)

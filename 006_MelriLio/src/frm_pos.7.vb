@@ -10,11 +10,13 @@ Imports Ozeki.VoIP
 Partial Public Class frm_pos
     Inherits MelriLio.myform
 
+#If False Then ' repeat of frm_pos.2.vb Customer_Info
     Structure Customer_Info
         Dim ID As String
         Dim Name As String
         Dim address_id As String
     End Structure
+#End If
 
 
     ''' <summary>

@@ -426,7 +426,7 @@ Public Class frm_pos_customer_master
         frm.find_pos_job_order(customer_id)
         frm.Show()
         If Not IsNothing(frm.import) Then
-            Dim toup() As String = frm.import
+            Dim toup As Boolean = frm.import
         End If
 
     End Sub
@@ -551,6 +551,7 @@ Public Class frm_pos_customer_master
         Normal = 0
         Delivery_Pickup = 1
         TelleVan = 2
+        Live_Healthy = TelleVan
     End Enum
 
     Public CustomerScreenType As Customer_Screen_Type = Customer_Screen_Type.Normal

@@ -159,6 +159,12 @@ Module mdl_order
     Public Enum pos_job_order_type_id
         Sales_order = 1
         Return_order = 2
+        ' The order-mode kinds (pos_job_order_mode_list.assign_to) that frm_select_job_order_mode
+        ' handles: 3 tables, 4 car, 6 live healthy and 7 customer (both pick a customer).
+        Dine_In = 3
+        pick_up = 4
+        Sales_return = 6
+        Table_reservation = 7
     End Enum
     ''' <summary>
     ''' Saves the header, car numbers, items with their modifiers, split or merge changes, booking,

@@ -179,10 +179,10 @@ Module mymodule
         Allow_Open_Summary_Report_From_Retriev_Screen
         Allow_Transfere_Tables_in_Dine_In
         Allow_reprint_receipt '30
+        Order_Module_Delete_Item '31
         Ask_Customer_Type_Before_Payment = 58
 
     End Enum
-    Public Default_Price_List As Integer
     Public login_emp_id As Integer = 1
     Public login_user_name As String
     Public company_master_id As Integer = 1

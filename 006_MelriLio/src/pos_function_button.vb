@@ -99,7 +99,7 @@ Public Class pos_function_button
         End If
         Return 0
     End Function
-    Public Sub Set_DataSource(ByVal dt_items As DataSet, ByVal ValueMember As String, ByVal BcColor, ByVal mode As Browsmode)
+    Public Sub Set_DataSource(ByVal dt_items As DataSet, ByVal ValueMember As String, ByVal BcColor As Object, ByVal mode As Browsmode)
         Try
             Dim i As Integer
             Browse_Mode = mode
@@ -243,7 +243,7 @@ Public Class pos_function_button
                                 ' The font_name, font_size, font_style, img and forecolor columns
                                 ' must exist in Groups and Items1 data, even when their values are
                                 ' null.
-                                Dim Font As New Font(IsNull(Items(lp).Item_Data.Item("font_name").ToString, "Tahoma").ToString, IsNull(Items(lp).Item_Data.Item("font_size"), 10), IsNull(Items(lp).Item_Data.Item("font_style"), FontStyle.Regular))
+                                Dim Font As New Font(IsNull(Items(lp).Item_Data.Item("font_name").ToString, "Tahoma").ToString, CSng(IsNull(Items(lp).Item_Data.Item("font_size"), 10)), CType(IsNull(Items(lp).Item_Data.Item("font_style"), FontStyle.Regular), FontStyle))
                                 If Not IsNothing(Items(lp).Item_Data) AndAlso Not IsDBNull(Items(lp).Item_Data.Item("img")) Then
                                     Dim img As Byte() = Items(lp).Item_Data.Item("img")
                                     If img.Length > 0 Then
@@ -441,7 +441,7 @@ Public Class pos_function_button
             Case MouseButtons.Right
         End Select
     End Sub
-    Public Function FindItem(ByVal column_name As String, ByVal value) As DataRow
+    Public Function FindItem(ByVal column_name As String, ByVal value As Object) As DataRow
         If Not IsNothing(dtItems) Then
             ' The value is joined into a DataTable.Select expression, so string values must
             ' already carry their quotes. Only the first match is returned.

@@ -42,7 +42,7 @@ Public Class usr_bill
     End Property
     Public Event Guest_Changed(e As usr_bill)
 
-    Public Sub load_new(ByVal dst As DataSet, ByVal branch_master_id As Integer)
+    Public Sub load_new(Optional ByVal dst As DataSet = Nothing, Optional ByVal branch_master_id As Integer = 0)
 
         Try
             ClearValues()
