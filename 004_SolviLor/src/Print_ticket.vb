@@ -25,6 +25,7 @@ Public Class Print_ticket : Implements IDisposable
         dst_branches_details = _dst_branches_details
         dst_company_details = _dst_company_details
         currency_decimal = _currency_decimal
+        currency_format = "0." & New String("0"c, _currency_decimal)
         cashierprintername = _cashierprintername
     End Sub
 

@@ -74,11 +74,11 @@ Module code
 #End Region
 
     ''' <summary>
-    ''' Always returns False. Quotes are stripped so the name stays one quoted argument. Shell does
-    ''' not wait, so the default printer may change after printing has started.
+    ''' Always returns False. Quotes are stripped so the name stays one quoted argument. Shell waits
+    ''' for the switch, so the printing that follows goes to the new default printer.
     ''' </summary>
     Public Function SetDefaultPrinter(Name As String) As Boolean
-        Shell(String.Format("rundll32 printui.dll,PrintUIEntry /y /n ""{0}""", If(Name, "").Replace("""", "")))
+        Shell(String.Format("rundll32 printui.dll,PrintUIEntry /y /n ""{0}""", If(Name, "").Replace("""", "")), , True)
     End Function
 
 
@@ -96,10 +96,7 @@ Module code
 
             Dim dts As DateTime
             dts = DateTime.Parse(stamp)
-            ' Adding t adds the time of day a second time. For example, a stamp at 10:30:00
-            ' becomes 21:00:00 the same day, and one at 14:00:00 becomes 04:00:00 the next day.
-            Dim t As TimeSpan = New TimeSpan(dts.Hour, dts.Minute, dts.Second)
-            Dim QRcode As String = GenerateEInvoicingQR(bill_no, compnay_name, IsNull(Company_Vat_Ref, ""), total_amt, total_vat, dts.Add(t))
+            Dim QRcode As String = GenerateEInvoicingQR(bill_no, compnay_name, IsNull(Company_Vat_Ref, ""), total_amt, total_vat, dts)
             If String.IsNullOrWhiteSpace(QRcode) OrElse String.IsNullOrEmpty(QRcode) Then
             Else
                 Dim imgSize As Integer = 160

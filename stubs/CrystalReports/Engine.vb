@@ -100,7 +100,7 @@ Namespace CrystalDecisions.CrystalReports.Engine
         End Sub
 
         Public Sub ExportToDisk(formatType As ExportFormatType, fileName As String)
-            File.WriteAllText(fileName, RenderText(), Encoding.UTF8)
+            File.WriteAllText(fileName, RenderText(), New UTF8Encoding(False))
         End Sub
 
         Public Function ExportToStream(formatType As ExportFormatType) As Stream

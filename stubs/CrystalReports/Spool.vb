@@ -34,7 +34,7 @@ Friend Module ReportSpool
         If String.IsNullOrEmpty(printer) Then printer = DefaultPrinter()
         Dim bad = Path.GetInvalidFileNameChars().Concat({"\"c, "/"c, ":"c}).ToArray()
         Dim name = New String(printer.Select(Function(c) If(bad.Contains(c), "_"c, c)).ToArray())
-        File.AppendAllText(Path.Combine(Folder(), name & ".txt"), text & ChrW(12) & Environment.NewLine, Encoding.UTF8)
+        File.AppendAllText(Path.Combine(Folder(), name & ".txt"), text & ChrW(12) & Environment.NewLine, New UTF8Encoding(False))
     End Sub
 
     ''' <summary>
