@@ -26,7 +26,12 @@ Public Class CupsPrinter
     End Sub
 
     Private Shared Function Run(program As String, args As String) As String
-        Dim p = Process.Start(New ProcessStartInfo(program, args) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+        Dim p As Process
+        Try
+            p = Process.Start(New ProcessStartInfo(program, args) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+        Catch ex As ComponentModel.Win32Exception
+            Throw New InvalidOperationException(program & " not found: install cups-daemon and cups-client", ex)
+        End Try
         Dim out = p.StandardOutput.ReadToEnd() & p.StandardError.ReadToEnd()
         p.WaitForExit()
         Return out
