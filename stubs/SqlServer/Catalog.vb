@@ -192,7 +192,7 @@ Public Class Catalog
         If c.NotNull Then sb.Append(" NOT NULL")
       End If
       If c.DefaultSql IsNot Nothing Then
-        sb.Append(" DEFAULT " & c.DefaultSql)
+        sb.Append(" DEFAULT (" & c.DefaultSql & ")")
       ElseIf c.DefaultE IsNot Nothing Then
         Dim d = tr.Ex(c.DefaultE)
         Dim cls = Translator.TypeClass(c.TypeName)
