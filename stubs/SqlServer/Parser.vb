@@ -415,7 +415,7 @@ Public Class Parser
       Else
         Exit Do
       End If
-      Dim j As New TJoin With {.Kind = kind, .L = left, .R = TableSource()}
+      Dim j As New TJoin With {.Kind = kind, .L = left, .R = If(kind.EndsWith("APPLY"), TableSource(), JoinedTable())}
       If kind <> "CROSS" AndAlso Not kind.EndsWith("APPLY") Then
         ExpectW("ON") : j.On = Expression()
       End If
