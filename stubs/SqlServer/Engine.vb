@@ -91,11 +91,11 @@ Public Class DbServer
     End If
     Dim c As New SqliteConnection("Data Source=" & f & ";Pooling=False")
     c.Open()
-    TV.Register(c)
     Using cmd = c.CreateCommand()
-      cmd.CommandText = "PRAGMA journal_mode=WAL; PRAGMA busy_timeout=30000; PRAGMA synchronous=NORMAL; PRAGMA case_sensitive_like=OFF; PRAGMA recursive_triggers=OFF"
+      cmd.CommandText = "PRAGMA journal_mode=WAL; PRAGMA busy_timeout=30000; PRAGMA synchronous=NORMAL; PRAGMA recursive_triggers=OFF"
       cmd.ExecuteNonQuery()
     End Using
+    TV.Register(c)
     Return c
   End Function
 
@@ -371,8 +371,9 @@ Partial Public Class Session
     g = rx("NOT NULL constraint failed: (\w+)\.(\w+)")
     If g.Success Then Return New SqlError(515, "Cannot insert the value NULL into column '" & g.Groups(2).Value & "', table '" & g.Groups(1).Value & "'; column does not allow nulls. INSERT fails.")
     If m.Contains("database is locked") OrElse m.Contains("busy") Then Return New SqlError(1222, "Lock request time out period exceeded.")
-    Dim inner = TryCast(ex.InnerException, SqlError)
-    If inner IsNot Nothing Then Return inner
+    ' an error thrown inside a T-SQL function that SQLite called comes back as text only
+    Dim inner = SqlError.LastThrown
+    If inner IsNot Nothing AndAlso m.Contains(inner.Message) Then Return inner
     Return New SqlError(50000, m)
   End Function
 

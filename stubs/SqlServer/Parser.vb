@@ -6,9 +6,11 @@ Public Class SqlError : Inherits Exception
   Public Number As Integer
   Public Severity As Byte = 16
   Public State As Byte = 1
+  <ThreadStatic> Public Shared LastThrown As SqlError
   Public Sub New(number As Integer, msg As String, Optional severity As Byte = 16)
     MyBase.New(msg)
     Me.Number = number : Me.Severity = severity
+    LastThrown = Me
   End Sub
 End Class
 
