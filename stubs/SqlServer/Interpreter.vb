@@ -765,7 +765,7 @@ Partial Public Class Session
   Public Sub RunTran(kind As String)
     Select Case kind
       Case "BEGIN"
-        If TranCount = 0 Then Exec("BEGIN")
+        If TranCount = 0 Then Exec("BEGIN IMMEDIATE")
         TranCount += 1
       Case "COMMIT"
         If TranCount = 0 Then Throw New SqlError(3902, "The COMMIT TRANSACTION request has no corresponding BEGIN TRANSACTION.")
