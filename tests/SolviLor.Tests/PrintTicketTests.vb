@@ -1,5 +1,6 @@
 ' 004's printing jobs through Print_ticket: a receipt and item stickers printed through the Crystal
 ' Reports stand-in, read back from its spool folder, and the KSA QR the receipt carries.
+Imports System.Data.SqlClient
 Imports System.Drawing
 Imports SolviLor
 
@@ -92,17 +93,36 @@ Public Class PrintTicketTests
     End Sub
 
     <Fact>
-    Public Sub PrintStickerPrintsOneStickerPerUnitOfEachLineNotYetStickered()
-        Dim pt As New Print_ticket(Order(), "Sticker", Company(False), Branch(), 3, Cashier)
+    Public Sub PrintStickerPrintsOneStickerPerUnitAndMarksTheLinesStickered()
+        Using sql As New SqlStandIn()
+            Using cn As New SqlConnection(sql.ConnectionString())
+                cn.Open()
+                Call New SqlCommand("create database pos", cn).ExecuteNonQuery()
+            End Using
+            Dim db As New SqlConnection(sql.ConnectionString("pos"))
+            db.Open()
+            Call New SqlCommand("create table pos_job_order_tran (job_order_tran_id int, job_order_id int, stickered bit);" &
+                                "insert into pos_job_order_tran values (1, 41, 0), (2, 41, 0), (3, 41, 1), (4, 41, 0), (1, 42, 0)", db).ExecuteNonQuery()
+            Dim pt As New Print_ticket(Order(), "Sticker", Company(False), Branch(), 3, Cashier)
 
-        pt.Print_Sticker(Nothing, "Sticker Printer")
+            pt.Print_Sticker(db, "Sticker Printer")
 
-        Dim stickers = Printed("Sticker Printer")
-        Assert.Equal(3, stickers.Length)
-        Assert.All(stickers, Sub(s) Assert.Contains("Report: rpt_bill_sticker.rpt", s))
-        Assert.Equal(2, stickers.Count(Function(s) s.Contains("Falafel wrap") AndAlso Not s.Contains("Mint tea")))
-        Assert.Single(stickers, Function(s) s.Contains("Mint tea") AndAlso Not s.Contains("Falafel wrap"))
-        Assert.DoesNotContain(stickers, Function(s) s.Contains("Lentil soup") OrElse s.Contains("Extra sauce"))
+            Dim stickers = Printed("Sticker Printer")
+            Assert.Equal(3, stickers.Length)
+            Assert.All(stickers, Sub(s) Assert.Contains("Report: rpt_bill_sticker.rpt", s))
+            Assert.Equal(2, stickers.Count(Function(s) s.Contains("Falafel wrap") AndAlso Not s.Contains("Mint tea")))
+            Assert.Single(stickers, Function(s) s.Contains("Mint tea") AndAlso Not s.Contains("Falafel wrap"))
+            Assert.DoesNotContain(stickers, Function(s) s.Contains("Lentil soup") OrElse s.Contains("Extra sauce"))
+            Dim marked As New List(Of String)
+            Using cn As New SqlConnection(sql.ConnectionString("pos"))
+                cn.Open()
+                Dim r = New SqlCommand("select job_order_id, job_order_tran_id from pos_job_order_tran where stickered = 1 order by job_order_id, job_order_tran_id", cn).ExecuteReader()
+                While r.Read()
+                    marked.Add(r(0) & "/" & r(1))
+                End While
+            End Using
+            Assert.Equal({"41/1", "41/2", "41/3"}, marked)
+        End Using
     End Sub
 
     ''' <summary>
