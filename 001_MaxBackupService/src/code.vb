@@ -4,7 +4,7 @@ Imports Microsoft.Win32
 ''' The service's shared state: its event-log writer (a service shows no dialogs) and the list of
 ''' backup jobs that 008 saved under HKLM\SOFTWARE\MaxAutoBackup.
 ''' </summary>
-Module code
+Public Module code
     Public log As New RenriMex.MaxEvents("Max BackUp Service")
     Public dst_details As New List(Of DeviceInfo.Max_BackUp_Device_Info)
 

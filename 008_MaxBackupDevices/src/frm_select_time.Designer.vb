@@ -16,7 +16,7 @@ Partial Class frm_select_time
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.DateTimePicker1 = New System.Windows.Forms.DateTimePicker()
+        Me.DateTimePicker1 = New TimePicker()
         Me.Button1 = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
@@ -58,6 +58,6 @@ Partial Class frm_select_time
 
     End Sub
 
-    Friend WithEvents DateTimePicker1 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents DateTimePicker1 As TimePicker
     Friend WithEvents Button1 As System.Windows.Forms.Button
 End Class
