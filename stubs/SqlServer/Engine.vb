@@ -153,9 +153,9 @@ Public Class DbServer
     End SyncLock
   End Sub
 
-  ' Windows-looking or relative backup paths go to the backup folder; absolute Unix paths stay
+  ' Windows-looking or relative backup paths go to the backup folder; absolute Unix paths are used as given, backslashes read as slashes
   Public Function MapPath(p As String) As String
-    If p.StartsWith("/") Then Return p
+    If p.StartsWith("/") Then Return p.Replace("\"c, "/"c)
     Dim nm = p.Replace("/"c, "\"c)
     nm = nm.Substring(nm.LastIndexOf("\"c) + 1)
     Return Path.Combine(BackupDir, nm)

@@ -1,5 +1,5 @@
 ' The backup suite's jobs against the SQL Server stand-in, under Xvfb: 001's backup run and its file
-' rotation, and 008's job dialog as the service reads the jobs back.
+' rotation, 008's job dialog as the service reads the jobs back, and 008's Backup Now / Restore Now.
 ' Each test has its own database, folder and job key and removes them afterwards.
 Imports System.Data.SqlClient
 Imports Microsoft.Win32
@@ -47,10 +47,17 @@ Public Class BackupJobsTests
         tm.Start()
     End Sub
 
+    Private Shared Sub AnswerMsgBox()
+        WhenOpen(Function(f) f.GetType().Name = "MessageBoxForm",
+                 Sub(f) f.Controls.Cast(Of Control)().OfType(Of Button)().First().PerformClick())
+    End Sub
+
     ''' <summary>008's main form, with the backup service running under mono-service so that the
     ''' service manager lists it (otherwise the form asks to install it and ends the program).</summary>
     Private Function OpenManager() As Max_Backup_Devices.BackUp
+        System.ServiceProcess.ServiceController.GetServices()
         If Not File.Exists("/tmp/MaxAutoBackup.service") Then
+            File.Delete("/tmp/MaxAutoBackup.lock")
             Service = Process.Start(New ProcessStartInfo("mono", "/usr/lib/mono/4.5/mono-service.exe -l:/tmp/MaxAutoBackup.lock -m:MaxAutoBackup ""Max Backup Service.exe""") With {
                                     .UseShellExecute = False, .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory})
             Dim until As Date = Now.AddSeconds(20)
@@ -150,6 +157,33 @@ Public Class BackupJobsTests
         list.SelectedIndex = list.FindStringExact(Db)
         Find(Of Button)(main, "Button1").PerformClick()
         Assert.Null(Loaded(Db))
+    End Sub
+
+    <Fact>
+    Public Sub Backup_now_writes_a_BAK_that_restore_now_restores_into_a_new_database()
+        Dim main = OpenManager()
+        WhenOpen(Function(f) f.Name = "frm_backupnow",
+                 Sub(f)
+                     Login(f, Db)
+                     Find(Of TextBox)(f, "txt_path").Text = Folder
+                     AnswerMsgBox()
+                     Find(Of Button)(f, "Button3").PerformClick()
+                     Find(Of Button)(f, "Button4").PerformClick()
+                 End Sub)
+        Find(Of Button)(main, "Button2").PerformClick()
+        Dim bak As String = Directory.GetFiles(Folder, "*.BAK").Single()
+
+        WhenOpen(Function(f) f.Name = "frm_restorenow",
+                 Sub(f)
+                     Login(f, Db & "_copy")
+                     Find(Of TextBox)(f, "txt_path").Text = bak
+                     AnswerMsgBox()
+                     Find(Of Button)(f, "Button3").PerformClick()
+                     Find(Of Button)(f, "Button4").PerformClick()
+                 End Sub)
+        Find(Of Button)(main, "Button3").PerformClick()
+
+        Assert.Equal("tea", Exec(Db & "_copy", "SELECT name FROM items WHERE id = 1"))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
