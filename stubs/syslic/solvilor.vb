@@ -28,10 +28,11 @@ Public Class solvilor
         End Using
     End Function
 
-    ''' <summary>Always refused: there is no licence server to confirm the reference.</summary>
+    ''' <summary>Always refused: there is no licence server to confirm the reference. The answer
+    ''' comes on another thread, as a server's would, so the caller's window goes on painting.</summary>
     Public Function Is_Licened_DeviceAsync(ByVal licenseRef As String) As Task(Of Boolean)
         _remainingDays = 0
-        Return Task.FromResult(False)
+        Return Task.Run(Function() False)
     End Function
 
     ''' <summary>Always refused: no registration can be made without the licence server.</summary>

@@ -20,7 +20,11 @@ Public Class StartTests
             splash.Green = New syslic.solvilor(New MyRegistery.SolviLorConnection, "REST")
             splash.Device_Id = splash.Green.Get_Device_ID()
             Assert.False(String.IsNullOrEmpty(splash.Device_Id))
-            Assert.False(splash.IsLicened("any-licence-ref").Result)
+            Dim asked = splash.IsLicened("any-licence-ref")
+            While Not asked.IsCompleted
+                Application.DoEvents()
+            End While
+            Assert.False(asked.Result)
             Dim remaining = ConnModule().GetField("Remaining_License").GetValue(Nothing)
             Assert.True(IsNothing(remaining) OrElse CStr(remaining) = "")
         End Using
