@@ -30,28 +30,6 @@ Public Class BackupJobsTests
         Return New Max_Backup_Service.Backup_Device(2, Db, Sql.Server, Db, "sa", "pw", Folder, Format(Now, "HH:mm"), "Acme", max)
     End Function
 
-    Private Shared Function Find(Of T As Control)(parent As Control, name As String) As T
-        Return DirectCast(parent.Controls.Find(name, True)(0), T)
-    End Function
-
-    ''' <summary>Runs act on the first visible form that fits, once, from the modal loop that shows it.</summary>
-    Private Shared Sub WhenOpen(fits As Func(Of Form, Boolean), act As Action(Of Form))
-        Dim tm As New Timer With {.Interval = 100}
-        AddHandler tm.Tick, Sub()
-                                Dim f As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Visible AndAlso fits(x))
-                                If f IsNot Nothing Then
-                                    tm.Stop()
-                                    act(f)
-                                End If
-                            End Sub
-        tm.Start()
-    End Sub
-
-    Private Shared Sub AnswerMsgBox()
-        WhenOpen(Function(f) f.GetType().Name = "MessageBoxForm",
-                 Sub(f) f.Controls.Cast(Of Control)().OfType(Of Button)().First().PerformClick())
-    End Sub
-
     ''' <summary>008's main form, with the backup service running under mono-service so that the
     ''' service manager lists it (otherwise the form asks to install it and ends the program).</summary>
     Private Function OpenManager() As Max_Backup_Devices.BackUp
@@ -166,7 +144,7 @@ Public Class BackupJobsTests
                  Sub(f)
                      Login(f, Db)
                      Find(Of TextBox)(f, "txt_path").Text = Folder
-                     AnswerMsgBox()
+                     AnswerMsgBox("OK")
                      Find(Of Button)(f, "Button3").PerformClick()
                      Find(Of Button)(f, "Button4").PerformClick()
                  End Sub)
@@ -177,7 +155,7 @@ Public Class BackupJobsTests
                  Sub(f)
                      Login(f, Db & "_copy")
                      Find(Of TextBox)(f, "txt_path").Text = bak
-                     AnswerMsgBox()
+                     AnswerMsgBox("OK")
                      Find(Of Button)(f, "Button3").PerformClick()
                      Find(Of Button)(f, "Button4").PerformClick()
                  End Sub)

@@ -24,10 +24,6 @@ Public Class ConnectionManagerTests
         Return Reg.Get_All_Connections(Nothing).FirstOrDefault(Function(c) c.Connection_Name = name)
     End Function
 
-    Private Shared Function Find(Of T As Control)(parent As Control, name As String) As T
-        Return DirectCast(parent.Controls.Find(name, True)(0), T)
-    End Function
-
     Private Function OpenManager() As frm_choose_connection
         Dim frm As New frm_choose_connection
         Opened.Add(frm)
@@ -42,24 +38,6 @@ Public Class ConnectionManagerTests
 
     Private Shared Sub ClickProfile(frm As frm_choose_connection, name As String)
         Find(Of FlowLayoutPanel)(frm, "FlowLayoutPanel1").Controls.Cast(Of Control)().OfType(Of Button)().First(Function(b) b.Text = name).PerformClick()
-    End Sub
-
-    ''' <summary>Runs act on the first visible form that fits, once, from the modal loop that shows it.</summary>
-    Private Shared Sub WhenOpen(fits As Func(Of Form, Boolean), act As Action(Of Form))
-        Dim tm As New Timer With {.Interval = 100}
-        AddHandler tm.Tick, Sub()
-                                Dim f As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Visible AndAlso fits(x))
-                                If f IsNot Nothing Then
-                                    tm.Stop()
-                                    act(f)
-                                End If
-                            End Sub
-        tm.Start()
-    End Sub
-
-    Private Shared Sub AnswerMsgBox(answer As String)
-        WhenOpen(Function(f) f.GetType().Name = "MessageBoxForm",
-                 Sub(f) f.Controls.Cast(Of Control)().OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = answer).PerformClick())
     End Sub
 
     <Fact>

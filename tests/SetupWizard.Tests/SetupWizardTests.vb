@@ -55,19 +55,6 @@ Public Class SetupWizardTests
         Return code.frm_conn.Get_All_Connections(Nothing).FirstOrDefault(Function(c) c.Database_Name = database)
     End Function
 
-    ''' <summary>Runs act once on the first visible form that fits, from the modal loop that shows it.</summary>
-    Private Shared Sub WhenOpen(fits As Func(Of Form, Boolean), act As Action(Of Form))
-        Dim tm As New Timer With {.Interval = 100}
-        AddHandler tm.Tick, Sub()
-                                Dim f As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Visible AndAlso fits(x))
-                                If f IsNot Nothing Then
-                                    tm.Stop()
-                                    act(f)
-                                End If
-                            End Sub
-        tm.Start()
-    End Sub
-
     ''' <summary>The server page with this test's server, database and login.</summary>
     Private Sub ServerPage(client As Boolean)
         code.frmwelcome.rd_client.Checked = client
@@ -87,7 +74,7 @@ Public Class SetupWizardTests
         code.frmcompany.txt_password.Text = "4321"
         ServerPage(False)
         WhenOpen(Function(f) TypeOf f Is frm_apply_wizard AndAlso DirectCast(f, frm_apply_wizard).btn_next.Enabled,
-                 Sub(f) DirectCast(f.Controls.Find(button, True)(0), Button).PerformClick())
+                 Sub(f) Find(Of Button)(f, button).PerformClick())
         code.frmserver.btn_next.PerformClick()
     End Sub
 

@@ -1,0 +1,28 @@
+' Drives forms as a user would, for the test projects that link this file: find a control by name,
+' act on a modal form (or a message box) once the loop that shows it has it on screen.
+Imports System.Windows.Forms
+
+Module FormDriver
+    Function Find(Of T As Control)(parent As Control, name As String) As T
+        Return DirectCast(parent.Controls.Find(name, True)(0), T)
+    End Function
+
+    ''' <summary>Runs act once on the first visible form that fits, from the modal loop that shows it.</summary>
+    Sub WhenOpen(fits As Func(Of Form, Boolean), act As Action(Of Form))
+        Dim tm As New Timer With {.Interval = 100}
+        AddHandler tm.Tick, Sub()
+                                Dim f As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Visible AndAlso fits(x))
+                                If f IsNot Nothing Then
+                                    tm.Stop()
+                                    act(f)
+                                End If
+                            End Sub
+        tm.Start()
+    End Sub
+
+    ''' <summary>Clicks the button with this text on the next message box.</summary>
+    Sub AnswerMsgBox(answer As String)
+        WhenOpen(Function(f) f.GetType().Name = "MessageBoxForm",
+                 Sub(f) f.Controls.Cast(Of Control)().OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = answer).PerformClick())
+    End Sub
+End Module
