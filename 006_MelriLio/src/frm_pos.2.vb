@@ -1,4 +1,4 @@
-﻿Imports System.Xml.Serialization
+Imports System.Xml.Serialization
 Imports System.IO
 Imports System.Data.SqlClient
 Imports System.Management
