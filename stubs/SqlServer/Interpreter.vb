@@ -24,19 +24,9 @@ Partial Public Class Session
 
   ' ---------- entry points
   Public Sub RunBatch(sql As String, prms As List(Of Param))
-    Dim stmts = New Parser(sql).ParseBatch()
-    Dim f As New Frame
-    For Each p In prms
-      f.Vars(p.Name) = New VarSlot With {.TypeName = p.TypeName, .Value = p.Value}
-    Next
-    Frames.Push(f)
     Try
-      RunList(stmts)
+      RunInFrame(sql, prms, New Frame)
     Finally
-      For Each p In prms
-        If p.Output Then p.Value = f.Vars(p.Name).Value
-      Next
-      PopFrame()
       DropTvfTables()
     End Try
   End Sub
@@ -628,8 +618,12 @@ Partial Public Class Session
   End Function
 
   Private Sub RunNested(sql As String, prms As List(Of Param))
+    RunInFrame(sql, prms, New Frame With {.Quiet = Frame.Quiet, .TriggerTables = Frame.TriggerTables})
+  End Sub
+
+  ' runs sql in frame f holding the parameters as variables; output parameters take their values back
+  Private Sub RunInFrame(sql As String, prms As List(Of Param), f As Frame)
     Dim stmts = New Parser(sql).ParseBatch()
-    Dim f As New Frame With {.Quiet = Frame.Quiet, .TriggerTables = Frame.TriggerTables}
     For Each p In prms
       f.Vars(p.Name) = New VarSlot With {.TypeName = p.TypeName, .Value = p.Value}
     Next
