@@ -185,6 +185,17 @@ Public Class frm_hr_language_master
         update_hr_language_master()
     End Sub
 
+    Sub delete_hr_language_master(ByVal language_master_id As Integer)
+        Try
+            Dim cmd As New SqlClient.SqlCommand("delete_hr_language_master", Connect)
+            cmd.CommandType = CommandType.StoredProcedure
+            cmd.Parameters.Add("@language_master_id", language_master_id)
+            cmd.ExecuteNonQuery()
+            load_hr_language_master()
+        Catch ex As Exception
+            MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
+        End Try
+    End Sub
     Private Sub btn_delete_record_Click(sender As Object, e As EventArgs) Handles btn_delete_record.Click
 
         ' A zero id means no row has been loaded from the grid, so there is nothing to delete.
