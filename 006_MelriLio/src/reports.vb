@@ -181,6 +181,42 @@ Public Class rpt_inv_transfere_header_by_doc_ref_report
     End Property
 End Class
 
+Public Class rpt_purchase_request_by_doc_ref_report
+    Inherits CrystalDecisions.CrystalReports.Engine.ReportClass
+    Public Overrides Property ResourceName() As String
+        Get
+            Return "rpt_purchase_request_by_doc_ref_report.rpt"
+        End Get
+        Set(ByVal value As String)
+        End Set
+    End Property
+    Public Overrides Property FullResourceName() As String
+        Get
+            Return "MelriLio.rpt_purchase_request_by_doc_ref_report.rpt"
+        End Get
+        Set(ByVal value As String)
+        End Set
+    End Property
+End Class
+
+Public Class rpt_purchase_request_by_doc_ref_thermall
+    Inherits CrystalDecisions.CrystalReports.Engine.ReportClass
+    Public Overrides Property ResourceName() As String
+        Get
+            Return "rpt_purchase_request_by_doc_ref_thermall.rpt"
+        End Get
+        Set(ByVal value As String)
+        End Set
+    End Property
+    Public Overrides Property FullResourceName() As String
+        Get
+            Return "MelriLio.rpt_purchase_request_by_doc_ref_thermall.rpt"
+        End Get
+        Set(ByVal value As String)
+        End Set
+    End Property
+End Class
+
 Public Class rpt_open_drawer
     Inherits CrystalDecisions.CrystalReports.Engine.ReportClass
     Public Overrides Property ResourceName() As String
