@@ -33,6 +33,8 @@ Public Class frm_upgrade_wizard
         Try
             Dim dst_database As DataSet = New DataSet
             dst_database.ReadXml(Me.[GetType]().Assembly.GetManifestResourceStream("Setup_Wizard.grapesdata.xml"), System.Data.XmlReadMode.Auto)
+            Dim Version_Rows() As DataRow = dst_database.Tables(1).Select("", "version_id desc")
+            If Version_Rows.Length > 0 Then frmcreatefiles.Application_Version = Version_Rows(0).Item(0)
 
             btn_cancel.Enabled = True
 

@@ -355,7 +355,7 @@ Public Class BackUp
 
     End Function
     Private Sub Install_Service()
-
+        InstallSoftware()
     End Sub
     Private myProcess As Process
     ''' <summary>

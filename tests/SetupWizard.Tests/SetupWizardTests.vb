@@ -104,6 +104,7 @@ Public Class SetupWizardTests
     Public Sub Upgrade_of_the_saved_installation_reapplies_the_scripts()
         Install("btn_next")
         Query(Db, "DROP TABLE sys_pos_master")
+        code.frmcreatefiles.Application_Version = Nothing ' as in a wizard started for the upgrade alone
 
         WhenOpen(Function(f) TypeOf f Is frm_upgrade_wizard AndAlso DirectCast(f, frm_upgrade_wizard).btn_next.Enabled,
                  Sub(f) DirectCast(f, frm_upgrade_wizard).btn_next.PerformClick())
@@ -116,6 +117,17 @@ Public Class SetupWizardTests
         Assert.Equal(0, Query(Db, "SELECT COUNT(*) FROM sys_pos_master"))
         Assert.Equal(1, Query(Db, "SELECT COUNT(*) FROM sys_company_master"))
         Assert.True(code.frmcreatefiles.Is_Upgrade)
+        ' The finish page writes the newest version of the scripts to the uninstall entry and the profile.
+        Dim scripts As New DataSet
+        scripts.ReadXml(GetType(frm_apply_wizard).Assembly.GetManifestResourceStream("Setup_Wizard.grapesdata.xml"))
+        Dim newest As String = scripts.Tables(1).Select("", "version_id desc")(0)(0)
+        Dim page = code.frmcreatefiles
+        page.TextBox1.Text = Folder
+        page.CheckBox1.Checked = False
+        page.btn_next.PerformClick()
+        Assert.Empty(Messages)
+        Assert.Equal(newest, Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Uninstall\Grapes").GetValue("DisplayVersion"))
+        Assert.Equal(newest, Profile(Db).Version)
     End Sub
 
     <Fact>
