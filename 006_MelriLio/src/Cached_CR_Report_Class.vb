@@ -16,7 +16,7 @@ Sub New()
         MyBase.New()
     End Sub
 
-    Public Overridable Function GetCustomizedCacheKey(ByVal request As RequestContext) As String
+    Public Overridable Function GetCustomizedCacheKey(ByVal request As RequestContext) As String Implements ICachedReport.GetCustomizedCacheKey
         '
         ' The default is to let Cache Manager to create the key
         ' Add your own key logic here if you don't like the default
@@ -89,7 +89,7 @@ Public Class Cachedrpt_open_drawer
         MyBase.New()
     End Sub
 
-    Public Overridable Function GetCustomizedCacheKey(ByVal request As RequestContext) As String
+    Public Overridable Function GetCustomizedCacheKey(ByVal request As RequestContext) As String Implements ICachedReport.GetCustomizedCacheKey
         '
         ' The default is to let Cache Manager to create the key
         ' Add your own key logic here if you don't like the default
@@ -148,7 +148,7 @@ Public Class Cachedrpt_sales_by_item
         MyBase.New()
     End Sub
 
-    Public Overridable Function GetCustomizedCacheKey(ByVal request As RequestContext) As String
+    Public Overridable Function GetCustomizedCacheKey(ByVal request As RequestContext) As String Implements ICachedReport.GetCustomizedCacheKey
         '
         ' The default is to let Cache Manager to create the key
         ' Add your own key logic here if you don't like the default
@@ -207,7 +207,7 @@ Public Class Cachedrpt_sales_by_payment_method
         MyBase.New()
     End Sub
 
-    Public Overridable Function GetCustomizedCacheKey(ByVal request As RequestContext) As String
+    Public Overridable Function GetCustomizedCacheKey(ByVal request As RequestContext) As String Implements ICachedReport.GetCustomizedCacheKey
         '
         ' The default is to let Cache Manager to create the key
         ' Add your own key logic here if you don't like the default
@@ -266,7 +266,7 @@ Public Class Cachedrpt_sales_item_summary
         MyBase.New()
     End Sub
 
-    Public Overridable Function GetCustomizedCacheKey(ByVal request As RequestContext) As String
+    Public Overridable Function GetCustomizedCacheKey(ByVal request As RequestContext) As String Implements ICachedReport.GetCustomizedCacheKey
         '
         ' The default is to let Cache Manager to create the key
         ' Add your own key logic here if you don't like the default

@@ -85,7 +85,7 @@ Public Class frm_convert_tables
     ''' "nvarchar(50)", and "nvarchar", -1 gives "nvarchar(max)". Types not listed come back bare,
     ''' with no length.
     ''' </summary>
-    Public Function get_column_type(ByVal data_type As String, ByVal lenght) As String
+    Public Function get_column_type(ByVal data_type As String, ByVal lenght As Object) As String
         Try
             Select Case data_type
                 Case "int"
