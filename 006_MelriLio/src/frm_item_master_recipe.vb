@@ -505,7 +505,7 @@ Public Class frm_item_master_recipe
     End Sub
 
     Private Sub ToolStripButton1_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton1.Click
-        Dim printform As New pop_inv_item_recipe
+        Dim printform As New frm_item_assembly_cost
         printform.Show()
     End Sub
 

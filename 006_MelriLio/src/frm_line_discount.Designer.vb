@@ -25,6 +25,7 @@ Partial Class frm_line_discount
         Me.rd_all = New System.Windows.Forms.RadioButton()
         Me.btn_ok = New System.Windows.Forms.Button()
         Me.btn_cancel = New System.Windows.Forms.Button()
+        Me.btn_specific_items = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
         'Label1
@@ -82,6 +83,13 @@ Partial Class frm_line_discount
         Me.btn_cancel.Size = New System.Drawing.Size(90, 45)
         Me.btn_cancel.Text = "Cancel"
         '
+        'btn_specific_items
+        '
+        Me.btn_specific_items.Location = New System.Drawing.Point(12, 140)
+        Me.btn_specific_items.Name = "btn_specific_items"
+        Me.btn_specific_items.Size = New System.Drawing.Size(90, 45)
+        Me.btn_specific_items.Text = "Specific items"
+        '
         'frm_line_discount
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
@@ -95,6 +103,7 @@ Partial Class frm_line_discount
         Me.Controls.Add(Me.rd_all)
         Me.Controls.Add(Me.btn_ok)
         Me.Controls.Add(Me.btn_cancel)
+        Me.Controls.Add(Me.btn_specific_items)
         Me.Name = "frm_line_discount"
         Me.Text = "Item Discount"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
@@ -113,4 +122,5 @@ Partial Class frm_line_discount
     Friend WithEvents rd_all As System.Windows.Forms.RadioButton
     Friend WithEvents btn_ok As System.Windows.Forms.Button
     Friend WithEvents btn_cancel As System.Windows.Forms.Button
+    Friend WithEvents btn_specific_items As System.Windows.Forms.Button
 End Class

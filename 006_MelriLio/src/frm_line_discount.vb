@@ -5,6 +5,7 @@
 Public Class frm_line_discount
     Public Selected_amt As Double
     Public Total_Amt As Double
+    Public dst_bill As DataSet
 
     Private Sub btn_ok_Click(sender As Object, e As EventArgs) Handles btn_ok.Click
         If Not IsNumeric(txt_disc_perc.Text) OrElse CDec(txt_disc_perc.Text) < 0 OrElse CDec(txt_disc_perc.Text) > 100 Then

@@ -199,6 +199,22 @@ Public Class frm_specification_master
             MsgBox(dbex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
         End Try
     End Sub
+    Sub delete_inv_specifications_master(ByVal specifications_id As Integer)
+        Try
+            If check_used_specific() Then
+                MsgBox("This specific is already used you can not delete it", MsgBoxStyle.OkOnly, MessageBoxIcon.None)
+                Exit Sub
+            End If
+            Dim cmd As New SqlCommand("delete_inv_specifications_master", Connect)
+            cmd.CommandType = CommandType.StoredProcedure
+            cmd.Parameters.Add("@specifications_id", specifications_id)
+            cmd.ExecuteNonQuery()
+            load_specific_tree()
+            MsgBox("successfully deleted", MsgBoxStyle.OkOnly, MessageBoxIcon.None)
+        Catch ex As Exception
+            MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
+        End Try
+    End Sub
     Function check_used_specific() As Boolean
         Try
             get_child()

@@ -217,6 +217,96 @@ Public Class rpt_purchase_request_by_doc_ref_thermall
     End Property
 End Class
 
+Public Class rpt_close_store_ar
+    Inherits CrystalDecisions.CrystalReports.Engine.ReportClass
+    Public Overrides Property ResourceName() As String
+        Get
+            Return "rpt_close_store_ar.rpt"
+        End Get
+        Set(ByVal value As String)
+        End Set
+    End Property
+    Public Overrides Property FullResourceName() As String
+        Get
+            Return "MelriLio.rpt_close_store_ar.rpt"
+        End Get
+        Set(ByVal value As String)
+        End Set
+    End Property
+End Class
+
+Public Class rpt_close_store_en
+    Inherits CrystalDecisions.CrystalReports.Engine.ReportClass
+    Public Overrides Property ResourceName() As String
+        Get
+            Return "rpt_close_store_en.rpt"
+        End Get
+        Set(ByVal value As String)
+        End Set
+    End Property
+    Public Overrides Property FullResourceName() As String
+        Get
+            Return "MelriLio.rpt_close_store_en.rpt"
+        End Get
+        Set(ByVal value As String)
+        End Set
+    End Property
+End Class
+
+Public Class rpt_inv_item_recipe
+    Inherits CrystalDecisions.CrystalReports.Engine.ReportClass
+    Public Overrides Property ResourceName() As String
+        Get
+            Return "rpt_inv_item_recipe.rpt"
+        End Get
+        Set(ByVal value As String)
+        End Set
+    End Property
+    Public Overrides Property FullResourceName() As String
+        Get
+            Return "MelriLio.rpt_inv_item_recipe.rpt"
+        End Get
+        Set(ByVal value As String)
+        End Set
+    End Property
+End Class
+
+Public Class rpt_inv_item_recipe_cost
+    Inherits CrystalDecisions.CrystalReports.Engine.ReportClass
+    Public Overrides Property ResourceName() As String
+        Get
+            Return "rpt_inv_item_recipe_cost.rpt"
+        End Get
+        Set(ByVal value As String)
+        End Set
+    End Property
+    Public Overrides Property FullResourceName() As String
+        Get
+            Return "MelriLio.rpt_inv_item_recipe_cost.rpt"
+        End Get
+        Set(ByVal value As String)
+        End Set
+    End Property
+End Class
+
+Public Class rpt_inv_item_price_list
+    Inherits CrystalDecisions.CrystalReports.Engine.ReportClass
+    Public Overrides Property ResourceName() As String
+        Get
+            Return "rpt_inv_item_price_list.rpt"
+        End Get
+        Set(ByVal value As String)
+        End Set
+    End Property
+    Public Overrides Property FullResourceName() As String
+        Get
+            Return "MelriLio.rpt_inv_item_price_list.rpt"
+        End Get
+        Set(ByVal value As String)
+        End Set
+    End Property
+End Class
+
 Public Class rpt_open_drawer
     Inherits CrystalDecisions.CrystalReports.Engine.ReportClass
     Public Overrides Property ResourceName() As String
