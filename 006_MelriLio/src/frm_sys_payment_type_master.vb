@@ -1,6 +1,6 @@
 Imports System.Data.SqlClient
 
-Public Class frm_sys_payment_type_master
+Partial Public Class frm_sys_payment_type_master
     Dim id As Integer
     Dim dst As DataSet
     Public payment_type_id As Integer

@@ -1,0 +1,69 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
+Partial Class frm_inputbox
+    Inherits System.Windows.Forms.Form
+
+    <System.Diagnostics.DebuggerNonUserCode()>
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    Private components As System.ComponentModel.IContainer
+
+    <System.Diagnostics.DebuggerStepThrough()>
+    Private Sub InitializeComponent()
+        Me.TextBox1 = New System.Windows.Forms.TextBox()
+        Me.btn_ok = New System.Windows.Forms.Button()
+        Me.btn_cancel = New System.Windows.Forms.Button()
+        Me.SuspendLayout()
+        '
+        'TextBox1
+        '
+        Me.TextBox1.Location = New System.Drawing.Point(12, 12)
+        Me.TextBox1.Name = "TextBox1"
+        Me.TextBox1.Size = New System.Drawing.Size(276, 20)
+        '
+        'btn_ok
+        '
+        Me.btn_ok.Location = New System.Drawing.Point(108, 70)
+        Me.btn_ok.Name = "btn_ok"
+        Me.btn_ok.Size = New System.Drawing.Size(85, 28)
+        Me.btn_ok.Text = "OK"
+        Me.btn_ok.DialogResult = System.Windows.Forms.DialogResult.OK
+        '
+        'btn_cancel
+        '
+        Me.btn_cancel.Location = New System.Drawing.Point(203, 70)
+        Me.btn_cancel.Name = "btn_cancel"
+        Me.btn_cancel.Size = New System.Drawing.Size(85, 28)
+        Me.btn_cancel.Text = "Cancel"
+        Me.btn_cancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        '
+        'frm_inputbox
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(300, 110)
+        Me.Controls.Add(Me.TextBox1)
+        Me.Controls.Add(Me.btn_ok)
+        Me.Controls.Add(Me.btn_cancel)
+        Me.Name = "frm_inputbox"
+        Me.Text = "Input"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.AcceptButton = Me.btn_ok
+        Me.CancelButton = Me.btn_cancel
+        Me.ResumeLayout(False)
+    End Sub
+
+    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents btn_ok As System.Windows.Forms.Button
+    Friend WithEvents btn_cancel As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,70 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
+Partial Class frm_select_order_mode_list
+    Inherits System.Windows.Forms.Form
+
+    <System.Diagnostics.DebuggerNonUserCode()>
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    Private components As System.ComponentModel.IContainer
+
+    <System.Diagnostics.DebuggerStepThrough()>
+    Private Sub InitializeComponent()
+        Me.CheckedListBox1 = New System.Windows.Forms.CheckedListBox()
+        Me.btn_ok = New System.Windows.Forms.Button()
+        Me.btn_cancel = New System.Windows.Forms.Button()
+        Me.SuspendLayout()
+        '
+        'CheckedListBox1
+        '
+        Me.CheckedListBox1.Location = New System.Drawing.Point(12, 12)
+        Me.CheckedListBox1.Name = "CheckedListBox1"
+        Me.CheckedListBox1.Size = New System.Drawing.Size(276, 260)
+        Me.CheckedListBox1.CheckOnClick = True
+        '
+        'btn_ok
+        '
+        Me.btn_ok.Location = New System.Drawing.Point(108, 280)
+        Me.btn_ok.Name = "btn_ok"
+        Me.btn_ok.Size = New System.Drawing.Size(85, 28)
+        Me.btn_ok.Text = "OK"
+        Me.btn_ok.DialogResult = System.Windows.Forms.DialogResult.OK
+        '
+        'btn_cancel
+        '
+        Me.btn_cancel.Location = New System.Drawing.Point(203, 280)
+        Me.btn_cancel.Name = "btn_cancel"
+        Me.btn_cancel.Size = New System.Drawing.Size(85, 28)
+        Me.btn_cancel.Text = "Cancel"
+        Me.btn_cancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        '
+        'frm_select_order_mode_list
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(300, 320)
+        Me.Controls.Add(Me.CheckedListBox1)
+        Me.Controls.Add(Me.btn_ok)
+        Me.Controls.Add(Me.btn_cancel)
+        Me.Name = "frm_select_order_mode_list"
+        Me.Text = "Order Modes"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.AcceptButton = Me.btn_ok
+        Me.CancelButton = Me.btn_cancel
+        Me.ResumeLayout(False)
+    End Sub
+
+    Friend WithEvents CheckedListBox1 As System.Windows.Forms.CheckedListBox
+    Friend WithEvents btn_ok As System.Windows.Forms.Button
+    Friend WithEvents btn_cancel As System.Windows.Forms.Button
+End Class
