@@ -1154,3 +1154,57 @@ Public Class rpt_sales_payment_mode_wise_en
         End Set
     End Property
 End Class
+
+Public Class rpt_closing_day
+    Inherits CrystalDecisions.CrystalReports.Engine.ReportClass
+    Public Overrides Property ResourceName() As String
+        Get
+            Return "rpt_closing_day.rpt"
+        End Get
+        Set(ByVal value As String)
+        End Set
+    End Property
+    Public Overrides Property FullResourceName() As String
+        Get
+            Return "MelriLio.rpt_closing_day.rpt"
+        End Get
+        Set(ByVal value As String)
+        End Set
+    End Property
+End Class
+
+Public Class rpt_auto_sales_report
+    Inherits CrystalDecisions.CrystalReports.Engine.ReportClass
+    Public Overrides Property ResourceName() As String
+        Get
+            Return "rpt_auto_sales_report.rpt"
+        End Get
+        Set(ByVal value As String)
+        End Set
+    End Property
+    Public Overrides Property FullResourceName() As String
+        Get
+            Return "MelriLio.rpt_auto_sales_report.rpt"
+        End Get
+        Set(ByVal value As String)
+        End Set
+    End Property
+End Class
+
+Public Class rpt_closing_xreport
+    Inherits CrystalDecisions.CrystalReports.Engine.ReportClass
+    Public Overrides Property ResourceName() As String
+        Get
+            Return "rpt_closing_xreport.rpt"
+        End Get
+        Set(ByVal value As String)
+        End Set
+    End Property
+    Public Overrides Property FullResourceName() As String
+        Get
+            Return "MelriLio.rpt_closing_xreport.rpt"
+        End Get
+        Set(ByVal value As String)
+        End Set
+    End Property
+End Class
