@@ -52,6 +52,15 @@ Public Class journal_ledger
             cmd = cm
             Me.myTrans = myTrans
             dst = New DataSet
+            ' The entry's header row and its lines, with the columns the methods below fill and read.
+            dst.Tables.Add("header")
+            For Each c As String In {"journal_id", "journal_date", "company_master_id", "branch_master_id", "emp_id", "pos_id", "acc_period_master_id", "journal_descr", "document_type_id", "doc_id", "doc_ref"}
+                dst.Tables("header").Columns.Add(c)
+            Next
+            dst.Tables.Add("details")
+            For Each c As String In {"journal_tran_id", "acc_id", "acc_code", "acc_name", "debit_amt", "credit_amt", "currency_id", "currency_rate", "journal_descr"}
+                dst.Tables("details").Columns.Add(c, If(c.EndsWith("_amt") OrElse c = "currency_rate", GetType(Decimal), GetType(Object)))
+            Next
             Me.document_type_id = document_type_id
             Me.doc_id = doc_id
             Me.doc_ref = doc_ref
