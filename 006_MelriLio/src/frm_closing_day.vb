@@ -47,7 +47,7 @@ Public Class frm_closing_day
                     pos_shift_id = ds.Tables(0).Rows(0)("pos_shift_id")
                     shift_frm.pos_shift_id = ds.Tables(0).Rows(0)("pos_shift_id")
                     shift_frm.branch_master_id = branch_master_id
-                    frm_opened_drawers.txt_system_date.Text = Format(CDate(ds.Tables(0).Rows(0)("pos_shift_date")), date_frmt)
+                    shift_frm.txt_system_date.Text = Format(CDate(ds.Tables(0).Rows(0)("pos_shift_date")), date_frmt)
                     ' The mail thread reads current_date, so it must be set before that thread
                     ' starts.
                     current_date = CDate(Format(CDate(ds.Tables(0).Rows(0)("pos_shift_date")), date_frmt))

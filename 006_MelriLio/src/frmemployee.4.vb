@@ -341,16 +341,15 @@ Partial Public Class frmemployee
 
     Private Sub btn_sub_delete_Click(sender As Object, e As EventArgs) Handles btn_sub_delete.Click
         Try
-            ' With current_address_id at 0, no address is chosen and the handler returns before
-            ' asking.
-            If current_address_id = 0 Then Exit Sub
+            ' With no address row selected, the handler returns before asking.
+            If dgaddress.SelectedRows.Count = 0 Then Exit Sub
 
             If MsgBox("are you sure you want to delete this address?", MsgBoxStyle.YesNo) = DialogResult.Yes Then
                 Dim conn As SqlConnection = Get_Connection()
                 Dim sql As String = "delete_hr_emp_address_master"
                 Dim com As New SqlCommand(sql, conn)
                 com.CommandType = CommandType.StoredProcedure
-                com.Parameters.Add("@emp_address_id", current_address_id)
+                com.Parameters.Add("@emp_address_id", dgaddress.SelectedRows(0).Cells("address_id").Value)
                 com.ExecuteNonQuery()
                 If Not IsNothing(conn) Then
                     If conn.State = ConnectionState.Open Then

@@ -357,7 +357,7 @@ Partial Public Class frmemployee
                 ' PNG is the format used for every stored document picture, whatever format the
                 ' image was loaded from.
                 picfile.Image.Save(MemoryS, Imaging.ImageFormat.Png)
-                img = MemoryS.GetBuffer
+                img = MemoryS.ToArray
             End If
 
             Dim cn As SqlClient.SqlConnection
@@ -444,7 +444,7 @@ Partial Public Class frmemployee
     Private Sub pcempphoto_DoubleClick(sender As Object, e As EventArgs) Handles pcempphoto.DoubleClick
         'show img
         Dim frm As New frmgetimage
-        frm.PictureBox1.BackgroundImage = picfile.Image
+        frm.PictureBox1.BackgroundImage = pcempphoto.Image
         frm.ShowDialog()
     End Sub
 

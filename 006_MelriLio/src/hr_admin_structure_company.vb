@@ -29,6 +29,7 @@ Public Class hr_admin_structure_company
             ' The parent list is the same table as the tree, so it lists every function of this
             ' company and branch, inactive ones included.
             cmbparents.DataSource = dst.Tables(0)
+            cmbparents.DisplayMember = "function_name"
             cmbparents.ValueMember = "function_id"
 
         Catch ex As Exception
@@ -47,7 +48,7 @@ Public Class hr_admin_structure_company
             If Not IsDBNull(ds.Tables(0).Rows(t).Item("function_parent_id")) Then
                 Continue For
             End If
-            motherNode = TreeView1.Nodes.Add(ds.Tables(0).Rows(t).Item("function_id").ToString, node)
+            motherNode = TreeView1.Nodes.Add(ds.Tables(0).Rows(t).Item("function_id").ToString, ds.Tables(0).Rows(t).Item("function_name").ToString)
 
             motherNode.ImageIndex = imageindex
             motherNode.SelectedImageIndex = imageindex
@@ -75,7 +76,7 @@ Public Class hr_admin_structure_company
         ' never added as children.
         If ds.Tables(0).Rows(counter).Item("function_parent_id").ToString = parentcode.ToString Then
 
-            Dim childNode = pTreeNode.Nodes.Add(key, node)
+            Dim childNode = pTreeNode.Nodes.Add(key, ds.Tables(0).Rows(counter).Item("function_name").ToString)
 
             childNode.ImageIndex = imageindex
             childNode.SelectedImageIndex = imageindex
@@ -127,6 +128,7 @@ Public Class hr_admin_structure_company
 
 
             End If
+            reader.Close()
             ' Set even when no row was found, so a later save targets the requested id.
             selected_function_id = function_id
         Catch ex As Exception
@@ -267,13 +269,14 @@ Public Class hr_admin_structure_company
             com.CommandType = CommandType.StoredProcedure
             com.Parameters.AddWithValue("@acc_id", acc_id)
 
-            Dim dr As SqlDataReader = com.ExecuteReader
+            Using dr As SqlDataReader = com.ExecuteReader
 
             If dr.HasRows Then
                 Return True
             Else
                 Return False
             End If
+            End Using
 
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
