@@ -78,7 +78,10 @@ Public Class frm_closing_day
         End Try
     End Sub
     Sub Print_Day(pos_shift_id As Integer)
-
+        Dim z As New frm_browse_zreport
+        z.branch_master_id = branch_master_id
+        z.Show()
+        z.print_z_report(current_date, current_date)
     End Sub
 
     Sub send_closing_by_mail()
