@@ -21,7 +21,7 @@ Public Class frm_combo_header
                 ' The master row is written first so the child rows below can reuse the same id
                 ' inside one transaction.
                 If Combo_ID = -1 Then
-                    sql = "insert into  inv_item_combo_master (combo_en_name, combo_ar_name) values (@combo_en_name, @combo_ar_name) ;"
+                    sql = "insert into  inv_item_combo_master (combo_en_name, combo_ar_name) values (@combo_en_name, @combo_ar_name) ;set @combo_id = SCOPE_IDENTITY();"
                 Else
                     sql = "update inv_item_combo_master set combo_en_name=@combo_en_name ,combo_ar_name=@combo_ar_name where combo_id=@combo_id ;"
 
