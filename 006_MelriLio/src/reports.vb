@@ -57,6 +57,12 @@ End Class
 
 Public Class rpt_kitchen
     Inherits CrystalDecisions.CrystalReports.Engine.ReportClass
+    ''' <summary>The layout's tables (the order and its lines), empty until Print_to_kitchen binds each.</summary>
+    Public Sub New()
+        For Each t In {"order", "tran"}
+            Database.Tables(t).SetDataSource(New DataTable(t))
+        Next
+    End Sub
     Public Overrides Property ResourceName() As String
         Get
             Return "rpt_kitchen.rpt"
@@ -75,6 +81,12 @@ End Class
 
 Public Class rpt_kitchen_ar
     Inherits CrystalDecisions.CrystalReports.Engine.ReportClass
+    ''' <summary>The layout's tables (the order and its lines), empty until Print_to_kitchen binds each.</summary>
+    Public Sub New()
+        For Each t In {"order", "tran"}
+            Database.Tables(t).SetDataSource(New DataTable(t))
+        Next
+    End Sub
     Public Overrides Property ResourceName() As String
         Get
             Return "rpt_kitchen_ar.rpt"
