@@ -9,7 +9,7 @@ Imports CrystalDecisions.CrystalReports.Engine
 Public Class frm_pr_summary
     Public dst_doc As DataSet
     ''' <summary>
-    ''' Lists the chosen day's transfer documents of type 1 for the current branch. The date is sent
+    ''' Lists the chosen day's posted transfer documents of type 1 for the current branch. The date is sent
     ''' as text in date_frmt and converted by the server, so that format must be one the server's
     ''' convert can read.
     ''' </summary>
@@ -20,6 +20,8 @@ Public Class frm_pr_summary
             sql = "SELECT sys_branch_master.branch_master_en_name, inv_transfere_header.doc_ref, inv_transfere_header.doc_id, inv_transfere_header.doc_date FROM  inv_transfere_header INNER JOIN sys_branch_master ON inv_transfere_header.branch_master_id = sys_branch_master.branch_master_id  where inv_transfere_header.status = @status and doc_date = convert(datetime,@doc_date) and document_type_id = 1 and inv_transfere_header.branch_master_id=@current_branch_id"
             Dim cmd As New SqlCommand(sql, Connect)
             cmd.Parameters.Add("@doc_date", Format(DateTimePicker1.Value, date_frmt))
+            cmd.Parameters.Add("@status", "p")
+            cmd.Parameters.Add("@current_branch_id", branch_master_id)
             cmd.CommandType = CommandType.Text
 
             Dim ad As New SqlDataAdapter

@@ -96,6 +96,7 @@ Public Class frm_pu_LPO_qoutation
 
             cmd.Parameters.Add("@emp_id", login_emp_id)
             cmd.Parameters.Add("@status", "o")
+            cmd.Parameters.Add("@supplier_id", cmb_supplier.SelectedValue)
 
 
             cmd.ExecuteNonQuery()
