@@ -47,7 +47,7 @@ Public Class frm_close_xreport
                         lbl_user_name.Text = IsNull(dst.Tables(0).Rows(0)("emp_name"), "")
                         lbl_drawer_id.Text = IsNull(dst.Tables(0).Rows(0)("open_drawer_master_id"), 0)
                         lbl_pos_id.Text = pos_id
-                        lbl_pinding_orders.Text = IsNull(dst.Tables(0).Rows(0)("pinding_orders1"), 0)
+                        lbl_pinding_orders.Text = IsNull(dst.Tables(0).Rows(0)("pinding_orders"), 0)
                     End If
                 Else
                     MsgBox("Sorry, you does not have shift to close !", MsgBoxStyle.OkOnly, MessageBoxIcon.None)
