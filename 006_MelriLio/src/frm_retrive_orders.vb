@@ -177,12 +177,12 @@ Public Class frm_retrive_orders
 
             End If
 
+            ' combined_column is added before binding, so the grid makes a matching empty column
+            ' (Mono's grid adds none for a column added after). It has to exist before its style is
+            ' set just below. Its text is only ever produced in dg_orders_CellFormatting.
+            dst.Tables(0).Columns.Add("combined_column")
             dg_orders.DataSource = dst
             dg_orders.DataMember = "find_pos_job_order"
-            ' combined_column is added after binding, so the grid creates a matching empty column.
-            ' It has to exist before its style is set just below. Its text is only ever produced
-            ' in dg_orders_CellFormatting.
-            dst.Tables(0).Columns.Add("combined_column")
             With dg_orders
                 .AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.AllCells
                 .CellBorderStyle = DataGridViewCellBorderStyle.Single
