@@ -112,7 +112,7 @@ Public Class frm_credit_customer
             CMD.Parameters.Add("@paid", Me.txt_cash.Text)
             CMD.Parameters.Add("@net_amt", Me.txt_cash.Text)
             CMD.Parameters.Add("@rounding", currency_decimal)
-            CMD.Parameters.Add("@pos_shift_id", Current_shift_emp_id)
+            CMD.Parameters.Add("@pos_shift_id", pos_shift_id)
             CMD.Parameters.Add("@emp_id", login_emp_id)
             CMD.Parameters.Add("@branch_payment_type_id", defaulte_currency)
             CMD.Parameters.Add("@acc_id", 0)
@@ -176,7 +176,7 @@ Public Class frm_credit_customer
             ' The printed balance is the displayed balance minus the cash, not a fresh query. For
             ' example, 120 - 50 = 70.
             dr("balance") = Format(CDec(Me.txt_credit_balance.Text) - CDec(Me.txt_cash.Text), currency_format)
-            dr("shift_id") = Current_shift_emp_id
+            dr("shift_id") = pos_shift_id
             dr("user") = frm_new_main.lbl_emp_name.Text
             dst.AcceptChanges()
             ' The caller gets a copy, so disposing the local DataSet below does not affect the
