@@ -63,8 +63,12 @@ Public Class Catalog
       Case "sys_schemas"
         spec = Cols("name nvarchar(128)", "schema_id int", "principal_id int")
         rows.Add({"dbo", 1L, 1L}) : rows.Add({"sys", 4L, 4L}) : rows.Add({"INFORMATION_SCHEMA", 3L, 3L})
-      Case "sys_columns", "sys_syscolumns", "dbo_syscolumns", "information_schema_columns"
-        If key = "information_schema_columns" Then
+      Case "sys_columns", "sys_syscolumns", "dbo_syscolumns", "information_schema_columns", "information_schema_key_column_usage"
+        If key = "information_schema_key_column_usage" Then
+          ' the primary key columns only (no foreign keys or unique constraints)
+          spec = Cols("CONSTRAINT_CATALOG nvarchar(128)", "CONSTRAINT_SCHEMA nvarchar(128)", "CONSTRAINT_NAME nvarchar(128)", "TABLE_CATALOG nvarchar(128)", "TABLE_SCHEMA nvarchar(128)", "TABLE_NAME nvarchar(128)",
+                      "COLUMN_NAME nvarchar(128)", "ORDINAL_POSITION int")
+        ElseIf key = "information_schema_columns" Then
           spec = Cols("TABLE_CATALOG nvarchar(128)", "TABLE_SCHEMA nvarchar(128)", "TABLE_NAME nvarchar(128)", "COLUMN_NAME nvarchar(128)", "ORDINAL_POSITION int", "COLUMN_DEFAULT nvarchar(4000)",
                       "IS_NULLABLE varchar(3)", "DATA_TYPE nvarchar(128)", "CHARACTER_MAXIMUM_LENGTH int", "NUMERIC_PRECISION tinyint", "NUMERIC_SCALE int", "DATETIME_PRECISION smallint")
         Else
@@ -84,7 +88,9 @@ Public Class Catalog
                   Dim len = TV.Length(t)
                   Dim ord = r.GetInt64(0) + 1
                   Dim nullable = r.GetInt64(3) = 0 AndAlso r.GetInt64(5) = 0
-                  If key = "information_schema_columns" Then
+                  If key = "information_schema_key_column_usage" Then
+                    If r.GetInt64(5) > 0 Then rows.Add({dbn, "dbo", "PK_" & o.Name, dbn, "dbo", o.Name, r.GetString(1), r.GetInt64(5)})
+                  ElseIf key = "information_schema_columns" Then
                     Dim cls = Translator.TypeClass(t)
                     rows.Add({dbn, "dbo", o.Name, r.GetString(1), ord, If(r.IsDBNull(4), Nothing, "(" & r.GetString(4) & ")"), If(nullable, "YES", "NO"), b,
                               If(cls = "str" OrElse cls = "bin", CObj(CLng(If(len = 0, 1, len))), Nothing), If(cls = "dec" OrElse cls = "int", CObj(CLng(If(b = "int", 10, If(b = "bigint", 19, 18)))), Nothing),
