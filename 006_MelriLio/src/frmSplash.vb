@@ -653,6 +653,74 @@ Public Class frmsplash
         End If
     End Function
 
+    ''' <summary>
+    ''' Steps 7 to 10, run after a passed licence check: the terminal row, its registration, the
+    ''' module state and Login. Returns False when step 8 has just registered the terminal, so that
+    ''' the caller starts again from the licence instance; True once Login has run.
+    ''' </summary>
+    Public Function Start_Pos() As Boolean
+        ' Step 7: Query sys_pos_master
+        EventLog.Message("Step 7: Querying sys_pos_master", EventLogEntryType.Information)
+
+        ' Company and branch names come from subqueries, so a missing branch or company
+        ' yields null rather than dropping the row.
+        Dim qrystr As String = "
+            SELECT TOP(1) *,
+                (SELECT branch_master_en_name FROM sys_branch_master WHERE branch_master_id = sys_pos_master.branch_master_id) AS branch_master_en_name,
+                (SELECT company_master_en_name FROM sys_company_master WHERE company_master_id = sys_pos_master.company_master_id) AS company_name
+            FROM sys_pos_master 
+            WHERE device_id = @DeviceID"
+
+        Using cmd As New SqlClient.SqlCommand(qrystr, Connect)
+            cmd.Parameters.AddWithValue("@DeviceID", Device_Id)
+            Dim ds As New DataSet
+            Dim adp As New SqlClient.SqlDataAdapter(cmd)
+            adp.Fill(ds, "pos")
+
+            If ds.Tables.Count > 0 AndAlso ds.Tables(0).Rows.Count > 0 Then
+                Dim row As DataRow = ds.Tables(0).Rows(0)
+                ' A row with no POS name, or with branch 0 or null, counts as
+                ' unregistered, because the loaders after login filter by
+                ' branch_master_id.
+                If IsNull(row("sys_pos_name"), "") = "" OrElse IsNull(row("branch_master_id"), 0) = 0 Then
+                    ' If the POS is not registered, prompt user to register a new POS
+                    EventLog.Message("Step 8: Prompting for new POS registration", EventLogEntryType.Warning)
+                    Dim frm As New frm_new_pos With {
+                        .Device_ID = Device_Id
+                    }
+                    If frm.ShowDialog() <> Windows.Forms.DialogResult.OK Then
+                        End
+                    Else
+                        Return False
+                    End If
+                End If
+                EventLog.Message("Step 9: Setting POS and system data", EventLogEntryType.Information)
+
+                pos_id = row("sys_pos_id")
+                pos_call_centre.device_id = IsNull(row("call_centre_device_id"), 0)
+                frm_new_main.lbl_posid.Text = row("sys_pos_id").ToString
+                branch_master_id = row("branch_master_id")
+                company_master_id = row("company_master_id")
+                frm_new_main.lbl_branch_name.Text = IsNull(row("branch_master_en_name"), "No Name")
+                frm_new_main.lbl_company_name.Text = row("company_name").ToString
+                company_name = row("company_name").ToString
+                ' DBNull.ToString gives an empty string here, while the label above shows
+                ' "No Name" for the same null.
+                branch_name = row("branch_master_en_name").ToString
+
+                ' Step 10: Go to login
+                EventLog.Message("Step 10: Calling Login", EventLogEntryType.Information)
+                ' Login drives the rest of startup, and the handler returns once it
+                ' completes.
+                Login()
+                Return True
+            Else
+                EventLog.Message("Step 7b: No data returned from sys_pos_master", EventLogEntryType.Error)
+                End
+            End If
+        End Using
+    End Function
+
     Public Async Sub frmsplash_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             ' Step 1: Log to Event Log
@@ -708,66 +776,8 @@ LoadGreen:
             ' Step 6: Checking license
             EventLog.Message("Step 6: Checking license", EventLogEntryType.Information)
             If Await IsLicened(regRef) Then
-                ' Step 7: Query sys_pos_master
-                EventLog.Message("Step 7: Querying sys_pos_master", EventLogEntryType.Information)
-
-                ' Company and branch names come from subqueries, so a missing branch or company
-                ' yields null rather than dropping the row.
-                Dim qrystr As String = "
-                    SELECT TOP(1) *,
-                        (SELECT branch_master_en_name FROM sys_branch_master WHERE branch_master_id = sys_pos_master.branch_master_id) AS branch_master_en_name,
-                        (SELECT company_master_en_name FROM sys_company_master WHERE company_master_id = sys_pos_master.company_master_id) AS company_name
-                    FROM sys_pos_master 
-                    WHERE device_id = @DeviceID"
-
-                Using cmd As New SqlClient.SqlCommand(qrystr, Connect)
-                    cmd.Parameters.AddWithValue("@DeviceID", Device_Id)
-                    Dim ds As New DataSet
-                    Dim adp As New SqlClient.SqlDataAdapter(cmd)
-                    adp.Fill(ds, "pos")
-
-                    If ds.Tables.Count > 0 AndAlso ds.Tables(0).Rows.Count > 0 Then
-                        Dim row As DataRow = ds.Tables(0).Rows(0)
-                        ' A row with no POS name, or with branch 0 or null, counts as
-                        ' unregistered, because the loaders after login filter by
-                        ' branch_master_id.
-                        If IsNull(row("sys_pos_name"), "") = "" OrElse IsNull(row("branch_master_id"), 0) = 0 Then
-                            ' If the POS is not registered, prompt user to register a new POS
-                            EventLog.Message("Step 8: Prompting for new POS registration", EventLogEntryType.Warning)
-                            Dim frm As New frm_new_pos With {
-                                .Device_ID = Device_Id
-                            }
-                            If frm.ShowDialog() <> Windows.Forms.DialogResult.OK Then
-                                End
-                            Else
-                                GoTo LoadGreen
-                            End If
-                        End If
-                        EventLog.Message("Step 9: Setting POS and system data", EventLogEntryType.Information)
-
-                        pos_id = row("sys_pos_id")
-                        pos_call_centre.device_id = IsNull(row("call_centre_device_id"), 0)
-                        frm_new_main.lbl_posid.Text = row("sys_pos_id").ToString
-                        branch_master_id = row("branch_master_id")
-                        company_master_id = row("company_master_id")
-                        frm_new_main.lbl_branch_name.Text = IsNull(row("branch_master_en_name"), "No Name")
-                        frm_new_main.lbl_company_name.Text = row("company_name").ToString
-                        company_name = row("company_name").ToString
-                        ' DBNull.ToString gives an empty string here, while the label above shows
-                        ' "No Name" for the same null.
-                        branch_name = row("branch_master_en_name").ToString
-
-                        ' Step 10: Go to login
-                        EventLog.Message("Step 10: Calling Login", EventLogEntryType.Information)
-                        ' Login drives the rest of startup, and the handler returns once it
-                        ' completes.
-                        Login()
-                        Return
-                    Else
-                        EventLog.Message("Step 7b: No data returned from sys_pos_master", EventLogEntryType.Error)
-                        End
-                    End If
-                End Using
+                ' Steps 7 to 10 (Start_Pos); a terminal just registered in step 8 starts again at step 4.
+                If Not Start_Pos() Then GoTo LoadGreen
             Else
                 EventLog.Message("Step 6b: License check failed", EventLogEntryType.Error)
                 End

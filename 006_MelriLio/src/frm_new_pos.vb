@@ -31,9 +31,10 @@ Public Class frm_new_pos
         End Try
     End Function
 
-    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As System.EventArgs) Handles cmb_company_master.SelectedValueChanged
+    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As System.EventArgs) Handles cmb_company_master.SelectedValueChanged, cmb_company_master.ValueMemberChanged
         ' While the DataSource is bound but ValueMember is not yet set, SelectedValue is a
-        ' DataRowView, so only numeric ids load branches.
+        ' DataRowView, so only numeric ids load branches. Setting ValueMember raises
+        ' SelectedValueChanged on .NET but only ValueMemberChanged on Mono, hence both.
         If IsNumeric(cmb_company_master.SelectedValue) Then
             load_sys_company_branches_list(CInt(cmb_company_master.SelectedValue))
         End If
