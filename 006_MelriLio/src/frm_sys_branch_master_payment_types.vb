@@ -361,9 +361,11 @@ Public Class frm_sys_branch_master_payment_types
         frm.txt_round.Text = r.Cells("rounding").Value
         frm.txt_decimal.Text = r.Cells("decimal").Value
 
-        If Not IsDBNull(r.Cells("img").Value) Then
+        ' The picture is read from and written to the bound row: Mono's grid makes no column for a
+        ' byte[] field.
+        If Not IsDBNull(r.DataBoundItem("img")) Then
 
-            frm.PictureBox1.Image = Load_Pic(r.Cells("img").Value)
+            frm.PictureBox1.Image = Load_Pic(r.DataBoundItem("img"))
         Else
             frm.PictureBox1.Image = Nothing
         End If
@@ -394,7 +396,7 @@ Public Class frm_sys_branch_master_payment_types
             r.Cells("payment_type_rate").Value = frm.txt_rate.Text
             r.Cells("assign_to").Value = frm.cmb_assign.SelectedValue
             r.Cells("img_id").Value = frm.PictureBox1.Tag
-            r.Cells("img").Value = img_array
+            r.DataBoundItem("img") = img_array
             r.Cells("rounding").Value = frm.txt_round.Text
             r.Cells("decimal").Value = frm.txt_decimal.Text
             ' EndEdit commits the cell values to the DataRow before AcceptChanges marks the row

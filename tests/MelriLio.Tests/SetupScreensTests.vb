@@ -1,0 +1,331 @@
+' Back office, set-up and users (issue 13): each screen opened as frm_backoffice opens a page, by its
+' sys_pages.form_name from the POS assembly, behind the licence check (PosBehindLicence); filled and
+' its buttons pressed as a user would; then what the database holds and what the screen said.
+Imports System.Data.SqlClient
+
+Public Class SetupScreensTests
+    Implements IDisposable
+
+    Private ReadOnly Pos As New PosBehindLicence
+    ''' <summary>The texts of the program's own message boxes (frmmessage), each answered with Answer (a question) or OK.</summary>
+    Private ReadOnly Said As New List(Of String)
+    Private Answer As String = "ok"
+    Private ReadOnly Boxes As New Timer With {.Interval = 100}
+
+    Public Sub New()
+        AddHandler Boxes.Tick, Sub()
+                                   For Each f In Application.OpenForms.OfType(Of MelriLio.frmmessage)().Where(Function(x) x.Visible).ToList()
+                                       Said.Add(f.LinkLabel1.Text)
+                                       Dim b = Find(Of Button)(f, Answer)
+                                       If Not b.Visible Then b = f.ok
+                                       b.PerformClick()
+                                   Next
+                               End Sub
+        Boxes.Start()
+    End Sub
+
+    ''' <summary>The page's form, created as frm_backoffice creates it, and shown.</summary>
+    Private Function Open(Of T As Form)() As T
+        Dim name = Pos.Query("SELECT form_name FROM sys_pages WHERE form_name = @p0", GetType(T).Name).Rows(0)(0)
+        Dim f = DirectCast(GetType(MelriLio.frmsplash).Assembly.CreateInstance("MelriLio." & CStr(name)), T)
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    ''' <summary>Lets the modal loops and timers run until cond holds (at most 10 s).</summary>
+    Private Shared Sub WaitFor(cond As Func(Of Boolean))
+        Dim t = Now.AddSeconds(10)
+        While Not cond() AndAlso Now < t
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+    End Sub
+
+    ''' <summary>Double-clicks a grid row as a user would (the screens pick a row on DoubleClick).</summary>
+    Private Shared Sub DoubleClickRow(grid As DataGridView, row As Integer)
+        grid.CurrentCell = grid.Rows(row).Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+        GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Picks an item of a combo by its value, as a user would (from no choice, so that the change is raised).</summary>
+    Private Shared Sub Pick(combo As ComboBox, value As Object)
+        combo.SelectedIndex = -1
+        combo.SelectedValue = value
+    End Sub
+
+    Private Shared Function AllNodes(nodes As TreeNodeCollection) As IEnumerable(Of TreeNode)
+        Return nodes.Cast(Of TreeNode).SelectMany(Function(n) {n}.Concat(AllNodes(n.Nodes)))
+    End Function
+
+    Private Shared Function RowOf(grid As DataGridView, column As String, value As Object) As Integer
+        Return grid.Rows.Cast(Of DataGridViewRow).First(Function(r) Equals(CStr(r.Cells(column).Value), CStr(value))).Index
+    End Function
+
+    <Fact>
+    Public Sub Company_is_saved_with_its_branches()
+        Dim f = Open(Of MelriLio.frm_sys_company_master)()
+        f.txt_Company_name.Text = "Acme Trading"
+        f.txt_other_name.Text = "Acme AR"
+        f.txt_cr_no.Text = "CR-77"
+        f.txt_vat_trn.Text = "300000000000003"
+        f.cmb_bussiness_type.SelectedValue = 2
+        f.txt_header1.Text = "Welcome"
+        f.txt_footer1.Text = "Thank you"
+        Dim branches = DirectCast(f.dg_branches.DataSource, DataSet).Tables("branches")
+        branches.Rows.Add(2, "Harbour Branch")
+        f.btn_save.PerformClick()
+
+        Assert.Contains("item updated successfully", Said)
+        Dim c = Pos.Query("SELECT company_master_en_name, company_master_ar_name, cr_no, vat_trn, sys_bussiness_id, header1, footer1 FROM sys_company_master WHERE company_master_id = 1").Rows(0)
+        Assert.Equal({"Acme Trading", "Acme AR", "CR-77", "300000000000003", "2", "Welcome", "Thank you"}, c.ItemArray.Select(Function(v) v.ToString()).ToArray())
+        Dim b = Pos.Query("SELECT branch_master_id, branch_master_en_name FROM sys_branch_master ORDER BY branch_master_id").Rows
+        Assert.Equal({"1:Main Branch", "2:Harbour Branch"}, b.Cast(Of DataRow).Select(Function(r) r(0).ToString() & ":" & r(1).ToString()).ToArray())
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Branch_is_added_renamed_and_deleted()
+        Dim f = Open(Of MelriLio.frm_sys_branch_master)()
+        f.cmb_company_master.SelectedValue = 1
+        f.btn_clear_record.PerformClick()
+        f.txt_branch_name.Text = "Harbour"
+        f.txt_other_name.Text = "Harbour AR"
+        f.btn_update_record.PerformClick()
+        Assert.Equal("Successfully inserted record", Said.Last())
+        Dim id = Pos.Query("SELECT branch_master_id FROM sys_branch_master WHERE branch_master_en_name = 'Harbour' AND company_master_id = 1").Rows(0)(0)
+
+        DoubleClickRow(f.DataGridView1, RowOf(f.DataGridView1, "branch_master_id", id))
+        Assert.Equal("Harbour", f.txt_branch_name.Text)
+        f.txt_branch_name.Text = "Harbour Front"
+        f.btn_update_record.PerformClick()
+        Assert.Equal("Successfully updated record", Said.Last())
+        Assert.Equal("Harbour Front", Pos.Query("SELECT branch_master_en_name FROM sys_branch_master WHERE branch_master_id = @p0", id).Rows(0)(0))
+
+        DoubleClickRow(f.DataGridView1, RowOf(f.DataGridView1, "branch_master_id", id))
+        Answer = "yes"
+        f.btn_delete_record.PerformClick()
+        Assert.Equal("Successfully deleted", Said.Last())
+        Assert.Equal(0, Pos.Query("SELECT branch_master_id FROM sys_branch_master WHERE branch_master_id = @p0", id).Rows.Count)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Branch_rules_name_required_unique_and_a_terminal_branch_stays()
+        Dim f = Open(Of MelriLio.frm_sys_branch_master)()
+        f.cmb_company_master.SelectedValue = 1
+        f.btn_clear_record.PerformClick()
+        f.btn_update_record.PerformClick()
+        Assert.Equal("Please,enter branch name !", Said.Last())
+        f.txt_branch_name.Text = "Main Branch"
+        f.txt_other_name.Text = "Other"
+        f.btn_update_record.PerformClick()
+        Assert.Equal("This name Main Branch is already exist.", Said.Last())
+        ' Branch 1 is the terminal's branch.
+        DoubleClickRow(f.DataGridView1, RowOf(f.DataGridView1, "branch_master_id", 1))
+        Answer = "yes"
+        f.btn_delete_record.PerformClick()
+        Assert.Equal("This country 'Main Branch'is already used you can not delete it", Said.Last())
+        Assert.Equal(1, Pos.Query("SELECT COUNT(*) FROM sys_branch_master").Rows(0)(0))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Payment_type_is_added_under_its_parent_renamed_and_deleted()
+        Dim f = Open(Of MelriLio.frm_sys_payment_type_master)()
+        f.btn_clear_record.PerformClick()
+        f.txt_specific_name.Text = "Visa"
+        f.txt_other_name.Text = "Visa AR"
+        f.cmb_parent_specific.SelectedValue = 4
+        f.btn_update_record.PerformClick()
+        Assert.Equal("Successfully inserted record", Said.Last())
+        Dim row = Pos.Query("SELECT payment_type_id, parent_payment_type_id FROM sys_payment_type_master WHERE payment_type_en_name = 'Visa'").Rows(0)
+        Assert.Equal(4, CInt(row(1)))
+        Dim node = f.TreeView1.Nodes.Find(CStr(row(0)), True).Single()
+        Assert.Equal("Cards", node.Parent.Text)
+
+        f.TreeView1.SelectedNode = node
+        f.txt_specific_name.Text = "Visa Card"
+        f.btn_update_record.PerformClick()
+        Assert.Equal("Successfully updated record", Said.Last())
+        Assert.Equal("Visa Card", Pos.Query("SELECT payment_type_en_name FROM sys_payment_type_master WHERE payment_type_id = @p0", row(0)).Rows(0)(0))
+
+        f.TreeView1.SelectedNode = f.TreeView1.Nodes.Find(CStr(row(0)), True).Single()
+        f.btn_delete_record.PerformClick()
+        Assert.Equal(0, Pos.Query("SELECT COUNT(*) FROM sys_payment_type_master WHERE payment_type_id = @p0", row(0)).Rows(0)(0))
+        Assert.Empty(f.TreeView1.Nodes.Find(CStr(row(0)), True))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Payment_type_that_a_branch_takes_is_not_deleted_nor_is_its_parent()
+        Dim f = Open(Of MelriLio.frm_sys_payment_type_master)()
+        ' Cash (1) is taken by the branch; Cash (3) is its parent.
+        For Each id In {"1", "3"}
+            f.TreeView1.SelectedNode = f.TreeView1.Nodes.Find(id, True).Single()
+            f.btn_delete_record.PerformClick()
+            Assert.Equal("Can not delete, this payment type is used", Said.Last())
+        Next
+        Assert.Equal(2, Pos.Query("SELECT COUNT(*) FROM sys_payment_type_master WHERE payment_type_id IN (1, 3)").Rows(0)(0))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Tax_is_added_and_edited()
+        Dim f = Open(Of MelriLio.frm_tax_master)()
+        f.txt_en_name.Text = "VAT"
+        f.txt_ar_name.Text = "VAT AR"
+        f.NumericUpDown1.Value = 15
+        f.btn_update_record.PerformClick()
+        Assert.Equal("Updated successfully", Said.Last())
+        Dim id = Pos.Query("SELECT tax_id FROM sys_tax_master WHERE tax_en_name = 'VAT' AND percentage = 15").Rows(0)(0)
+        Assert.Equal("0", f.txt_id.Text)
+
+        DoubleClickRow(f.DataGridView1, RowOf(f.DataGridView1, "tax_id", id))
+        Assert.Equal(15D, f.NumericUpDown1.Value)
+        f.NumericUpDown1.Value = 5
+        f.btn_update_record.PerformClick()
+        Assert.Equal(1, Pos.Query("SELECT COUNT(*) FROM sys_tax_master").Rows(0)(0))
+        Assert.Equal(5D, CDec(Pos.Query("SELECT percentage FROM sys_tax_master WHERE tax_id = @p0", id).Rows(0)(0)))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Privilege_type_is_saved_with_its_values_and_its_page_rights()
+        Dim f = Open(Of MelriLio.frm_user_privilage)()
+        f.ToolStripButton1.PerformClick()
+        f.txt_privilage_name.Text = "Cashier"
+        f.CheckBox1.Checked = True
+        f.STextBox1.Text = "10"
+        f.ToolStripButton3.PerformClick()
+        Assert.Equal("User Rights Changed", Said.Last())
+        Dim id = Pos.Query("SELECT sys_privilage_type_id FROM sys_privilage_type_master WHERE sys_privilage_type_name = 'Cashier'").Rows(0)(0)
+        Dim v = Pos.Query("SELECT sys_privilage_id, sys_privilage_value FROM sys_privilage_type_value WHERE sys_privilage_type_id = @p0 AND sys_privilage_id IN (1, 2, 9) ORDER BY sys_privilage_id", id).Rows
+        Assert.Equal({"1:True", "2:False", "9:10"}, v.Cast(Of DataRow).Select(Function(r) r(0).ToString() & ":" & r(1).ToString()).ToArray())
+
+        ' Page rights: the Company page only.
+        Answer = "yes"
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_sys_page_privilage,
+                 Sub(x)
+                     Dim p = DirectCast(x, MelriLio.frm_sys_page_privilage)
+                     AllNodes(p.TreeView1.Nodes).Single(Function(n) CStr(n.Tag) = "100").Checked = True
+                     p.Button3.PerformClick()
+                     p.Close()
+                 End Sub)
+        f.Button1.PerformClick()
+        Assert.Equal({100}, Pos.Query("SELECT page_id FROM sys_page_privilage_master WHERE sys_privilage_type_id = @p0", id).Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))).ToArray())
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Branch_payment_type_is_added_edited_and_deleted()
+        Dim f = Open(Of MelriLio.frm_sys_branch_master_payment_types)()
+        Pick(f.cmb_company, 1)
+        Pick(f.cmb_branches, 1)
+        Assert.Equal(2, f.DataGridView1.Rows.Count)
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_branch_payment_type,
+                 Sub(x)
+                     Dim d = DirectCast(x, MelriLio.frm_branch_payment_type)
+                     d.txt_payment_name.Text = "Gift Card"
+                     d.txt_other_name.Text = "Gift Card AR"
+                     d.cmb_payment_type.SelectedValue = 2
+                     d.txt_rate.Text = "1"
+                     d.txt_round.Text = "0"
+                     d.txt_decimal.Text = "3"
+                     d.Button1.PerformClick()
+                 End Sub)
+        f.btn_sub_add.PerformClick()
+        f.btn_update_record.PerformClick()
+        Assert.Equal("Updated successfully", Said.Last())
+        Dim id = Pos.Query("SELECT branch_payment_type_id FROM sys_branch_payment_type_master WHERE branch_master_id = 1 AND payment_type_id = 2 AND branch_payment_type_en_name = 'Gift Card'").Rows(0)(0)
+
+        f.DataGridView1.CurrentCell = f.DataGridView1.Rows(RowOf(f.DataGridView1, "branch_payment_type_id", id)).Cells("branch_payment_type_en_name")
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_branch_payment_type,
+                 Sub(x)
+                     Dim d = DirectCast(x, MelriLio.frm_branch_payment_type)
+                     Assert.Equal("Gift Card", d.txt_payment_name.Text)
+                     d.txt_payment_name.Text = "Voucher"
+                     d.Button1.PerformClick()
+                 End Sub)
+        f.btn_sub_edit.PerformClick()
+        f.btn_update_record.PerformClick()
+        Assert.Equal("Voucher", Pos.Query("SELECT branch_payment_type_en_name FROM sys_branch_payment_type_master WHERE branch_payment_type_id = @p0", id).Rows(0)(0))
+
+        f.DataGridView1.CurrentCell = f.DataGridView1.Rows(RowOf(f.DataGridView1, "branch_payment_type_id", id)).Cells("branch_payment_type_en_name")
+        Answer = "yes"
+        f.btn_sub_delete.PerformClick()
+        Assert.Equal(0, Pos.Query("SELECT COUNT(*) FROM sys_branch_payment_type_master WHERE branch_payment_type_id = @p0", id).Rows(0)(0))
+        Assert.Equal(2, Pos.Query("SELECT COUNT(*) FROM sys_branch_payment_type_master WHERE branch_master_id = 1").Rows(0)(0))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Branch_order_mode_is_added_and_edited()
+        Dim f = Open(Of MelriLio.frm_sys_branch_order_mode)()
+        Pick(f.cmb_company, 1)
+        Pick(f.cmb_branches, 1)
+        f.btn_clear_record.PerformClick()
+        f.txt_name.Text = "Drive Thru"
+        f.txt_ar_name.Text = "Drive Thru AR"
+        f.txt_sort.Text = "9"
+        f.txt_serv_per.Text = "5"
+        f.nm_receipt_after_settle.Value = 2
+        f.btn_update_record.PerformClick()
+        Assert.Equal("Updated successfully", Said.Last())
+        Dim row = Pos.Query("SELECT job_order_mode_id, branch_master_id, sort, srv_percentage, count_of_receipt_copy, (SELECT MAX(job_order_mode_id) FROM pos_job_order_mode_list WHERE job_order_mode_en_name <> 'Drive Thru') FROM pos_job_order_mode_list WHERE job_order_mode_en_name = 'Drive Thru'").Rows(0)
+        Assert.Equal({CInt(row(5)) + 1, 1, 9, 5, 2}, {CInt(row(0)), CInt(row(1)), CInt(row(2)), CInt(row(3)), CInt(row(4))})
+
+        DoubleClickRow(f.DataGridView1, RowOf(f.DataGridView1, "job_order_mode_id", row(0)))
+        Assert.Equal("Drive Thru", f.txt_name.Text)
+        f.txt_name.Text = "Drive Through"
+        f.btn_update_record.PerformClick()
+        Assert.Equal("Drive Through", Pos.Query("SELECT job_order_mode_en_name FROM pos_job_order_mode_list WHERE job_order_mode_id = @p0", row(0)).Rows(0)(0))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Currency_denomination_is_added_and_deleted()
+        Dim f = Open(Of MelriLio.frm_sys_currency_denomination)()
+        Assert.Equal(1, CInt(f.cmb_payment_type.SelectedValue))
+        f.txt_denom_name.Text = "One Dinar"
+        f.txt_other_name.Text = "One Dinar AR"
+        f.txt_denom_value.Text = "1"
+        f.btn_update_record.PerformClick()
+        Assert.Equal("Successfully inserted record", Said.Last())
+        Dim id = Pos.Query("SELECT denomination_id FROM sys_currency_denomination WHERE payment_type_id = 1 AND denomination_en_name = 'One Dinar' AND denomination_value = 1").Rows(0)(0)
+        Assert.Equal(1, f.DataGridView1.Rows.Count)
+
+        DoubleClickRow(f.DataGridView1, RowOf(f.DataGridView1, "denomination_id", id))
+        f.btn_delete_record.PerformClick()
+        Assert.Equal(0, Pos.Query("SELECT COUNT(*) FROM sys_currency_denomination").Rows(0)(0))
+        Assert.Equal(0, f.DataGridView1.Rows.Count)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Currency_denomination_rules_a_value_above_zero_and_once_per_currency()
+        Pos.Query("INSERT INTO sys_currency_denomination (payment_type_id, denomination_en_name, denomination_ar_name, denomination_value) VALUES (1, 'Five', 'Five', 5)")
+        Dim f = Open(Of MelriLio.frm_sys_currency_denomination)()
+        f.txt_denom_name.Text = "Nothing"
+        f.txt_other_name.Text = "Nothing"
+        f.txt_denom_value.Text = "0"
+        f.btn_update_record.PerformClick()
+        Assert.Equal("Sorry,denomination value should be more than 0 !", Said.Last())
+        f.txt_denom_name.Text = "Five Again"
+        f.txt_other_name.Text = "Five Again"
+        f.txt_denom_value.Text = "5"
+        f.btn_update_record.PerformClick()
+        Assert.Equal("This denomination value5 is already picked with another denomination under selected currency.", Said.Last())
+        f.txt_denom_name.Text = "Five"
+        f.txt_denom_value.Text = "6"
+        f.btn_update_record.PerformClick()
+        Assert.Equal("This name Five is already exist.", Said.Last())
+        Assert.Equal(1, Pos.Query("SELECT COUNT(*) FROM sys_currency_denomination").Rows(0)(0))
+        f.Close()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Boxes.Stop()
+        Pos.Dispose()
+    End Sub
+End Class
