@@ -74,6 +74,8 @@ Public Class frm_sys_pos_master
 
             dg_functions.Columns("short_cut_key").Visible = True
 
+            ' Mono's grid makes no column for a byte[] field; the picture column is added by name.
+            If Not dg_functions.Columns.Contains("img") Then dg_functions.Columns.Add(New DataGridViewImageColumn With {.Name = "img", .DataPropertyName = "img"})
             dg_functions.Columns("img").Visible = True
             dg_functions.Columns("sort").Visible = True
             dg_functions.Columns("sort").ReadOnly = False

@@ -58,6 +58,11 @@ Public Class SetupScreensTests
         Return nodes.Cast(Of TreeNode).SelectMany(Function(n) {n}.Concat(AllNodes(n.Nodes)))
     End Function
 
+    Private Shared Sub ClickCell(grid As DataGridView, row As Integer, column As String)
+        grid.CurrentCell = grid.Rows(row).Cells(column)
+        GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {New DataGridViewCellEventArgs(grid.Columns(column).Index, row)})
+    End Sub
+
     Private Shared Function RowOf(grid As DataGridView, column As String, value As Object) As Integer
         Return grid.Rows.Cast(Of DataGridViewRow).First(Function(r) Equals(CStr(r.Cells(column).Value), CStr(value))).Index
     End Function
@@ -321,6 +326,40 @@ Public Class SetupScreensTests
         f.btn_update_record.PerformClick()
         Assert.Equal("This name Five is already exist.", Said.Last())
         Assert.Equal(1, Pos.Query("SELECT COUNT(*) FROM sys_currency_denomination").Rows(0)(0))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Terminal_is_renamed_with_its_functions_and_parameters()
+        Dim f = Open(Of MelriLio.frm_sys_pos_master)()
+        Pick(f.cmb_company_master, 1)
+        Pick(f.cmb_branch_master, 1)
+        ClickCell(f.DataGridView1, RowOf(f.DataGridView1, "sys_pos_id", 1), "sys_pos_name")
+        Assert.Equal("Till 1", f.txt_pos_name.Text)
+        f.txt_pos_name.Text = "Front Till"
+        f.txt_cashier_printer.Text = "Receipts"
+        f.chk_print_to_kitchen.Checked = True
+        Pick(f.cmb_order_mode, 1)
+        f.nm_columns.Value = 6
+        f.dg_functions.Rows(RowOf(f.dg_functions, "function_id", 1)).Cells("Visible").Value = True
+        f.dg_functions.Rows(RowOf(f.dg_functions, "function_id", 2)).Cells("Visible").Value = True
+        f.btn_update_record.PerformClick()
+        Assert.Equal("System Updated", Said.Last())
+
+        Assert.Equal({"Front Till", "6"}, Pos.Query("SELECT sys_pos_name, function_column_count FROM sys_pos_master WHERE sys_pos_id = 1").Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
+        Assert.Equal({1, 2}, Pos.Query("SELECT function_id FROM pos_functions WHERE pos_id = 1 ORDER BY function_id").Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))).ToArray())
+        Dim p = Pos.Query("SELECT sys_parameter_id, value FROM sys_pos_parameter_value WHERE sys_pos_id = 1 AND sys_parameter_id IN (17, 21, 27) ORDER BY sys_parameter_id").Rows
+        Assert.Equal({"17:Receipts", "21:True", "27:1"}, p.Cast(Of DataRow).Select(Function(r) r(0).ToString() & ":" & r(1).ToString()).ToArray())
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Terminal_screen_adds_no_terminal()
+        Dim f = Open(Of MelriLio.frm_sys_pos_master)()
+        f.btn_clear_record.PerformClick()
+        f.btn_update_record.PerformClick()
+        Assert.Equal("sorry,can not add new pos ,please call System Administrator!", Said.Last())
+        Assert.Equal(1, Pos.Query("SELECT COUNT(*) FROM sys_pos_master").Rows(0)(0))
         f.Close()
     End Sub
 
