@@ -23,8 +23,8 @@ Public Class fnd_multi_supplier_master
             Dadabter.SelectCommand = sqlcom
             Dim Dtable As New DataSet
             Dadabter.Fill(Dset, "find_supplier")
-            DataGridView1.DataMember = "find_supplier"
             DataGridView1.DataSource = Dset
+            DataGridView1.DataMember = "find_supplier"
             ' Only the three columns below are shown; the procedure's result must include them and
             ' "supplier_id", which is read when a row is added.
             For Each col As DataGridViewColumn In DataGridView1.Columns

@@ -59,8 +59,8 @@ Public Class frm_add_item
             Dim dt As New DataSet
             da.Fill(ds, "find_inv_item_master")
             ' DataMember must match the table name given to Fill, or the grid binds to nothing.
-            DataGridView1.DataMember = "find_inv_item_master"
             DataGridView1.DataSource = ds
+            DataGridView1.DataMember = "find_inv_item_master"
             If DataGridView1.Rows.Count > 0 Then
                 DataGridView1.Focus()
                 DataGridView1.Rows.Item(0).Selected = True

@@ -39,8 +39,8 @@ Public Class frm_copy_purchase_request_items
             da.SelectCommand = FindCmd
             Dim dst = New DataSet
             da.Fill(ds, "find_inv_transfere_header")
-            DataGridView1.DataMember = "find_inv_transfere_header"
             DataGridView1.DataSource = ds
+            DataGridView1.DataMember = "find_inv_transfere_header"
 
             If DataGridView1.Rows.Count > 0 Then
 

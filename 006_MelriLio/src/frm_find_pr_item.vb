@@ -59,8 +59,8 @@ Public Class frm_find_pr_item
             da.Fill(ds, "find_inv_item_master")
 
             ' This must match the table name given to Fill above, or the grid shows nothing.
-            DataGridView1.DataMember = "find_inv_item_master"
             DataGridView1.DataSource = ds
+            DataGridView1.DataMember = "find_inv_item_master"
             If DataGridView1.Rows.Count > 0 Then
                 DataGridView1.Focus()
                 DataGridView1.Rows(0).Selected = True

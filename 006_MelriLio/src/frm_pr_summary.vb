@@ -28,8 +28,8 @@ Public Class frm_pr_summary
             ad.SelectCommand = cmd
             Dim ds1 As New DataSet
             ad.Fill(ds, "inv_transfere_header")
-            DataGridView1.DataMember = "inv_transfere_header"
             DataGridView1.DataSource = ds
+            DataGridView1.DataMember = "inv_transfere_header"
             ' Selecting the first row raises SelectionChanged, which loads that document's lines.
             If DataGridView1.Rows.Count > 0 Then
                 DataGridView1.Focus()

@@ -68,8 +68,8 @@ Public Class frm_select_item_modifier
             DAP.Fill(Datat, "find_inv_item_master") '' fill data 
 
             ' DataMember is set before DataSource so the grid binds straight to the named table.
-            Me.DataGridView1.DataMember = "find_inv_item_master"
             Me.DataGridView1.DataSource = Datat
+            Me.DataGridView1.DataMember = "find_inv_item_master"
             ' Selecting the first row lets Enter pick the top match without touching the grid.
             If Me.DataGridView1.Rows.Count > 0 Then
                 DataGridView1.Focus()
