@@ -25,7 +25,7 @@ Public Class frm_canceled_tran_report
         End Try
 
     End Function
-    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged
+    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged, cmb_company_master.ValueMemberChanged
         ' Binding the DataSource fires this event before ValueMember is set, when SelectedValue is
         ' still a DataRowView. The IsNumeric check skips that call, so branches load only once a
         ' real company id is available.

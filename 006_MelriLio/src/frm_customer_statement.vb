@@ -26,7 +26,7 @@ Public Class frm_customer_statement
         End Try
     End Function
 
-    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged
+    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged, cmb_company_master.ValueMemberChanged
         ' While DataSource is set before ValueMember, SelectedValue can be a DataRowView rather
         ' than an id, so non-numeric values are ignored here.
         If IsNumeric(cmb_company_master.SelectedValue) Then

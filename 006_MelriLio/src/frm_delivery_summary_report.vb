@@ -28,7 +28,7 @@ Public Class frm_delivery_summary_report
         End Try
     End Function
 
-    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged
+    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged, cmb_company_master.ValueMemberChanged
         ' Because DataSource is set before ValueMember, SelectedValue can briefly be a DataRowView
         ' instead of an id. Only numeric values trigger a branch load.
         If IsNumeric(cmb_company_master.SelectedValue) Then

@@ -32,7 +32,7 @@ Public Class frm_drivers_report
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
         End Try
     End Function
-    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged
+    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged, cmb_company_master.ValueMemberChanged
         ' This guard skips the selection change raised while DataSource is bound and ValueMember
         ' is not yet set, when SelectedValue is a row, not an id.
         If (IsNumeric(cmb_company_master.SelectedValue)) Then

@@ -27,7 +27,7 @@ Public Class frm_payment_summary_report
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
         End Try
     End Function
-    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged
+    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged, cmb_company_master.ValueMemberChanged
         ' The same binding events pass a DataRowView here, so branches load only once
         ' SelectedValue is the numeric company id.
         If IsNumeric(cmb_company_master.SelectedValue) Then

@@ -23,7 +23,7 @@ Public Class frm_payment_vs_order_details_report
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
         End Try
     End Function
-    Private Sub cmb_company_master_SelectedValueChanged(sender As System.Object, e As System.EventArgs) Handles cmb_company_master.SelectedValueChanged
+    Private Sub cmb_company_master_SelectedValueChanged(sender As System.Object, e As System.EventArgs) Handles cmb_company_master.SelectedValueChanged, cmb_company_master.ValueMemberChanged
         ' While DataSource and ValueMember are being assigned, SelectedValue can hold a
         ' DataRowView instead of an id, so only numeric values trigger a branch load.
         If IsNumeric(cmb_company_master.SelectedValue) Then

@@ -33,7 +33,7 @@ Public Class frm_pos_modifires_report
         End Try
     End Function
 
-    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged
+    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged, cmb_company_master.ValueMemberChanged
         ' While the DataSource is bound but ValueMember is not yet set, SelectedValue is the row
         ' itself rather than an id, so non-numeric values are skipped.
         If IsNumeric(cmb_company_master.SelectedValue) Then

@@ -60,7 +60,7 @@ Public Class frm_sales_by_voucher_report
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
         End Try
     End Function
-    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged
+    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged, cmb_company_master.ValueMemberChanged
         ' Setting DataSource before ValueMember raises this event with a DataRowView as
         ' SelectedValue, so only numeric ids reload the branch list.
         If IsNumeric(cmb_company_master.SelectedValue) Then

@@ -31,7 +31,7 @@ Public Class frm_sales_item_summary
         End Try
     End Function
 
-    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged
+    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged, cmb_company_master.ValueMemberChanged
         ' Binding the DataSource fires this event before ValueMember is set, while SelectedValue
         ' is still a DataRowView. The numeric check skips those calls.
         If IsNumeric(cmb_company_master.SelectedValue) Then

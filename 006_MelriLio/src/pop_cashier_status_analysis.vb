@@ -25,7 +25,7 @@ Public Class pop_cashier_status_analysis
         End Try
     End Function
 
-    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged
+    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged, cmb_company_master.ValueMemberChanged
         ' Binding the DataSource can raise this event before ValueMember is set, while
         ' SelectedValue is still a row view. The check lets branches load only for a numeric
         ' company id.

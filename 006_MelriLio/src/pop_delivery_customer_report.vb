@@ -36,7 +36,7 @@ Public Class pop_delivery_customer_report
         End Try
     End Function
 
-    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged
+    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged, cmb_company_master.ValueMemberChanged
         ' While DataSource is set but ValueMember is not yet assigned, SelectedValue can be a
         ' DataRowView instead of an id. This check skips those events.
         If IsNumeric(cmb_company_master.SelectedValue) = True Then

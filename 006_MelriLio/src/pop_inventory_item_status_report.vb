@@ -34,7 +34,7 @@ Public Class pop_inventory_item_status_report
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
         End Try
     End Function
-    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged
+    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged, cmb_company_master.ValueMemberChanged
         ' During binding SelectedValue can be a row rather than an id, so only numeric values load
         ' branches.
         If IsNumeric(cmb_company_master.SelectedValue) Then

@@ -83,7 +83,7 @@ Public Class pop_lpo_report
         End Try
     End Function
 
-    Private Sub cmb_company_master_SelectedValueChanged(sender As System.Object, e As System.EventArgs) Handles cmb_company_master.SelectedValueChanged
+    Private Sub cmb_company_master_SelectedValueChanged(sender As System.Object, e As System.EventArgs) Handles cmb_company_master.SelectedValueChanged, cmb_company_master.ValueMemberChanged
         ' Binding sets DataSource before ValueMember, so this event can fire while SelectedValue
         ' is still a row object rather than an id; the check skips that call.
         If IsNumeric(cmb_company_master.SelectedValue) Then

@@ -39,7 +39,7 @@ Public Class pop_modify_orders_report
         End Try
 
     End Function
-    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged
+    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged, cmb_company_master.ValueMemberChanged
         ' Assigning DataSource before ValueMember raises this event while SelectedValue is still a
         ' DataRowView. The numeric check skips those calls and loads branches only for a real id.
         If IsNumeric(cmb_company_master.SelectedValue) Then

@@ -32,7 +32,7 @@ Public Class pop_order_user_wise
 
         End Try
     End Function
-    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged
+    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged, cmb_company_master.ValueMemberChanged
         ' While DataSource is being bound and ValueMember is not yet set, SelectedValue holds the
         ' row object, not the id. This check skips those events, so branches load only for a real
         ' company id.

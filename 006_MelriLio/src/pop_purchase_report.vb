@@ -101,7 +101,7 @@ Public Class pop_purchase_report
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
         End Try
     End Function
-    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged
+    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged, cmb_company_master.ValueMemberChanged
         ' Assigning DataSource raises this event before ValueMember is set, while SelectedValue is
         ' still a DataRowView. The numeric check skips those calls.
         If IsNumeric(cmb_company_master.SelectedValue) Then

@@ -29,7 +29,7 @@ Public Class pop_sales_by_order_mode
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
         End Try
     End Function
-    Private Sub cmb_company_master_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmb_company_master.SelectedValueChanged
+    Private Sub cmb_company_master_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmb_company_master.SelectedValueChanged, cmb_company_master.ValueMemberChanged
         ' Binding DataSource before ValueMember raises this event while SelectedValue is still a
         ' row object, not an id. IsNumeric skips that call and only loads branches for a real id.
         If IsNumeric(cmb_company_master.SelectedValue) Then

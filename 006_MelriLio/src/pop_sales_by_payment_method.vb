@@ -25,7 +25,7 @@ Public Class pop_sales_by_payment_method
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
         End Try
     End Function
-    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged
+    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged, cmb_company_master.ValueMemberChanged
         ' Setting DataSource before ValueMember raises this event while SelectedValue is still a
         ' DataRowView, so non-numeric values are skipped.
         If IsNumeric(cmb_company_master.SelectedValue) Then

@@ -32,7 +32,7 @@ Public Class pop_sales_orders_report
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
         End Try
     End Function
-    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged
+    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged, cmb_company_master.ValueMemberChanged
         ' Binding the list can raise this event before ValueMember is set, while SelectedValue is
         ' still a whole row and not an id. The numeric check skips those calls.
         If IsNumeric(Me.cmb_company_master.SelectedValue) Then

@@ -1,0 +1,201 @@
+' Back office, reports (issue 18), behind the licence check (PosBehindLicence): each report screen opened as Back Office opens it (the form its sys_pages row names, from
+' the POS assembly), its period and branch filled, its button pressed, and the report stand-in's text
+' in the preview window read back.
+Imports System.Windows.Forms
+
+Public Class ReportScreensTests
+    Implements IDisposable
+
+    Private ReadOnly Pos As New PosBehindLicence
+    Private ReadOnly Shown As New List(Of String)
+    Private ReadOnly Watch As New Timer With {.Interval = 100}
+
+    Public Sub New()
+        ' The screens report an error in the program's own message form (frmmessage): it is noted and closed.
+        AddHandler Watch.Tick, Sub()
+                                   For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.GetType().Name = "frmmessage").ToList()
+                                       Shown.Add(Find(Of Control)(f, "LinkLabel1").Text)
+                                       f.Close()
+                                   Next
+                               End Sub
+        Watch.Start()
+    End Sub
+
+    ''' <summary>The form that the Back Office page names, made as frm_backoffice makes it, shown with the period set.</summary>
+    Private Function OpenPage(pageId As Integer, from As Date, till As Date) As Form
+        Dim name = CStr(Pos.Query("SELECT form_name FROM sys_pages WHERE page_id = @p0 AND parent_page_id = 6", pageId).Rows(0)(0))
+        Dim f = DirectCast(GetType(MelriLio.frmsplash).Assembly.CreateInstance("MelriLio." & name), Form)
+        f.Show()
+        Application.DoEvents()
+        Find(Of DateTimePicker)(f, "dt_from").Value = from
+        Find(Of DateTimePicker)(f, "dt_to").Value = till
+        Return f
+    End Function
+
+    ''' <summary>Presses the button and gives the text of the preview it opens.</summary>
+    Private Function Preview(f As Form, button As String) As String
+        Dim before = Application.OpenForms.Cast(Of Form)().ToList()
+        Find(Of Button)(f, button).PerformClick()
+        Application.DoEvents()
+        Assert.Empty(Shown)
+        Dim viewer = Application.OpenForms.Cast(Of Form)().Last(Function(x) x.GetType().Name = "frm_report_viewer" AndAlso Not before.Contains(x))
+        Return Find(Of Control)(viewer, "CrystalReportViewer1").Controls(0).Text
+    End Function
+
+    Private Sub Order(id As Integer, branch As Integer, day As String, Optional type As Integer = 1, Optional amount As Decimal = 10, Optional modifiedBy As Object = Nothing)
+        Pos.Query("INSERT INTO pos_job_order_master (job_order_id, branch_master_id, company_master_id, job_order_ref, job_order_mode_id, job_order_tran_amt, job_order_amt, job_order_cost, emp_id, pos_job_order_type_id, sales_date, stamp, last_modifiy_emp_id, last_modifiy_stamp) " &
+                  "VALUES (@p0, @p1, 1, @p2, 1, @p3, @p3, 4, 1, @p4, @p5, @p5, @p6, @p7)",
+                  id, branch, "R-" & id, amount, type, day, If(modifiedBy, DBNull.Value), If(modifiedBy Is Nothing, DBNull.Value, CObj(day)))
+        Pos.Query("INSERT INTO pos_job_order_tran (job_order_tran_id, job_order_id, item_master_id, qty, unit_price, net_price, stnd_cost, item_master_en_name, branch_master_id, company_master_id, drawer_branch_master_id, job_order_tran_type_id) " &
+                  "VALUES (@p0, @p0, 1, 2, @p1, @p2, 2, @p3, @p4, 1, @p4, 1)", id, amount / 2, amount, "Item of " & id, branch)
+    End Sub
+
+    Private Sub Payment(id As Integer, order As Integer, branch As Integer, day As String, paymentType As Integer, amount As Decimal)
+        Pos.Query("INSERT INTO pos_job_order_payment (job_payment_id, job_order_id, net_amt, paid, emp_id, branch_payment_type_id, branch_master_id, company_master_id, drawer_branch_master_id, sales_date) " &
+                  "VALUES (@p0, @p1, @p2, @p2, 1, @p3, @p4, 1, @p4, @p5)", id, order, amount, paymentType, branch, day)
+    End Sub
+
+    <Fact>
+    Public Sub Sales_by_payment_method_lists_the_period_s_payments_with_their_payment_type()
+        Order(101, 1, "2025-01-10") : Payment(101, 101, 1, "2025-01-10", 2, 12.5D)
+        Order(102, 1, "2025-02-10") : Payment(102, 102, 1, "2025-02-10", 1, 7D)
+        Dim f = OpenPage(601, #1/1/2025#, #1/31/2025#)
+        Find(Of ComboBox)(f, "cmb_branch_master").SelectedValue = 1
+
+        Dim text = Preview(f, "Button6")
+
+        Assert.Contains("Report: rpt_sales_payment_mode_wise_en.rpt", text)
+        Assert.Contains("Table sales_payment_mode_wise (1 rows)", text)
+        Assert.Contains("Administrator | 1 | Main Branch | Main Branch | 2 | ", text)
+        Assert.Contains("| 12.500 | Card | Card |", text)
+        Assert.Contains("fromdate = 01/Jan/2025", text)
+    End Sub
+
+    <Fact>
+    Public Sub Payment_summary_takes_the_single_branch_layout_for_a_branch_and_the_summary_for_all_branches()
+        Pos.Query("SET IDENTITY_INSERT sys_branch_master ON; INSERT INTO sys_branch_master (branch_master_id, company_master_id, branch_master_en_name, branch_master_ar_name) VALUES (2, 1, N'Second', N'Second'); SET IDENTITY_INSERT sys_branch_master OFF")
+        Order(111, 1, "2025-03-05") : Payment(111, 111, 1, "2025-03-05", 1, 5D)
+        Order(112, 2, "2025-03-06") : Payment(112, 112, 2, "2025-03-06", 1, 6D)
+        Dim f = OpenPage(600, #3/1/2025#, #3/31/2025#)
+        Dim branch = Find(Of ComboBox)(f, "cmb_branch_master")
+
+        branch.SelectedValue = 1
+        Dim one = Preview(f, "Button6")
+        branch.SelectedValue = 0
+        Dim all = Preview(f, "Button6")
+
+        Assert.True(Find(Of CheckBox)(f, "CheckBox1").Checked = False)
+        Assert.Contains("Report: rpt_payment_summary_single_en.rpt", one)
+        Assert.Contains("Table payment_summary (1 rows)", one)
+        Assert.Contains("Report: rpt_payment_summary_en.rpt", all)
+        Assert.Contains("Table payment_summary (2 rows)", all)
+        Assert.Contains("| Second | Second | 6.000 |", all)
+    End Sub
+
+    <Fact>
+    Public Sub Sales_by_voucher_lists_the_orders_paid_by_voucher()
+        Order(121, 1, "2025-04-07", amount:=30)
+        Pos.Query("INSERT INTO pos_job_order_payment_voucher (job_payment_id, job_order_id, voucher_no, net_amt, emp_id, branch_master_id, company_master_id) VALUES (121, 121, N'V-77', 30, 1, 1, 1)")
+        Dim f = OpenPage(606, #4/1/2025#, #4/30/2025#)
+
+        Dim text = Preview(f, "Button6")
+
+        Assert.Contains("Table load_pos_job_order_payment_voucher (1 rows)", text)
+        Assert.Contains("121 | 121 | R-121 | V-77 | 30.000 |", text)
+    End Sub
+
+    <Fact>
+    Public Sub Staff_food_lists_each_employee_s_charged_orders_and_opens_their_lines()
+        Order(131, 1, "2025-05-03", amount:=16)
+        Pos.Query("INSERT INTO pos_job_order_payment_employee (job_payment_id, job_order_id, emp_id, net_amt, branch_master_id, company_master_id) VALUES (131, 131, 1, 16, 1, 1)")
+        Dim f = OpenPage(611, #5/1/2025#, #5/31/2025#)
+        Dim grid = Find(Of DataGridView)(f, "DataGridView1")
+
+        Assert.Equal("Administrator", grid.Rows(0).Cells("emp_name").Value)
+        Assert.Equal({"16.000", "4.000"}, {"net_amt", "tran_cost"}.Select(Function(c) String.Format(Globalization.CultureInfo.InvariantCulture, "{0}", grid.Rows(0).Cells(c).Value)).ToArray())
+        Find(Of Button)(f, "Button2").PerformClick()
+        Dim details = Application.OpenForms.Cast(Of Form)().Last(Function(x) x.GetType().Name = "frm_staff_food_details")
+        Dim text = Preview(details, "Button1")
+
+        Assert.Contains("emp_name = Administrator", text)
+        Assert.Contains("Table load_rpt_pos_staff_food__details_report (1 rows)", text)
+        Assert.Contains("| Item of 131 |", text)
+    End Sub
+
+    <Fact>
+    Public Sub Modified_orders_lists_only_the_orders_changed_after_their_first_save()
+        Order(141, 1, "2025-06-02", modifiedBy:=1)
+        Order(142, 1, "2025-06-02")
+        Dim f = OpenPage(609, #6/1/2025#, #6/30/2025#)
+
+        Dim text = Preview(f, "Button6")
+
+        Assert.Contains("Table rpt_modifiy_transactions (1 rows)", text)
+        Assert.Contains("141 | R-141 |", text)
+    End Sub
+
+    <Fact>
+    Public Sub Cancelled_transactions_are_the_return_orders_with_the_lines_they_take_back()
+        Order(151, 1, "2025-07-01")
+        Order(152, 1, "2025-07-02", type:=2, amount:=-10)
+        Pos.Query("INSERT INTO pos_job_order_tran_return (job_order_tran_id, job_order_id, item_master_id, qty, return_job_order_id, branch_master_id, company_master_id, drawer_branch_master_id) VALUES (151, 151, 1, 2, 152, 1, 1, 1)")
+        Dim f = OpenPage(608, #7/1/2025#, #7/31/2025#)
+
+        Dim text = Preview(f, "Button6")
+
+        Assert.Contains("Table rpt_canceled_trans (1 rows)", text)
+        Assert.Contains("152 | R-152 |", text)
+        Assert.Contains("| Item of 152 | ", text)
+        Assert.Contains("| 151 | -10.000", text)
+    End Sub
+
+    <Fact>
+    Public Sub Orders_by_user_lists_the_period_s_orders_of_the_user_picked()
+        Order(161, 1, "2025-08-04", amount:=21)
+        Dim f = OpenPage(604, #8/1/2025#, #8/31/2025#)
+        Find(Of ComboBox)(f, "cmb_driver").SelectedValue = 1
+
+        Dim text = Preview(f, "Button1")
+
+        Assert.Contains("Table order_user_wise (1 rows)", text)
+        Assert.Contains("161 | 1 | Take Away |", text)
+        Assert.Contains("| Administrator | 1", text)
+    End Sub
+
+    <Fact>
+    Public Sub Sales_item_summary_totals_the_period_s_items_for_every_item_when_none_is_picked()
+        Order(171, 1, "2025-10-03", amount:=8)
+        Order(172, 1, "2025-11-04", amount:=6)
+        Dim f = OpenPage(605, #10/1/2025#, #10/31/2025#)
+
+        Dim text = Preview(f, "Button6")
+
+        Assert.Contains("Table rpt_sales_item_summary (1 rows)", text)
+        Assert.Contains("1 | Item of 171 |", text)
+        Assert.Contains("| 2.000 | 8.000 |", text)
+    End Sub
+
+    <Fact>
+    Public Sub Payments_against_orders_asks_for_a_payment_type_and_keeps_to_those_ticked()
+        Order(181, 1, "2025-12-02", amount:=9)
+        Payment(181, 181, 1, "2025-12-02", 1, 4D) : Payment(182, 181, 1, "2025-12-02", 2, 5D)
+        Dim f = OpenPage(607, #12/1/2025#, #12/31/2025#)
+        Find(Of Button)(f, "Button6").PerformClick()
+        Application.DoEvents()
+        Assert.Equal({"please,select payment method !"}, Shown.ToArray())
+        Shown.Clear()
+        Dim types = Find(Of CheckedListBox)(f, "CheckedListBox1")
+        types.SetItemChecked(1, True)
+
+        Dim text = Preview(f, "Button6")
+
+        Assert.Contains("Table rpt_payment_vs_order_summary_report (1 rows)", text)
+        Assert.Contains("181 | R-181 | 1 | Main Branch |", text)
+        Assert.Contains("| 182 | 2 | Card | Card | 5.000", text)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Watch.Stop()
+        Pos.Dispose()
+    End Sub
+End Class

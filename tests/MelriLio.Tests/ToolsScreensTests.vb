@@ -1,0 +1,195 @@
+' Back office, HQ sync and tools (issue 19), behind the licence check (PosBehindLicence): the SQL
+' console as the company screen opens it (Ctrl+B), and the branch screens opened as Back Office opens
+' them (the form its sys_pages row names). A branch is a second database on the same SQL Server
+' stand-in: a copy of the head office's, restored from its backup, whose connection string the head
+' office keeps in sys_branch_master_options.
+Imports System.Data.SqlClient
+Imports System.Windows.Forms
+
+Public Class ToolsScreensTests
+    Implements IDisposable
+
+    Private ReadOnly Pos As New PosBehindLicence
+    Private ReadOnly Shown As New List(Of String)
+    Private ReadOnly Watch As New Timer With {.Interval = 100}
+
+    Public Sub New()
+        ' Messages, in the program's own message form (frmmessage) or a message box, are noted and closed.
+        AddHandler Watch.Tick, Sub()
+                                   For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.GetType().Name = "frmmessage").ToList()
+                                       Shown.Add(Find(Of Control)(f, "LinkLabel1").Text)
+                                       f.Close()
+                                   Next
+                                   For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.GetType().Name = "MessageBoxForm").ToList()
+                                       Shown.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
+                                       f.Controls.OfType(Of Button)().First().PerformClick()
+                                   Next
+                               End Sub
+        Watch.Start()
+    End Sub
+
+    Private Function OpenPage(pageId As Integer) As Form
+        Dim name = CStr(Pos.Query("SELECT form_name FROM sys_pages WHERE page_id = @p0 AND parent_page_id = 7", pageId).Rows(0)(0))
+        Dim f = DirectCast(GetType(MelriLio.frmsplash).Assembly.CreateInstance("MelriLio." & name), Form)
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    ''' <summary>Branch 2 ("Second"): a copy of the head office's database, known to the head office with its connection string.</summary>
+    Private Function Branch() As String
+        Dim db = Pos.Database & "_b2"
+        Pos.Query("BACKUP DATABASE " & Pos.Database & " TO DISK = 'branch_seed.bak' WITH FORMAT, INIT; RESTORE DATABASE " & db & " FROM DISK = 'branch_seed.bak' WITH REPLACE")
+        Pos.Query("SET IDENTITY_INSERT sys_branch_master ON; INSERT INTO sys_branch_master (branch_master_id, company_master_id, branch_master_en_name, branch_master_ar_name) VALUES (2, 1, N'Second', N'Second'); SET IDENTITY_INSERT sys_branch_master OFF; " &
+                  "INSERT INTO sys_branch_master_options (branch_master_id, con_string, connect_hq) VALUES (2, @p0, 1)", Pos.Sql.ConnectionString(db))
+        Return db
+    End Function
+
+    Private Function OnBranch(db As String, text As String) As DataTable
+        Using cn As New SqlConnection(Pos.Sql.ConnectionString(db))
+            cn.Open()
+            Dim t As New DataTable
+            t.Load(New SqlCommand(text, cn).ExecuteReader())
+            Return t
+        End Using
+    End Function
+
+    ''' <summary>The period ends in the next minute (the bounds are sent to the minute); only the tasks with these ids stay ticked in the task grid (its "all" box cleared first).</summary>
+    Private Sub Tasks(f As Form, all As String, ParamArray ids() As Integer)
+        Find(Of DateTimePicker)(f, "dtto").Value = Now.AddMinutes(1)
+        Find(Of CheckBox)(f, all).Checked = False
+        Dim t = DirectCast(Find(Of DataGridView)(f, "DataGridView2").DataSource, DataSet).Tables(0)
+        For Each id In ids
+            t.Select("id=" & id)(0)("checked") = True
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub Sql_console_fills_its_grid_with_what_a_select_returns()
+        Dim f As New MelriLio.frm_excut
+        f.Show()
+        Find(Of RichTextBox)(f, "RichTextBox1").Text = "SELECT emp_id, emp_name FROM hr_employee_master"
+        Find(Of RadioButton)(f, "rd_select").Checked = True
+
+        Find(Of Button)(f, "Button1").PerformClick()
+
+        Dim grid = Find(Of DataGridView)(f, "DataGridView1")
+        Assert.Equal("Administrator", grid.Rows(0).Cells("emp_name").Value)
+        Assert.Empty(Shown)
+    End Sub
+
+    <Fact>
+    Public Sub Sql_console_runs_a_statement_and_shows_the_server_s_refusal()
+        Dim f As New MelriLio.frm_excut
+        f.Show()
+        Dim text = Find(Of RichTextBox)(f, "RichTextBox1")
+        text.Text = "INSERT INTO hr_employee_master (emp_id, emp_name) VALUES (90, N'Typed In')"
+        Find(Of Button)(f, "Button1").PerformClick()
+        text.Text = "SELECT nothing FROM no_such_table"
+        Find(Of Button)(f, "Button1").PerformClick()
+        Application.DoEvents()
+
+        Assert.Equal("Typed In", Pos.Query("SELECT emp_name FROM hr_employee_master WHERE emp_id = 90").Rows(0)(0))
+        Assert.Null(Find(Of DataGridView)(f, "DataGridView1").DataSource)
+        Assert.Contains("no_such_table", Assert.Single(Shown))
+    End Sub
+
+    <Fact>
+    Public Sub Download_from_a_branch_copies_its_orders_and_their_lines_into_the_head_office()
+        Dim db = Branch()
+        OnBranch(db, "INSERT INTO pos_shift_master (pos_shift_id, pos_shift_date, branch_master_id, company_master_id, modifiy_date) VALUES (4, '2025-09-09', 2, 1, getdate()); " &
+                     "INSERT INTO pos_job_order_master (job_order_id, branch_master_id, company_master_id, job_order_ref, pos_shift_id, job_order_mode_id, job_order_amt, job_order_tran_amt, emp_id, pos_job_order_type_id, drawer_branch_master_id, stamp, modifiy_date) VALUES (7, 2, 1, N'B2-7', 4, 1, 9, 9, 1, 1, 2, getdate(), getdate()); " &
+                     "INSERT INTO pos_job_order_tran (job_order_tran_id, job_order_id, item_master_id, qty, unit_price, net_price, item_master_en_name, branch_master_id, company_master_id, drawer_branch_master_id, job_order_tran_type_id, createdaetime) VALUES (3, 7, 1, 3, 3, 9, N'Tea', 2, 1, 2, 1, getdate())")
+        Dim f = OpenPage(700)
+        Tasks(f, "CheckBox3", 0, 3, 5, 6)
+
+        Find(Of Button)(f, "Button4").PerformClick()
+
+        Dim log = Find(Of RichTextBox)(f, "RichTextBox1").Text
+        Assert.Contains("Finished Update Second", log)
+        Assert.Contains("Last Update On", log)
+        Assert.Empty(Shown)
+        Dim order = Pos.Query("SELECT job_order_ref, job_order_amt, sales_date FROM pos_job_order_master WHERE job_order_id = 7 AND branch_master_id = 2").Rows.Cast(Of DataRow).Single()
+        Assert.Equal("B2-7", order("job_order_ref"))
+        Assert.Equal(#9/9/2025#, order("sales_date"))
+        Dim line = Pos.Query("SELECT item_master_en_name, qty FROM pos_job_order_tran WHERE job_order_id = 7 AND branch_master_id = 2").Rows.Cast(Of DataRow).Single()
+        Assert.Equal({"Tea", "3.000"}, line.ItemArray.Select(Function(v) String.Format(Globalization.CultureInfo.InvariantCulture, "{0}", v)).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub Update_branches_sends_the_head_office_s_new_units_to_the_branch()
+        Dim db = Branch()
+        Pos.Query("INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name, unit_master_descr, active, modifiy_date) VALUES (50, N'Tray', N'Tray', N'', 1, getdate())")
+        Dim f = OpenPage(702)
+        Tasks(f, "CheckBox2", 2)
+
+        Find(Of Button)(f, "Button4").PerformClick()
+
+        Assert.Contains("Update Unit Master  1", Find(Of RichTextBox)(f, "RichTextBox1").Text)
+        Assert.Equal("Tray", OnBranch(db, "SELECT unit_master_en_name FROM inv_unit_master WHERE unit_master_id = 50").Rows(0)(0))
+        Assert.Empty(Shown)
+    End Sub
+
+    <Fact>
+    Public Sub Table_converter_writes_the_save_procedure_of_the_table_picked()
+        Dim f = OpenPage(704)
+        Shown.Clear() ' the table listed first may have no primary key, which the screen reports as it loads
+        Dim tables = Find(Of ComboBox)(f, "cmbtables")
+        tables.SelectedIndex = tables.FindStringExact("inv_unit_master")
+
+        Find(Of Button)(f, "btnconvert").PerformClick()
+
+        Dim text = Find(Of RichTextBox)(f, "txtupdateboard").Text
+        Assert.Contains("create procedure update_inv_unit_master", text)
+        Assert.Contains("@unit_master_en_name                 nvarchar(100),", text)
+        Assert.Contains("set @check = (select count(unit_master_id) from inv_unit_master where unit_master_id=@unit_master_id);", text)
+        Assert.Contains("update inv_unit_master set unit_master_en_name=@unit_master_en_name,", text)
+        Assert.Contains("cmd.Parameters.Add( ""@unit_master_id"", """" )", Find(Of RichTextBox)(f, "txtupdateboardform").Text)
+        Assert.Empty(Shown)
+    End Sub
+
+    ''' <summary>Ticks the menu-tables box and answers the password it asks for.</summary>
+    Private Sub TickMenuTables(f As Form, password As String)
+        WhenOpen(Function(x) x.Text = "Password Required",
+                 Sub(x)
+                     x.Controls.Cast(Of Control)().OfType(Of TextBox)().First().Text = password
+                     x.AcceptButton.PerformClick()
+                 End Sub)
+        Find(Of CheckBox)(f, "menuSystem").Checked = True
+        Application.DoEvents()
+    End Sub
+
+    <Fact>
+    Public Sub Initializing_data_backs_the_database_up_then_clears_the_menu_tables()
+        Pos.Query("INSERT INTO inv_item_master (item_master_id, item_master_en_name) VALUES (900, N'To Clear')")
+        Dim f = OpenPage(703)
+        TickMenuTables(f, "admin@123")
+
+        Find(Of Button)(f, "Button1").PerformClick()
+        Dim log = Find(Of RichTextBox)(f, "RichTextBox1")
+        Dim deadline = Now.AddSeconds(60)
+        While Not log.Text.Contains("Delete process completed") AndAlso Not log.Text.Contains("Error") AndAlso Now < deadline
+            Application.DoEvents()
+        End While
+
+        Assert.Contains("Delete process completed successfully.", log.Text)
+        Assert.Equal({"Access Granted.", "Delete process completed successfully."}, {Shown(0), Shown(2)})
+        Assert.StartsWith("Backup completed successfully.", Shown(1))
+        Assert.Equal(0, Pos.Query("SELECT COUNT(*) FROM inv_item_master").Rows(0)(0))
+        Assert.Single(IO.Directory.GetFiles(IO.Path.Combine(Pos.Sql.DataDir, "backup"), Pos.Database & "_Backup_*.bak"))
+    End Sub
+
+    <Fact>
+    Public Sub Initializing_data_refuses_the_menu_tables_without_the_password()
+        Dim f = OpenPage(703)
+        TickMenuTables(f, "guess")
+
+        Assert.False(Find(Of CheckBox)(f, "menuSystem").Checked)
+        Assert.Equal({"Incorrect password. Access Denied."}, Shown.ToArray())
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Watch.Stop()
+        Pos.Dispose()
+    End Sub
+End Class
