@@ -19,10 +19,16 @@ Module DosPrint
         Dim printer = device.Substring(3).Trim()
         If printer = "" AndAlso File.Exists(Path.Combine(folder, ".default-printer")) Then printer = File.ReadAllText(Path.Combine(folder, ".default-printer")).Trim()
         If printer = "" Then printer = "default"
+        ' A Windows path is read the way Mono wrote it: backslashes as slashes, the drive as a folder.
+        Dim paths = files.Select(Function(f) f.Replace("\"c, "/"c)).ToList()
+        Dim missing = paths.FirstOrDefault(Function(f) Not File.Exists(f))
+        If missing IsNot Nothing Then
+            Console.Error.WriteLine("Unable to initialize device: no file " & missing)
+            Return 1
+        End If
         Using out As New FileStream(Path.Combine(folder, printer & ".txt"), FileMode.Append)
-            For Each f In files
-                ' A Windows path is read the way Mono wrote it: backslashes as slashes, the drive as a folder.
-                Dim bytes = File.ReadAllBytes(f.Replace("\"c, "/"c))
+            For Each f In paths
+                Dim bytes = File.ReadAllBytes(f)
                 out.Write(bytes, 0, bytes.Length)
             Next
         End Using

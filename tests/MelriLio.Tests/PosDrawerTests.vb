@@ -26,6 +26,16 @@ Public Class PosDrawerTests
         Watch.Start()
         ' Printouts go to the report stand-in's spool folder; the till's cashier printer is "Cashier".
         Environment.SetEnvironmentVariable("REPORT_SPOOL", Spool)
+        ' The drawer is kicked through c:\escapes.txt (under Mono: escapes.txt in a folder c: of the
+        ' working folder) and "print", here the print stand-in (stubs/DosPrint).
+        IO.Directory.CreateDirectory("c:")
+        IO.Directory.CreateDirectory(Spool)
+        Dim root = IO.Path.GetDirectoryName(GetType(PosDrawerTests).Assembly.Location)
+        Do Until IO.File.Exists(IO.Path.Combine(root, "suite.slnx"))
+            root = IO.Path.GetDirectoryName(root)
+        Loop
+        Dim dosprint = IO.Path.Combine(root, "stubs", "DosPrint", "bin", "Debug", "net48")
+        If Not Environment.GetEnvironmentVariable("PATH").StartsWith(dosprint) Then Environment.SetEnvironmentVariable("PATH", dosprint & IO.Path.PathSeparator & Environment.GetEnvironmentVariable("PATH"))
         Pos.Query("DELETE FROM sys_pos_parameter_value WHERE sys_pos_id = 1 AND sys_parameter_id = 17; INSERT INTO sys_pos_parameter_value (sys_pos_id, branch_master_id, company_master_id, sys_parameter_id, value) VALUES (1, 1, 1, 17, N'Cashier')")
         MelriLio.My.MyProject.Forms.frmsplash.get_sys_pos_parameter_value(1)
     End Sub
@@ -105,6 +115,104 @@ Public Class PosDrawerTests
         Dim slip = SpoolText("Cashier")
         Assert.Contains("rpt_open_drawer", slip)
         Assert.Contains("Administrator", slip)
+    End Sub
+
+    <Fact>
+    Public Sub Cash_drawer_kicks_the_drawer_through_the_cashier_printer()
+        ' The kick is the ESC/POS pulse written to c:\escapes.txt and sent with "print /d:" to the
+        ' default printer.
+        IO.File.WriteAllText(IO.Path.Combine(Spool, ".default-printer"), "Cashier")
+
+        OnTill(100D, Sub(till) till.Run_Function(14))
+
+        Assert.Empty(Messages)
+        Assert.Equal(ChrW(27) & "p" & ChrW(0), SpoolText("Cashier").TrimEnd())
+    End Sub
+
+    <Fact>
+    Public Sub Cash_in_and_out_are_entered_on_the_drawer_and_listed()
+        ' The cash in/out types, as the back office's pay master keeps them.
+        Pos.Query("INSERT INTO pos_cash_master (pay_en_name, pay_ar_name, pay_type, assign_to) VALUES (N'Float top-up', N'', N'Cash In', 0), (N'Petty cash', N'', N'Cash Out', 0)")
+        Dim listed As New List(Of String)
+        OnTill(100D, Sub(till)
+                         WhenOpen(Function(f) TypeOf f Is MelriLio.frm_cash,
+                                  Sub(f)
+                                      Dim kind = Find(Of ComboBox)(f, "ComboBox1")
+                                      Dim types = Find(Of ListBox)(f, "ListBox1")
+                                      Dim tools = Find(Of ToolStrip)(f, "ToolStrip2")
+                                      kind.SelectedItem = "Cash In"
+                                      types.SelectedIndex = 0
+                                      Find(Of TextBox)(f, "txt_amt").Text = "20.000"
+                                      Find(Of TextBox)(f, "txt_descr").Text = "coins from the bank"
+                                      tools.Items("btn_update_record").PerformClick()
+                                      tools.Items("btn_clear_record").PerformClick()
+                                      kind.SelectedItem = "Cash Out"
+                                      types.SelectedIndex = 0
+                                      Find(Of TextBox)(f, "txt_amt").Text = "7.500"
+                                      Find(Of TextBox)(f, "txt_descr").Text = "milk"
+                                      tools.Items("btn_update_record").PerformClick()
+                                      WhenOpen(Function(r) TypeOf r Is MelriLio.frm_cash_transaction_report AndAlso Find(Of ComboBox)(r, "ComboBox1").Items.Count > 1,
+                                               Sub(r)
+                                                   ' The shifts of the day, then "All Shifts".
+                                                   Find(Of ComboBox)(r, "ComboBox1").SelectedIndex = 1
+                                                   For Each row As DataGridViewRow In Find(Of DataGridView)(r, "DataGridView1").Rows
+                                                       listed.Add(row.Cells("descr").Value & " " & CDec(row.Cells("amt").Value).ToString("0.000", Globalization.CultureInfo.InvariantCulture))
+                                                   Next
+                                                   r.Close()
+                                               End Sub)
+                                      tools.Items("ToolStripButton2").PerformClick()
+                                      f.Close()
+                                  End Sub)
+                         till.Run_Function(18)
+                     End Sub)
+
+        Assert.Equal({"Cash Transactions Updated Successfully", "Cash Transactions Updated Successfully"}, Messages)
+        Dim rows = Pos.Query("SELECT doc_id, pay_type, amt, descr, open_drawer_master_id, pos_shift_id, emp_id FROM pos_cash_trans ORDER BY doc_id").Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray.Select(Function(v) If(TypeOf v Is Decimal, CDec(v).ToString("0.000", Globalization.CultureInfo.InvariantCulture), v.ToString())))).ToArray()
+        Assert.Equal({"1|Cash In|20.000|coins from the bank|1|1|1", "2|Cash Out|7.500|milk|1|1|1"}, rows)
+        ' The list shows a cash out as a negative amount.
+        Assert.Equal({"coins from the bank 20.000", "milk -7.500"}, listed)
+    End Sub
+
+    <Fact>
+    Public Sub Close_shift_declares_the_drawer_closes_it_and_prints_the_X_report()
+        ' Set up as the back office keeps it: the cash denominations, printing the shift end at
+        ' closing (branch parameter 29); the cash in and out of the shift as the cash screen saves them.
+        Pos.Query("INSERT INTO sys_currency_denomination (payment_type_id, denomination_en_name, denomination_ar_name, denomination_value) VALUES (1, N'Ten', N'', 10), (1, N'One', N'', 1)")
+        Pos.Query("DELETE FROM sys_parameter_value WHERE sys_parameter_id = 29; INSERT INTO sys_parameter_value (company_master_id, branch_master_id, sys_parameter_id, value) VALUES (1, 1, 29, N'1')")
+        MelriLio.My.MyProject.Forms.frmsplash.get_company_sys_parameter_value(1, 1)
+        Dim shown As String = Nothing
+        WhenOpen(Function(f) TypeOf f Is MelriLio.frm_privilage_login,
+                 Sub(f)
+                     Find(Of TextBox)(f, "txt_pass").Text = PosBehindLicence.Password
+                     Find(Of Button)(f, "btn_ok").PerformClick()
+                 End Sub)
+        OnTill(100D, Sub(till)
+                         Pos.Query("INSERT INTO pos_cash_trans (doc_id, sales_date, emp_id, amt, descr, pay_id, pay_type, branch_master_id, company_master_id, open_drawer_master_id, pos_shift_id) VALUES (1, getdate(), 1, 20, N'coins', 1, N'Cash In', 1, 1, 1, 1), (2, getdate(), 1, 7.5, N'milk', 2, N'Cash Out', 1, 1, 1, 1)")
+                         WhenOpen(Function(f) TypeOf f Is MelriLio.frm_close_xreport AndAlso Find(Of Label)(f, "lbl_drawer_id").Text = "1",
+                                  Sub(f)
+                                      shown = Find(Of Label)(f, "lbl_user_name").Text & "|" & Find(Of Label)(f, "lbl_pinding_orders").Text
+                                      Find(Of Button)(f, "btn_ok").PerformClick()
+                                  End Sub)
+                         WhenOpen(Function(f) TypeOf f Is MelriLio.frm_closing_drawer AndAlso Loaded(f),
+                                  Sub(f)
+                                      PaymentRow(f, "Cash").Cells("payment_type_qty").Value = 110D
+                                      Find(Of Button)(f, "Button2").PerformClick()
+                                  End Sub)
+                         till.Run_Function(19)
+                     End Sub)
+
+        Assert.Equal("Administrator|0", shown)
+        ' The X report is an HTML page printed through a WebBrowser on the default printer; Mono's
+        ' WebBrowser has no engine and cannot print it.
+        Assert.Equal({"The method or operation is not implemented."}, Messages)
+        Dim drawer = Pos.Query("SELECT status, close_time FROM pos_open_drawer_master WHERE open_drawer_master_id = 1").Rows(0)
+        Assert.Equal(0, CInt(drawer("status")))
+        Assert.False(IsDBNull(drawer("close_time")))
+        ' Expected in the drawer: 100 opening + 20 in - 7.5 out = 112.5; 110 declared is 2.5 short.
+        Dim summary = Pos.Query("SELECT cash_in, cash_sales, pay_cash_in, pay_cash_out, declare_cash, short_excess FROM pos_drawer_summary WHERE open_drawer_master_id = 1").Rows(0)
+        Assert.Equal({100D, 0D, 20D, 7.5D, 110D, -2.5D}, summary.ItemArray.Select(Function(v) CDec(v)).ToArray())
+        Dim by_type = Pos.Query("SELECT value_type, payment_type_value FROM pos_open_drawer_summary_payment_type WHERE branch_payment_type_id = 1 ORDER BY value_type").Rows.Cast(Of DataRow).Select(Function(r) r(0) & "=" & CDec(r(1)).ToString("0.###", Globalization.CultureInfo.InvariantCulture)).ToArray()
+        Assert.Equal({"c=110", "o=100", "s=0"}, by_type)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
