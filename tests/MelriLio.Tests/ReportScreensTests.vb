@@ -194,6 +194,54 @@ Public Class ReportScreensTests
         Assert.Contains("| 182 | 2 | Card | Card | 5.000", text)
     End Sub
 
+    <Fact>
+    Public Sub Sales_by_order_mode_lists_the_period_s_paid_orders_with_their_mode()
+        Order(191, 1, "2024-01-09", amount:=11) : Payment(191, 191, 1, "2024-01-09", 1, 11D)
+        Dim f = OpenPage(602, #1/1/2024#, #1/31/2024#)
+
+        Dim text = Preview(f, "Button6")
+
+        Assert.Contains("Table sales_order_mode_wise (1 rows)", text)
+        Assert.Contains("1 | 191 | 1 | Take Away | 11.000 |", text)
+    End Sub
+
+    <Fact>
+    Public Sub Cashier_status_gives_each_cashier_s_orders_collected_and_open_amounts()
+        Order(201, 1, "2024-02-05", amount:=20) : Payment(201, 201, 1, "2024-02-05", 1, 20D)
+        Order(202, 1, "2024-02-06", amount:=7)
+        Dim f = OpenPage(612, #2/1/2024#, #2/29/2024#)
+
+        Dim text = Preview(f, "Button6")
+
+        Assert.Contains("Table load_rpt_cashier_status_report (1 rows)", text)
+        Assert.Contains("1 | Administrator | 2 | 27.000 | 20.000 | 7.000", text)
+    End Sub
+
+    <Fact>
+    Public Sub Delivery_summary_gives_each_driver_s_delivered_orders()
+        Order(211, 1, "2024-03-03", amount:=14)
+        Pos.Query("INSERT INTO pos_delivery_master_orders (emp_id, job_order_id, branch_master_id, shift_branch_master_id) VALUES (1, 211, 1, 1)")
+        Dim f = OpenPage(613, #3/1/2024#, #3/31/2024#)
+
+        Dim text = Preview(f, "Button6")
+
+        Assert.Contains("Table rpt_delivery_summary_report (1 rows)", text)
+        Assert.Contains("1 | Administrator | 1 | Main Branch | Main Branch | 1 | 14.000 |", text)
+    End Sub
+
+    <Fact>
+    Public Sub Delivery_customers_lists_the_customers_who_ordered_in_the_period()
+        Pos.Query("INSERT INTO sl_customer_master (customer_id, customer_name_en, customer_name_ar) VALUES (N'C-5', N'Omar', N'Omar')")
+        Order(221, 1, "2024-04-04", amount:=12)
+        Pos.Query("UPDATE pos_job_order_master SET customer_id = N'C-5' WHERE job_order_id = 221")
+        Dim f = OpenPage(615, #4/1/2024#, #4/30/2024#)
+
+        Dim text = Preview(f, "Button6")
+
+        Assert.Contains("Table load_delivery_customer_report (1 rows)", text)
+        Assert.Contains("C-5 | Omar | Omar | 1 | 12.000 |", text)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Watch.Stop()
         Pos.Dispose()
