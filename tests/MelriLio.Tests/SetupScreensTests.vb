@@ -363,6 +363,31 @@ Public Class SetupScreensTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub User_is_added_with_login_and_privilege_type()
+        ' A position, as the HR screens keep them.
+        Pos.Query("INSERT INTO hr_emp_position_master (hr_emp_position_master_id, hr_emp_position_master_en_name, hr_emp_position_master_ar_name) VALUES (1, 'Cashier', 'Cashier')")
+        Dim f = Open(Of MelriLio.frm_user_master)()
+        f.btn_clear_record.PerformClick()
+        f.txt_full_name.Text = "Sara Ali"
+        f.txt_login_id.Text = "sara"
+        f.txt_login_pass.Text = "2468"
+        Pick(f.cmb_company_master, 1)
+        Pick(f.cmb_branch_master, 1)
+        f.cmb_privilage_type.SelectedValue = 1
+        f.btn_update_record.PerformClick()
+        Assert.Equal("Updated successfully", Said.Last())
+        Dim id = CInt(f.txtempid.Text)
+        Assert.NotEqual(0, id)
+        Assert.Equal("Sara Ali", Pos.Query("SELECT emp_full_name FROM hr_employee_master WHERE emp_id = @p0", id).Rows(0)(0))
+        Assert.Equal({"sara", "2468", "1"}, Pos.Query("SELECT login_id, password, sys_privilage_type_id FROM hr_emp_login_data WHERE emp_id = @p0", id).Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
+
+        f.btn_clear_record.PerformClick()
+        f.btn_update_record.PerformClick()
+        Assert.Equal("please,enter employee name !", Said.Last())
+        f.Close()
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Boxes.Stop()
         Pos.Dispose()
