@@ -1,0 +1,263 @@
+' Back office, purchasing and documents (issue 15), behind the licence check (PosBehindLicence):
+' each screen opened as frm_backoffice opens it, by the form_name of its sys_pages row from the POS
+' assembly, filled and its buttons pressed; then the rows the documents leave in the database.
+Imports MelriLio
+
+Public Class PurchasingTests
+    Implements IDisposable
+
+    Private ReadOnly Pos As New PosBehindLicence
+    ' the text of each message box answered by Answer, in order
+    Private ReadOnly Shown As New List(Of String)
+
+    ''' <summary>The form of a Back Office page, made by name from the POS assembly (as frm_backoffice does) and shown.</summary>
+    Private Function OpenPage(Of T As Form)(pageId As Integer) As T
+        Dim formName = CStr(Pos.Query("SELECT form_name FROM sys_pages WHERE page_id = @p0 AND parent_page_id = 4", pageId).Rows(0)(0))
+        Dim program = GetType(frmsplash).Assembly
+        Dim f = DirectCast(program.CreateInstance(program.GetName().Name & "." & formName), Form)
+        f.Show()
+        Application.DoEvents()
+        Return DirectCast(f, T)
+    End Function
+
+    ''' <summary>Answers the program's next message boxes (frmmessage) in turn with these buttons (ok, yes, no), keeping their texts in Shown.</summary>
+    Private Sub Answer(ParamArray buttons() As String)
+        Dim queue As New Queue(Of String)(buttons)
+        Dim tm As New Timer With {.Interval = 100}
+        AddHandler tm.Tick, Sub()
+                                Dim box = Application.OpenForms.OfType(Of frmmessage)().FirstOrDefault(Function(x) x.Visible AndAlso x.Tag Is Nothing)
+                                If box Is Nothing Then Return
+                                box.Tag = "answered"
+                                Shown.Add(box.LinkLabel1.Text)
+                                Dim b = queue.Dequeue()
+                                If queue.Count = 0 Then tm.Stop()
+                                Find(Of Button)(box, b).PerformClick()
+                            End Sub
+        tm.Start()
+    End Sub
+
+    ''' <summary>Types text into a grid cell as a user does: the cell is edited and the edit ended (CellEndEdit runs).</summary>
+    Private Shared Sub EditCell(grid As DataGridView, row As Integer, column As String, text As String)
+        grid.CurrentCell = grid.Rows(row).Cells(column)
+        grid.BeginEdit(True)
+        grid.EditingControl.Text = text
+        grid.EndEdit()
+    End Sub
+
+    ''' <summary>Answers the item picker the document opens: finds the item, gives the quantity, selects.</summary>
+    Private Shared Sub PickItem(item As String, qty As String)
+        WhenOpen(Function(f) TypeOf f Is frm_select_item_modifier OrElse TypeOf f Is frm_add_item,
+                 Sub(f)
+                     Find(Of TextBox)(f, "txt_find").Text = item
+                     Find(Of TextBox)(f, "txt_qty").Text = qty
+                     Find(Of Button)(f, "btn_select").PerformClick()
+                 End Sub)
+    End Sub
+
+    ''' <summary>A warehouse of branch 1, one unit and one item (Flour, barcode 6281) to put on documents.</summary>
+    Private Sub StockItems()
+        Pos.Query("INSERT INTO inventory_master (inventory_master_name, branch_master_id, company_master_id) VALUES (N'Main store', 1, 1)")
+        Pos.Query("INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name, active) VALUES (1, N'Bag', N'كيس', 1)")
+        Pos.Query("INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, on_hand_qty, active) VALUES (7, N'Flour', N'طحين', 1, 0, 1)")
+        Pos.Query("INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, unit_master_id, factor, active) VALUES (1, 7, N'6281', 1, 1, 1)")
+    End Sub
+
+    Private Function Supplier(name As String) As Integer
+        Return CInt(Pos.Query("INSERT INTO pu_supplier_master (supplier_name_en, supplier_name_ar, active) VALUES (@p0, @p0, 1); SELECT SCOPE_IDENTITY()", name).Rows(0)(0))
+    End Function
+
+    <Fact>
+    Public Sub Supplier_is_saved_from_the_suppliers_page()
+        Dim f = OpenPage(Of frm_pu_supplier_master)(300)
+        f.txt_supplier_name.Text = "Gulf Flour Mills"
+        f.txt_other_name.Text = "مطاحن الخليج"
+        f.txt_cr.Text = "CR-7781"
+        Answer("ok")
+        f.btn_update_record.PerformClick()
+
+        Assert.Equal({"item updated successfully"}, Shown)
+        Dim row = Pos.Query("SELECT supplier_id, supplier_name_ar, cr_no, active, contact_kind_id FROM pu_supplier_master WHERE supplier_name_en = N'Gulf Flour Mills'").Rows.Cast(Of DataRow).Single()
+        Assert.Equal({"مطاحن الخليج", "CR-7781", "True", "1"}, row.ItemArray.Skip(1).Select(Function(v) v.ToString()).ToArray())
+        Assert.Equal(CInt(row("supplier_id")), f.supplier_id)
+    End Sub
+
+    <Fact>
+    Public Sub Supplier_with_a_name_another_supplier_has_is_refused()
+        Supplier("Gulf Flour Mills")
+        Dim f = OpenPage(Of frm_pu_supplier_master)(300)
+        f.txt_supplier_name.Text = "Gulf Flour Mills"
+        Answer("ok")
+        f.btn_update_record.PerformClick()
+
+        Assert.Equal({"This name Gulf Flour Mills is already exist."}, Shown)
+        Assert.Equal(1, Pos.Query("SELECT COUNT(*) FROM pu_supplier_master").Rows(0)(0))
+    End Sub
+
+    <Fact>
+    Public Sub Purchase_order_is_saved_under_the_branch_next_reference()
+        StockItems()
+        Dim f = OpenPage(Of frm_pu_po)(305)
+        f.cmb_branch_master.SelectedValue = 1
+        f.txt_description.Text = "weekly flour"
+        PickItem("Flour", "20")
+        f.btn_sub_add.PerformClick()
+        EditCell(f.dg_po_details, 0, "buy_price", "11.5")
+        Assert.Equal(230D, CDec(f.txt_total_buy_price.Text))
+        Answer("yes", "ok")
+        f.btn_update_record.PerformClick()
+
+        Assert.Equal({"Are you sure you want to save ?", "Successfully Create New Purchase Order"}, Shown)
+        Assert.Equal("1-4-1", f.txt_doc_ref.Text)
+        Dim line = Pos.Query("SELECT h.document_type_id, h.status, h.doc_description, d.item_master_id, d.qty, d.buy_price FROM purchase_header h JOIN purchase_details d ON d.doc_id = h.doc_id WHERE h.doc_ref = N'1-4-1'").Rows.Cast(Of DataRow).Single()
+        Assert.Equal({"4", "o", "weekly flour", "7"}, line.ItemArray.Take(4).Select(Function(v) v.ToString()).ToArray())
+        Assert.Equal({20D, 11.5D}, {CDec(line("qty")), CDec(line("buy_price"))})
+    End Sub
+
+    <Fact>
+    Public Sub Goods_received_raise_the_warehouse_stock_and_set_the_average_cost()
+        StockItems()
+        Dim supplier_id = Supplier("Gulf Flour Mills")
+        Dim f = OpenPage(Of frm_pu_grn)(306)
+        f.cmb_warehouse.SelectedIndex = 0
+        f.cmb_supplier.SelectedValue = supplier_id
+        f.txt_supp_ref.Text = "INV-553"
+        PickItem("Flour", "10")
+        f.btn_sub_add.PerformClick()
+        EditCell(f.dg_grn_details, 0, "net_price", "120")
+        Answer("yes", "ok")
+        f.btn_update_record.PerformClick()
+
+        Assert.Equal({"Are you sure you want to save ?", "Successfully Create New Goods Reeceipt Note"}, Shown)
+        Dim head = Pos.Query("SELECT doc_ref, supplier_id, supp_ref, total_buy_price FROM purchase_header WHERE document_type_id = 5").Rows.Cast(Of DataRow).Single()
+        Assert.Equal({"1-5-1", CStr(supplier_id), "INV-553"}, head.ItemArray.Take(3).Select(Function(v) v.ToString()).ToArray())
+        Assert.Equal(120D, CDec(head("total_buy_price")))
+        Dim stock = Pos.Query("SELECT on_hand_qty, avg_cost FROM inv_item_on_hand WHERE item_master_id = 7 AND branch_master_id = 1").Rows.Cast(Of DataRow).Single()
+        Assert.Equal({10D, 12D}, {CDec(stock("on_hand_qty")), CDec(stock("avg_cost"))})
+        Assert.Equal(10D, CDec(Pos.Query("SELECT on_hand_qty FROM inv_item_master WHERE item_master_id = 7").Rows(0)(0)))
+
+        ' saved again, the same lines are counted once
+        Answer("yes", "ok")
+        f.btn_update_record.PerformClick()
+        Assert.Equal(10D, CDec(Pos.Query("SELECT on_hand_qty FROM inv_item_master WHERE item_master_id = 7").Rows(0)(0)))
+    End Sub
+
+    <Fact>
+    Public Sub Goods_received_note_needs_a_warehouse_for_items_and_a_supplier_to_save()
+        StockItems()
+        Dim f = OpenPage(Of frm_pu_grn)(306)
+        f.cmb_warehouse.SelectedIndex = -1
+        Answer("ok")
+        f.btn_sub_add.PerformClick()
+        f.cmb_warehouse.SelectedIndex = 0
+        Answer("ok")
+        f.btn_update_record.PerformClick()
+
+        Assert.Equal({"Please select warehouse first!", "Please ,select supplier !"}, Shown)
+        Assert.Equal(0, Pos.Query("SELECT COUNT(*) FROM purchase_header").Rows(0)(0))
+    End Sub
+
+    ' The branch's account parameters a posted invoice reads: periodic inventory (4 = 1), cost of sales (11, none),
+    ' inventory (12) and purchase (13) accounts; a cash account to pay from.
+    Private Sub Accounts()
+        Pos.Query("INSERT INTO acc_chart_of_account (acc_code, acc_name, acc_ar_name, acc_type_id, acc_kind_master_id, default_currency_master_id, company_master_id, active) VALUES " &
+                  "(N'1100', N'Cash box', N'الصندوق', 2, 1, 1, 1, 1), (N'1300', N'Inventory', N'المخزون', 1, 1, 1, 1, 1), (N'5100', N'Purchases', N'المشتريات', 1, 1, 1, 1, 1)")
+        Pos.Query("INSERT INTO sys_parameter_value (company_master_id, branch_master_id, sys_parameter_id, value) VALUES (1, 1, 4, N'1'), (1, 1, 11, N'0'), (1, 1, 12, N'2'), (1, 1, 13, N'3')")
+    End Sub
+
+    <Fact>
+    Public Sub Purchase_invoice_paid_in_cash_is_posted_with_its_journal_and_stock()
+        StockItems()
+        Accounts()
+        Dim supplier_id = Supplier("Gulf Flour Mills")
+        Dim f = OpenPage(Of frm_pu_inv)(307)
+        f.cmb_supplier.SelectedValue = supplier_id
+        f.txt_rate.Text = "1"
+        PickItem("Flour", "4")
+        f.btn_sub_add.PerformClick()
+        EditCell(f.dg_po_details, 0, "buy_price", "25")
+        WhenOpen(Function(d) TypeOf d Is frm_pu_cash_payment,
+                 Sub(d)
+                     Dim cash = DirectCast(d, frm_pu_cash_payment)
+                     cash.cmb_acc.SelectedValue = 1
+                     cash.txt_rate.Text = "1"
+                     cash.txt_amt.Text = "100"
+                     cash.btn_ok.PerformClick()
+                 End Sub)
+        f.TabControl1.SelectedTab = f.TabPage2
+        Application.DoEvents()
+        f.Button4.PerformClick()
+        Assert.Equal("0.000", f.txt_balance.Text)
+        Answer("yes", "ok")
+        f.btn_post.PerformClick()
+
+        Assert.Equal({"are you sure you want to post current document to account?", "Operation was successfully (Create New Document)"}, Shown)
+        Dim head = Pos.Query("SELECT doc_id, doc_ref, status FROM purchase_header WHERE document_type_id = 7").Rows.Cast(Of DataRow).Single()
+        Assert.Equal({"1-7-1", "p"}, {CStr(head("doc_ref")), CStr(head("status"))})
+        Dim paid = Pos.Query("SELECT acc_id, paytype, amount, payment_voucher_no FROM pu_payment_voucher WHERE doc_id = @p0", head("doc_id")).Rows.Cast(Of DataRow).Single()
+        Assert.Equal({"1", "1", "1-8-1"}, {CStr(paid("acc_id")), CStr(paid("paytype")), CStr(paid("payment_voucher_no"))})
+        Assert.Equal(100D, CDec(paid("amount")))
+        Dim journal = Pos.Query("SELECT d.acc_id, d.acc_name, d.debit_amt, d.credit_amt FROM acc_journal_ledger_header h JOIN acc_journal_ledger_details d ON d.journal_id = h.journal_id WHERE h.document_type_id = 7 AND h.doc_ref = N'1-7-1' ORDER BY d.acc_id").Rows.Cast(Of DataRow).ToList()
+        Assert.Equal({"1:Cash box:0:100", "3:Purchases:100:0"}, journal.Select(Function(r) r(0) & ":" & r(1) & ":" & CDec(r(2)).ToString("0") & ":" & CDec(r(3)).ToString("0")).ToArray())
+        Assert.Equal(4D, CDec(Pos.Query("SELECT on_hand_qty FROM inv_item_master WHERE item_master_id = 7").Rows(0)(0)))
+    End Sub
+
+    <Fact>
+    Public Sub Invoice_of_a_cash_supplier_with_a_balance_is_not_posted()
+        StockItems()
+        Accounts()
+        Dim supplier_id = Supplier("Gulf Flour Mills")
+        Dim f = OpenPage(Of frm_pu_inv)(307)
+        f.cmb_supplier.SelectedValue = supplier_id
+        f.txt_rate.Text = "1"
+        PickItem("Flour", "4")
+        f.btn_sub_add.PerformClick()
+        EditCell(f.dg_po_details, 0, "buy_price", "25")
+        Answer("yes", "ok")
+        f.btn_post.PerformClick()
+
+        Assert.Equal("Sorry ,This supplier is not credit ! , please check invoice amount and balance", Shown(1))
+        Assert.Equal(0, Pos.Query("SELECT COUNT(*) FROM purchase_header").Rows(0)(0))
+    End Sub
+
+    <Fact>
+    Public Sub Cash_payment_needs_a_rate_and_an_amount()
+        Dim d As New frm_pu_cash_payment
+        d.Show()
+        d.txt_rate.Text = "0"
+        Answer("ok", "ok")
+        d.btn_ok.PerformClick()
+        d.txt_rate.Text = "1"
+        d.txt_amt.Text = ""
+        d.btn_ok.PerformClick()
+        Application.DoEvents()
+
+        Assert.Equal({"Please,fill currency rate !", "Please,enter amount !"}, Shown)
+        Assert.Equal(DialogResult.None, d.DialogResult)
+    End Sub
+
+    <Fact>
+    Public Sub Purchase_request_asks_the_supplying_branch_for_items()
+        StockItems()
+        Dim harbour = CInt(Pos.Query("INSERT INTO sys_branch_master (company_master_id, branch_master_en_name, branch_master_ar_name) VALUES (1, N'Harbour', N'الميناء'); SELECT SCOPE_IDENTITY()").Rows(0)(0))
+        Pos.Query("INSERT INTO inventory_master (inventory_master_name, branch_master_id, company_master_id) VALUES (N'Harbour store', @p0, 1)", harbour)
+        Dim f = OpenPage(Of frm_pu_PR)(301)
+        ' asked of the harbour branch's store, for branch 1's
+        f.cmb_branch_master.SelectedValue = harbour
+        f.cmb_warehouse.SelectedIndex = 0
+        f.cmb_to_branch.SelectedValue = 1
+        f.cmb_to_warehouse.SelectedIndex = 0
+        PickItem("Flour", "6")
+        f.btn_sub_add.PerformClick()
+        Answer("yes", "ok")
+        f.btn_update_record.PerformClick()
+
+        Assert.Equal({"Are you sure you want to save ?", "Successfully Create New Purcahse Request Document"}, Shown)
+        Dim line = Pos.Query("SELECT h.doc_ref, h.document_type_id, h.status, h.branch_master_id, h.to_branch_master_id, d.item_master_id, d.qty FROM inv_transfere_header h JOIN inv_transfere_details d ON d.doc_id = h.doc_id").Rows.Cast(Of DataRow).Single()
+        Assert.Equal({"1-1-1", "1", "o", "1", CStr(harbour), "7"}, line.ItemArray.Take(6).Select(Function(v) v.ToString()).ToArray())
+        Assert.Equal(6D, CDec(line("qty")))
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Pos.Dispose()
+    End Sub
+End Class
