@@ -79,6 +79,7 @@ Partial Class hr_admin_structure_company
         '
         Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), System.Windows.Forms.ImageListStreamer)
         Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
+        If Me.ImageList1.Images.Count = 0 Then Me.ImageList1.Images.AddStrip(New System.Drawing.Bitmap(48, 16)) ' blank placeholders: the resource has no image stream
         Me.ImageList1.Images.SetKeyName(0, "FolderOpened_Yellow.png")
         Me.ImageList1.Images.SetKeyName(1, "Drive - D.png")
         Me.ImageList1.Images.SetKeyName(2, "folder gray.png")

@@ -1,0 +1,114 @@
+' Back office, day end and drawers (issue 17): each screen opened as frm_backoffice opens a page (by
+' its sys_pages.form_name, from the POS assembly) or by the caller that opens it in code, behind the
+' licence check (PosBehindLicence); filled and its buttons pressed as a user would; then what the
+' database holds and what the screen said or built (the Z report's HTML).
+
+Public Class DayEndTests
+    Implements IDisposable
+
+    Private ReadOnly Pos As New PosBehindLicence
+    ''' <summary>The texts of the program's own message boxes (frmmessage), each answered yes or ok.</summary>
+    Private ReadOnly Said As New List(Of String)
+    Private ReadOnly Boxes As New Timer With {.Interval = 100}
+    Private ReadOnly Today As String = Format(Now, "dd/MMM/yyyy")
+
+    Public Sub New()
+        AddHandler Boxes.Tick, Sub()
+                                   For Each f In Application.OpenForms.OfType(Of MelriLio.frmmessage)().Where(Function(x) x.Visible).ToList()
+                                       SyncLock Said
+                                           Said.Add(f.LinkLabel1.Text)
+                                       End SyncLock
+                                       If f.yes.Visible Then f.yes.PerformClick() Else f.ok.PerformClick()
+                                   Next
+                               End Sub
+        Boxes.Start()
+        ' The branch's open day (shift 1, today) with the admin's drawer 1, closed, in which one
+        ' order of 12.500 was paid in cash.
+        Pos.Query("INSERT INTO pos_shift_master (pos_shift_id, pos_shift_date, status, branch_master_id, company_master_id, emp_id, sys_pos_id, open_time) VALUES (1, CONVERT(datetime, @p0), 1, 1, 1, 1, 1, GETDATE());" &
+                  "INSERT INTO pos_open_drawer_master (open_drawer_master_id, pos_shift_id, emp_id, sys_pos_id, status, open_time, close_time, sales_date, branch_master_id, company_master_id) VALUES (1, 1, 1, 1, 0, GETDATE(), GETDATE(), CONVERT(datetime, @p0), 1, 1);" &
+                  "INSERT INTO pos_job_order_master (job_order_id, branch_master_id, company_master_id, job_order_ref, pos_shift_id, job_order_mode_id, job_order_amt, emp_id, paid_status, sales_date, open_drawer_master_id, stamp) VALUES (1, 1, 1, N'1-1-1', 1, 1, 12.5, 1, 1, CONVERT(datetime, @p0), 1, GETDATE());" &
+                  "INSERT INTO pos_job_order_payment (job_payment_id, job_order_id, net_amt, pos_shift_id, emp_id, branch_payment_type_id, open_drawer_master_id, branch_master_id, company_master_id, drawer_branch_master_id, sys_pos_id, sales_date, stamp_date) VALUES (1, 1, 12.5, 1, 1, 1, 1, 1, 1, 1, 1, CONVERT(datetime, @p0), GETDATE())", Today)
+    End Sub
+
+    ''' <summary>The page's form, created by its sys_pages.form_name as frm_backoffice creates it, and shown.</summary>
+    Private Function Open(Of T As Form)(page_id As Integer) As T
+        Dim name = Pos.Query("SELECT form_name FROM sys_pages WHERE page_id = @p0 AND parent_page_id = 6", page_id).Rows(0)(0)
+        Dim f = DirectCast(GetType(MelriLio.frmsplash).Assembly.CreateInstance("MelriLio." & CStr(name)), T)
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+
+    ''' <summary>Lets the modal loops and timers run until cond holds (at most 10 s).</summary>
+    Private Shared Sub WaitFor(cond As Func(Of Boolean))
+        Dim t = Now.AddSeconds(10)
+        While Not cond() AndAlso Now < t
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+    End Sub
+
+    <Fact>
+    Public Sub Close_day_closes_the_open_day_resets_the_order_numbers_and_shows_the_Z_report()
+        ' The branch prints the day end at closing (parameter 30), reloaded as the splash loads it,
+        ' and mails its reports to one receiver (parameter 38, encrypted as the mail settings keep it).
+        Dim drop = IO.Path.Combine(IO.Path.GetTempPath(), "dayend-mail-" & Guid.NewGuid().ToString("N"))
+        Environment.SetEnvironmentVariable("MAXMAIL_DROP", drop)
+        Dim settings = Type.GetType("MaxSecurity.MySecurity, MaxSecurity").GetMethod("Crypt").Invoke(Nothing, {"pos;x;localhost;25;False;True;x;manager@example.com"})
+        Pos.Query("INSERT INTO sys_parameter_value (company_master_id, branch_master_id, sys_parameter_id, value) VALUES (1, 1, 30, N'1'), (1, 1, 38, @p0);" &
+                  "INSERT INTO sys_document_type_codes (branch_master_id, document_type_id, doc_code) VALUES (1, 11, 57)", settings)
+        MelriLio.My.MyProject.Forms.frmsplash.get_company_sys_parameter_value(1, 1)
+        Dim f = Open(Of MelriLio.frm_closing_day)(500)
+        f.btn_ok.PerformClick()
+        WaitFor(Function() Said.Contains("Day Closed Successfully") AndAlso Said.Contains("Mail Sent Successfuly"))
+
+        Assert.Contains("Day Closed Successfully", Said)
+        Assert.Equal(0, Pos.Query("SELECT status FROM pos_shift_master WHERE pos_shift_id = 1").Rows(0)(0))
+        Assert.False(IsDBNull(Pos.Query("SELECT close_time FROM pos_shift_master WHERE pos_shift_id = 1").Rows(0)(0)))
+        Assert.Equal(1, Pos.Query("SELECT doc_code FROM sys_document_type_codes WHERE branch_master_id = 1 AND document_type_id = 11").Rows(0)(0))
+        ' The Z report of the day, built from the z_* procedures.
+        Dim z = Application.OpenForms.OfType(Of MelriLio.frm_browse_zreport)().Single()
+        Dim html = z.ClosedReport.GetHTML()
+        Assert.Contains("Closing Day Report", html)
+        Assert.Contains("For Period  " & Today, html)
+        Assert.Contains("12.500", html)
+        z.Close()
+        ' The day's sales report, mailed through the maxmail stand-in.
+        Assert.Contains("Mail Sent Successfuly", Said)
+        Dim eml = IO.File.ReadAllText(IO.Directory.GetFiles(drop, "*.eml").Single())
+        Assert.Contains("manager@example.com", eml)
+        Assert.Contains("[Sales]", eml)
+    End Sub
+
+    <Fact>
+    Public Sub Close_day_is_refused_while_a_drawer_with_orders_is_open_and_when_no_day_is_open()
+        Pos.Query("UPDATE pos_open_drawer_master SET status = 1")
+        Dim listed = -1
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_opened_drawers,
+                 Sub(x)
+                     Dim d = DirectCast(x, MelriLio.frm_opened_drawers)
+                     listed = d.DataGridView1.Rows.Count
+                     d.Button1.PerformClick()
+                     d.Button2.PerformClick()
+                 End Sub)
+        Dim f = Open(Of MelriLio.frm_closing_day)(500)
+        f.btn_ok.PerformClick()
+        Assert.Equal(1, listed)
+        Assert.Contains("You can not close the day cause you have some drawers stil open,please close opened drawer.", Said)
+        Assert.Equal(1, Pos.Query("SELECT status FROM pos_shift_master WHERE pos_shift_id = 1").Rows(0)(0))
+        ' No open day at all.
+        Pos.Query("UPDATE pos_shift_master SET status = 0")
+        f.btn_ok.PerformClick()
+        Assert.Contains("Sorry, you does not have open day to close !", Said)
+        f.Close()
+    End Sub
+
+
+
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Boxes.Stop()
+        Pos.Dispose()
+    End Sub
+End Class
