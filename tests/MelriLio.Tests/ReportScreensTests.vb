@@ -242,6 +242,40 @@ Public Class ReportScreensTests
         Assert.Contains("C-5 | Omar | Omar | 1 | 12.000 |", text)
     End Sub
 
+    <Fact>
+    Public Sub Customer_statement_lists_the_credit_customers_charges_of_the_period()
+        Pos.Query("INSERT INTO sl_customer_master (customer_id, customer_name_en) VALUES (N'C-9', N'Huda')")
+        Order(231, 1, "2024-05-05", amount:=18) : Payment(231, 231, 1, "2024-05-05", 1, 18D)
+        Pos.Query("INSERT INTO pos_job_order_payment_customer (job_payment_id, job_order_id, customer_id, net_amt, net_balance, emp_id, branch_master_id, company_master_id) VALUES (231, 231, N'C-9', 18, 18, 1, 1, 1)")
+        Dim f = OpenPage(616, #5/1/2024#, #5/31/2024#)
+
+        Dim text = Preview(f, "Button6")
+
+        Assert.Contains("Table customer_statement (1 rows)", text)
+        Assert.Contains("231 | 1 | 1 | C-9 | 18.000 | 1 | 18.000 | Huda |", text)
+        Assert.Contains("curr = 3", text)
+    End Sub
+
+    <Fact>
+    Public Sub Modifiers_report_previews_the_period_s_taken_off_lines_through_the_rdlc_viewer()
+        Pos.Query("INSERT INTO pos_shift_master (pos_shift_id, pos_shift_date, branch_master_id, company_master_id) VALUES (241, '2024-06-06', 1, 1); " &
+                  "IF NOT EXISTS (SELECT 1 FROM inv_item_master WHERE item_master_id = 1) INSERT INTO inv_item_master (item_master_id, item_master_en_name) VALUES (1, N'Burger')")
+        Order(241, 1, "2024-06-06")
+        Pos.Query("UPDATE pos_job_order_master SET pos_shift_id = 241 WHERE job_order_id = 241; UPDATE pos_job_order_tran SET qty = -1, emp_id = 1 WHERE job_order_id = 241")
+        Dim f = OpenPage(610, #6/1/2024#, #6/30/2024#)
+
+        Find(Of Button)(f, "Button6").PerformClick()
+        Application.DoEvents()
+
+        Assert.Empty(Shown)
+        Dim viewer = Application.OpenForms.Cast(Of Form)().Last(Function(x) x.GetType().Name = "pop_report_viewer")
+        Dim text = Find(Of Control)(viewer, "ReportViewer1").Controls(0).Text
+        Assert.Contains("Report: MelriLio.rpt_pos_modifierd_items.rdlc", text)
+        Assert.Contains("fromdate = 01/Jun/2024", text)
+        Assert.Contains("Data source load_pos_modifires_report (1 rows)", text)
+        Assert.Contains("| 1 | 241 | Administrator |", text)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Watch.Stop()
         Pos.Dispose()
