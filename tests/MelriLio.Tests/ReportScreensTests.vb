@@ -21,24 +21,27 @@ Public Class ReportScreensTests
         Watch.Start()
     End Sub
 
-    ''' <summary>The form that the Back Office page names, made as frm_backoffice makes it, shown with the period set.</summary>
+    ''' <summary>The form that the Back Office page names, made as frm_backoffice makes it, shown with the period set (in its date pickers or MyDate boxes).</summary>
     Private Function OpenPage(pageId As Integer, from As Date, till As Date) As Form
         Dim name = CStr(Pos.Query("SELECT form_name FROM sys_pages WHERE page_id = @p0 AND parent_page_id = 6", pageId).Rows(0)(0))
         Dim f = DirectCast(GetType(MelriLio.frmsplash).Assembly.CreateInstance("MelriLio." & name), Form)
         f.Show()
         Application.DoEvents()
-        Find(Of DateTimePicker)(f, "dt_from").Value = from
-        Find(Of DateTimePicker)(f, "dt_to").Value = till
+        For Each d In {("dt_from", from), ("dt_to", till)}
+            Dim c = Find(Of Control)(f, d.Item1)
+            If TypeOf c Is DateTimePicker Then DirectCast(c, DateTimePicker).Value = d.Item2 Else DirectCast(c, MelriLio.MyDate).Value = d.Item2
+        Next
         Return f
     End Function
 
-    ''' <summary>Presses the button and gives the text of the preview it opens.</summary>
+    ''' <summary>Presses the button (or the tool-strip button) and gives the text of the preview it opens.</summary>
     Private Function Preview(f As Form, button As String) As String
         Dim before = Application.OpenForms.Cast(Of Form)().ToList()
-        Find(Of Button)(f, button).PerformClick()
+        Dim found = f.Controls.Find(button, True)
+        If found.Length > 0 Then DirectCast(found(0), Button).PerformClick() Else f.Controls.Find("ToolStrip1", True).Cast(Of ToolStrip)().Single().Items(button).PerformClick()
         Application.DoEvents()
         Assert.Empty(Shown)
-        Dim viewer = Application.OpenForms.Cast(Of Form)().Last(Function(x) x.GetType().Name = "frm_report_viewer" AndAlso Not before.Contains(x))
+        Dim viewer = Application.OpenForms.Cast(Of Form)().Last(Function(x) TypeOf x Is MelriLio.frm_rpt_view AndAlso Not before.Contains(x))
         Return Find(Of Control)(viewer, "CrystalReportViewer1").Controls(0).Text
     End Function
 
@@ -274,6 +277,19 @@ Public Class ReportScreensTests
         Assert.Contains("fromdate = 01/Jun/2024", text)
         Assert.Contains("Data source load_pos_modifires_report (1 rows)", text)
         Assert.Contains("| 1 | 241 | Administrator |", text)
+    End Sub
+
+    <Fact>
+    Public Sub Closing_inventory_lists_the_stock_counts_of_the_period_typed_in_its_date_boxes()
+        Pos.Query("INSERT INTO purchase_header (doc_ref, document_type_id, doc_date, branch_master_id, status) VALUES (N'CL-9', 9, '2024-07-07', 1, N'p'), (N'CL-10', 9, '2024-08-08', 1, N'p'); " &
+                  "INSERT INTO purchase_details (doc_id, doc_ref, item_master_id, qty, net_price) SELECT doc_id, doc_ref, 1, 6, 9 FROM purchase_header WHERE document_type_id = 9")
+        Dim f = OpenPage(624, #7/1/2024#, #7/31/2024#)
+
+        Dim text = Preview(f, "btn_preview_report")
+
+        Assert.Contains("Table rpt_closing_inventory_report (1 rows)", text)
+        Assert.Contains("CL-9 | 07/07/2024 00:00:00 |", text)
+        Assert.Contains("| 6.000 | 9.000", text)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
