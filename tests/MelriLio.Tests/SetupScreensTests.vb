@@ -388,6 +388,37 @@ Public Class SetupScreensTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub Call_centre_extension_is_added_edited_and_deleted()
+        Dim f = Open(Of MelriLio.frm_sys_call_center_ext_master)()
+        f.btn_clear_record.PerformClick()
+        f.txt_ext_name.Text = "Ext 201"
+        f.txt_display_name.Text = "Front Desk"
+        f.txt_user_name.Text = "201"
+        f.txt_register_name.Text = "201"
+        f.txt_register_pass.Text = "secret"
+        f.txt_domain.Text = "pbx.local"
+        f.txt_domain_port.Text = "5060"
+        f.txt_call_code.Text = "9"
+        f.btn_update_record.PerformClick()
+        Dim row = Pos.Query("SELECT call_centre_device_id, domain_port, force_register FROM sys_call_centre_devices WHERE device_name = 'Ext 201'").Rows(0)
+        Assert.Equal({"5060", "True"}, {row(1).ToString(), row(2).ToString()})
+        Assert.Equal(1, f.DataGridView1.Rows.Count)
+
+        DoubleClickRow(f.DataGridView1, RowOf(f.DataGridView1, "call_centre_device_id", row(0)))
+        Assert.Equal("Front Desk", f.txt_display_name.Text)
+        f.txt_display_name.Text = "Reception"
+        f.chk_force.Checked = False
+        f.btn_update_record.PerformClick()
+        Assert.Equal({"Reception", "False"}, Pos.Query("SELECT display_name, force_register FROM sys_call_centre_devices WHERE call_centre_device_id = @p0", row(0)).Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
+
+        DoubleClickRow(f.DataGridView1, RowOf(f.DataGridView1, "call_centre_device_id", row(0)))
+        f.btn_delete_record.PerformClick()
+        Assert.Equal("Successfully deleted", Said.Last())
+        Assert.Equal(0, Pos.Query("SELECT COUNT(*) FROM sys_call_centre_devices").Rows(0)(0))
+        f.Close()
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Boxes.Stop()
         Pos.Dispose()
