@@ -419,6 +419,22 @@ Public Class SetupScreensTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub Delivery_zone_takes_the_picked_cities_with_their_service_charge()
+        Pos.Query("INSERT INTO sys_city_master (city_id, city_en_name, city_ar_name) VALUES (1, 'Riffa', 'Riffa'), (2, 'Sitra', 'Sitra')")
+        Dim riffa = Pos.Query("SELECT city_id FROM sys_city_master WHERE city_en_name = 'Riffa'").Rows(0)(0)
+        Dim f = Open(Of MelriLio.frm_sys_zone_master)()
+        Pick(f.cmb_branches, 1)
+        Dim r = f.dg_city.Rows(RowOf(f.dg_city, "city_id", riffa))
+        r.Cells("Select").Value = True
+        r.Cells("srv_percentage").Value = 10
+        f.btn_update_record.PerformClick()
+        Assert.Equal({CInt(riffa)}, Pos.Query("SELECT city_id FROM sys_delivery_zone_master WHERE branch_master_id = 1").Rows.Cast(Of DataRow).Select(Function(x) CInt(x(0))).ToArray())
+        Assert.Equal(10D, CDec(Pos.Query("SELECT srv_percentage FROM sys_city_master WHERE city_id = @p0", riffa).Rows(0)(0)))
+        Assert.True(CBool(f.dg_city.Rows(RowOf(f.dg_city, "city_id", riffa)).Cells("Select").Value))
+        f.Close()
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Boxes.Stop()
         Pos.Dispose()
