@@ -133,8 +133,9 @@ Public Class pop_find
             Dim dt As New DataSet
             adtFIND.Fill(dt, Table)
 
-            DataGridView1.DataMember = Table
+            ' The source first: Mono's grid drops its DataMember when the source changes after it.
             DataGridView1.DataSource = dt
+            DataGridView1.DataMember = Table
 
             DataGridView1.RowHeadersVisible = False
             DataGridView1.ColumnHeadersHeight = 40

@@ -39,6 +39,19 @@ Public Class DayEndTests
         Return f
     End Function
 
+    ''' <summary>Picks, in the next finder (pop_find), the row whose column holds value.</summary>
+    Private Shared Sub PickInFinder(column As String, value As Object)
+        WhenOpen(Function(x) TypeOf x Is MelriLio.pop_find,
+                 Sub(x)
+                     Dim p = DirectCast(x, MelriLio.pop_find)
+                     Dim row = p.DataGridView1.Rows.Cast(Of DataGridViewRow).FirstOrDefault(Function(r) CStr(r.Cells(column).Value) = value.ToString())
+                     If row Is Nothing Then p.TXTFIND.Text = value.ToString() : PickInFinder(column, value) : Return ' searched for, as a user types it
+                     p.DataGridView1.CurrentCell = row.Cells(column)
+                     ' Select is clicked through its Click event: under Mono the button reports
+                     ' CanSelect False in this dialog, and PerformClick then does nothing.
+                     GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(p.btn_select, {EventArgs.Empty})
+                 End Sub)
+    End Sub
 
     ''' <summary>Lets the modal loops and timers run until cond holds (at most 10 s).</summary>
     Private Shared Sub WaitFor(cond As Func(Of Boolean))
@@ -104,8 +117,64 @@ Public Class DayEndTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub Drawers_of_a_period_are_listed_with_their_receipts_and_a_drawer_moves_to_another_day()
+        Pos.Query("INSERT INTO pos_shift_master (pos_shift_id, pos_shift_date, status, branch_master_id, company_master_id) VALUES (2, CONVERT(datetime, @p0), 1, 1, 1)", Today)
+        Dim f = Open(Of MelriLio.frm_user_drawer_report)(501)
+        f.dt_from.Value = Now.Date
+        f.dt_to.Value = Now.Date
+        f.Button6.PerformClick()
+        Dim x = Application.OpenForms.OfType(Of MelriLio.frm_browse_xreport)().Single()
+        Assert.Equal(1, x.DataGridView1.Rows.Count)
+        x.DataGridView1.Rows(0).Selected = True
+        x.DataGridView1.CurrentCell = x.DataGridView1.Rows(0).Cells("open_drawer_master_id")
+        ' The drawer's receipts.
+        x.btn_find_record.PerformClick()
+        Dim r = Application.OpenForms.OfType(Of MelriLio.frm_browse_cashier_receipt)().Single()
+        Assert.Equal(1, r.dg_orders.Rows.Count)
+        Assert.Equal(12.5D, CDec(r.dg_orders.Rows(0).Cells("net").Value))
+        r.Close()
+        ' The drawer moved to day 2, its payments with it.
+        PickInFinder("pos_shift_id", 2)
+        x.btn_update_record.PerformClick()
+        Assert.Equal(2, Pos.Query("SELECT pos_shift_id FROM pos_open_drawer_master WHERE open_drawer_master_id = 1").Rows(0)(0))
+        Assert.Equal(2, Pos.Query("SELECT pos_shift_id FROM pos_job_order_payment WHERE job_payment_id = 1").Rows(0)(0))
+        x.Close()
+        f.Close()
+    End Sub
 
+    <Fact>
+    Public Sub Re_declare_opens_the_closing_count_of_the_chosen_drawer()
+        Dim f = Open(Of MelriLio.frm_re_declare_drawer)(502)
+        PickInFinder("open_drawer_master_id", 1)
+        f.btn_ok.PerformClick()
+        Dim c = Application.OpenForms.OfType(Of MelriLio.frm_closing_drawer)().Single()
+        Assert.Equal({1, 1, 1}, {c.open_drawer_master_id, c.pos_shift_id, c.emp_id})
+        c.Close()
+        f.Close()
+    End Sub
 
+    <Fact>
+    Public Sub Bank_deposit_is_kept_per_day_and_branch()
+        Dim f = Open(Of MelriLio.frm_pos_deposit_amount)(503)
+        ' Mono raises no SelectedValueChanged when the list's ValueMember is set (which fills the
+        ' branches under .NET): the company is picked again, as a user would.
+        f.cmb_company.SelectedIndex = -1
+        f.cmb_company.SelectedIndex = 0
+        PickInFinder("pos_shift_id", 1)
+        f.Button2.PerformClick()
+        Assert.Equal("1", f.txt_to_shift_id.Text)
+        f.TextBox1.Text = "250.5"
+        f.Button1.PerformClick()
+        Assert.Contains("Record Updated", Said)
+        Assert.Equal(250.5D, CDec(Pos.Query("SELECT deposit_amount FROM pos_deposit_amount WHERE pos_shift_id = 1 AND branch_master_id = 1").Rows(0)(0)))
+        ' Chosen again, the day shows the amount kept.
+        f.TextBox1.Text = "0"
+        PickInFinder("pos_shift_id", 1)
+        f.Button2.PerformClick()
+        Assert.Equal(250.5D, CDec(f.TextBox1.Text))
+        f.Close()
+    End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Boxes.Stop()
