@@ -435,6 +435,39 @@ Public Class SetupScreensTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub Kitchen_printer_is_added_edited_and_deleted()
+        Dim f = Open(Of MelriLio.frm_pos_kitchen_printer_master)()
+        Pick(f.cmb_company, 1)
+        Pick(f.cmb_branches, 1)
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_config_pos_kitchen_printer_master,
+                 Sub(x)
+                     Dim d = DirectCast(x, MelriLio.frm_config_pos_kitchen_printer_master)
+                     d.txt_printer_name.Text = "Grill"
+                     d.txt_printer_path.Text = "GrillPrinter"
+                     d.btn_ok.PerformClick()
+                 End Sub)
+        f.btn_sub_add.PerformClick()
+        Dim id = Pos.Query("SELECT pos_kitchen_printer_id FROM pos_kitchen_printer_master WHERE branch_master_id = 1 AND pos_kitchen_printer_name = 'Grill' AND pos_kitchen_printer_path = 'GrillPrinter'").Rows(0)(0)
+
+        f.DataGridView1.CurrentCell = f.DataGridView1.Rows(RowOf(f.DataGridView1, "pos_kitchen_printer_id", id)).Cells("pos_kitchen_printer_name")
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_config_pos_kitchen_printer_master,
+                 Sub(x)
+                     Dim d = DirectCast(x, MelriLio.frm_config_pos_kitchen_printer_master)
+                     d.txt_printer_name.Text = "Grill Station"
+                     d.btn_ok.PerformClick()
+                 End Sub)
+        f.btn_sub_edit.PerformClick()
+        Assert.Equal("Grill Station", Pos.Query("SELECT pos_kitchen_printer_name FROM pos_kitchen_printer_master WHERE pos_kitchen_printer_id = @p0", id).Rows(0)(0))
+
+        f.DataGridView1.CurrentCell = f.DataGridView1.Rows(RowOf(f.DataGridView1, "pos_kitchen_printer_id", id)).Cells("pos_kitchen_printer_name")
+        Answer = "yes"
+        f.btn_sub_delete.PerformClick()
+        Assert.Equal(0, Pos.Query("SELECT COUNT(*) FROM pos_kitchen_printer_master").Rows(0)(0))
+        Assert.Equal(0, f.DataGridView1.Rows.Count)
+        f.Close()
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Boxes.Stop()
         Pos.Dispose()
