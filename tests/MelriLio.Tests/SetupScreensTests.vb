@@ -468,6 +468,27 @@ Public Class SetupScreensTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub Waiter_settings_keep_the_checked_order_modes_and_the_printer()
+        Dim f = Open(Of MelriLio.max_waitres_settings)()
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_select_order_mode_list,
+                 Sub(x)
+                     Dim d = DirectCast(x, MelriLio.frm_select_order_mode_list)
+                     For i = 0 To d.CheckedListBox1.Items.Count - 1
+                         d.CheckedListBox1.SetItemChecked(i, True)
+                     Next
+                     d.btn_ok.PerformClick()
+                 End Sub)
+        f.btn_order_mode.PerformClick()
+        Dim modes = String.Join(";", Pos.Query("SELECT job_order_mode_id FROM pos_job_order_mode_list WHERE branch_master_id = 1 ORDER BY sort").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString()))
+        Assert.Equal(modes, f.btn_order_mode.Text)
+        f.txt_cashier_printer.Text = "WaiterPrinter"
+        f.btn_save.PerformClick()
+        Assert.Equal("Data Saved", Said.Last())
+        Assert.Equal({modes, "WaiterPrinter", "75.75"}, Pos.Query("SELECT order_mode, receipt_printer, peper_width FROM sys_max_waiter_settings").Rows.Cast(Of DataRow).Single().ItemArray.Select(Function(v) v.ToString()).ToArray())
+        f.Close()
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Boxes.Stop()
         Pos.Dispose()
