@@ -489,6 +489,32 @@ Public Class SetupScreensTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub System_page_is_added_changed_and_deleted()
+        Dim f = Open(Of MelriLio.frmsystempages)()
+        Answer = "yes"
+        f.Button4.PerformClick()
+        f.txticonnam.Text = "Shift Notes"
+        f.txt_ar_name.Text = "Shift Notes AR"
+        f.cmbparenticon.SelectedValue = 1
+        f.cmbformname.Text = "frm_tax_master"
+        f.STextBox1.Text = "150"
+        f.Button3.PerformClick()
+        Dim id = Pos.Query("SELECT page_id FROM sys_pages WHERE name = 'Shift Notes' AND parent_page_id = 1 AND form_name = 'frm_tax_master' AND sort = 150").Rows(0)(0)
+        Assert.Equal(1, Pos.Query("SELECT COUNT(*) FROM sys_page_privilage_master WHERE page_id = @p0 AND sys_privilage_type_id = 1", id).Rows(0)(0))
+
+        f.TreeView1.SelectedNode = AllNodes(f.TreeView1.Nodes).Single(Function(n) CStr(n.Tag) = CStr(id))
+        Assert.Equal("Shift Notes", f.txticonnam.Text)
+        f.txticonnam.Text = "Shift Notes 2"
+        f.Button3.PerformClick()
+        Assert.Equal("Shift Notes 2", Pos.Query("SELECT name FROM sys_pages WHERE page_id = @p0", id).Rows(0)(0))
+
+        f.TreeView1.SelectedNode = AllNodes(f.TreeView1.Nodes).Single(Function(n) CStr(n.Tag) = CStr(id))
+        f.Button2.PerformClick()
+        Assert.Equal(0, Pos.Query("SELECT COUNT(*) FROM sys_pages WHERE page_id = @p0", id).Rows(0)(0))
+        f.Close()
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Boxes.Stop()
         Pos.Dispose()
