@@ -515,6 +515,33 @@ Public Class SetupScreensTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub Mail_settings_send_a_test_mail_to_the_added_receiver()
+        Dim drop = IO.Path.Combine(IO.Path.GetTempPath(), "setup-mail-" & Guid.NewGuid().ToString("N"))
+        Environment.SetEnvironmentVariable("MAXMAIL_DROP", drop)
+        Try
+            Dim f = Open(Of MelriLio.frmemailsetting)()
+            f.btn_test_mail.PerformClick()
+            Assert.Equal("please,enter receiver e_mail ! ", Said.Last())
+            WhenOpen(Function(x) TypeOf x Is MelriLio.frm_inputbox,
+                     Sub(x)
+                         DirectCast(x, MelriLio.frm_inputbox).TextBox1.Text = "ops@example.com"
+                         DirectCast(x, MelriLio.frm_inputbox).btn_ok.PerformClick()
+                     End Sub)
+            f.btn_add_mail.PerformClick()
+            Assert.Equal({"ops@example.com"}, f.lst_receiver.Items.Cast(Of String).ToArray())
+            f.btn_test_mail.PerformClick()
+            WaitFor(Function() Said.Last() = "Email Sent successfully")
+            Assert.Equal("Email Sent successfully", Said.Last())
+            Dim eml = IO.File.ReadAllText(IO.Directory.GetFiles(drop, "*.eml").Single())
+            Assert.Contains("ops@example.com", eml)
+            Assert.Contains("Test Mail From Contoso", eml)
+            f.Close()
+        Finally
+            Environment.SetEnvironmentVariable("MAXMAIL_DROP", Nothing)
+        End Try
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Boxes.Stop()
         Pos.Dispose()
