@@ -542,6 +542,22 @@ Public Class SetupScreensTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub Translation_of_a_form_control_is_kept()
+        ' Button1 collects a form's controls from the entry assembly (the program's, not the test
+        ' runner's); here one control is recorded by the same call it makes for each.
+        MelriLio.My.MyProject.Forms.myform.check_control_information("frm_tax_master", "Label1", "Label", "ID")
+        Dim f = Open(Of MelriLio.frm_translations)()
+        Pick(f.cmb_language, 1)
+        f.cmbformname.SelectedItem = "frm_tax_master"
+        Assert.Equal("ID", Pos.Query("SELECT control_caption FROM sys_controls WHERE form_name = 'frm_tax_master' AND control_name = 'Label1'").Rows(0)(0))
+        Dim row = RowOf(f.DataGridView1, "control_name", "Label1")
+        f.DataGridView1.Rows(row).Cells("Arabic").Value = "Tax Name AR"
+        GetType(DataGridView).GetMethod("OnCellEndEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.DataGridView1, {New DataGridViewCellEventArgs(f.DataGridView1.Columns("Arabic").Index, row)})
+        Assert.Equal({"ID", "Tax Name AR"}, Pos.Query("SELECT control_caption, control_caption_language FROM sys_control_translations WHERE form_name = 'frm_tax_master' AND control_name = 'Label1' AND language_master_id = 1").Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
+        f.Close()
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Boxes.Stop()
         Pos.Dispose()
