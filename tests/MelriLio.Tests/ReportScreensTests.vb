@@ -292,6 +292,33 @@ Public Class ReportScreensTests
         Assert.Contains("| 6.000 | 9.000", text)
     End Sub
 
+    <Fact>
+    Public Sub Goods_received_lists_the_period_s_posted_notes_with_their_lines()
+        Pos.Query("INSERT INTO purchase_header (doc_ref, document_type_id, doc_date, branch_master_id, status) VALUES (N'GRN-7', 5, '2024-09-09', 1, N'p'), (N'GRN-8', 5, '2024-09-10', 1, N'o'); " &
+                  "INSERT INTO purchase_details (doc_id, doc_ref, item_master_id, qty, buy_price) SELECT doc_id, doc_ref, 1, 4, 2.5 FROM purchase_header WHERE document_type_id = 5")
+        Dim f = OpenPage(621, #9/1/2024#, #9/30/2024#)
+
+        Dim text = Preview(f, "btn_preview_report")
+
+        Assert.Contains("Report: rpt_grn_header_by_doc_ref_branch_columns.rpt", text)
+        Assert.Contains("Table load_inv_transfere_header_report (1 rows)", text)
+        Assert.Contains("| GRN-7 | 09/09/2024 00:00:00 | 1 | Main Branch |", text)
+        Assert.Contains("| 4.000 |  | 2.50000 | 10.00000", text)
+    End Sub
+
+    <Fact>
+    Public Sub Stock_allocation_lists_the_period_s_documents_with_their_lines()
+        Pos.Query("INSERT INTO inv_stock_allocation_header (doc_ref, doc_date, branch_master_id, status) VALUES (N'AL-3', '2024-10-10', 1, N'o'); " &
+                  "INSERT INTO inv_stock_allocation_details (doc_id, doc_ref, item_master_id, qty, cost) SELECT doc_id, doc_ref, 1, 2, 3 FROM inv_stock_allocation_header")
+        Dim f = OpenPage(623, #10/1/2024#, #10/31/2024#)
+
+        Dim text = Preview(f, "btn_preview_report")
+
+        Assert.Contains("Report: rpt_load_inv_stock_allocation_by_doc_ref_report.rpt", text)
+        Assert.Contains("Table load_inv_stock_allocation_report (1 rows)", text)
+        Assert.Contains("| AL-3 | 10/10/2024 00:00:00 | 1 | Main Branch |", text)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Watch.Stop()
         Pos.Dispose()
