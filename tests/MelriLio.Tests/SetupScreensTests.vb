@@ -558,6 +558,28 @@ Public Class SetupScreensTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub Promotion_is_saved_with_its_days_and_order_modes()
+        Dim f = Open(Of MelriLio.frm_system_promotions)()
+        f.dt_fromdate.Value = #2027-01-01#
+        f.dt_todate.Value = #2027-01-31#
+        f.cmb_promotion.SelectedIndex = 0
+        f.txt_perc.Text = "15"
+        f.chk_Friday.Checked = True
+        f.chk_Saturday.Checked = True
+        f.chk_sunday.Checked = False
+        Dim modes = f.dg_modes.Rows.Count
+        Assert.True(modes > 0)
+        f.btn_update_record.PerformClick()
+        Assert.Equal("Promotion updated successfully", Said.Last())
+        Dim h = Pos.Query("SELECT doc_ref, disc_perc, Friday, Saturday, Sunday, from_date FROM pos_promotion_header").Rows.Cast(Of DataRow).Single()
+        Assert.Equal({"15", "True", "True", "False"}, {CDec(h(1)).ToString("0"), h(2).ToString(), h(3).ToString(), h(4).ToString()})
+        Assert.Equal(#2027-01-01#, CDate(h(5)).Date)
+        Assert.Equal(modes, CInt(Pos.Query("SELECT COUNT(*) FROM pos_promotions_order_mode WHERE doc_ref = @p0", h(0)).Rows(0)(0)))
+        Assert.Equal(CStr(h(0)), f.txt_doc_ref.Text)
+        f.Close()
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Boxes.Stop()
         Pos.Dispose()
