@@ -319,6 +319,25 @@ Public Class ReportScreensTests
         Assert.Contains("| AL-3 | 10/10/2024 00:00:00 | 1 | Main Branch |", text)
     End Sub
 
+    <Fact>
+    Public Sub Drivers_report_lists_the_deliveries_of_the_driver_picked()
+        Pos.Query("INSERT INTO hr_employee_master (emp_id, emp_name, active, hr_emp_position_master_id) VALUES (5, N'Driver Dan', 1, 3); " &
+                  "INSERT INTO sys_parameter_value (company_master_id, branch_master_id, sys_parameter_id, value) VALUES (1, 1, 31, N'3'); " &
+                  "IF NOT EXISTS (SELECT 1 FROM sys_city_master WHERE city_id = 77) INSERT INTO sys_city_master (city_id, city_en_name) VALUES (77, N'Harbour'); " &
+                  "INSERT INTO sys_address_master (address_id, city_id, block, mobile) VALUES (N'A-77', 77, N'12', N'555')")
+        Order(251, 1, "2024-11-11", amount:=13)
+        Pos.Query("UPDATE pos_job_order_master SET address_id = N'A-77' WHERE job_order_id = 251; " &
+                  "INSERT INTO pos_delivery_master_orders (emp_id, job_order_id, branch_master_id, shift_branch_master_id) VALUES (5, 251, 1, 1)")
+        Dim f = OpenPage(614, #11/1/2024#, #11/30/2024#)
+        Find(Of ComboBox)(f, "cmb_driver").SelectedValue = 5
+
+        Dim text = Preview(f, "Button1")
+
+        Assert.Contains("Table driver_report (1 rows)", text)
+        Assert.Contains("R-251 |  | 13.000 |  |  | A-77 | 77 | Harbour |", text)
+        Assert.Contains("| Driver Dan | 5 | 251 | 1 | 12 |", text)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Watch.Stop()
         Pos.Dispose()
