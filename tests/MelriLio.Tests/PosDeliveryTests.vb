@@ -48,4 +48,53 @@ Public Class PosDeliveryTests
         Dim status = Pos.Query("SELECT job_order_status_id, emp_id FROM sys_call_centre_order_status_details WHERE job_order_id = 1").Rows.Cast(Of DataRow).Single()
         Assert.Equal({5, 2}, status.ItemArray.Select(Function(v) CInt(v)).ToArray())
     End Sub
+    <Fact>
+    Public Sub Call_centre_sets_the_terminal_extension_and_shows_the_call_history()
+        ' A SIP extension and a logged call, as the back office and a call keep them; the splash's
+        ' device list is written again, as at a login.
+        Pos.Query("INSERT INTO sys_call_centre_devices (device_name, display_name, domain_name, domain_port, force_register, register_name, register_pass, user_name, call_code) VALUES (N'Front desk', N'Desk', N'pbx.local', 5060, 1, N'201', N'x', N'201', N'')")
+        Pos.Query("INSERT INTO sys_call_history_master (phone_no, customer_id, call_status, extension, emp_id) VALUES (N'36912345', N'C1', N'Answer', N'201', N'1')")
+        MelriLio.My.MyProject.Forms.frmsplash.load_sys_call_centre_devices_list()
+        Dim history As New List(Of String)
+        OnTill(100D, Sub(till)
+                         till.Run_Function(10)
+                         Dim info = Application.OpenForms.OfType(Of MelriLio.frm_call_centre_information)().Single()
+                         WhenOpen(Function(f) TypeOf f Is MelriLio.frm_call_centre_devices AndAlso Find(Of DataGridView)(f, "DataGridView1").Rows.Count > 0,
+                                  Sub(f)
+                                      Find(Of DataGridView)(f, "DataGridView1").Rows(0).Selected = True
+                                      Find(Of Button)(f, "btn_ok").PerformClick()
+                                  End Sub)
+                         info.Button4.PerformClick()
+                         info.Button5.PerformClick()
+                         Dim calls = Application.OpenForms.OfType(Of MelriLio.frm_call_centre_history)().Single()
+                         history.AddRange(calls.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("phone_no").Value) & " " & CStr(r.Cells("call_status").Value)))
+                         calls.Close()
+                         info.Close()
+                     End Sub)
+
+        Assert.Equal({"Please,restart application to update new extention"}, Messages)
+        Assert.Equal(1, CInt(Pos.Query("SELECT call_centre_device_id FROM sys_pos_master WHERE sys_pos_id = 1").Rows(0)(0)))
+        Assert.Equal({"36912345 Answer"}, history)
+    End Sub
+
+    <Fact>
+    Public Sub Caller_ID_shows_the_calling_customer_on_the_till()
+        ' A customer whose address has the calling number, as the customer screen saves them.
+        Pos.Query("INSERT INTO sl_customer_master (customer_id, customer_name_en, customer_name_ar) VALUES (N'C1', N'Sara Ali', N'')")
+        Pos.Query("INSERT INTO sys_address_master (address_id, objectid, address_type_id, mobile, modifiy_date) VALUES (N'A1', N'C1', 1, N'36912345', getdate())")
+        Dim shown As String = Nothing
+        OnTill(100D, Sub(till)
+                         ' The number as the caller-ID box hands it over (no box is attached here).
+                         till.Caller_ID("36912345")
+                         Dim panel = All(till).OfType(Of MelriLio.usr_caller_id)().Single()
+                         shown = panel.Visible & " " & panel.lbl_no.Text & " " & panel.lbl_name.Text & " " & panel.Customer_ID & " " & panel.address_id
+                     End Sub)
+
+        Assert.Empty(Messages)
+        Assert.Equal("True 36912345 Sara Ali C1 A1", shown)
+    End Sub
+
+    Private Shared Function All(c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(All(x)))
+    End Function
 End Class
