@@ -50,11 +50,9 @@ Public Class PosDeliveryTests
     End Sub
     <Fact>
     Public Sub Call_centre_sets_the_terminal_extension_and_shows_the_call_history()
-        ' A SIP extension and a logged call, as the back office and a call keep them; the splash's
-        ' device list is written again, as at a login.
+        ' A SIP extension and a logged call, as the back office and a call keep them.
         Pos.Query("INSERT INTO sys_call_centre_devices (device_name, display_name, domain_name, domain_port, force_register, register_name, register_pass, user_name, call_code) VALUES (N'Front desk', N'Desk', N'pbx.local', 5060, 1, N'201', N'x', N'201', N'')")
         Pos.Query("INSERT INTO sys_call_history_master (phone_no, customer_id, call_status, extension, emp_id) VALUES (N'36912345', N'C1', N'Answer', N'201', N'1')")
-        MelriLio.My.MyProject.Forms.frmsplash.load_sys_call_centre_devices_list()
         Dim history As New List(Of String)
         OnTill(100D, Sub(till)
                          till.Run_Function(10)
@@ -64,6 +62,9 @@ Public Class PosDeliveryTests
                                       Find(Of DataGridView)(f, "DataGridView1").Rows(0).Selected = True
                                       Find(Of Button)(f, "btn_ok").PerformClick()
                                   End Sub)
+                         ' The splash's device list is written again, as at a login (its file is in the
+                         ' temp folder of the program's folder, which other test runs share).
+                         MelriLio.My.MyProject.Forms.frmsplash.load_sys_call_centre_devices_list()
                          info.Button4.PerformClick()
                          info.Button5.PerformClick()
                          Dim calls = Application.OpenForms.OfType(Of MelriLio.frm_call_centre_history)().Single()
