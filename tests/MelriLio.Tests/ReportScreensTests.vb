@@ -338,6 +338,25 @@ Public Class ReportScreensTests
         Assert.Contains("| Driver Dan | 5 | 251 | 1 | 12 |", text)
     End Sub
 
+    <Fact>
+    Public Sub Sales_orders_gives_the_lines_in_detail_or_one_row_an_order_in_summary()
+        Pos.Query("INSERT INTO sl_customer_master (customer_id, customer_name_en, cr_no) VALUES (N'C-26', N'Laila', N'CR-1')")
+        Order(261, 1, "2024-12-12", amount:=10)
+        Pos.Query("UPDATE pos_job_order_master SET customer_id = N'C-26' WHERE job_order_id = 261")
+        Dim f = OpenPage(603, #12/1/2024#, #12/31/2024#)
+
+        Dim details = Preview(f, "Button6")
+        Find(Of RadioButton)(f, "rd_summary").Checked = True
+        Dim summary = Preview(f, "Button6")
+
+        Assert.Contains("Report: rpt_sales_orders.rpt", details)
+        Assert.Contains("Table sales_orders (1 rows)", details)
+        Assert.Contains("| 261 | Laila | CR-1 | Item of 261 | 10.000 |", details)
+        Assert.Contains("Report: rpt_sales_order_summary.rpt", summary)
+        Assert.Contains("Table sales_order_summary (1 rows)", summary)
+        Assert.Contains("261 | 1 | Take Away | 10.000 |", summary)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Watch.Stop()
         Pos.Dispose()
