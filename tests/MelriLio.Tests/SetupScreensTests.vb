@@ -580,6 +580,59 @@ Public Class SetupScreensTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub Membership_type_is_added_under_the_next_reference_and_edited()
+        Dim f = Open(Of MelriLio.frm_member_master)()
+        f.btn_clear_record.PerformClick()
+        f.txt_en_name.Text = "Gold"
+        f.txt_ar_name.Text = "Gold AR"
+        f.txt_credit_limit.Text = "500"
+        f.nm_discount.Value = 10
+        f.btn_update_record.PerformClick()
+        Assert.Equal("item updated successfully", Said.Last())
+        Assert.Equal({"ML1", "500", "10"}, Pos.Query("SELECT member_ref, credit_limit, discount_perc FROM sys_member_master WHERE member_en_name = 'Gold'").Rows(0).ItemArray.Select(Function(v) CStr(If(TypeOf v Is Decimal, CDec(v).ToString("0"), v))).ToArray())
+
+        DoubleClickRow(f.DataGridView1, RowOf(f.DataGridView1, "member_ref", "ML1"))
+        f.txt_en_name.Text = "Gold Plus"
+        f.btn_update_record.PerformClick()
+        Assert.Equal({"Gold Plus"}, Pos.Query("SELECT member_en_name FROM sys_member_master").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Loyalty_card_is_issued_to_the_picked_customer_once()
+        Pos.Query("INSERT INTO sl_customer_master (customer_id, customer_name_en, customer_name_ar) VALUES (7, 'Mona', 'Mona'), (8, 'Omar', 'Omar')")
+        Dim f = Open(Of MelriLio.frm_loyalty_card_generator)()
+        f.btn_update_record.PerformClick()
+        Assert.Equal("Please,Select customer !", Said.Last())
+        Dim pickCustomer = Sub(name As String)
+                               WhenOpen(Function(x) TypeOf x Is MelriLio.frm_select_credit_customer,
+                                        Sub(x)
+                                            Dim d = DirectCast(x, MelriLio.frm_select_credit_customer)
+                                            d.txt_find.Text = name
+                                            d.DataGridView1.CurrentCell = d.DataGridView1.Rows(0).Cells("customer_name_en")
+                                            d.Button1.PerformClick()
+                                        End Sub)
+                               f.Button1.PerformClick()
+                           End Sub
+        pickCustomer("Mona")
+        Dim ref = f.txt_ref.Text
+        Assert.Equal("000001", ref)
+        f.txt_amt.Text = "20"
+        f.btn_update_record.PerformClick()
+        Assert.Equal({"7", "20"}, Pos.Query("SELECT customer_id, card_amt FROM pos_loyalty_card_master WHERE card_ref = @p0", ref).Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString() & "," & CDec(r(1)).ToString("0")).Single().Split(","c))
+        Assert.Equal(1, f.DataGridView1.Rows.Count)
+
+        ' The same card for another customer is refused.
+        pickCustomer("Omar")
+        f.txt_ref.Text = ref
+        f.txt_amt.Text = "20"
+        f.btn_update_record.PerformClick()
+        Assert.Equal("Sorry,This card already used with another customer,you can not use again!", Said.Last())
+        Assert.Equal(1, Pos.Query("SELECT COUNT(*) FROM pos_loyalty_card_master").Rows(0)(0))
+        f.Close()
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Boxes.Stop()
         Pos.Dispose()
