@@ -357,6 +357,22 @@ Public Class ReportScreensTests
         Assert.Contains("261 | 1 | Take Away | 10.000 |", summary)
     End Sub
 
+    <Fact>
+    Public Sub Item_status_gives_each_item_s_last_count_receipts_sales_and_expected_stock()
+        Pos.Query("IF NOT EXISTS (SELECT 1 FROM inv_item_master WHERE item_master_id = 1) INSERT INTO inv_item_master (item_master_id, item_master_en_name) VALUES (1, N'Burger'); " &
+                  "INSERT INTO purchase_header (doc_ref, document_type_id, doc_date, branch_master_id, status) VALUES (N'CL-2', 9, '2023-02-28', 1, N'p'), (N'GRN-2', 5, '2023-03-05', 1, N'p'); " &
+                  "INSERT INTO purchase_details (doc_id, doc_ref, item_master_id, qty, factor) SELECT doc_id, doc_ref, 1, CASE document_type_id WHEN 9 THEN 10 ELSE 5 END, CASE document_type_id WHEN 9 THEN 1 ELSE 2 END FROM purchase_header WHERE doc_ref IN (N'CL-2', N'GRN-2')")
+        Order(271, 1, "2023-03-10")
+        Dim f = OpenPage(625, #3/15/2023#, #3/20/2023#)
+
+        Dim text = Preview(f, "Button6")
+
+        Assert.Contains("fromdate = 01/Mar/2023", text)
+        Assert.Contains("todate = 31/Mar/2023", text)
+        Assert.Contains("Table inventory_item_status_report (1 rows)", text)
+        Assert.Contains("| 10.000 | 10.000 | 2.000 | 18.000", text)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Watch.Stop()
         Pos.Dispose()
