@@ -633,6 +633,26 @@ Public Class SetupScreensTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub Cash_pay_type_is_added_and_edited()
+        Dim f = Open(Of MelriLio.frm_pay_master)()
+        f.btn_clear_record.PerformClick()
+        f.txt_en_name.Text = "Petty Cash"
+        f.txt_ar_name.Text = "Petty Cash AR"
+        f.txt_descr.Text = "small expenses"
+        f.cmb_paytype.SelectedItem = "Cash Out"
+        f.btn_update_record.PerformClick()
+        Assert.Equal("Successfully Update Record", Said.Last())
+        Dim id = Pos.Query("SELECT pay_id FROM pos_cash_master WHERE pay_en_name = 'Petty Cash' AND pay_type = 'Cash Out'").Rows(0)(0)
+
+        DoubleClickRow(f.DataGridView1, RowOf(f.DataGridView1, "pay_id", id))
+        Assert.Equal("Petty Cash", f.txt_en_name.Text)
+        f.cmb_paytype.SelectedItem = "Cash In"
+        f.btn_update_record.PerformClick()
+        Assert.Equal({"Cash In"}, Pos.Query("SELECT pay_type FROM pos_cash_master").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+        f.Close()
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Boxes.Stop()
         Pos.Dispose()
