@@ -197,6 +197,7 @@ Partial Class frmgetimage
         '
         Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), System.Windows.Forms.ImageListStreamer)
         Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
+        If Me.ImageList1.Images.Count = 0 Then Me.ImageList1.Images.AddStrip(New System.Drawing.Bitmap(48, 16)) ' blank placeholders: the resource has no image stream
         Me.ImageList1.Images.SetKeyName(0, "camera.png")
         Me.ImageList1.Images.SetKeyName(1, "scanner.png")
         Me.ImageList1.Images.SetKeyName(2, "videocamera.png")
@@ -218,6 +219,7 @@ Partial Class frmgetimage
         '
         Me.ImageList2.ImageStream = CType(resources.GetObject("ImageList2.ImageStream"), System.Windows.Forms.ImageListStreamer)
         Me.ImageList2.TransparentColor = System.Drawing.Color.Transparent
+        If Me.ImageList2.Images.Count = 0 Then Me.ImageList2.Images.AddStrip(New System.Drawing.Bitmap(80, 16)) ' blank placeholders: the resource has no image stream
         Me.ImageList2.Images.SetKeyName(0, "Removable Disk.ico")
         Me.ImageList2.Images.SetKeyName(1, "harddisk.png")
         Me.ImageList2.Images.SetKeyName(2, "cd.png")

@@ -63,7 +63,7 @@ Public Class DayEndTests
     End Sub
 
     <Fact>
-    Public Sub Close_day_closes_the_open_day_resets_the_order_numbers_and_shows_the_Z_report()
+    Public Sub Close_day_closes_the_open_day_resets_the_order_numbers_and_shows_prints_and_mails_the_Z_report()
         ' The branch prints the day end at closing (parameter 30), reloaded as the splash loads it,
         ' and mails its reports to one receiver (parameter 38, encrypted as the mail settings keep it).
         Dim drop = IO.Path.Combine(IO.Path.GetTempPath(), "dayend-mail-" & Guid.NewGuid().ToString("N"))
@@ -86,12 +86,24 @@ Public Class DayEndTests
         Assert.Contains("Closing Day Report", html)
         Assert.Contains("For Period  " & Today, html)
         Assert.Contains("12.500", html)
+        ' Printed through the browser control, which has no engine under Mono: the code's own message.
+        Dim before = Said.Count
+        z.ToolStripButton2.PerformClick()
+        WaitFor(Function() Said.Count > before)
+        Assert.Equal("The method or operation is not implemented.", Said(before))
+        ' Mailed from the Z report screen: the HTML report as the attachment.
+        z.btn_find_record.PerformClick()
+        WaitFor(Function() Said.Contains("Email Sent successfully"))
         z.Close()
-        ' The day's sales report, mailed through the maxmail stand-in.
+        ' The day's sales report (at the close) and the Z report (its Send E-Mail), mailed through
+        ' the maxmail stand-in.
         Assert.Contains("Mail Sent Successfuly", Said)
-        Dim eml = IO.File.ReadAllText(IO.Directory.GetFiles(drop, "*.eml").Single())
-        Assert.Contains("manager@example.com", eml)
-        Assert.Contains("[Sales]", eml)
+        Assert.Contains("Email Sent successfully", Said)
+        Dim emls = IO.Directory.GetFiles(drop, "*.eml").Select(Function(x) IO.File.ReadAllText(x)).ToList()
+        Assert.Equal(2, emls.Count)
+        Assert.All(emls, Sub(m) Assert.Contains("manager@example.com", m))
+        Assert.Single(emls, Function(m) m.Contains("[Sales]"))
+        Assert.Single(emls, Function(m) m.Contains("report.html"))
     End Sub
 
     <Fact>

@@ -128,6 +128,33 @@ Public Class HrScreensTests
     End Sub
 
     <Fact>
+    Public Sub Employee_photo_and_document_picture_are_stored_as_whole_png_files()
+        Dim f = Open(Of MelriLio.frmemployee)(400)
+        Dim id = SaveEmployee(f, "Lina")
+        ' The picture dialog (frmgetimage) cannot open here: its Load selects the second drive of
+        ' the machine, and Mono lists one ("/"). The card's picture boxes get what it would return.
+        f.pcempphoto.Image = New Drawing.Bitmap(40, 30)
+        f.btn_update_record.PerformClick()
+        f.TabControl1.SelectedTab = f.files
+        f.txtfiledescr.Text = "Passport copy"
+        f.dtfileexpire.Value = New Date(2030, 1, 31)
+        f.picfile.Image = New Drawing.Bitmap(40, 30)
+        f.btn_save_file.PerformClick()
+
+        Dim photo = DirectCast(Pos.Query("SELECT img FROM hr_employee_photos WHERE emp_id = @p0", id).Rows(0)(0), Byte())
+        Dim doc = Pos.Query("SELECT file_descr, expire_date, img FROM hr_emp_documentation WHERE emp_id = @p0", id).Rows(0)
+        Assert.Equal("Passport copy", doc(0))
+        Assert.Equal(New Date(2030, 1, 31), CDate(doc(1)).Date)
+        ' Each is a whole PNG file: its signature first, its IEND chunk last (no buffer slack after it).
+        For Each img In {photo, DirectCast(doc(2), Byte())}
+            Assert.Equal({&H89, &H50, &H4E, &H47}, img.Take(4).Select(Function(b) CInt(b)).ToArray())
+            Assert.Equal({&H49, &H45, &H4E, &H44, &HAE, &H42, &H60, &H82}, img.Skip(img.Length - 8).Select(Function(b) CInt(b)).ToArray())
+        Next
+        Assert.Equal(1, f.dgfiles.Rows.Count)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Employee_without_a_short_name_is_refused()
         Dim f = Open(Of MelriLio.frmemployee)(400)
         f.txt_full_name.Text = "No Short Name"
