@@ -257,6 +257,118 @@ Public Class PurchasingTests
         Assert.Equal(6D, CDec(line("qty")))
     End Sub
 
+    ''' <summary>A goods received note of 10 Flour at 120 from the supplier, saved as its screen saves one, and the stock counted.</summary>
+    Private Function ReceivedFlour(supplier_id As Integer) As String
+        Return CStr(Pos.Query("DECLARE @r nvarchar(50) = N'', @d int = 0; " &
+                              "EXEC update_grn @r OUTPUT, 5, @d OUTPUT, @p1, 1, NULL, N'flour in', 1, N'o', @p0, 1, N'INV-553', 0; " &
+                              "EXEC update_grn_details 0, @d, 5, @r, 7, 1, N'6281', 1, 1, 12, 10, 120, 1, 1, 0, 0; " &
+                              "EXEC update_current_inv_item_stock 7, 1, 1, @p1; SELECT @r", supplier_id, Today).Rows(0)(0))
+    End Function
+
+    <Fact>
+    Public Sub Goods_received_note_is_found_and_printed()
+        StockItems()
+        Dim ref = ReceivedFlour(Supplier("Gulf Flour Mills"))
+        Dim f = OpenPage(Of frm_pu_grn)(306)
+        WhenOpen(Function(d) TypeOf d Is frm_find_purchase_doc,
+                 Sub(d)
+                     Dim find = DirectCast(d, frm_find_purchase_doc)
+                     find.txt_find.Text = ref
+                     find.btn_ok.PerformClick()
+                 End Sub)
+        f.btn_find_record.PerformClick()
+        Assert.Equal(ref, f.txt_doc_ref.Text)
+        Assert.Equal("Flour", f.dg_grn_details.Rows(0).Cells("item_master_en_name").Value)
+        f.btn_print.PerformClick()
+
+        Dim view = Application.OpenForms.OfType(Of frm_rpt_view)().Single()
+        Dim text = view.CrystalReportViewer1.Controls(0).Text
+        Assert.Contains("rpt_purchase_grn_report", text)
+        Assert.Contains("goods_receipt_note_report", text)
+        Assert.Contains("Gulf Flour Mills", text)
+        Assert.Contains("Flour", text)
+        Assert.Contains(ref, text)
+        view.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Back_office_sales_invoice_takes_the_items_off_the_warehouse_stock()
+        StockItems()
+        Dim supplier_id = Supplier("Harbour Bakery")
+        ReceivedFlour(supplier_id)
+        Dim f = OpenPage(Of frm_backoffice_sales)(309)
+        f.cmb_warehouse.SelectedIndex = 0
+        f.cmb_supplier.SelectedValue = supplier_id
+        PickItem("Flour", "4")
+        f.btn_sub_add.PerformClick()
+        EditCell(f.dg_grn_details, 0, "net_price", "60")
+        Answer("yes", "ok")
+        f.btn_update_record.PerformClick()
+
+        Assert.Equal({"Are you sure you want to save ?", "Successfully Create New Goods Reeceipt Note"}, Shown)
+        Assert.Equal("1-12-1", CStr(Pos.Query("SELECT doc_ref FROM purchase_header WHERE document_type_id = 12").Rows(0)(0)))
+        Assert.Equal(6D, CDec(Pos.Query("SELECT on_hand_qty FROM inv_item_on_hand WHERE item_master_id = 7 AND inventory_master_id = 1").Rows(0)(0)))
+        Assert.Equal(6D, CDec(Pos.Query("SELECT on_hand_qty FROM inv_item_master WHERE item_master_id = 7").Rows(0)(0)))
+    End Sub
+
+    <Fact>
+    Public Sub Supplier_quotation_prices_a_local_purchase_order()
+        StockItems()
+        Dim supplier_id = Supplier("Gulf Flour Mills")
+        Dim lpo = OpenPage(Of frm_pu_LPO)(303)
+        lpo.cmb_branch_master.SelectedValue = 1
+        WhenOpen(Function(d) TypeOf d Is fnd_item_master,
+                 Sub(d)
+                     Dim find = DirectCast(d, fnd_item_master)
+                     find.txt_find.Text = "Flour"
+                     find.btn_ok.PerformClick()
+                 End Sub)
+        lpo.btn_sub_add.PerformClick()
+        EditCell(lpo.dg_lpo_details, 0, "qty", "50")
+        EditCell(lpo.dg_lpo_details, 0, "buy_price", "3.5")
+        Answer("yes", "ok")
+        lpo.btn_update_record.PerformClick()
+        Assert.Equal("1-2-1", lpo.txt_doc_ref.Text)
+        lpo.Close()
+
+        Dim q = OpenPage(Of frm_pu_LPO_qoutation)(304)
+        q.cmb_supplier.SelectedValue = supplier_id
+        WhenOpen(Function(d) TypeOf d Is frm_find_purchase_doc,
+                 Sub(d)
+                     Dim find = DirectCast(d, frm_find_purchase_doc)
+                     find.rd_open_doc.Checked = True
+                     find.btn_ok.PerformClick()
+                 End Sub)
+        q.btn_load_lpo.PerformClick()
+        Assert.Equal("1-2-1", q.txt_lpo_doc_ref.Text)
+        EditCell(q.dg_lpo_details, 0, "supplier_price", "3.2")
+        Answer("yes", "ok")
+        q.btn_update_record.PerformClick()
+
+        Assert.Equal({"Are you sure you want to save ?", "Successfully Create New LPO", "Are you sure you want to save ?", "Successfully Create New LPOQ"}, Shown)
+        Dim line = Pos.Query("SELECT h.doc_ref, h.from_doc_ref, h.supplier_id, d.item_master_id, d.qty, d.buy_price, d.actual_price FROM purchase_header h JOIN purchase_details d ON d.doc_id = h.doc_id WHERE h.document_type_id = 3").Rows.Cast(Of DataRow).Single()
+        Assert.Equal({"1-3-1", "1-2-1", CStr(supplier_id), "7"}, line.ItemArray.Take(4).Select(Function(v) v.ToString()).ToArray())
+        Assert.Equal({50D, 3.5D, 3.2D}, {CDec(line("qty")), CDec(line("buy_price")), CDec(line("actual_price"))})
+    End Sub
+
+    <Fact>
+    Public Sub Sales_customer_is_saved_and_a_used_CR_number_refused()
+        Dim f = OpenPage(Of frm_sl_customer_master)(310)
+        f.txt_customer_name.Text = "Marina Cafe"
+        f.txt_other_name.Text = "مقهى المارينا"
+        f.txt_cr.Text = "CR-200"
+        Answer("ok")
+        f.btn_update_record.PerformClick()
+        f.btn_clear_record.PerformClick()
+        f.txt_customer_name.Text = "Marina Kitchen"
+        f.txt_cr.Text = "CR-200"
+        Answer("ok")
+        f.btn_update_record.PerformClick()
+
+        Assert.Equal({"item updated successfully", "This CR. NO.  CR-200 is already used for another customer!"}, Shown)
+        Assert.Equal({"1|Marina Cafe|مقهى المارينا|CR-200|True"}, Pos.Query("SELECT customer_id, customer_name_en, customer_name_ar, cr_no, active FROM sl_customer_master").Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)).ToArray())
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Pos.Dispose()
     End Sub
