@@ -27,11 +27,14 @@ Public Class PurchasingTests
         AddHandler tm.Tick, Sub()
                                 Dim box = Application.OpenForms.OfType(Of frmmessage)().FirstOrDefault(Function(x) x.Visible AndAlso x.Tag Is Nothing)
                                 If box Is Nothing Then Return
+                                ' the box shows its buttons as it loads; a hidden button takes no click
+                                Dim btn = box.Controls.Find(queue.Peek(), True).OfType(Of Button)().FirstOrDefault()
+                                If btn Is Nothing OrElse Not btn.CanSelect Then Return
                                 box.Tag = "answered"
                                 Shown.Add(box.LinkLabel1.Text)
-                                Dim b = queue.Dequeue()
+                                queue.Dequeue()
                                 If queue.Count = 0 Then tm.Stop()
-                                Find(Of Button)(box, b).PerformClick()
+                                btn.PerformClick()
                             End Sub
         tm.Start()
     End Sub
