@@ -49,6 +49,39 @@ Public Class PosDeliveryTests
         Assert.Equal({5, 2}, status.ItemArray.Select(Function(v) CInt(v)).ToArray())
     End Sub
     <Fact>
+    Public Sub Collecting_from_a_driver_totals_the_ticked_orders()
+        Drivers()
+        Dim total As String = Nothing
+        OnTill(100D, Sub(till)
+                         ' Two orders out with the driver on the sales day, as Add leaves them.
+                         DeliveryOrder(1, 12.5D)
+                         DeliveryOrder(2, 7.25D)
+                         Pos.Query("INSERT INTO pos_delivery_master_orders (deliver_master_id, emp_id, job_order_id, branch_master_id, order_date, pos_shift_id, shift_branch_master_id, create_date) SELECT 0, 2, job_order_id, 1, (SELECT pos_shift_date FROM pos_shift_master WHERE pos_shift_id = 1), 1, 1, getdate() FROM pos_job_order_master")
+                         WhenOpen(Function(f) TypeOf f Is MelriLio.frm_driver_managment,
+                                  Sub(f)
+                                      WhenOpen(Function(d) TypeOf d Is MelriLio.frm_select_driver AndAlso Find(Of ListView)(d, "ListView1").Items.Count > 0,
+                                               Sub(d)
+                                                   Find(Of ListView)(d, "ListView1").Items(0).Selected = True
+                                                   Find(Of Button)(d, "btn_ok").PerformClick()
+                                               End Sub)
+                                      DirectCast(f, MelriLio.frm_driver_managment).btn_select_driver.PerformClick()
+                                      WhenOpen(Function(c) TypeOf c Is MelriLio.frm_payall_delivery_orders,
+                                               Sub(c)
+                                                   Find(Of CheckBox)(c, "CheckBox1").Checked = True
+                                                   total = Find(Of Button)(c, "btn_total").Text
+                                                   DirectCast(c, MelriLio.frm_payall_delivery_orders).btn_close.PerformClick()
+                                               End Sub)
+                                      Find(Of Button)(f, "Button6").PerformClick()
+                                      f.Close()
+                                  End Sub)
+                         till.Run_Function(11)
+                     End Sub)
+
+        Assert.Empty(Messages)
+        Assert.Equal("19.750", total)
+    End Sub
+
+    <Fact>
     Public Sub Call_centre_sets_the_terminal_extension_and_shows_the_call_history()
         ' A SIP extension and a logged call, as the back office and a call keep them.
         Pos.Query("INSERT INTO sys_call_centre_devices (device_name, display_name, domain_name, domain_port, force_register, register_name, register_pass, user_name, call_code) VALUES (N'Front desk', N'Desk', N'pbx.local', 5060, 1, N'201', N'x', N'201', N'')")

@@ -141,4 +141,80 @@ Public Class PosDrawerTests
         Dim by_type = Pos.Query("SELECT value_type, payment_type_value FROM pos_open_drawer_summary_payment_type WHERE branch_payment_type_id = 1 ORDER BY value_type").Rows.Cast(Of DataRow).Select(Function(r) r(0) & "=" & CDec(r(1)).ToString("0.###", Globalization.CultureInfo.InvariantCulture)).ToArray()
         Assert.Equal({"c=110", "o=100", "s=0"}, by_type)
     End Sub
+    ''' <summary>Answers the main screen's login after the till has closed the shift.</summary>
+    Private Sub LoginAfterClose()
+        WhenOpen(Function(f) TypeOf f Is MelriLio.frm_privilage_login,
+                 Sub(f)
+                     Find(Of TextBox)(f, "txt_pass").Text = PosBehindLicence.Password
+                     Find(Of Button)(f, "btn_ok").PerformClick()
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Close_shift_is_refused_while_the_drawer_has_open_orders_when_the_branch_blocks_it()
+        Pos.Query("INSERT INTO sys_parameter_value (company_master_id, branch_master_id, sys_parameter_id, value) VALUES (1, 1, 53, N'1')")
+        MelriLio.My.MyProject.Forms.frmsplash.get_company_sys_parameter_value(1, 1)
+        LoginAfterClose()
+        Dim pending As String = Nothing
+        OnTill(100D, Sub(till)
+                         Pos.Query("INSERT INTO pos_job_order_master (job_order_id, branch_master_id, company_master_id, pos_shift_id, job_order_mode_id, job_order_amt, paid_status, emp_id, open_drawer_master_id, sys_pos_id) VALUES (1, 1, 1, 1, 1, 9, 0, 1, 1, 1)")
+                         WhenOpen(Function(f) TypeOf f Is MelriLio.frm_close_xreport AndAlso Find(Of Label)(f, "lbl_drawer_id").Text = "1",
+                                  Sub(f)
+                                      pending = Find(Of Label)(f, "lbl_pinding_orders").Text
+                                      Find(Of Button)(f, "btn_ok").PerformClick()
+                                      Find(Of Button)(f, "Button5").PerformClick()
+                                  End Sub)
+                         till.Run_Function(19)
+                     End Sub)
+
+        Assert.Equal("1", pending)
+        Assert.Equal({"Sorry ,can not close your shift because already have pinding orders,please close it first and close your shift again ."}, Messages)
+        Assert.Equal(1, CInt(Pos.Query("SELECT status FROM pos_open_drawer_master WHERE open_drawer_master_id = 1").Rows(0)(0)))
+    End Sub
+
+    <Fact>
+    Public Sub Closing_fills_in_what_the_drawer_took_by_card_and_counts_cash_sales_against_the_declared_cash()
+        Pos.Query("INSERT INTO sys_currency_denomination (payment_type_id, denomination_en_name, denomination_ar_name, denomination_value) VALUES (1, N'Ten', N'', 10)")
+        LoginAfterClose()
+        Dim card_filled As Decimal
+        OnTill(100D, Sub(till)
+                         ' Two orders paid on the drawer, 12 in cash and 30 by card, as the till saves them.
+                         Pos.Query("INSERT INTO pos_job_order_master (job_order_id, branch_master_id, company_master_id, pos_shift_id, job_order_mode_id, job_order_amt, paid_status, emp_id, open_drawer_master_id, sys_pos_id, pos_job_order_type_id) VALUES (1, 1, 1, 1, 1, 12, 1, 1, 1, 1, 1), (2, 1, 1, 1, 1, 30, 1, 1, 1, 1, 1)")
+                         Pos.Query("INSERT INTO pos_job_order_payment (job_payment_id, job_order_id, net_amt, branch_payment_type_id, open_drawer_master_id, branch_master_id, company_master_id, pos_shift_id, pos_job_order_type_id) VALUES (1, 1, 12, 1, 1, 1, 1, 1, 1), (2, 2, 30, 2, 1, 1, 1, 1, 1)")
+                         WhenOpen(Function(f) TypeOf f Is MelriLio.frm_close_xreport AndAlso Find(Of Label)(f, "lbl_drawer_id").Text = "1",
+                                  Sub(f) Find(Of Button)(f, "btn_ok").PerformClick())
+                         WhenOpen(Function(f) TypeOf f Is MelriLio.frm_closing_drawer AndAlso Loaded(f),
+                                  Sub(f)
+                                      card_filled = CDec(PaymentRow(f, "Card").Cells("payment_type_qty").Value)
+                                      PaymentRow(f, "Cash").Cells("payment_type_qty").Value = 112D
+                                      Find(Of Button)(f, "Button2").PerformClick()
+                                  End Sub)
+                         till.Run_Function(19)
+                     End Sub)
+
+        Assert.Equal(30D, card_filled)
+        Dim summary = Pos.Query("SELECT cash_in, cash_sales, total_sales, declare_cash, short_excess FROM pos_drawer_summary WHERE open_drawer_master_id = 1").Rows(0)
+        Assert.Equal({100D, 12D, 42D, 112D, 0D}, summary.ItemArray.Select(Function(v) CDec(v)).ToArray())
+        Dim by_type = Pos.Query("SELECT branch_payment_type_id, value_type, payment_type_value FROM pos_open_drawer_summary_payment_type WHERE value_type <> 'o' ORDER BY branch_payment_type_id, value_type").Rows.Cast(Of DataRow).Select(Function(r) r(0) & r(1) & "=" & CDec(r(2)).ToString("0.###", Globalization.CultureInfo.InvariantCulture)).ToArray()
+        Assert.Equal({"1c=112", "1s=12", "2c=30", "2s=30"}, by_type)
+    End Sub
+
+    <Fact>
+    Public Sub Cash_in_or_out_of_no_amount_is_refused()
+        Pos.Query("INSERT INTO pos_cash_master (pay_en_name, pay_ar_name, pay_type, assign_to) VALUES (N'Petty cash', N'', N'Cash Out', 0)")
+        OnTill(100D, Sub(till)
+                         WhenOpen(Function(f) TypeOf f Is MelriLio.frm_cash,
+                                  Sub(f)
+                                      Find(Of ComboBox)(f, "ComboBox1").SelectedItem = "Cash Out"
+                                      Find(Of ListBox)(f, "ListBox1").SelectedIndex = 0
+                                      Find(Of TextBox)(f, "txt_amt").Text = "0"
+                                      Find(Of ToolStrip)(f, "ToolStrip2").Items("btn_update_record").PerformClick()
+                                      f.Close()
+                                  End Sub)
+                         till.Run_Function(18)
+                     End Sub)
+
+        Assert.Equal({"Please,enter amount more than zero value"}, Messages)
+        Assert.Equal(0, CInt(Pos.Query("SELECT COUNT(*) FROM pos_cash_trans").Rows(0)(0)))
+    End Sub
 End Class
