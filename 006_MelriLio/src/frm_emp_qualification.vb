@@ -120,9 +120,12 @@ Public Class frm_emp_qualification
     ''' The three loads are independent; a failure in one is reported and the others still run.
     ''' </summary>
     Private Sub frm_emp_qualification_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ' An editing caller has loaded the lists and picked the row's values; they stay.
+        If cmbQualification.DataSource Is Nothing Then
         Load_Qualification_Countries()
         Load_Qualifications()
         Load_Qualifications_Specialist()
+        End If
     End Sub
     Private Sub Button15_Click(sender As Object, e As EventArgs) Handles Button15.Click
         Dim country As New frm_sys_country_master

@@ -18,6 +18,9 @@ Partial Public Class frmemployee
 
                 ' The cell names must match the column names of the grid's data source, including
                 ' "College&school".
+                frmqualification.Load_Qualification_Countries()
+                frmqualification.Load_Qualifications()
+                frmqualification.Load_Qualifications_Specialist()
                 frmqualification.current_qualification_id = row.Cells("emp_qualifications_id").Value
                 frmqualification.txtqualname.Text = row.Cells("College&school").Value
                 frmqualification.cmbQualification.SelectedValue = row.Cells("qualifications_id").Value

@@ -96,7 +96,8 @@ Public Class HrScreensTests
                  End Sub)
         f.TabControl1.SelectedTab = f.languagelist
         f.Button7.PerformClick()
-        ' A qualification, its name added through the dialog's own master screen.
+        ' A qualification, its name added through the dialog's own master screen (after another).
+        Pos.Query("INSERT INTO hr_qualifications_master (qualifications_en_name, qualifications_ar_name) VALUES (N'Bachelor', N'Bachelor')")
         WhenOpen(Function(x) TypeOf x Is MelriLio.frm_emp_qualification,
                  Sub(x)
                      Dim d = DirectCast(x, MelriLio.frm_emp_qualification)
@@ -109,17 +110,28 @@ Public Class HrScreensTests
                                   q.Close()
                               End Sub)
                      d.Button13.PerformClick()
-                     d.cmbQualification.SelectedIndex = 0
+                     d.cmbQualification.SelectedValue = 2
                      d.txtqualname.Text = "City College"
                      d.txtqualdegree.Text = "Good"
                      d.btn_save_contact.PerformClick()
                  End Sub)
         f.TabControl1.SelectedTab = f.Qualifications
         f.Button4.PerformClick()
+        ' Edited: the dialog opens on the row's qualification, and only the degree changes.
+        Dim kept As Object = Nothing
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_emp_qualification,
+                 Sub(x)
+                     Dim d = DirectCast(x, MelriLio.frm_emp_qualification)
+                     kept = d.cmbQualification.SelectedValue
+                     d.txtqualdegree.Text = "Very good"
+                     d.btn_save_contact.PerformClick()
+                 End Sub)
+        f.Button5.PerformClick()
+        Assert.Equal(2, CInt(kept))
 
         Assert.Equal("Mobile|+973 3300 1122", Pos.Query("SELECT t.contact_type_en_name + '|' + c.emp_contact_details FROM hr_emp_contacts c JOIN hr_contact_type_master t ON t.contact_type_id = c.emp_contact_type_id WHERE c.emp_id = @p0", id).Rows(0)(0))
         Assert.Equal("2 3 2 4", Pos.Query("SELECT CONVERT(nvarchar(5), language_master_id) + ' ' + CONVERT(nvarchar(5), lread) + ' ' + CONVERT(nvarchar(5), lwrite) + ' ' + CONVERT(nvarchar(5), lconversation) FROM hr_emp_languages WHERE emp_id = @p0", id).Rows(0)(0))
-        Assert.Equal("Diploma|City College|Good", Pos.Query("SELECT m.qualifications_en_name + '|' + q.CollegeSchool_name + '|' + q.success_degree FROM hr_emp_qualifications q JOIN hr_qualifications_master m ON m.qualifications_id = q.qualifications_id WHERE q.emp_id = @p0", id).Rows(0)(0))
+        Assert.Equal("Diploma|City College|Very good", Pos.Query("SELECT m.qualifications_en_name + '|' + q.CollegeSchool_name + '|' + q.success_degree FROM hr_emp_qualifications q JOIN hr_qualifications_master m ON m.qualifications_id = q.qualifications_id WHERE q.emp_id = @p0", id).Rows(0)(0))
         ' The grids of the card show what was saved.
         Assert.Equal(1, f.dgempcontacts.Rows.Count)
         Assert.Equal(1, f.dglanguage.Rows.Count)
