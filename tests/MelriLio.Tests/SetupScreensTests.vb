@@ -653,6 +653,30 @@ Public Class SetupScreensTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub Tax_group_is_saved_with_the_taxes_picked()
+        Pos.Query("INSERT INTO sys_tax_master (tax_en_name, tax_ar_name, percentage) VALUES ('VAT', 'VAT', 10), ('Service', 'Service', 5)")
+        Dim f = Open(Of MelriLio.frm_tax_groups)()
+        f.TextBox2.Text = "Dine In"
+        f.TextBox3.Text = "Dine In AR"
+        For Each tax In {"VAT", "Service"}
+            WhenOpen(Function(x) TypeOf x Is MelriLio.frm_select_tax,
+                     Sub(x)
+                         Dim d = DirectCast(x, MelriLio.frm_select_tax)
+                         Dim i = RowOf(d.DataGridView1, "tax_en_name", tax)
+                         d.DataGridView1.CurrentCell = d.DataGridView1.Rows(i).Cells("tax_en_name")
+                         d.DataGridView1.Rows(i).Selected = True
+                         d.btn_ok.PerformClick()
+                     End Sub)
+            f.Button1.PerformClick()
+        Next
+        f.btn_update_record.PerformClick()
+        Assert.Equal("Updated successfully", Said.Last())
+        Dim taxes = Pos.Query("SELECT t.tax_en_name FROM sys_tax_group_details d INNER JOIN sys_tax_group_master g ON g.tax_group_id = d.tax_group_id INNER JOIN sys_tax_master t ON t.tax_id = d.tax_id WHERE g.tax_group_en_name = 'Dine In' ORDER BY t.tax_en_name")
+        Assert.Equal({"Service", "VAT"}, taxes.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+        f.Close()
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Boxes.Stop()
         Pos.Dispose()
