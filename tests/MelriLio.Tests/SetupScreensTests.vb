@@ -677,6 +677,68 @@ Public Class SetupScreensTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub Country_city_and_area_are_added_and_what_is_used_stays()
+        Dim c = Open(Of MelriLio.frm_sys_country_master)()
+        c.btn_clear_record.PerformClick()
+        c.txt_country_name.Text = "Bahrain"
+        c.txt_other_name.Text = "Bahrain AR"
+        c.txt_phone_prefix.Text = "973"
+        c.btn_update_record.PerformClick()
+        Assert.Equal("Successfully inserted record", Said.Last())
+        Dim country = Pos.Query("SELECT country_id FROM sys_country_master WHERE country_en_name = 'Bahrain' AND country_prefix_code = '973'").Rows(0)(0)
+
+        Dim t = Open(Of MelriLio.frm_sys_cities_master)()
+        Pick(t.cmb_country, country)
+        t.btn_clear_record.PerformClick()
+        t.txt_city_name.Text = "Manama"
+        t.txt_other_name.Text = "Manama AR"
+        t.txt_phone_prefix.Text = "17"
+        t.btn_update_record.PerformClick()
+        Assert.Equal("Successfully inserted record", Said.Last())
+        Dim city = Pos.Query("SELECT city_id FROM sys_city_master WHERE city_en_name = 'Manama' AND country_id = @p0", country).Rows(0)(0)
+
+        Dim a = Open(Of MelriLio.frm_sys_area_master)()
+        Pick(a.cmb_city, city)
+        a.btn_clear_record.PerformClick()
+        a.txt_area_name.Text = "Seef"
+        a.txt_other_name.Text = "Seef AR"
+        a.btn_update_record.PerformClick()
+        Assert.Equal(1, Pos.Query("SELECT COUNT(*) FROM sys_area_master WHERE area_en_name = 'Seef' AND city_id = @p0", city).Rows(0)(0))
+
+        ' The country has a city, the city an area: neither is deleted.
+        DoubleClickRow(c.DataGridView1, RowOf(c.DataGridView1, "country_id", country))
+        c.btn_delete_record.PerformClick()
+        Assert.Equal("Can not delete, this country is used", Said.Last())
+        DoubleClickRow(t.DataGridView1, RowOf(t.DataGridView1, "city_id", city))
+        t.btn_delete_record.PerformClick()
+        Assert.Equal("Can not delete, this city is used", Said.Last())
+        ' The area, with no address in it, is.
+        DoubleClickRow(a.DataGridView1, RowOf(a.DataGridView1, "area_en_name", "Seef"))
+        a.btn_delete_record.PerformClick()
+        Assert.Equal(0, Pos.Query("SELECT COUNT(*) FROM sys_area_master").Rows(0)(0))
+        Assert.Equal(1, Pos.Query("SELECT COUNT(*) FROM sys_city_master WHERE city_id = @p0", city).Rows(0)(0))
+        a.Close() : t.Close() : c.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Country_phone_prefix_is_taken_once()
+        Pos.Query("INSERT INTO sys_country_master (country_id, country_en_name, country_ar_name, country_prefix_code) VALUES (1, 'Bahrain', 'Bahrain', '973')")
+        Dim c = Open(Of MelriLio.frm_sys_country_master)()
+        c.btn_clear_record.PerformClick()
+        c.txt_country_name.Text = "Other"
+        c.txt_other_name.Text = "Other"
+        c.txt_phone_prefix.Text = "973"
+        c.btn_update_record.PerformClick()
+        Assert.Equal("This prefix code 973 is already exist.", Said.Last())
+        c.txt_country_name.Text = "Bahrain"
+        c.txt_phone_prefix.Text = "966"
+        c.btn_update_record.PerformClick()
+        Assert.Equal("This name Bahrain is already exist.", Said.Last())
+        Assert.Equal(1, Pos.Query("SELECT COUNT(*) FROM sys_country_master").Rows(0)(0))
+        c.Close()
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Boxes.Stop()
         Pos.Dispose()
