@@ -372,6 +372,57 @@ Public Class PurchasingTests
         Assert.Equal({"1|Marina Cafe|مقهى المارينا|CR-200|True"}, Pos.Query("SELECT customer_id, customer_name_en, customer_name_ar, cr_no, active FROM sl_customer_master").Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)).ToArray())
     End Sub
 
+    <Fact>
+    Public Sub Invoice_of_a_credit_supplier_paid_in_part_puts_the_rest_on_its_account()
+        StockItems()
+        Accounts()
+        Pos.Query("INSERT INTO acc_chart_of_account (acc_code, acc_name, acc_ar_name, acc_type_id, acc_kind_master_id, company_master_id, active) VALUES (N'2100', N'Gulf Flour Mills payable', N'دائن', 2, 2, 1, 1)")
+        Dim supplier_id = CInt(Pos.Query("INSERT INTO pu_supplier_master (supplier_name_en, active, account_id) VALUES (N'Gulf Flour Mills', 1, 4); SELECT SCOPE_IDENTITY()").Rows(0)(0))
+        Dim f = OpenPage(Of frm_pu_inv)(307)
+        f.cmb_supplier.SelectedValue = supplier_id
+        f.txt_rate.Text = "1"
+        PickItem("Flour", "4")
+        f.btn_sub_add.PerformClick()
+        EditCell(f.dg_po_details, 0, "buy_price", "25")
+        f.TabControl1.SelectedTab = f.TabPage2
+        Application.DoEvents()
+        WhenOpen(Function(d) TypeOf d Is frm_pu_cash_payment,
+                 Sub(d)
+                     Dim cash = DirectCast(d, frm_pu_cash_payment)
+                     cash.cmb_acc.SelectedValue = 1
+                     cash.txt_rate.Text = "1"
+                     cash.txt_amt.Text = "60"
+                     cash.btn_ok.PerformClick()
+                 End Sub)
+        f.Button4.PerformClick()
+        Assert.Equal("Credit", f.lbl_supp_type.Text)
+        Assert.Equal("40.000", f.txt_balance.Text)
+        Answer("yes", "ok")
+        f.btn_post.PerformClick()
+
+        Assert.Equal("Operation was successfully (Create New Document)", Shown(1))
+        Dim journal = Pos.Query("SELECT d.acc_id, d.debit_amt, d.credit_amt FROM acc_journal_ledger_details d ORDER BY d.acc_id").Rows.Cast(Of DataRow).ToList()
+        Assert.Equal({"1:0:60", "3:100:0", "4:0:40"}, journal.Select(Function(r) r(0) & ":" & CDec(r(1)).ToString("0") & ":" & CDec(r(2)).ToString("0")).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub Receipt_with_item_specifications_is_saved_as_a_goods_received_note()
+        StockItems()
+        Dim supplier_id = Supplier("Gulf Flour Mills")
+        Dim f = OpenPage(Of frm_advanced_item_specific)(308)
+        f.cmb_branch_master.SelectedValue = 1
+        f.cmb_supplier.SelectedValue = supplier_id
+        PickItem("Flour", "3")
+        f.btn_sub_add.PerformClick()
+        Answer("yes", "ok")
+        f.btn_update_record.PerformClick()
+
+        Assert.Equal({"Are you sure you want to save ?", "Successfully Create New Goods Reeceipt Note"}, Shown)
+        Dim line = Pos.Query("SELECT h.doc_ref, h.supplier_id, d.item_master_id, d.qty FROM purchase_header h JOIN purchase_details d ON d.doc_id = h.doc_id WHERE h.document_type_id = 5").Rows.Cast(Of DataRow).Single()
+        Assert.Equal({"1-5-1", CStr(supplier_id), "7"}, line.ItemArray.Take(3).Select(Function(v) v.ToString()).ToArray())
+        Assert.Equal(3D, CDec(line("qty")))
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Pos.Dispose()
     End Sub
