@@ -423,6 +423,51 @@ Public Class PurchasingTests
         Assert.Equal(3D, CDec(line("qty")))
     End Sub
 
+    <Fact>
+    Public Sub Purchase_request_is_saved_and_printed_on_the_cashier_printer()
+        StockItems()
+        Dim spool = IO.Path.Combine(IO.Path.GetTempPath(), "spool-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(spool)
+        IO.File.WriteAllText(IO.Path.Combine(spool, ".default-printer"), "till")
+        Environment.SetEnvironmentVariable("REPORT_SPOOL", spool)
+        Try
+            Dim f = OpenPage(Of frm_pu_PR)(301)
+            f.cmb_to_branch.SelectedValue = 1
+            f.cmb_to_warehouse.SelectedIndex = 0
+            f.cmb_branch_master.SelectedValue = 1
+            f.cmb_warehouse.SelectedIndex = 0
+            PickItem("Flour", "6")
+            f.btn_sub_add.PerformClick()
+            Answer("yes", "ok")
+            f.btn_print.PerformClick()
+
+            Assert.Equal({"Are you sure you want to save ?", "Successfully Create New Purcahse Request Document"}, Shown)
+            ' the terminal has no cashier printer of its own: the default printer takes the copy
+            Dim printed = IO.File.ReadAllText(IO.Path.Combine(spool, If(MelriLio.mymodule.cashierprintername = "", "till", MelriLio.mymodule.cashierprintername) & ".txt"))
+            Assert.Contains("rpt_purchase_request_by_doc_ref_thermall", printed)
+            Assert.Contains("load_inv_transfere_header_report", printed)
+            Assert.Contains("1-1-1", printed)
+            Assert.Contains("Flour", printed)
+        Finally
+            Environment.SetEnvironmentVariable("REPORT_SPOOL", Nothing)
+            IO.Directory.Delete(spool, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Purchase_request_summary_lists_the_day_posted_requests_and_their_lines()
+        StockItems()
+        Pos.Query("DECLARE @r nvarchar(50) = N'', @d int = 0; EXEC update_pr @r OUTPUT, 1, @d OUTPUT, '2026-12-01', 1, 1, NULL, N'for the weekend', 1, N'p', 0, 1, 1; " &
+                  "EXEC update_pr_details 0, @d, 1, @r, 7, 1, N'6281', 1, 1, 0, 8, 0, 1, 1; " &
+                  "SET @r = N''; EXEC update_pr @r OUTPUT, 1, @d OUTPUT, '2026-12-01', 1, 1, NULL, N'still open', 1, N'o', 0, 1, 1")
+        Dim f = OpenPage(Of frm_pr_summary)(302)
+        f.DateTimePicker1.Value = New Date(2026, 12, 1)
+        Application.DoEvents()
+
+        Assert.Equal({"1-1-1"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("doc_ref").Value)).ToArray())
+        Assert.Equal({"Flour:8"}, f.dg_grn_details.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("item_master_en_name").Value & ":" & CDec(r.Cells("qty").Value).ToString("0")).ToArray())
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Pos.Dispose()
     End Sub
