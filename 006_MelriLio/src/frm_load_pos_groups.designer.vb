@@ -66,8 +66,6 @@ Partial Class frm_load_pos_groups
         '
         Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), System.Windows.Forms.ImageListStreamer)
         Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
-        Me.ImageList1.Images.SetKeyName(0, "specific_tree_folder.png")
-        Me.ImageList1.Images.SetKeyName(1, "specific_tree_folder.png")
         '
         'Panel1
         '

@@ -739,6 +739,32 @@ Public Class SetupScreensTests
         c.Close()
     End Sub
 
+    <Fact>
+    Public Sub Call_centre_branch_menu_takes_the_groups_checked_and_drops_one()
+        Pos.Query("INSERT INTO inv_specifications_master (specifications_id, specifications_en_name, specifications_ar_name, active, sort) VALUES (1, 'Burgers', 'Burgers', 1, 1), (2, 'Drinks', 'Drinks', 1, 2)")
+        Dim f = Open(Of MelriLio.frm_call_centre_branch_menue)()
+        Pick(f.cmb_company, 1)
+        Pick(f.cmb_branches, 1)
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_load_pos_groups,
+                 Sub(x)
+                     Dim d = DirectCast(x, MelriLio.frm_load_pos_groups)
+                     For Each n As TreeNode In d.TreeView1.Nodes
+                         n.Checked = True
+                     Next
+                     d.Button1.PerformClick()
+                 End Sub)
+        f.Button1.PerformClick()
+        Dim menu = Function() Pos.Query("SELECT s.specifications_en_name FROM sys_call_centre_branch_menu m INNER JOIN inv_specifications_master s ON s.specifications_id = m.specifications_id WHERE m.branch_master_id = 1 ORDER BY 1").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray()
+        Assert.Equal({"Burgers", "Drinks"}, menu())
+
+        f.DataGridView1.CurrentCell = f.DataGridView1.Rows(RowOf(f.DataGridView1, "specifications_en_name", "Drinks")).Cells("specifications_en_name")
+        f.DataGridView1.Rows(f.DataGridView1.CurrentCell.RowIndex).Selected = True
+        Answer = "yes"
+        f.Button2.PerformClick()
+        Assert.Equal({"Burgers"}, menu())
+        f.Close()
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Boxes.Stop()
         Pos.Dispose()
