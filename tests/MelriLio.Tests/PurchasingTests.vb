@@ -70,11 +70,20 @@ Public Class PurchasingTests
     End Function
 
     <Fact>
-    Public Sub Supplier_is_saved_from_the_suppliers_page()
+    Public Sub Supplier_is_saved_with_its_address_from_the_suppliers_page()
         Dim f = OpenPage(Of frm_pu_supplier_master)(300)
         f.txt_supplier_name.Text = "Gulf Flour Mills"
         f.txt_other_name.Text = "مطاحن الخليج"
         f.txt_cr.Text = "CR-7781"
+        WhenOpen(Function(d) TypeOf d Is frm_sys_address_master,
+                 Sub(d)
+                     Dim a = DirectCast(d, frm_sys_address_master)
+                     a.txt_block.Text = "12"
+                     a.txt_road.Text = "Harbour Road"
+                     a.txt_phone.Text = "17001700"
+                     a.btn_save_record.PerformClick()
+                 End Sub)
+        f.btn_sub_add.PerformClick()
         Answer("ok")
         f.btn_update_record.PerformClick()
 
@@ -82,6 +91,8 @@ Public Class PurchasingTests
         Dim row = Pos.Query("SELECT supplier_id, supplier_name_ar, cr_no, active, contact_kind_id FROM pu_supplier_master WHERE supplier_name_en = N'Gulf Flour Mills'").Rows.Cast(Of DataRow).Single()
         Assert.Equal({"مطاحن الخليج", "CR-7781", "True", "1"}, row.ItemArray.Skip(1).Select(Function(v) v.ToString()).ToArray())
         Assert.Equal(CInt(row("supplier_id")), f.supplier_id)
+        Assert.Equal({"2|12|Harbour Road|17001700"}, Pos.Query("SELECT address_type_id, block, road, phone FROM sys_address_master WHERE objectid = @p0", CStr(row("supplier_id"))).Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)).ToArray())
+        Assert.Equal("Harbour Road", f.DataGridView1.Rows(0).Cells("road").Value)
     End Sub
 
     <Fact>
