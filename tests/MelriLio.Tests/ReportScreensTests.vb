@@ -373,6 +373,22 @@ Public Class ReportScreensTests
         Assert.Contains("| 10.000 | 10.000 | 2.000 | 18.000", text)
     End Sub
 
+    <Fact>
+    Public Sub Purchase_invoices_lists_the_period_s_invoices_with_their_lines()
+        Pos.Query("INSERT INTO pu_supplier_master (supplier_name_en) VALUES (N'Fresh Farms'); " &
+                  "INSERT INTO purchase_header (doc_ref, document_type_id, doc_date, branch_master_id, status, supplier_id) SELECT N'INV-4', 7, '2022-05-05', 1, N'p', supplier_id FROM pu_supplier_master WHERE supplier_name_en = N'Fresh Farms'; " &
+                  "INSERT INTO purchase_details (doc_id, doc_ref, item_master_id, qty, buy_price, net_price) SELECT doc_id, doc_ref, 1, 5, 2, 10 FROM purchase_header WHERE doc_ref = N'INV-4'")
+        Dim f = OpenPage(619, #5/1/2022#, #5/31/2022#)
+
+        Dim text = Preview(f, "btn_preview_report")
+
+        Assert.Contains("Report: rpt_purchase_header_report.rpt", text)
+        Assert.Contains("Table purchase_header_report (1 rows)", text)
+        Assert.Contains("| INV-4 | 05/05/2022 00:00:00 | 1 | Main Branch |", text)
+        Assert.Contains("| Fresh Farms |", text)
+        Assert.Contains("| 5.000 | 2.00000 |  | 10.000", text)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Watch.Stop()
         Pos.Dispose()
