@@ -95,13 +95,14 @@ Public Class ToolsScreensTests
     End Sub
 
     <Fact>
-    Public Sub Download_from_a_branch_copies_its_orders_and_their_lines_into_the_head_office()
+    Public Sub Download_from_a_branch_copies_its_orders_lines_and_payments_into_the_head_office()
         Dim db = Branch()
         OnBranch(db, "INSERT INTO pos_shift_master (pos_shift_id, pos_shift_date, branch_master_id, company_master_id, modifiy_date) VALUES (4, '2025-09-09', 2, 1, getdate()); " &
                      "INSERT INTO pos_job_order_master (job_order_id, branch_master_id, company_master_id, job_order_ref, pos_shift_id, job_order_mode_id, job_order_amt, job_order_tran_amt, emp_id, pos_job_order_type_id, drawer_branch_master_id, stamp, modifiy_date) VALUES (7, 2, 1, N'B2-7', 4, 1, 9, 9, 1, 1, 2, getdate(), getdate()); " &
-                     "INSERT INTO pos_job_order_tran (job_order_tran_id, job_order_id, item_master_id, qty, unit_price, net_price, item_master_en_name, branch_master_id, company_master_id, drawer_branch_master_id, job_order_tran_type_id, createdaetime) VALUES (3, 7, 1, 3, 3, 9, N'Tea', 2, 1, 2, 1, getdate())")
+                     "INSERT INTO pos_job_order_tran (job_order_tran_id, job_order_id, item_master_id, qty, unit_price, net_price, item_master_en_name, branch_master_id, company_master_id, drawer_branch_master_id, job_order_tran_type_id, createdaetime) VALUES (3, 7, 1, 3, 3, 9, N'Tea', 2, 1, 2, 1, getdate()); " &
+                     "INSERT INTO pos_job_order_payment (job_payment_id, job_order_id, paid, net_amt, emp_id, branch_payment_type_id, branch_master_id, company_master_id, drawer_branch_master_id, modifiy_date) VALUES (2, 7, 9, 9, 1, 1, 2, 1, 2, getdate())")
         Dim f = OpenPage(700)
-        Tasks(f, "CheckBox3", 0, 3, 5, 6)
+        Tasks(f, "CheckBox3", 0, 3, 4, 5, 6)
 
         Find(Of Button)(f, "Button4").PerformClick()
 
@@ -114,6 +115,9 @@ Public Class ToolsScreensTests
         Assert.Equal(#9/9/2025#, order("sales_date"))
         Dim line = Pos.Query("SELECT item_master_en_name, qty FROM pos_job_order_tran WHERE job_order_id = 7 AND branch_master_id = 2").Rows.Cast(Of DataRow).Single()
         Assert.Equal({"Tea", "3.000"}, line.ItemArray.Select(Function(v) String.Format(Globalization.CultureInfo.InvariantCulture, "{0}", v)).ToArray())
+        Dim paid = Pos.Query("SELECT net_amt, sales_date FROM pos_job_order_payment WHERE job_order_id = 7 AND branch_master_id = 2").Rows.Cast(Of DataRow).Single()
+        Assert.Equal("9.000", String.Format(Globalization.CultureInfo.InvariantCulture, "{0}", paid("net_amt")))
+        Assert.Equal(#9/9/2025#, paid("sales_date"))
     End Sub
 
     <Fact>
