@@ -765,6 +765,30 @@ Public Class SetupScreensTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub Floor_plan_section_is_saved_with_its_tables_and_deleted_with_them()
+        Pos.Query("INSERT INTO sys_company_diagram (company_diagram_id, company_diagram_type_id, company_diagram_en_name, company_diagram_ar_name, branch_master_id) VALUES (21, 6, 'Hall', 'Hall', 1)")
+        Pos.Query("INSERT INTO sys_section_component_master (section_component_id, company_diagram_id, section_component_type_id, section_component_en_caption, loc_x, loc_y, size_width, size_height) VALUES (1, 21, 1, 'T1', 10, 10, 80, 80)")
+        Dim f = Open(Of MelriLio.frm_sys_company_diagram)()
+        Pick(f.cmb_company_master, 1)
+        Pick(f.cmb_branch_master, 1)
+        Dim hall = f.TreeView1.Nodes.Find("21", True).Single()
+        f.TreeView1.SelectedNode = hall
+        Assert.Equal("Edit Components", f.btn_edit_components.Text)
+
+        ' Save writes the tree back with the section's tables.
+        f.btn_update_record.PerformClick()
+        Assert.Equal({"Hall:6"}, Pos.Query("SELECT company_diagram_en_name, company_diagram_type_id FROM sys_company_diagram WHERE branch_master_id = 1").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString() & ":" & r(1).ToString()).ToArray())
+        Assert.Equal({"T1:80"}, Pos.Query("SELECT section_component_en_caption, size_width FROM sys_section_component_master WHERE company_diagram_id = 21").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString() & ":" & r(1).ToString()).ToArray())
+
+        f.TreeView1.SelectedNode = f.TreeView1.Nodes.Find("21", True).Single()
+        Answer = "yes"
+        f.btn_delete.PerformClick()
+        Assert.Equal(0, Pos.Query("SELECT COUNT(*) FROM sys_company_diagram WHERE company_diagram_id = 21").Rows(0)(0))
+        Assert.Equal(0, Pos.Query("SELECT COUNT(*) FROM sys_section_component_master").Rows(0)(0))
+        f.Close()
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Boxes.Stop()
         Pos.Dispose()
