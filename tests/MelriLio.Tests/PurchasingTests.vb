@@ -479,6 +479,27 @@ Public Class PurchasingTests
         Assert.Equal({"Flour:8"}, f.dg_grn_details.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("item_master_en_name").Value & ":" & CDec(r.Cells("qty").Value).ToString("0")).ToArray())
     End Sub
 
+    <Fact>
+    Public Sub Goods_received_note_is_posted_and_then_kept_from_saving()
+        StockItems()
+        Dim supplier_id = Supplier("Gulf Flour Mills")
+        Dim f = OpenPage(Of frm_pu_grn)(306)
+        f.cmb_warehouse.SelectedIndex = 0
+        f.cmb_supplier.SelectedValue = supplier_id
+        PickItem("Flour", "5")
+        f.btn_sub_add.PerformClick()
+        EditCell(f.dg_grn_details, 0, "net_price", "55")
+        Answer("yes", "yes", "ok")
+        f.btn_post.PerformClick()
+
+        Assert.Equal({"Are you sure you want to post to account ?", "Are you sure you want to save ?", "Successfully Create New Goods Reeceipt Note"}, Shown)
+        Dim head = Pos.Query("SELECT status, post_date FROM purchase_header WHERE doc_ref = N'1-5-1'").Rows.Cast(Of DataRow).Single()
+        Assert.Equal("p", CStr(head("status")))
+        Assert.False(IsDBNull(head("post_date")))
+        Assert.False(f.btn_post.Enabled)
+        Assert.False(f.btn_update_record.Enabled)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Pos.Dispose()
     End Sub
