@@ -67,6 +67,16 @@ Public Class HrScreensTests
         ' The card is read back from the database after the save.
         Assert.Equal("sara", f.txt_login_id.Text)
         f.Close()
+        ' The POS takes the new login: the main screen's change of user with Sara's password.
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_privilage_login,
+                 Sub(x)
+                     Dim dlg = DirectCast(x, MelriLio.frm_privilage_login)
+                     dlg.txt_pass.Text = "5678"
+                     dlg.MyKeys1.btn_ok.PerformClick()
+                 End Sub)
+        Pos.Main.Button3.PerformClick()
+        Assert.Equal(id, MelriLio.mymodule.login_emp_id)
+        Assert.Equal("Sara", Pos.Main.lbl_emp_name.Text)
     End Sub
 
     <Fact>
