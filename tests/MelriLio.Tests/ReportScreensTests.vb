@@ -389,6 +389,19 @@ Public Class ReportScreensTests
         Assert.Contains("| 5.000 | 2.00000 |  | 10.000", text)
     End Sub
 
+    <Fact>
+    Public Sub Purchase_requests_lists_the_posted_requests_of_the_period_for_all_branches()
+        Pos.Query("INSERT INTO inv_transfere_header (doc_ref, document_type_id, doc_date, status, branch_master_id) VALUES (N'PR-5', 1, '2022-06-06', N'p', 1), (N'PR-6', 1, '2022-06-07', N'o', 1); " &
+                  "INSERT INTO inv_transfere_details (doc_id, doc_ref, item_master_id, qty, factor) SELECT doc_id, doc_ref, 1, 3, 2 FROM inv_transfere_header WHERE doc_ref IN (N'PR-5', N'PR-6')")
+        Dim f = OpenPage(617, #6/1/2022#, #6/30/2022#)
+
+        Dim text = Preview(f, "btn_preview_report")
+
+        Assert.Contains("Table load_inv_pr_report (1 rows)", text)
+        Assert.Contains("| PR-5 | 06/06/2022 00:00:00 |", text)
+        Assert.Contains("| 2.000 | 3.000 | 6.000 |", text)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Watch.Stop()
         Pos.Dispose()
