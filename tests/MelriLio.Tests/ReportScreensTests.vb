@@ -402,6 +402,31 @@ Public Class ReportScreensTests
         Assert.Contains("| 2.000 | 3.000 | 6.000 |", text)
     End Sub
 
+    <Fact>
+    Public Sub Goods_received_by_supplier_keeps_to_the_suppliers_picked()
+        Pos.Query("IF NOT EXISTS (SELECT 1 FROM inv_unit_master WHERE unit_master_id = 1) INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name) VALUES (1, N'Piece'); " &
+                  "IF NOT EXISTS (SELECT 1 FROM inv_item_master WHERE item_master_id = 1) INSERT INTO inv_item_master (item_master_id, item_master_en_name) VALUES (1, N'Burger'); " &
+                  "UPDATE inv_item_master SET unit_master_id = 1 WHERE item_master_id = 1; " &
+                  "INSERT INTO inventory_master (inventory_master_name, branch_master_id, company_master_id) VALUES (N'Main Store', 1, 1); " &
+                  "INSERT INTO pu_supplier_master (supplier_name_en) VALUES (N'North Mill'), (N'South Mill'); " &
+                  "INSERT INTO purchase_header (doc_ref, document_type_id, doc_date, branch_master_id, inventory_master_id, status, supplier_id, emp_id) " &
+                  "SELECT N'G-' + supplier_name_en, 5, '2022-07-07', 1, (SELECT MAX(inventory_master_id) FROM inventory_master), N'p', supplier_id, 1 FROM pu_supplier_master WHERE supplier_name_en LIKE N'% Mill'; " &
+                  "INSERT INTO purchase_details (doc_id, doc_ref, item_master_id, unit_master_id, qty, buy_price) SELECT doc_id, doc_ref, 1, 1, 8, 1.5 FROM purchase_header WHERE doc_ref LIKE N'G-%'")
+        Dim name = CStr(Pos.Query("SELECT form_name FROM sys_pages WHERE page_id = 620").Rows(0)(0))
+        Dim f = DirectCast(GetType(MelriLio.frmsplash).Assembly.CreateInstance("MelriLio." & name), Form)
+        f.Show()
+        Find(Of DateTimePicker)(f, "dt_fromdate").Value = #7/1/2022#
+        Find(Of DateTimePicker)(f, "dt_todate").Value = #7/31/2022#
+        ' what the supplier picker writes: the ids ticked, each followed by a comma
+        Find(Of TextBox)(f, "txt_supplier").Text = Pos.Query("SELECT supplier_id FROM pu_supplier_master WHERE supplier_name_en = N'South Mill'").Rows(0)(0).ToString() & ","
+
+        Dim text = Preview(f, "btn_preview_report")
+
+        Assert.Contains("Report: rpt_purchase_grn_report.rpt", text)
+        Assert.Contains("Table goods_receipt_note_report (1 rows)", text)
+        Assert.Contains("| G-South Mill | 07/07/2022 00:00:00 | South Mill |", text)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Watch.Stop()
         Pos.Dispose()
