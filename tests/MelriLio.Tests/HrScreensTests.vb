@@ -242,6 +242,17 @@ Public Class HrScreensTests
         g.EndEdit()
         Dim d = Pos.Query("SELECT emp_id, disc_amt, disc_per, max_amt FROM hr_employee_pos_discount").Rows(0)
         Assert.Equal({"1", "0.000", "15.000", "0.000"}, d.ItemArray.Select(Function(v) v.ToString()).ToArray())
+        ' The same employee picked again from the finder: asked, then set back to no discount.
+        WhenOpen(Function(x) TypeOf x Is MelriLio.pop_find,
+                 Sub(x)
+                     Dim p = DirectCast(x, MelriLio.pop_find)
+                     p.DataGridView1.CurrentCell = p.DataGridView1.Rows(0).Cells("emp_id")
+                     ' Under Mono this dialog's Select reports CanSelect False, so PerformClick does nothing.
+                     GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(p.btn_select, {EventArgs.Empty})
+                 End Sub)
+        f.Button1.PerformClick()
+        Assert.Contains("This employee name 'Administrator' already added before ,are you sure you want to update his discount to 0 value ?", Said)
+        Assert.Equal(0D, CDec(Pos.Query("SELECT disc_per FROM hr_employee_pos_discount WHERE emp_id = 1").Rows(0)(0)))
         ' Removed again: the row selected, Remove, Yes.
         g.Rows(0).Selected = True
         f.Button2.PerformClick()
