@@ -18,14 +18,16 @@ Public Class InstallNowTests
         Dim psi As New ProcessStartInfo("mono", """MaxSolution Backup Devices.exe""") With {.UseShellExecute = False, .WorkingDirectory = bin}
         psi.EnvironmentVariables("PATH") = Path.Combine(root.FullName, "stubs", "MsiExec", "bin", "Debug", "net48") & ":" & psi.EnvironmentVariables("PATH")
         Using p = Process.Start(psi)
-            Keys("Return")
-            Dim until = Now.AddSeconds(30)
+            ' A key sent while the box is still being drawn may be lost: each is sent again until it works.
+            Dim until = Now.AddSeconds(60)
             While Not File.Exists(log) AndAlso Now < until
-                Threading.Thread.Sleep(100)
+                Keys("Return")
+                Threading.Thread.Sleep(3000)
             End While
-            Threading.Thread.Sleep(1000)
-            Keys("Tab", "space")
-            Assert.True(p.WaitForExit(30000))
+            While Not p.WaitForExit(3000) AndAlso Now < until
+                Keys("Tab", "space")
+            End While
+            Assert.True(p.HasExited)
             Assert.Equal(0, p.ExitCode)
         End Using
         Dim asked = File.ReadAllText(log)
