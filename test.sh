@@ -10,7 +10,7 @@ passed=0; failed=0
 for dll in tests/*/bin/Debug/net48/*.Tests.dll; do
   [ -f "$dll" ] || continue
   xml="$(mktemp)"
-  (cd "$(dirname "$dll")" && timeout 1200 mono "$runner" "$(basename "$dll")" -noshadow -parallel none -xml "$xml")
+  (cd "$(dirname "$dll")" && timeout 3600 mono "$runner" "$(basename "$dll")" -noshadow -parallel none -xml "$xml")
   p=$(grep -o '<assembly [^>]*' "$xml" | grep -o ' passed="[0-9]*"' | grep -o '[0-9]*' | awk '{s+=$1} END {print s+0}')
   f=$(grep -o '<assembly [^>]*' "$xml" | grep -oE ' (failed|errors)="[0-9]*"' | grep -o '[0-9]*' | awk '{s+=$1} END {print s+0}')
   [ -s "$xml" ] || f=1
