@@ -427,6 +427,19 @@ Public Class ReportScreensTests
         Assert.Contains("| G-South Mill | 07/07/2022 00:00:00 | South Mill |", text)
     End Sub
 
+    <Fact>
+    Public Sub Stock_transfers_lists_the_period_s_posted_transfers_with_their_lines()
+        Pos.Query("INSERT INTO inv_transfere_header (doc_ref, document_type_id, doc_date, status, branch_master_id) VALUES (N'TR-1', 10, '2022-08-08', N'p', 1), (N'TR-2', 10, '2022-08-09', N'o', 1); " &
+                  "INSERT INTO inv_transfere_details (doc_id, doc_ref, item_master_id, qty, factor) SELECT doc_id, doc_ref, 1, 4, 1 FROM inv_transfere_header WHERE doc_ref LIKE N'TR-%'")
+        Dim f = OpenPage(622, #8/1/2022#, #8/31/2022#)
+
+        Dim text = Preview(f, "btn_preview_report")
+
+        Assert.Contains("Report: rpt_inv_transfere_header_by_doc_ref_branch_columns.rpt", text)
+        Assert.Contains("Table load_inv_transfere_header_report (1 rows)", text)
+        Assert.Contains("| TR-1 | 08/08/2022 00:00:00 |", text)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Watch.Stop()
         Pos.Dispose()
