@@ -440,6 +440,23 @@ Public Class ReportScreensTests
         Assert.Contains("| TR-1 | 08/08/2022 00:00:00 |", text)
     End Sub
 
+    <Fact>
+    Public Sub Purchases_lists_the_branch_s_posted_documents_of_the_period_with_their_items()
+        Pos.Query("IF NOT EXISTS (SELECT 1 FROM inv_item_master WHERE item_master_id = 1) INSERT INTO inv_item_master (item_master_id, item_master_en_name) VALUES (1, N'Burger'); " &
+                  "INSERT INTO inv_item_price_list (item_master_id, barcode_master_id, barcode) VALUES (1, 1, N'B-1'); " &
+                  "INSERT INTO pu_supplier_master (supplier_name_en) VALUES (N'East Farm'); " &
+                  "INSERT INTO purchase_header (doc_ref, document_type_id, doc_date, branch_master_id, status, supplier_id) SELECT N'P-1', 7, '2022-09-09', 1, N'p', supplier_id FROM pu_supplier_master WHERE supplier_name_en = N'East Farm'; " &
+                  "INSERT INTO purchase_details (doc_id, doc_ref, item_master_id, barcode_master_id, qty, buy_price) SELECT doc_id, doc_ref, 1, 1, 3, 4 FROM purchase_header WHERE doc_ref = N'P-1'")
+        Dim f = OpenPage(618, #9/1/2022#, #9/30/2022#)
+        Find(Of ComboBox)(f, "cmb_branch_master").SelectedValue = 1
+
+        Dim text = Preview(f, "btn_preview_report")
+
+        Assert.Contains("Table load_inv_pr_report (1 rows)", text)
+        Assert.Contains("East Farm | P-1 |", text)
+        Assert.Contains("| Burger | B-1 | 3.000 |", text)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Watch.Stop()
         Pos.Dispose()
