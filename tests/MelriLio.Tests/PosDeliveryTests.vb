@@ -112,6 +112,33 @@ Public Class PosDeliveryTests
     End Sub
 
     <Fact>
+    Public Sub Call_centre_softphone_registration_fails_and_a_call_is_refused()
+        ' The terminal's SIP extension, and at login the splash loads it and starts the softphone.
+        Pos.Query("INSERT INTO sys_call_centre_devices (device_name, display_name, domain_name, domain_port, force_register, register_name, register_pass, user_name, call_code) VALUES (N'Front desk', N'Desk', N'pbx.local', 5060, 1, N'201', N'x', N'201', N'')")
+        Pos.Query("UPDATE sys_pos_master SET call_centre_device_id = 1 WHERE sys_pos_id = 1")
+        MelriLio.My.MyProject.Forms.frmsplash.load_sys_call_centre_devices(1)
+        Pos.Main.Call_centre1.InitializeSoftPhone()
+        Dim shown As String = Nothing
+        OnTill(100D, Sub(till)
+                         till.Run_Function(10)
+                         Dim info = Application.OpenForms.OfType(Of MelriLio.frm_call_centre_information)().Single()
+                         shown = info.txt_device_id.Text & " " & info.txt_device_name.Text & " " & info.txt_extention.Text & " " & info.txt_domain.Text
+                         info.Button2.PerformClick()
+                         Dim dialer = Application.OpenForms.OfType(Of MelriLio.frm_call)().Single()
+                         Find(Of TextBox)(dialer, "TextBox1").Text = "36912345"
+                         Find(Of Button)(dialer, "btn_call").PerformClick()
+                         dialer.Close()
+                         info.Close()
+                     End Sub)
+
+        ' The Ozeki stand-in has no SIP stack: the line's registration ends in an error.
+        Assert.Equal(Ozeki.VoIP.RegState.Error, Pos.Main.Call_centre1.phoneLineInformation)
+        Assert.Equal("1 Front desk 201 pbx.local", shown)
+        Assert.Equal({"The phone line is not registered"}, Messages)
+        Assert.Equal(0, CInt(Pos.Query("SELECT COUNT(*) FROM sys_call_history_master").Rows(0)(0)))
+    End Sub
+
+    <Fact>
     Public Sub Caller_ID_shows_the_calling_customer_on_the_till()
         ' A customer whose address has the calling number, as the customer screen saves them.
         Pos.Query("INSERT INTO sl_customer_master (customer_id, customer_name_en, customer_name_ar) VALUES (N'C1', N'Sara Ali', N'')")
