@@ -1,7 +1,6 @@
 ' Back office, set-up and users (issue 13): each screen opened as frm_backoffice opens a page, by its
 ' sys_pages.form_name from the POS assembly, behind the licence check (PosBehindLicence); filled and
 ' its buttons pressed as a user would; then what the database holds and what the screen said.
-Imports System.Data.SqlClient
 
 Public Class SetupScreensTests
     Implements IDisposable
@@ -42,10 +41,15 @@ Public Class SetupScreensTests
         End While
     End Sub
 
+    ''' <summary>Raises an event of a control through its On... method, as the user's mouse or keyboard would.</summary>
+    Private Shared Sub Raise(target As Control, onEvent As String, e As EventArgs)
+        target.GetType().GetMethod(onEvent, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(target, {e})
+    End Sub
+
     ''' <summary>Double-clicks a grid row as a user would (the screens pick a row on DoubleClick).</summary>
     Private Shared Sub DoubleClickRow(grid As DataGridView, row As Integer)
         grid.CurrentCell = grid.Rows(row).Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
-        GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {EventArgs.Empty})
+        Raise(grid, "OnDoubleClick", EventArgs.Empty)
     End Sub
 
     ''' <summary>Picks an item of a combo by its value, as a user would (from no choice, so that the change is raised).</summary>
@@ -60,7 +64,7 @@ Public Class SetupScreensTests
 
     Private Shared Sub ClickCell(grid As DataGridView, row As Integer, column As String)
         grid.CurrentCell = grid.Rows(row).Cells(column)
-        GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {New DataGridViewCellEventArgs(grid.Columns(column).Index, row)})
+        Raise(grid, "OnCellClick", New DataGridViewCellEventArgs(grid.Columns(column).Index, row))
     End Sub
 
     Private Shared Function RowOf(grid As DataGridView, column As String, value As Object) As Integer
@@ -553,7 +557,7 @@ Public Class SetupScreensTests
         Assert.Equal("ID", Pos.Query("SELECT control_caption FROM sys_controls WHERE form_name = 'frm_tax_master' AND control_name = 'Label1'").Rows(0)(0))
         Dim row = RowOf(f.DataGridView1, "control_name", "Label1")
         f.DataGridView1.Rows(row).Cells("Arabic").Value = "Tax Name AR"
-        GetType(DataGridView).GetMethod("OnCellEndEdit", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.DataGridView1, {New DataGridViewCellEventArgs(f.DataGridView1.Columns("Arabic").Index, row)})
+        Raise(f.DataGridView1, "OnCellEndEdit", New DataGridViewCellEventArgs(f.DataGridView1.Columns("Arabic").Index, row))
         Assert.Equal({"ID", "Tax Name AR"}, Pos.Query("SELECT control_caption, control_caption_language FROM sys_control_translations WHERE form_name = 'frm_tax_master' AND control_name = 'Label1' AND language_master_id = 1").Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
         f.Close()
     End Sub
@@ -786,6 +790,36 @@ Public Class SetupScreensTests
         f.btn_delete.PerformClick()
         Assert.Equal(0, Pos.Query("SELECT COUNT(*) FROM sys_company_diagram WHERE company_diagram_id = 21").Rows(0)(0))
         Assert.Equal(0, Pos.Query("SELECT COUNT(*) FROM sys_section_component_master").Rows(0)(0))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Terminal_keeps_a_function_shortcut_key_and_its_receipt_settings()
+        Dim f = Open(Of MelriLio.frm_sys_pos_master)()
+        Pick(f.cmb_company_master, 1)
+        Pick(f.cmb_branch_master, 1)
+        ClickCell(f.DataGridView1, RowOf(f.DataGridView1, "sys_pos_id", 1), "sys_pos_name")
+        Pick(f.cmb_order_mode, 1)
+        Dim r = RowOf(f.dg_functions, "function_id", 1)
+        f.dg_functions.Rows(r).Cells("Visible").Value = True
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_get_keys,
+                 Sub(x)
+                     Raise(x, "OnKeyDown", New KeyEventArgs(Keys.F5))
+                     DirectCast(x, MelriLio.frm_get_keys).btn_ok.PerformClick()
+                 End Sub)
+        Raise(f.dg_functions, "OnCellDoubleClick", New DataGridViewCellEventArgs(f.dg_functions.Columns("short_cut_key").Index, r))
+        Assert.Equal("F5", f.dg_functions.Rows(r).Cells("short_cut_key").Value)
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_vat_settings,
+                 Sub(x)
+                     Dim d = DirectCast(x, MelriLio.frm_vat_settings)
+                     DirectCast(d.PropertyGrid1.SelectedObject, MelriLio.cls_receipt_settings).Global_Top_Margin = 12
+                     d.Button1.PerformClick()
+                 End Sub)
+        f.btn_printer_settings.PerformClick()
+        f.btn_update_record.PerformClick()
+        Assert.Equal("System Updated", Said.Last())
+        Assert.Equal("F5", Pos.Query("SELECT short_cut_key FROM pos_function_master WHERE function_id = 1").Rows(0)(0))
+        Assert.Contains("<Global_Top_Margin>12</Global_Top_Margin>", CStr(Pos.Query("SELECT printer_settings FROM sys_pos_master WHERE sys_pos_id = 1").Rows(0)(0)))
         f.Close()
     End Sub
 
