@@ -17,7 +17,7 @@ Partial Class frm_schedule
 
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()
-        Me.DateTimePicker1 = New System.Windows.Forms.DateTimePicker()
+        Me.DateTimePicker1 = New TimePicker()
         Me.btn_ok = New System.Windows.Forms.Button()
         Me.btn_cancel = New System.Windows.Forms.Button()
         Me.SuspendLayout()
@@ -65,7 +65,7 @@ Partial Class frm_schedule
         Me.ResumeLayout(False)
     End Sub
 
-    Friend WithEvents DateTimePicker1 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents DateTimePicker1 As TimePicker
     Friend WithEvents btn_ok As System.Windows.Forms.Button
     Friend WithEvents btn_cancel As System.Windows.Forms.Button
 End Class

@@ -823,6 +823,32 @@ Public Class SetupScreensTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub Studio_schedule_takes_a_time_slot()
+        Pos.Query("INSERT INTO sys_company_diagram (company_diagram_id, company_diagram_type_id, company_diagram_en_name, company_diagram_ar_name, branch_master_id) VALUES (30, 10, 'Studio A', 'Studio A', 1)")
+        Dim f = Open(Of MelriLio.frm_sys_company_diagram)()
+        Pick(f.cmb_company_master, 1)
+        Pick(f.cmb_branch_master, 1)
+        f.TreeView1.SelectedNode = f.TreeView1.Nodes.Find("30", True).Single()
+        Assert.Equal("Edit Schedule", f.btn_edit_components.Text)
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_studio_schedule,
+                 Sub(x)
+                     Dim d = DirectCast(x, MelriLio.frm_studio_schedule)
+                     WhenOpen(Function(y) TypeOf y Is MelriLio.frm_schedule,
+                              Sub(y)
+                                  DirectCast(y, MelriLio.frm_schedule).DateTimePicker1.Value = #2027-01-01 18:30#
+                                  DirectCast(y, MelriLio.frm_schedule).btn_ok.PerformClick()
+                              End Sub)
+                     d.Button1.PerformClick()
+                     d.txt_studio_name.Text = "Studio A"
+                     d.Button2.PerformClick()
+                 End Sub)
+        f.btn_edit_components.PerformClick()
+        f.btn_update_record.PerformClick()
+        Assert.Equal({"Studio A:18:30"}, Pos.Query("SELECT section_component_en_caption, from_time FROM sys_studio_schedule_master WHERE company_diagram_id = 30").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString() & ":" & r(1).ToString()).ToArray())
+        f.Close()
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Boxes.Stop()
         Pos.Dispose()
