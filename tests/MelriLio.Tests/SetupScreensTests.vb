@@ -849,6 +849,24 @@ Public Class SetupScreensTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub Branch_address_is_kept()
+        Dim f = Open(Of MelriLio.frm_sys_branch_master)()
+        Pick(f.cmb_company_master, 1)
+        DoubleClickRow(f.DataGridView1, RowOf(f.DataGridView1, "branch_master_id", 1))
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_sys_address_master,
+                 Sub(x)
+                     Dim d = DirectCast(x, MelriLio.frm_sys_address_master)
+                     d.txt_block.Text = "338"
+                     d.txt_road.Text = "3803"
+                     d.txt_phone.Text = "17000000"
+                     d.btn_save_record.PerformClick()
+                 End Sub)
+        f.btn_edit.PerformClick()
+        Assert.Equal({"338", "3803", "17000000"}, Pos.Query("SELECT block, road, phone FROM vw_addresses WHERE objectid = '1' AND address_type_id = 5").Rows.Cast(Of DataRow).Single().ItemArray.Select(Function(v) v.ToString()).ToArray())
+        f.Close()
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Boxes.Stop()
         Pos.Dispose()
