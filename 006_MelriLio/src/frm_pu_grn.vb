@@ -1020,7 +1020,7 @@ Public Class frm_pu_grn
             frm_trans.cmb_to_branch.SelectedValue = frm_sel_branch.cmb_branch_master.SelectedValue
             frm_trans.cmb_to_warehouse.SelectedValue = frm_sel_branch.cmb_warehouse.SelectedValue
             For Each row_details As DataRow In dst_doc.Tables("details").Rows
-                Dim tran_id As Integer = get_new_tran_id()
+                Dim tran_id As Integer = frm_trans.get_new_tran_id()
                 ' The average cost is looked up for the destination branch and warehouse.
                 Dim avg_cost As Decimal = frm_trans.get_item_avg_cost(row_details.Item("item_master_id"), frm_sel_branch.cmb_branch_master.SelectedValue, frm_sel_branch.cmb_warehouse.SelectedValue)
                 frm_trans.Add_Item(row_details.Item("item_master_en_name"), row_details.Item("item_master_ar_name"), row_details.Item("unit_master_en_name"), row_details.Item("unit_master_ar_name"), row_details.Item("barcode"), row_details.Item("qty"), tran_id, row_details.Item("item_master_id"), row_details.Item("barcode_master_id"), row_details.Item("unit_master_id"), 0, row_details.Item("factor"), row_details.Item("from_tran_id"), "new", avg_cost, "")

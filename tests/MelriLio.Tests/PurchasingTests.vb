@@ -500,6 +500,37 @@ Public Class PurchasingTests
         Assert.False(f.btn_update_record.Enabled)
     End Sub
 
+    <Fact>
+    Public Sub Goods_received_are_copied_into_a_transfer_a_line_each()
+        StockItems()
+        Pos.Query("INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, on_hand_qty, active) VALUES (8, N'Sugar', N'سكر', 1, 0, 1)")
+        Pos.Query("INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, unit_master_id, factor, active) VALUES (2, 8, N'6282', 1, 1, 1)")
+        Dim harbour = CInt(Pos.Query("INSERT INTO sys_branch_master (company_master_id, branch_master_en_name, branch_master_ar_name) VALUES (1, N'Harbour', N'الميناء'); SELECT SCOPE_IDENTITY()").Rows(0)(0))
+        Pos.Query("INSERT INTO inventory_master (inventory_master_name, branch_master_id, company_master_id) VALUES (N'Harbour store', @p0, 1)", harbour)
+        Dim supplier_id = Supplier("Gulf Flour Mills")
+        Dim f = OpenPage(Of frm_pu_grn)(306)
+        f.cmb_warehouse.SelectedIndex = 0
+        f.cmb_supplier.SelectedValue = supplier_id
+        PickItem("Flour", "10")
+        f.btn_sub_add.PerformClick()
+        PickItem("Sugar", "4")
+        f.btn_sub_add.PerformClick()
+        WhenOpen(Function(d) TypeOf d Is frm_select_branch,
+                 Sub(d)
+                     Dim pick = DirectCast(d, frm_select_branch)
+                     pick.cmb_branch_master.SelectedValue = harbour
+                     pick.cmb_warehouse.SelectedIndex = 0
+                     pick.Button6.PerformClick()
+                 End Sub)
+        Answer("yes", "ok")
+        f.btn_transfere.PerformClick()
+
+        Dim t = Application.OpenForms.OfType(Of frm_inv_transfer)().Single()
+        Dim lines = t.dg_grn_details.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("item_master_en_name").Value & ":" & CDec(r.Cells("qty").Value).ToString("0") & ":" & CStr(r.Cells("tran_id").Value)).ToArray()
+        Assert.Equal({"Flour:10:1", "Sugar:4:2"}, lines)
+        t.Close()
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Pos.Dispose()
     End Sub
