@@ -867,6 +867,34 @@ Public Class SetupScreensTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub Kitchen_printer_prints_the_groups_checked_and_drops_one()
+        Pos.Query("INSERT INTO inv_specifications_master (specifications_id, specifications_en_name, specifications_ar_name, active, sort) VALUES (1, 'Burgers', 'Burgers', 1, 1), (2, 'Drinks', 'Drinks', 1, 2)")
+        Pos.Query("INSERT INTO pos_kitchen_printer_master (pos_kitchen_printer_name, pos_kitchen_printer_path, branch_master_id) VALUES ('Grill', 'GrillPrinter', 1)")
+        Dim f = Open(Of MelriLio.frm_pos_kitchen_printer_master)()
+        Pick(f.cmb_company, 1)
+        Pick(f.cmb_branches, 1)
+        f.DataGridView1.CurrentCell = f.DataGridView1.Rows(RowOf(f.DataGridView1, "pos_kitchen_printer_name", "Grill")).Cells("pos_kitchen_printer_name")
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_load_pos_groups,
+                 Sub(x)
+                     Dim d = DirectCast(x, MelriLio.frm_load_pos_groups)
+                     For Each n As TreeNode In d.TreeView1.Nodes
+                         n.Checked = True
+                     Next
+                     d.Button1.PerformClick()
+                 End Sub)
+        f.Button1.PerformClick()
+        Dim groups = Function() Pos.Query("SELECT s.specifications_en_name FROM pos_kitchen_printer_items k INNER JOIN inv_specifications_master s ON s.specifications_id = k.specifications_id ORDER BY 1").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray()
+        Assert.Equal({"Burgers", "Drinks"}, groups())
+
+        f.dg_groups.CurrentCell = f.dg_groups.Rows(RowOf(f.dg_groups, "specifications_en_name", "Drinks")).Cells("specifications_en_name")
+        Answer = "yes"
+        f.Button2.PerformClick()
+        Assert.Equal({"Burgers"}, groups())
+        Assert.Equal(1, f.dg_groups.Rows.Count)
+        f.Close()
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Boxes.Stop()
         Pos.Dispose()
