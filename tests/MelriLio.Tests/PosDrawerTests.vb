@@ -141,6 +141,36 @@ Public Class PosDrawerTests
         Dim by_type = Pos.Query("SELECT value_type, payment_type_value FROM pos_open_drawer_summary_payment_type WHERE branch_payment_type_id = 1 ORDER BY value_type").Rows.Cast(Of DataRow).Select(Function(r) r(0) & "=" & CDec(r(1)).ToString("0.###", Globalization.CultureInfo.InvariantCulture)).ToArray()
         Assert.Equal({"c=110", "o=100", "s=0"}, by_type)
     End Sub
+    <Fact>
+    Public Sub X_report_mail_carries_the_shift_report_to_the_recipients_of_the_mail_settings()
+        ' The branch's mail settings (parameter 38, encrypted: id;pass;host;port;ssl;send;;recipients),
+        ' as the e-mail settings screen keeps them. Closing a shift mails the report only when the
+        ' Internet check passes, so the mail step is run here as the closing screen runs it.
+        Pos.Query("INSERT INTO sys_parameter_value (company_master_id, branch_master_id, sys_parameter_id, value) VALUES (1, 1, 38, @p0)", MaxSecurity.MySecurity.Crypt("pos;pw;smtp.local;25;False;True;;boss@acme.test,manager@acme.test"))
+        Dim drop = IO.Path.Combine(Spool, "mail")
+        Environment.SetEnvironmentVariable("MAXMAIL_DROP", drop)
+        Dim answer As String = Nothing, html As String = Nothing
+        OnTill(100D, Sub(till)
+                         Pos.Query("INSERT INTO pos_cash_trans (doc_id, sales_date, emp_id, amt, descr, pay_id, pay_type, branch_master_id, company_master_id, open_drawer_master_id, pos_shift_id) VALUES (1, getdate(), 1, 7.5, N'milk', 2, N'Cash Out', 1, 1, 1, 1)")
+                         html = New MelriLio.cls_new_shift_report().GetHTML(1, 1, "Main Branch")
+                         Dim sending = New MelriLio.frm_closing_drawer().Sendmail(html)
+                         Do Until sending.IsCompleted
+                             Application.DoEvents()
+                         Loop
+                         answer = sending.Result
+                     End Sub)
+
+        Assert.Empty(Messages)
+        Assert.Equal("Email Sent successfully", answer)
+        ' The X report: the drawer's cashier and its cash in/out lines.
+        Assert.Contains("Administrator", html)
+        Assert.Contains("milk", html)
+        Dim mail = IO.File.ReadAllText(IO.Directory.GetFiles(drop, "*.eml").Single())
+        Assert.Contains("boss@acme.test", mail)
+        Assert.Contains("manager@acme.test", mail)
+        Assert.Contains("report.html", mail)
+    End Sub
+
     ''' <summary>Answers the main screen's login after the till has closed the shift.</summary>
     Private Sub LoginAfterClose()
         WhenOpen(Function(f) TypeOf f Is MelriLio.frm_privilage_login,
