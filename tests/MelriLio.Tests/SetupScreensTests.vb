@@ -895,6 +895,29 @@ Public Class SetupScreensTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub Section_editor_adds_a_table_to_the_section()
+        Pos.Query("INSERT INTO sys_company_diagram (company_diagram_id, company_diagram_type_id, company_diagram_en_name, company_diagram_ar_name, branch_master_id) VALUES (21, 6, 'Hall', 'Hall', 1)")
+        Pos.Query("INSERT INTO sys_section_component_master (section_component_id, company_diagram_id, section_component_type_id, section_component_en_caption, loc_x, loc_y, size_width, size_height) VALUES (1, 21, 1, 'T1', 10, 10, 80, 80)")
+        Dim f = Open(Of MelriLio.frm_sys_company_diagram)()
+        Pick(f.cmb_company_master, 1)
+        f.TreeView1.SelectedNode = f.TreeView1.Nodes.Find("21", True).Single()
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_section_components,
+                 Sub(x)
+                     Dim d = DirectCast(x, MelriLio.frm_section_components)
+                     ' The Hall section's button, clicked.
+                     Dim sections = d.Usr_functions1.pos_function_button1
+                     Raise(sections, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+                     d.Button1.PerformClick()
+                     d.btn_save.PerformClick()
+                     d.btnclose.PerformClick()
+                 End Sub)
+        f.btn_edit_components.PerformClick()
+        Assert.Contains("Design saved", Said)
+        Assert.Equal({"New:100", "T1:80"}, Pos.Query("SELECT section_component_en_caption, size_width FROM sys_section_component_master WHERE company_diagram_id = 21 ORDER BY 1").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString() & ":" & r(1).ToString()).ToArray())
+        f.Close()
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Boxes.Stop()
         Pos.Dispose()
