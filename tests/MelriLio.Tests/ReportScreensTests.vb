@@ -9,6 +9,7 @@ Public Class ReportScreensTests
     Private ReadOnly Pos As New PosBehindLicence
     Private ReadOnly Shown As New List(Of String)
     Private ReadOnly Watch As New Timer With {.Interval = 100}
+    Private ReadOnly Before As List(Of Form) = Application.OpenForms.Cast(Of Form)().ToList()
 
     Public Sub New()
         ' The screens report an error in the program's own message form (frmmessage): it is noted and closed.
@@ -459,6 +460,10 @@ Public Class ReportScreensTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Watch.Stop()
+        ' The screens and previews this test opened go, so that no later test finds them open.
+        For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) Not Before.Contains(x) AndAlso Not TypeOf x Is MelriLio.frm_new_main AndAlso Not TypeOf x Is MelriLio.frmsplash).ToList()
+            f.Dispose()
+        Next
         Pos.Dispose()
     End Sub
 End Class

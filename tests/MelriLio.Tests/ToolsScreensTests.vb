@@ -12,6 +12,7 @@ Public Class ToolsScreensTests
     Private ReadOnly Pos As New PosBehindLicence
     Private ReadOnly Shown As New List(Of String)
     Private ReadOnly Watch As New Timer With {.Interval = 100}
+    Private ReadOnly Before As List(Of Form) = Application.OpenForms.Cast(Of Form)().ToList()
 
     Public Sub New()
         ' Messages, in the program's own message form (frmmessage) or a message box, are noted and closed.
@@ -194,6 +195,10 @@ Public Class ToolsScreensTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Watch.Stop()
+        ' The screens and previews this test opened go, so that no later test finds them open.
+        For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) Not Before.Contains(x) AndAlso Not TypeOf x Is MelriLio.frm_new_main AndAlso Not TypeOf x Is MelriLio.frmsplash).ToList()
+            f.Dispose()
+        Next
         Pos.Dispose()
     End Sub
 End Class
