@@ -12,7 +12,8 @@
 '    answered as a user would (POS name "Till 1", the first company and branch); Start_Pos again, as
 '    the splash does after registering; frm_login answered with the admin's password; then
 '    frm_new_main is shown, as the program shows its main form after the splash.
-' A message box shown on the way is closed and fails the start (the exception names it).
+' A message shown on the way (the program's MsgBox, frmmessage, or a MessageBox) is closed and fails
+' the start (the exception names it).
 '   Using pos As New PosBehindLicence()
 '     pos.Main.btn_backoffice.PerformClick()                 ' (through FormDriver.WhenOpen)
 '     Assert.Equal(1, pos.Query("SELECT COUNT(*) FROM sys_pos_master WHERE sys_pos_name = @p0", "Till 1").Rows(0)(0))
@@ -38,8 +39,9 @@ Public Class PosBehindLicence
     Dim messages As New List(Of String)
     Dim tm As New Timer With {.Interval = 100, .Enabled = True}
     AddHandler tm.Tick, Sub()
-                          For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType().Name = "MessageBoxForm" AndAlso x.Visible).ToList()
-                            messages.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
+                          For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso (TypeOf x Is MelriLio.frmmessage OrElse x.GetType().Name = "MessageBoxForm")).ToList()
+                            messages.Add(If(TypeOf f Is MelriLio.frmmessage, DirectCast(f, MelriLio.frmmessage).LinkLabel1.Text,
+                                            CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))))
                             f.Close()
                           Next
                         End Sub
