@@ -51,6 +51,8 @@ Public Class PosBehindLicence
       ' Its Load runs steps 1-6, which end at the licence refusal; here they stand done.
       RemoveHandler splash.Load, AddressOf splash.frmsplash_Load
       IO.Directory.CreateDirectory(MelriLio.mymodule.temp_dir)
+      ' With more than one REST profile the POS asks which one (a dialog): here it must be the wizard's alone.
+      If New SelreFen.MyRegistery().Get_All_Connections("REST").Count <> 1 Then Throw New InvalidOperationException("Another REST connection profile is saved; remove it first.")
       If Not MelriLio.conn.load_connection_file() Then Throw New InvalidOperationException("No REST connection profile.")
       splash.Green = New syslic.solvilor(MelriLio.conn.selectedConnection, "REST")
       splash.Device_Id = splash.Green.Get_Device_ID()
