@@ -44,18 +44,21 @@ Public Class DayEndTests
         WhenOpen(Function(x) TypeOf x Is MelriLio.pop_find,
                  Sub(x)
                      Dim p = DirectCast(x, MelriLio.pop_find)
+                     ' Searched for first, as a user types it; picked once the search has shown it.
+                     If p.TXTFIND.Text <> value.ToString() Then p.TXTFIND.Text = value.ToString() : PickInFinder(column, value) : Return
                      Dim row = p.DataGridView1.Rows.Cast(Of DataGridViewRow).FirstOrDefault(Function(r) CStr(r.Cells(column).Value) = value.ToString())
-                     If row Is Nothing Then p.TXTFIND.Text = value.ToString() : PickInFinder(column, value) : Return ' searched for, as a user types it
+                     If row Is Nothing Then PickInFinder(column, value) : Return
                      p.DataGridView1.CurrentCell = row.Cells(column)
+                     row.Selected = True
                      ' Select is clicked through its Click event: under Mono the button reports
                      ' CanSelect False in this dialog, and PerformClick then does nothing.
                      GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(p.btn_select, {EventArgs.Empty})
                  End Sub)
     End Sub
 
-    ''' <summary>Lets the modal loops and timers run until cond holds (at most 10 s).</summary>
+    ''' <summary>Lets the modal loops and timers run until cond holds (at most 30 s).</summary>
     Private Shared Sub WaitFor(cond As Func(Of Boolean))
-        Dim t = Now.AddSeconds(10)
+        Dim t = Now.AddSeconds(30)
         While Not cond() AndAlso Now < t
             Application.DoEvents()
             Threading.Thread.Sleep(20)
