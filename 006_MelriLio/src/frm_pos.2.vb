@@ -423,8 +423,8 @@ Partial Public Class frm_pos
                 total = Format(CDec(sub_total) + Service_Charge, currency_format)
                 Dim Discount_Amt As Double = 0
                 If dst_job_order.Tables("tran").Rows.Count > 0 Then
-                    ' The discount stored and shown comes from the first line's line_discount.
-                    Discount_Amt = IsNull(dst_job_order.Tables("tran").Rows(0).Item("line_discount"), 0)
+                    ' The discount stored and shown is the sum of the lines' discounts.
+                    Discount_Amt = IsNull(dst_job_order.Tables("tran").Compute("sum(line_discount)", ""), 0)
                 End If
                 If dst_job_order.Tables("order").Rows.Count > 0 Then
                     dst_job_order.Tables("order").Rows(0).Item("job_order_amt") = total

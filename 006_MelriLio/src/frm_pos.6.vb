@@ -557,7 +557,7 @@ Partial Public Class frm_pos
                     Update_Row_Prices(job_order_tran_id, job_order_origianl_row("line_discount"), 0)
                     select_grid_row(job_order_tran_id)
                 Else
-                    btn_qty.Text = frm.TextBox1.Text
+                    btn_price.Text = frm.TextBox1.Text
                     update_job_total()
                 End If
             End If
@@ -581,7 +581,7 @@ Partial Public Class frm_pos
                         Update_Row_Prices(job_order_tran_id, job_order_origianl_row("line_discount"), 0)
                         select_grid_row(job_order_tran_id)
                     Else
-                        btn_qty.Text = frm.TextBox1.Text
+                        btn_price.Text = frm.TextBox1.Text
                         update_job_total()
                     End If
                 End If

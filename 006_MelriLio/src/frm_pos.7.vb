@@ -503,8 +503,11 @@ clean:
         End If
 
     End Sub
+    ''' <summary>The order discount: the percentage taken off every line, as a line discount of all.</summary>
     Public Sub ApplyDiscountToAll(ByVal disc_val As Double)
-
+        For Each row As DataGridViewRow In dg_order_details.Rows
+            Apply_Line_Discount(row, disc_val)
+        Next
     End Sub
 
     ''' <summary>

@@ -1,0 +1,443 @@
+' The POS screen (frm_pos) behind the licence check (PosBehindLicence), driven as a cashier drives it
+' from frm_new_main's Point Of Sale button: the menu's group and item buttons, the function buttons
+' (dispatched by id in frm_pos.7.vb) and the dialogs they open. Each test reads back the order rows,
+' the report stand-in's spool (kitchen tickets, receipts, stickers) and what the screen shows.
+' The menu: group "Sandwiches" with "Falafel wrap" (10.000, VAT 15% added: 11.500) and "Mint tea"
+' (4.000, no VAT); the kitchen printer "Grill" takes the group; the take-away mode of the seeds.
+Imports System.IO
+
+Public Class PosScreenTests
+    Implements IDisposable
+
+    Private ReadOnly Pos As New PosBehindLicence
+    Private ReadOnly Cashier As New CupsPrinter, Grill As New CupsPrinter
+    Private ReadOnly Spool As String = Path.Combine(Path.GetTempPath(), "pos-spool-" & Guid.NewGuid().ToString("N").Substring(0, 8))
+    ''' <summary>The program's message boxes (frmmessage) shown during a test, answered Yes/Ok.</summary>
+    Private ReadOnly Messages As New List(Of String)
+    ''' <summary>What the balance box after a payment showed (bill, paid, balance); it is clicked away.</summary>
+    Private Balance As String
+    Private ReadOnly Watch As New Timer With {.Interval = 100}
+
+    Public Sub New()
+        Environment.SetEnvironmentVariable("REPORT_SPOOL", Spool)
+        ' The receipt and sticker printers are made the default through the PrintUI stand-in; the
+        ' drawer kick (c:\escapes.txt, "print") goes to the DOS print stand-in.
+        Dim stubs = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(GetType(PosScreenTests).Assembly.Location), "..", "..", "..", "..", "..", "stubs"))
+        For Each stub In {"PrintUI", "DosPrint"}
+            Dim dir = Path.Combine(stubs, stub, "bin", "Debug", "net48")
+            If Not Environment.GetEnvironmentVariable("PATH").Contains(dir) Then Environment.SetEnvironmentVariable("PATH", dir & Path.PathSeparator & Environment.GetEnvironmentVariable("PATH"))
+        Next
+        Directory.CreateDirectory("c:")
+        Pos.Query("INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name) VALUES (1, N'Piece', N'Piece');
+            INSERT INTO sys_tax_master (tax_en_name, tax_ar_name, percentage) VALUES (N'VAT', N'VAT', 15);
+            INSERT INTO sys_tax_group_master (tax_group_id, tax_group_en_name, tax_group_ar_name) VALUES (1, N'VAT 15', N'VAT 15');
+            INSERT INTO sys_tax_group_details (tax_group_id, tax_id) VALUES (1, 1);
+            INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, specifications_ar_name, sort) VALUES (11, 0, N'Sandwiches', N'Sandwiches', 1);
+            INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, tax_group_id, vat_mode) VALUES (101, N'Falafel wrap', N'Falafel wrap', 1, 1, 1), (102, N'Mint tea', N'Mint tea', 1, 0, 0);
+            INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) VALUES (101, 11), (102, 11);
+            INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, barcode_name, unit_master_id, factor) VALUES (1, 101, N'6001', N'', 1, 1), (2, 102, N'6002', N'', 1, 1);
+            INSERT INTO inv_item_price_list (item_master_id, barcode_master_id, price_list_master_id, barcode, unit_master_id, factor, sales_price, net_price) VALUES (101, 1, 1, N'6001', 1, 1, 10, 10), (102, 2, 1, N'6002', 1, 1, 4, 4);
+            INSERT INTO pos_kitchen_printer_master (pos_kitchen_printer_name, pos_kitchen_printer_path, printer_design_id, branch_master_id) VALUES (N'Grill', @p1, 2, 1);
+            INSERT INTO pos_kitchen_printer_items (pos_kitchen_printer_id, specifications_id) VALUES (1, 11);
+            DELETE FROM sys_parameter_value WHERE sys_parameter_id = 24; DELETE FROM sys_pos_parameter_value WHERE sys_parameter_id IN (17, 21, 27);
+            INSERT INTO sys_parameter_value (company_master_id, branch_master_id, sys_parameter_id, value) VALUES (1, 1, 24, N'1');
+            INSERT INTO sys_pos_parameter_value (sys_pos_id, branch_master_id, company_master_id, sys_parameter_id, value) VALUES (1, 1, 1, 17, @p0), (1, 1, 1, 21, N'1'), (1, 1, 1, 27, N'1');
+            INSERT INTO pos_functions (pos_id, function_id) SELECT 1, function_id FROM pos_function_master;
+            UPDATE sys_pos_master SET function_column_count = 8, function_row_count = 3 WHERE sys_pos_id = 1;
+            INSERT INTO sl_customer_master (customer_id, customer_name_en, customer_name_ar) VALUES (N'1', N'Huda Saleh', N'Huda Saleh');
+            INSERT INTO pos_shift_master (pos_shift_id, pos_shift_date, status, branch_master_id, company_master_id, emp_id, sys_pos_id) VALUES (1, CONVERT(date, GETDATE()), 1, 1, 1, 1, 1);
+            INSERT INTO pos_open_drawer_master (open_drawer_master_id, pos_shift_id, emp_id, sys_pos_id, status, open_time, sales_date, branch_master_id, company_master_id) VALUES (1, 1, 1, 1, 1, GETDATE(), CONVERT(date, GETDATE()), 1, 1);", Cashier.Name, Grill.Name)
+        ' The menu, printers and parameters are read at login: the cashier logs in again.
+        WhenOpen(Function(f) TypeOf f Is MelriLio.frm_login, Sub(f)
+                                                                Find(Of TextBox)(f, "txt_password").Text = PosBehindLicence.Password
+                                                                Find(Of Button)(f, "btn_ok").PerformClick()
+                                                            End Sub)
+        MelriLio.My.MyProject.Forms.frmsplash.Login()
+        AddHandler Watch.Tick, Sub()
+                                   For Each f In Application.OpenForms.OfType(Of MelriLio.frmmessage)().Where(Function(x) x.Visible AndAlso x.Tag Is Nothing).ToList()
+                                       f.Tag = "answered"
+                                       Messages.Add(f.LinkLabel1.Text)
+                                       If f.yes.Visible Then f.yes.PerformClick() Else f.ok.PerformClick()
+                                   Next
+                                   For Each f In Application.OpenForms.OfType(Of MelriLio.frm_payment_balance)().Where(Function(x) x.Visible AndAlso x.Tag Is Nothing).ToList()
+                                       f.Tag = "clicked"
+                                       ' It runs its own message loop on another thread (FadeOut): the click goes there.
+                                       f.Invoke(Sub()
+                                                    Balance = f.txt_total_bill.Text & " " & f.txt_paid.Text & " " & f.txt_balance_due.Text
+                                                    f.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
+                                                End Sub)
+                                   Next
+                               End Sub
+        Watch.Start()
+    End Sub
+
+    ''' <summary>Opens the POS screen from the main form and runs act on it once it has loaded.</summary>
+    Private Sub OnPos(act As Action(Of MelriLio.frm_pos))
+        Dim failure As Exception = Nothing
+        WhenOpen(Function(f) TypeOf f Is MelriLio.frm_pos AndAlso CType(f, MelriLio.frm_pos).Is_loaded AndAlso Not CType(f, MelriLio.frm_pos).frmwait.Visible,
+                 Sub(f)
+                     Try
+                         act(CType(f, MelriLio.frm_pos))
+                     Catch ex As Exception
+                         failure = ex
+                     End Try
+                     f.Close()
+                 End Sub)
+        Pos.Main.btn_pos.PerformClick()
+        If failure IsNot Nothing Then Throw New Exception("On the POS screen: " & failure.Message, failure)
+    End Sub
+
+    ''' <summary>A mouse click on the cell of a button grid (pos_menu_button / pos_function_button) whose row fits.</summary>
+    Private Shared Sub Press(grid As Control, fits As Func(Of DataRow, Boolean))
+        Dim items = CType(grid.GetType().GetProperty("Items").GetValue(grid), IEnumerable).Cast(Of Object)()
+        Dim cell = items.First(Function(i) i.Item_Data IsNot Nothing AndAlso fits(CType(i.Item_Data, DataRow)))
+        Dim r As Drawing.Rectangle = cell.Rec
+        grid.GetType().GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {New MouseEventArgs(MouseButtons.Left, 1, r.X + 2, r.Y + 2, 0)})
+    End Sub
+
+    Private Shared Sub Item(p As MelriLio.frm_pos, group As String, name As String)
+        Press(p.Usr_menu_groups.Pos_menu_button1, Function(r) CStr(r("specifications_en_name")) = group)
+        Press(p.Usr_menu1.Pos_menu_button1, Function(r) CStr(r("item_master_en_name")) = name)
+    End Sub
+
+    Private Shared Sub Fn(p As MelriLio.frm_pos, function_id As Integer)
+        Press(p.Usr_functions1.pos_function_button1, Function(r) CInt(r("function_id")) = function_id)
+    End Sub
+
+    ''' <summary>An order-mode button of a dialog's mode bar (Usr_functions1).</summary>
+    Private Shared Sub Mode(f As Form, name As String)
+        Press(Find(Of MelriLio.pos_function_button)(f, "pos_function_button1"), Function(r) CStr(r("job_order_mode_en_name")) = name)
+    End Sub
+
+    ''' <summary>The payment dialog, answered with this amount tendered and Save and Print.</summary>
+    Private Shared Sub PayWhenAsked(amount As String, Optional seen As Action(Of MelriLio.frm_pos_job_payment) = Nothing)
+        WhenOpen(Function(f) TypeOf f Is MelriLio.frm_pos_job_payment, Sub(f)
+                                                                          Dim pay = CType(f, MelriLio.frm_pos_job_payment)
+                                                                          pay.txt_collect.Text = amount
+                                                                          pay.btn_save_print.PerformClick()
+                                                                          If seen IsNot Nothing Then seen(pay)
+                                                                      End Sub)
+    End Sub
+
+    Private Function Printed(printer As String) As String
+        Dim f = Path.Combine(Spool, printer & ".txt")
+        Return If(File.Exists(f), File.ReadAllText(f), "")
+    End Function
+
+    <Fact>
+    Public Sub Order_entry_and_Done_save_the_order_and_send_its_kitchen_ticket()
+        OnPos(Sub(p)
+                  Item(p, "Sandwiches", "Falafel wrap")
+                  Item(p, "Sandwiches", "Mint tea")
+                  Assert.Equal("15.500", p.txt_total_bill.Text)
+                  Assert.Equal("1.500", p.btn_vat.Text)
+                  Fn(p, 1)
+                  Assert.Equal(0, p.dst_job_order.Tables("tran").Rows.Count)
+              End Sub)
+        Dim order = Pos.Query("SELECT job_order_id, job_order_amt, vat_amt, fire, paid_status, job_order_mode_id FROM pos_job_order_master").Rows.Cast(Of DataRow).Single()
+        Assert.Equal({"15.500", "1.500", "1", "0", "1"}, {order("job_order_amt"), order("vat_amt"), order("fire"), order("paid_status"), order("job_order_mode_id")}.Select(Function(v) v.ToString()).ToArray())
+        WaitFor(Function() Pos.Query("SELECT * FROM pos_job_order_tran WHERE printed = 1").Rows.Count = 2)
+        Dim lines = Pos.Query("SELECT item_master_en_name, qty, net_price FROM pos_job_order_tran ORDER BY job_order_tran_id").Rows.Cast(Of DataRow).Select(Function(r) $"{CStr(r(0)).Trim()} {r(1)} {r(2)}").ToArray()
+        Assert.Equal({"Falafel wrap 1.000 11.500", "Mint tea 1.000 4.000"}, lines)
+        Assert.Contains("printer = Grill", Printed(Grill.Name))
+        Assert.Contains("Mint tea", Printed(Grill.Name))
+        Assert.Contains("header = Bill Copy", Printed(Cashier.Name))
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
+    Public Sub Collect_takes_the_payment_closes_the_order_and_prints_the_receipt()
+        Dim change As String = Nothing
+        OnPos(Sub(p)
+                  Item(p, "Sandwiches", "Falafel wrap")
+                  Item(p, "Sandwiches", "Mint tea")
+                  PayWhenAsked("20", Sub(dlg) change = dlg.txt_total_balance.Text)
+                  Fn(p, 7)
+                  WaitBalance()
+              End Sub)
+        WaitBalance()
+        Assert.Equal("15.500 20.000 4.500", Balance)
+        Assert.Equal("4.500", change)
+        Dim order = Pos.Query("SELECT job_order_amt, paid_status FROM pos_job_order_master").Rows(0)
+        Assert.Equal({"15.500", "1"}, {order(0).ToString(), order(1).ToString()})
+        Dim pay = Pos.Query("SELECT paid, net_amt, branch_payment_type_id, open_drawer_master_id FROM pos_job_order_payment").Rows.Cast(Of DataRow).Single()
+        Assert.Equal({"20.000", "15.500", "1", "1"}, pay.ItemArray.Select(Function(v) v.ToString()).ToArray())
+        Dim receipt = Printed(Cashier.Name)
+        Assert.Contains("header = Receipt", receipt)
+        Assert.Contains("Table payment (1 rows)", receipt)
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
+    Public Sub Find_brings_an_order_back_and_Done_sends_only_the_added_line_to_the_kitchen()
+        OnPos(Sub(p)
+                  Item(p, "Sandwiches", "Falafel wrap")
+                  Fn(p, 1)
+                  WhenOpen(Function(f) TypeOf f Is MelriLio.frm_retrive_orders, Sub(f)
+                                                                                  Dim find = CType(f, MelriLio.frm_retrive_orders)
+                                                                                  Mode(find, "Take Away")
+                                                                                  find.dg_orders.Rows(0).Selected = True
+                                                                                  find.btn_retrieve.PerformClick()
+                                                                              End Sub)
+                  Fn(p, 2)
+                  Assert.Equal("11.500", p.txt_total_bill.Text)
+                  Item(p, "Sandwiches", "Mint tea")
+                  Fn(p, 1)
+              End Sub)
+        Dim order = Pos.Query("SELECT job_order_amt, fire FROM pos_job_order_master").Rows.Cast(Of DataRow).Single()
+        Assert.Equal({"15.500", "2"}, {order(0).ToString(), order(1).ToString()})
+        WaitFor(Function() Split(Printed(Grill.Name), "Report: rpt_kitchen.rpt").Length = 3)
+        WaitFor(Function() Pos.Query("SELECT * FROM pos_job_order_tran WHERE printed = 1").Rows.Count = 2)
+        Dim second = Split(Printed(Grill.Name), "Report: rpt_kitchen.rpt")(2)
+        Assert.Matches("Mint tea\s*\|[^\n]*", second)
+        Assert.DoesNotMatch("\| Grill \|[^\n]*Falafel", second)
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
+    Public Sub A_paid_line_is_returned_from_the_receipts_and_refunded()
+        OnPos(Sub(p)
+                  Item(p, "Sandwiches", "Falafel wrap")
+                  Item(p, "Sandwiches", "Mint tea")
+                  PayWhenAsked("20")
+                  Fn(p, 7)
+                  WaitBalance()
+                  WhenOpen(Function(f) TypeOf f Is MelriLio.frm_receipt, Sub(f)
+                                                                           Dim rc = CType(f, MelriLio.frm_receipt)
+                                                                           Mode(rc, "Take Away")
+                                                                           rc.dg_orders.Rows(0).Selected = True
+                                                                           WhenOpen(Function(g) TypeOf g Is MelriLio.frm_return_job_order, Sub(g)
+                                                                                                                                             Dim ret = CType(g, MelriLio.frm_return_job_order)
+                                                                                                                                             ret.Usr_bill2.dg_bill.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("item_master_en_name").Value).StartsWith("Falafel")).Selected = True
+                                                                                                                                             ret.btn_return.PerformClick()
+                                                                                                                                             Assert.Equal("11.500", ret.Usr_bill1.txt_total_bill.Text)
+                                                                                                                                             PayWhenAsked("11.500")
+                                                                                                                                             ret.btn_total.PerformClick()
+                                                                                                                                         End Sub)
+                                                                           rc.btn_return.PerformClick()
+                                                                           rc.Close()
+                                                                       End Sub)
+                  Fn(p, 4)
+              End Sub)
+        Dim ret_order = Pos.Query("SELECT job_order_amt, vat_amt, paid_status FROM pos_job_order_master WHERE pos_job_order_type_id = 2").Rows.Cast(Of DataRow).Single()
+        Assert.Equal({"-11.500", "-1.500", "1"}, ret_order.ItemArray.Select(Function(v) v.ToString()).ToArray())
+        Assert.Equal("-1.000", Pos.Query("SELECT qty FROM pos_job_order_tran t JOIN pos_job_order_master m ON m.job_order_id = t.job_order_id WHERE m.pos_job_order_type_id = 2").Rows(0)(0).ToString())
+        Assert.Equal("11.500", Pos.Query("SELECT net_amt FROM pos_job_order_payment WHERE pos_job_order_type_id = 2").Rows(0)(0).ToString())
+        Assert.Contains("header = Return Invoice", Printed(Cashier.Name))
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
+    Public Sub A_paid_receipt_is_printed_again_from_the_receipts()
+        OnPos(Sub(p)
+                  Item(p, "Sandwiches", "Mint tea")
+                  PayWhenAsked("4")
+                  Fn(p, 7)
+                  WaitBalance()
+                  WhenOpen(Function(f) TypeOf f Is MelriLio.frm_receipt, Sub(f)
+                                                                           Dim rc = CType(f, MelriLio.frm_receipt)
+                                                                           Mode(rc, "Take Away")
+                                                                           rc.dg_orders.Rows(0).Selected = True
+                                                                           rc.Button1.PerformClick()
+                                                                           rc.Close()
+                                                                       End Sub)
+                  Fn(p, 4)
+              End Sub)
+        Assert.Contains("header = Print Paid Receipt", Printed(Cashier.Name))
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
+    Public Sub Staff_food_saves_the_order_at_no_charge()
+        OnPos(Sub(p)
+                  Item(p, "Sandwiches", "Falafel wrap")
+                  Fn(p, 12)
+                  Assert.Equal("0.000", p.txt_total_bill.Text)
+                  Fn(p, 1)
+              End Sub)
+        Assert.Equal({"Are you sure you want to give full order as staff food?"}, Messages)
+        Assert.Equal("0.000", Pos.Query("SELECT job_order_amt FROM pos_job_order_master").Rows(0)(0).ToString())
+        Assert.Equal("0.000", Pos.Query("SELECT net_price FROM pos_job_order_tran").Rows(0)(0).ToString())
+    End Sub
+
+    <Fact>
+    Public Sub Close_bill_drops_the_order_on_screen_unsaved()
+        OnPos(Sub(p)
+                  Item(p, "Sandwiches", "Falafel wrap")
+                  Fn(p, 9)
+                  Assert.Equal(0, p.dst_job_order.Tables("tran").Rows.Count)
+              End Sub)
+        Assert.Equal({"Are you sure you want to close current bill?"}, Messages)
+        Assert.Equal(0, Pos.Query("SELECT * FROM pos_job_order_master").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub A_credit_customer_pays_and_gets_a_receipt_voucher()
+        OnPos(Sub(p)
+                  WhenOpen(Function(f) TypeOf f Is MelriLio.frm_credit_customer, Sub(f)
+                                                                                   Dim cc = CType(f, MelriLio.frm_credit_customer)
+                                                                                   WhenOpen(Function(g) TypeOf g Is MelriLio.frm_select_credit_customer, Sub(g)
+                                                                                                                                                           Dim pick = CType(g, MelriLio.frm_select_credit_customer)
+                                                                                                                                                           pick.txt_find.Text = "Huda"
+                                                                                                                                                           pick.DataGridView1.CurrentCell = pick.DataGridView1.Rows(0).Cells("customer_id")
+                                                                                                                                                           pick.Button1.PerformClick()
+                                                                                                                                                       End Sub)
+                                                                                   cc.Button1.PerformClick()
+                                                                                   Assert.Equal("Huda Saleh", cc.txt_customer_name.Text)
+                                                                                   cc.txt_cash.Text = "7"
+                                                                                   cc.Button2.PerformClick()
+                                                                               End Sub)
+                  Fn(p, 13)
+              End Sub)
+        Assert.Equal({"saved receipt voucher"}, Messages)
+        Assert.Equal({"7.000", "1", "1"}, Pos.Query("SELECT net_amt, assign_to, pos_shift_id FROM pos_job_order_payment").Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
+        Assert.Equal({"1", "-7.000"}, Pos.Query("SELECT customer_id, net_amt FROM pos_job_order_payment_customer").Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
+        Assert.Contains(Directory.GetFiles(Spool, "*.txt"), Function(f) File.ReadAllText(f).Contains("Report: rpt_credit_customer_receipt.rpt"))
+    End Sub
+
+    <Fact>
+    Public Sub Stickers_print_one_a_unit_and_mark_the_lines()
+        OnPos(Sub(p)
+                  p.btn_qty.Text = 2
+                  Item(p, "Sandwiches", "Falafel wrap")
+                  Fn(p, 1)
+                  WhenOpen(Function(f) TypeOf f Is MelriLio.frm_print_sticker, Sub(f)
+                                                                                 Dim st = CType(f, MelriLio.frm_print_sticker)
+                                                                                 Mode(st, "Take Away")
+                                                                                 st.dg_orders.Rows(0).Selected = True
+                                                                                 st.Button2.PerformClick()
+                                                                                 st.Close()
+                                                                             End Sub)
+                  Fn(p, 22)
+              End Sub)
+        Dim stickers = Directory.GetFiles(Spool, "*.txt").Select(Function(f) File.ReadAllText(f)).Where(Function(t) t.Contains("Report: rpt_bill_sticker.rpt")).Single()
+        Assert.Equal(3, Split(stickers, "Report: rpt_bill_sticker.rpt").Length)
+        Assert.Equal("True", Pos.Query("SELECT stickered FROM pos_job_order_tran").Rows(0)(0).ToString())
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
+    Public Sub Daily_market_keeps_the_day_quantities_of_a_store()
+        Pos.Query("INSERT INTO inventory_master (inventory_master_name, branch_master_id, company_master_id) VALUES (N'Main store', 1, 1)")
+        OnPos(Sub(p)
+                  WhenOpen(Function(f) TypeOf f Is MelriLio.frm_daily_market, Sub(f)
+                                                                                Dim dm = CType(f, MelriLio.frm_daily_market)
+                                                                                dm.DateTimePicker1.Value = Today.AddDays(-1)
+                                                                                dm.DateTimePicker1.Value = Today
+                                                                                Dim row = dm.DataGridView1.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("Name").Value).StartsWith("Mint tea"))
+                                                                                row.Cells("buy_qty").Value = 5
+                                                                                row.Cells("damage_qty").Value = 1
+                                                                                dm.Close()
+                                                                            End Sub)
+                  Fn(p, 21)
+              End Sub)
+        Dim day = Pos.Query("SELECT item_master_id, buy_qty, damage_qty, close_qty FROM inv_daily_market").Rows.Cast(Of DataRow).Single()
+        Assert.Equal({"102", "5.000", "1.000", "6.000"}, day.ItemArray.Select(Function(v) v.ToString()).ToArray())
+        Assert.Empty(Messages)
+    End Sub
+
+    ' Rules the jobs rest on.
+
+    <Fact>
+    Public Sub Payment_under_the_bill_is_refused_and_the_change_is_not_a_sale()
+        Dim dlg As MelriLio.frm_pos_job_payment = Nothing
+        OnPos(Sub(p)
+                  Item(p, "Sandwiches", "Falafel wrap")
+                  Item(p, "Sandwiches", "Mint tea")
+                  WhenOpen(Function(f) TypeOf f Is MelriLio.frm_pos_job_payment, Sub(f)
+                                                                                   dlg = CType(f, MelriLio.frm_pos_job_payment)
+                                                                                   dlg.txt_collect.Text = "10"
+                                                                                   dlg.btn_save.PerformClick()
+                                                                                   Assert.True(dlg.Visible)
+                                                                                   Assert.Equal("-5.500", dlg.txt_total_balance.Text)
+                                                                                   dlg.txt_collect.Text = "10"
+                                                                                   dlg.btn_save.PerformClick()
+                                                                               End Sub)
+                  Fn(p, 7)
+                  WaitBalance()
+              End Sub)
+        Assert.Equal({"Paid amount is less than the bill"}, Messages)
+        Assert.Equal("4.500", dlg.txt_total_balance.Text)
+        Assert.Equal({"10.000 10.000", "10.000 5.500"}, Pos.Query("SELECT paid, net_amt FROM pos_job_order_payment ORDER BY job_payment_id").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString() & " " & r(1).ToString()).ToArray())
+        ' Save (not Save and Print): no receipt.
+        Assert.DoesNotContain("header = Receipt", Printed(Cashier.Name))
+    End Sub
+
+    <Fact>
+    Public Sub Line_totals_follow_VAT_mode_discount_and_promotion()
+        Pos.Query("INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, tax_group_id, vat_mode) VALUES (103, N'Lentil soup', N'Lentil soup', 1, 1, 2);
+            INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) VALUES (103, 11);
+            INSERT INTO inv_item_price_list (item_master_id, barcode_master_id, price_list_master_id, unit_master_id, factor, sales_price, net_price) VALUES (103, 3, 1, 1, 1, 11.5, 11.5);
+            INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, unit_master_id, factor) VALUES (3, 103, N'6003', 1, 1);
+            INSERT INTO pos_promotion_header (from_date, to_date, from_time, to_time, disc_perc, Saturday, Sunday, Monday, Tuesday, Wednesday, Thursday, Friday) VALUES (CONVERT(date, GETDATE() - 1), CONVERT(date, GETDATE() + 1), 0, 1439, 25, 1, 1, 1, 1, 1, 1, 1);
+            INSERT INTO pos_promotion_items (doc_ref, item_master_id) VALUES (1, 102);
+            INSERT INTO pos_promotions_order_mode (doc_ref, job_order_mode_id) VALUES (1, 1);")
+        Dim lines As String() = Nothing, vat As String = Nothing, total As String = Nothing, discount As String = Nothing
+        OnPos(Sub(p)
+                  Item(p, "Sandwiches", "Lentil soup")
+                  Item(p, "Sandwiches", "Mint tea")
+                  Item(p, "Sandwiches", "Falafel wrap")
+                  WhenOpen(Function(f) TypeOf f Is MelriLio.frm_line_discount, Sub(f)
+                                                                                 Dim d = CType(f, MelriLio.frm_line_discount)
+                                                                                 d.txt_disc_perc.Text = "10"
+                                                                                 d.btn_ok.PerformClick()
+                                                                             End Sub)
+                  p.btn_line_discount.PerformClick()
+                  lines = p.dst_job_order.Tables("tran").Rows.Cast(Of DataRow).Select(Function(r) $"{CStr(r("item_master_en_name")).Trim()} {CDec(r("net_price")):0.000} {CDec(r("vat_amt")):0.000}").ToArray()
+                  vat = p.btn_vat.Text : total = p.txt_total_bill.Text : discount = p.btn_discount.Text
+              End Sub)
+        ' VAT included (mode 2): 11.500 holds 1.500 VAT; promotion 25% off the tea's 4.000 (kept as its
+        ' line discount, 1.000); VAT added (mode 1) after the 10% line discount: (10.000 - 1.000) * 1.15.
+        Assert.Equal({"Lentil soup 11.500 1.500", "Mint tea 3.000 0.000", "Falafel wrap 10.350 1.350"}, lines)
+        Assert.Equal({"2.850", "24.850", "2.000"}, {vat, total, discount})
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
+    Public Sub A_discount_above_the_privilege_limit_is_refused()
+        Pos.Query("UPDATE sys_privilage_type_value SET sys_privilage_value = N'5' WHERE sys_privilage_type_id = 1 AND sys_privilage_id = 9")
+        MelriLio.My.MyProject.Forms.frmsplash.load_sys_privilage_type_value(1)
+        Dim shown As String = Nothing
+        OnPos(Sub(p)
+                  Item(p, "Sandwiches", "Falafel wrap")
+                  WhenOpen(Function(f) TypeOf f Is MelriLio.frm_line_discount, Sub(f)
+                                                                                 Dim d = CType(f, MelriLio.frm_line_discount)
+                                                                                 shown = d.lbl_permited_discount.Text
+                                                                                 d.txt_disc_perc.Text = "10"
+                                                                                 d.btn_ok.PerformClick()
+                                                                                 Assert.True(d.Visible)
+                                                                                 d.btn_cancel.PerformClick()
+                                                                             End Sub)
+                  p.btn_line_discount.PerformClick()
+                  Assert.Equal("0.000", p.btn_discount.Text)
+                  Assert.Equal("11.500", p.txt_total_bill.Text)
+              End Sub)
+        Assert.Equal("5", shown)
+        Assert.Equal({"The discount is more than the permitted 5 %"}, Messages)
+    End Sub
+
+    ''' <summary>Until the balance box after a payment has been shown and clicked away.</summary>
+    Private Sub WaitBalance()
+        WaitFor(Function() Balance IsNot Nothing AndAlso Not Application.OpenForms.OfType(Of MelriLio.frm_payment_balance)().Any())
+    End Sub
+
+    Private Sub WaitFor(cond As Func(Of Boolean))
+        Dim until = Now.AddSeconds(10)
+        Do Until cond() OrElse Now > until
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        Loop
+        Assert.True(cond())
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Watch.Stop()
+        Cashier.Dispose()
+        Grill.Dispose()
+        Pos.Dispose()
+        Try
+            Directory.Delete(Spool, True)
+        Catch
+        End Try
+    End Sub
+End Class
