@@ -28,6 +28,10 @@ Public Class PosScreenTests
             If Not Environment.GetEnvironmentVariable("PATH").Contains(dir) Then Environment.SetEnvironmentVariable("PATH", dir & Path.PathSeparator & Environment.GetEnvironmentVariable("PATH"))
         Next
         Directory.CreateDirectory("c:")
+        ' Mono reads the printer list once a process; reading the installed printers reads it again,
+        ' so that the queues added for this test are known.
+        For Each name As String In Drawing.Printing.PrinterSettings.InstalledPrinters
+        Next
         Pos.Query("INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name) VALUES (1, N'Piece', N'Piece');
             INSERT INTO sys_tax_master (tax_en_name, tax_ar_name, percentage) VALUES (N'VAT', N'VAT', 15);
             INSERT INTO sys_tax_group_master (tax_group_id, tax_group_en_name, tax_group_ar_name) VALUES (1, N'VAT 15', N'VAT 15');
@@ -56,8 +60,11 @@ Public Class PosScreenTests
         AddHandler Watch.Tick, Sub()
                                    For Each f In Application.OpenForms.OfType(Of MelriLio.frmmessage)().Where(Function(x) x.Visible AndAlso x.Tag Is Nothing).ToList()
                                        f.Tag = "answered"
-                                       Messages.Add(f.LinkLabel1.Text)
-                                       If f.yes.Visible Then f.yes.PerformClick() Else f.ok.PerformClick()
+                                       ' A print thread's box runs on that thread: the click goes there.
+                                       f.BeginInvoke(Sub()
+                                                         Messages.Add(f.LinkLabel1.Text)
+                                                         If f.yes.Visible Then f.yes.PerformClick() Else f.ok.PerformClick()
+                                                     End Sub)
                                    Next
                                    For Each f In Application.OpenForms.OfType(Of MelriLio.frm_payment_balance)().Where(Function(x) x.Visible AndAlso x.Tag Is Nothing).ToList()
                                        f.Tag = "clicked"
@@ -132,6 +139,7 @@ Public Class PosScreenTests
                   Assert.Equal("15.500", p.txt_total_bill.Text)
                   Assert.Equal("1.500", p.btn_vat.Text)
                   Fn(p, 1)
+                  WaitKitchen()
                   Assert.Equal(0, p.dst_job_order.Tables("tran").Rows.Count)
               End Sub)
         Dim order = Pos.Query("SELECT job_order_id, job_order_amt, vat_amt, fire, paid_status, job_order_mode_id FROM pos_job_order_master").Rows.Cast(Of DataRow).Single()
@@ -154,8 +162,10 @@ Public Class PosScreenTests
                   PayWhenAsked("20", Sub(dlg) change = dlg.txt_total_balance.Text)
                   Fn(p, 7)
                   WaitBalance()
+                  WaitKitchen()
               End Sub)
         WaitBalance()
+        WaitKitchen()
         Assert.Equal("15.500 20.000 4.500", Balance)
         Assert.Equal("4.500", change)
         Dim order = Pos.Query("SELECT job_order_amt, paid_status FROM pos_job_order_master").Rows(0)
@@ -173,6 +183,7 @@ Public Class PosScreenTests
         OnPos(Sub(p)
                   Item(p, "Sandwiches", "Falafel wrap")
                   Fn(p, 1)
+                  WaitKitchen()
                   WhenOpen(Function(f) TypeOf f Is MelriLio.frm_retrive_orders, Sub(f)
                                                                                   Dim find = CType(f, MelriLio.frm_retrive_orders)
                                                                                   Mode(find, "Take Away")
@@ -183,6 +194,7 @@ Public Class PosScreenTests
                   Assert.Equal("11.500", p.txt_total_bill.Text)
                   Item(p, "Sandwiches", "Mint tea")
                   Fn(p, 1)
+                  WaitKitchen()
               End Sub)
         Dim order = Pos.Query("SELECT job_order_amt, fire FROM pos_job_order_master").Rows.Cast(Of DataRow).Single()
         Assert.Equal({"15.500", "2"}, {order(0).ToString(), order(1).ToString()})
@@ -202,6 +214,7 @@ Public Class PosScreenTests
                   PayWhenAsked("20")
                   Fn(p, 7)
                   WaitBalance()
+                  WaitKitchen()
                   WhenOpen(Function(f) TypeOf f Is MelriLio.frm_receipt, Sub(f)
                                                                            Dim rc = CType(f, MelriLio.frm_receipt)
                                                                            Mode(rc, "Take Away")
@@ -218,6 +231,7 @@ Public Class PosScreenTests
                                                                            rc.Close()
                                                                        End Sub)
                   Fn(p, 4)
+                  WaitKitchen()
               End Sub)
         Dim ret_order = Pos.Query("SELECT job_order_amt, vat_amt, paid_status FROM pos_job_order_master WHERE pos_job_order_type_id = 2").Rows.Cast(Of DataRow).Single()
         Assert.Equal({"-11.500", "-1.500", "1"}, ret_order.ItemArray.Select(Function(v) v.ToString()).ToArray())
@@ -234,6 +248,7 @@ Public Class PosScreenTests
                   PayWhenAsked("4")
                   Fn(p, 7)
                   WaitBalance()
+                  WaitKitchen()
                   WhenOpen(Function(f) TypeOf f Is MelriLio.frm_receipt, Sub(f)
                                                                            Dim rc = CType(f, MelriLio.frm_receipt)
                                                                            Mode(rc, "Take Away")
@@ -254,6 +269,7 @@ Public Class PosScreenTests
                   Fn(p, 12)
                   Assert.Equal("0.000", p.txt_total_bill.Text)
                   Fn(p, 1)
+                  WaitKitchen()
               End Sub)
         Assert.Equal({"Are you sure you want to give full order as staff food?"}, Messages)
         Assert.Equal("0.000", Pos.Query("SELECT job_order_amt FROM pos_job_order_master").Rows(0)(0).ToString())
@@ -301,6 +317,7 @@ Public Class PosScreenTests
                   p.btn_qty.Text = 2
                   Item(p, "Sandwiches", "Falafel wrap")
                   Fn(p, 1)
+                  WaitKitchen()
                   WhenOpen(Function(f) TypeOf f Is MelriLio.frm_print_sticker, Sub(f)
                                                                                  Dim st = CType(f, MelriLio.frm_print_sticker)
                                                                                  Mode(st, "Take Away")
@@ -359,7 +376,8 @@ Public Class PosScreenTests
         Assert.Equal({"Paid amount is less than the bill"}, Messages)
         Assert.Equal("4.500", dlg.txt_total_balance.Text)
         Assert.Equal({"10.000 10.000", "10.000 5.500"}, Pos.Query("SELECT paid, net_amt FROM pos_job_order_payment ORDER BY job_payment_id").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString() & " " & r(1).ToString()).ToArray())
-        ' Save (not Save and Print): no receipt.
+        ' Save (not Save and Print): no receipt and, as the kitchen goes with the print, no ticket.
+        Assert.Equal(2, Pos.Query("SELECT COUNT(*) FROM pos_job_order_tran WHERE ISNULL(printed, 0) = 0").Rows(0)(0))
         Assert.DoesNotContain("header = Receipt", Printed(Cashier.Name))
     End Sub
 
@@ -419,6 +437,14 @@ Public Class PosScreenTests
     ''' <summary>Until the balance box after a payment has been shown and clicked away.</summary>
     Private Sub WaitBalance()
         WaitFor(Function() Balance IsNot Nothing AndAlso Not Application.OpenForms.OfType(Of MelriLio.frm_payment_balance)().Any())
+    End Sub
+
+    ''' <summary>
+    ''' Until the kitchen tickets of the saved orders are out (their lines marked printed): they print
+    ''' on another thread, and Mono's printing is not safe with a second print at the same time.
+    ''' </summary>
+    Private Sub WaitKitchen()
+        WaitFor(Function() Pos.Query("SELECT COUNT(*) FROM pos_job_order_tran WHERE ISNULL(printed, 0) = 0").Rows(0)(0) = 0)
     End Sub
 
     Private Sub WaitFor(cond As Func(Of Boolean))
