@@ -918,6 +918,35 @@ Public Class SetupScreensTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub Section_editor_applies_a_size_and_strict_transfer_to_all_tables()
+        Pos.Query("INSERT INTO sys_company_diagram (company_diagram_id, company_diagram_type_id, company_diagram_en_name, company_diagram_ar_name, branch_master_id) VALUES (21, 6, 'Hall', 'Hall', 1)")
+        Pos.Query("INSERT INTO sys_section_component_master (section_component_id, company_diagram_id, section_component_type_id, section_component_en_caption, loc_x, loc_y, size_width, size_height, transfere_access) VALUES (1, 21, 1, 'T1', 10, 10, 80, 80, 0), (2, 21, 1, 'T2', 100, 10, 80, 80, 0)")
+        Dim f = Open(Of MelriLio.frm_sys_company_diagram)()
+        Pick(f.cmb_company_master, 1)
+        f.TreeView1.SelectedNode = f.TreeView1.Nodes.Find("21", True).Single()
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_section_components,
+                 Sub(x)
+                     Dim d = DirectCast(x, MelriLio.frm_section_components)
+                     Raise(d.Usr_functions1.pos_function_button1, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+                     WhenOpen(Function(y) TypeOf y Is MelriLio.frm_apply_to_all_tables,
+                              Sub(y)
+                                  Dim a = DirectCast(y, MelriLio.frm_apply_to_all_tables)
+                                  a.chk_strict_transfer.Checked = True
+                                  a.CheckBox1.Checked = True
+                                  a.NumericUpDown1.Value = 120
+                                  a.NumericUpDown2.Value = 60
+                                  a.btn_ok.PerformClick()
+                              End Sub)
+                     d.Button5.PerformClick()
+                     d.btn_save.PerformClick()
+                     d.btnclose.PerformClick()
+                 End Sub)
+        f.btn_edit_components.PerformClick()
+        Assert.Equal({"T1:120:60:True", "T2:120:60:True"}, Pos.Query("SELECT section_component_en_caption, size_width, size_height, transfere_access FROM sys_section_component_master ORDER BY 1").Rows.Cast(Of DataRow).Select(Function(r) String.Join(":", r.ItemArray)).ToArray())
+        f.Close()
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Boxes.Stop()
         Pos.Dispose()
