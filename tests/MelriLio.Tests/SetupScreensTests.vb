@@ -947,6 +947,34 @@ Public Class SetupScreensTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub Section_editor_adds_tables_laid_out_in_rows()
+        Pos.Query("INSERT INTO sys_company_diagram (company_diagram_id, company_diagram_type_id, company_diagram_en_name, company_diagram_ar_name, branch_master_id) VALUES (21, 6, 'Hall', 'Hall', 1)")
+        Dim f = Open(Of MelriLio.frm_sys_company_diagram)()
+        Pick(f.cmb_company_master, 1)
+        f.TreeView1.SelectedNode = f.TreeView1.Nodes.Find("21", True).Single()
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_section_components,
+                 Sub(x)
+                     Dim d = DirectCast(x, MelriLio.frm_section_components)
+                     Raise(d.Usr_functions1.pos_function_button1, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+                     WhenOpen(Function(y) TypeOf y Is MelriLio.frm_add_multi_tables,
+                              Sub(y)
+                                  Dim m = DirectCast(y, MelriLio.frm_add_multi_tables)
+                                  m.num_of_tables.Value = 3
+                                  m.num_per_line.Value = 2
+                                  m.num_width.Value = 50
+                                  m.num_height.Value = 40
+                                  m.txt_prefix.Text = "T"
+                                  m.Button1.PerformClick()
+                              End Sub)
+                     d.btn_multi_tables.PerformClick()
+                     d.btnclose.PerformClick()
+                 End Sub)
+        f.btn_edit_components.PerformClick()
+        Assert.Equal({"T1:10:10", "T2:70:10", "T3:10:60"}, Pos.Query("SELECT section_component_en_caption, loc_x, loc_y FROM sys_section_component_master WHERE company_diagram_id = 21 ORDER BY section_component_id").Rows.Cast(Of DataRow).Select(Function(r) String.Join(":", r.ItemArray)).ToArray())
+        f.Close()
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Boxes.Stop()
         Pos.Dispose()
