@@ -82,6 +82,36 @@ Public Class PosDeliveryTests
     End Sub
 
     <Fact>
+    Public Sub Customer_history_shows_the_status_of_a_delivery_order_and_its_driver()
+        Drivers()
+        Pos.Query("INSERT INTO sl_customer_master (customer_id, customer_name_en, customer_name_ar) VALUES (N'C1', N'Sara Ali', N'')")
+        Dim steps As New List(Of String), driver As String = Nothing
+        OnTill(100D, Sub(till)
+                         DeliveryOrder(1, 12.5D)
+                         Pos.Query("UPDATE pos_job_order_master SET customer_id = N'C1'")
+                         ' The order was given to the driver (status 5, on the way), as Delivery leaves it.
+                         Pos.Query("EXEC update_sys_call_centre_order_status_details @job_order_id = 1, @job_order_status_id = 5, @branch_master_id = 1, @emp_id = 2")
+                         ' The customer screen opens the caller's history.
+                         Dim history As New MelriLio.frm_delivery_customer_history
+                         history.find_pos_job_order("C1")
+                         history.Show()
+                         Application.DoEvents()
+                         history.dg_orders.Rows(0).Selected = True
+                         history.btn_order_status.PerformClick()
+                         Application.DoEvents()
+                         Dim status = Application.OpenForms.OfType(Of MelriLio.frm_order_status)().Single()
+                         steps.AddRange(status.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("job_order_status_name").Value)))
+                         driver = status.txt_driver_name.Text
+                         status.Close()
+                         history.Close()
+                     End Sub)
+
+        Assert.Empty(Messages)
+        Assert.Equal({"Getting Order", "On The Way"}, steps)
+        Assert.Equal("Driver Dan", driver)
+    End Sub
+
+    <Fact>
     Public Sub Call_centre_sets_the_terminal_extension_and_shows_the_call_history()
         ' A SIP extension and a logged call, as the back office and a call keep them.
         Pos.Query("INSERT INTO sys_call_centre_devices (device_name, display_name, domain_name, domain_port, force_register, register_name, register_pass, user_name, call_code) VALUES (N'Front desk', N'Desk', N'pbx.local', 5060, 1, N'201', N'x', N'201', N'')")
