@@ -196,6 +196,8 @@ ok:
           row("item_master_en_name"), row("item_master_ar_name"), 1 _
           , IsNull(row("net_price"), 0), 0, row("unit_master_id"), 1, 1, login_emp_id, row("unit_master_en_name"), _
         row("unit_master_ar_name"), row("price_list_master_id"), row("barcode"), IsNull(row("avg_cost"), 0), IsNull(row("vat_mode"), 0), row("modifire_group_id"), IsNull(row("factor"), 1), row("tax_group_id")) = True)) Then
+                ' Priced as an item button's line: its VAT by the item's VAT mode and tax group.
+                Update_Row_Prices(New_job_order_tran_id, 0)
                 update_job_total()
                 dg_order_details.Sort(dg_order_details.Columns("job_order_modifier_id"), System.ComponentModel.ListSortDirection.Ascending)
                 dg_order_details.Sort(dg_order_details.Columns("job_order_tran_id"), System.ComponentModel.ListSortDirection.Ascending)

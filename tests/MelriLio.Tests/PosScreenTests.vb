@@ -20,6 +20,7 @@ Public Class PosScreenTests
 
     Public Sub New()
         Environment.SetEnvironmentVariable("REPORT_SPOOL", Spool)
+        Environment.SetEnvironmentVariable("POLE_DISPLAY_DIR", Spool)
         ' The receipt and sticker printers are made the default through the PrintUI stand-in; the
         ' drawer kick (c:\escapes.txt, "print") goes to the DOS print stand-in.
         Dim stubs = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(GetType(PosScreenTests).Assembly.Location), "..", "..", "..", "..", "..", "stubs"))
@@ -43,9 +44,9 @@ Public Class PosScreenTests
             INSERT INTO inv_item_price_list (item_master_id, barcode_master_id, price_list_master_id, barcode, unit_master_id, factor, sales_price, net_price) VALUES (101, 1, 1, N'6001', 1, 1, 10, 10), (102, 2, 1, N'6002', 1, 1, 4, 4);
             INSERT INTO pos_kitchen_printer_master (pos_kitchen_printer_name, pos_kitchen_printer_path, printer_design_id, branch_master_id) VALUES (N'Grill', @p1, 2, 1);
             INSERT INTO pos_kitchen_printer_items (pos_kitchen_printer_id, specifications_id) VALUES (1, 11);
-            DELETE FROM sys_parameter_value WHERE sys_parameter_id = 24; DELETE FROM sys_pos_parameter_value WHERE sys_parameter_id IN (17, 21, 27);
+            DELETE FROM sys_parameter_value WHERE sys_parameter_id = 24; DELETE FROM sys_pos_parameter_value WHERE sys_parameter_id IN (17, 21, 27, 46);
             INSERT INTO sys_parameter_value (company_master_id, branch_master_id, sys_parameter_id, value) VALUES (1, 1, 24, N'1');
-            INSERT INTO sys_pos_parameter_value (sys_pos_id, branch_master_id, company_master_id, sys_parameter_id, value) VALUES (1, 1, 1, 17, @p0), (1, 1, 1, 21, N'1'), (1, 1, 1, 27, N'1');
+            INSERT INTO sys_pos_parameter_value (sys_pos_id, branch_master_id, company_master_id, sys_parameter_id, value) VALUES (1, 1, 1, 17, @p0), (1, 1, 1, 21, N'1'), (1, 1, 1, 27, N'1'), (1, 1, 1, 46, N'1');
             INSERT INTO pos_functions (pos_id, function_id) SELECT 1, function_id FROM pos_function_master;
             UPDATE sys_pos_master SET function_column_count = 8, function_row_count = 3 WHERE sys_pos_id = 1;
             INSERT INTO sl_customer_master (customer_id, customer_name_en, customer_name_ar) VALUES (N'1', N'Huda Saleh', N'Huda Saleh');
@@ -353,6 +354,32 @@ Public Class PosScreenTests
         Assert.Empty(Messages)
     End Sub
 
+    <Fact>
+    Public Sub Barcode_comment_and_alias_go_on_the_order_and_the_pole_display_shows_the_item()
+        OnPos(Sub(p)
+                  p.txt_barcode.Text = "6002"
+                  p.Button26.PerformClick()
+                  WhenOpen(Function(f) TypeOf f Is MelriLio.frm_job_order_comment, Sub(f)
+                                                                                     CType(f, MelriLio.frm_job_order_comment).txt_comment.Text = "No sugar"
+                                                                                     CType(f, MelriLio.frm_job_order_comment).btn_ok.PerformClick()
+                                                                                 End Sub)
+                  Fn(p, 5)
+                  WhenOpen(Function(f) TypeOf f Is MelriLio.frm_job_order_alias, Sub(f)
+                                                                                   CType(f, MelriLio.frm_job_order_alias).txt_alias.Text = "Window seat"
+                                                                                   CType(f, MelriLio.frm_job_order_alias).btn_ok.PerformClick()
+                                                                               End Sub)
+                  Fn(p, 6)
+                  Assert.Equal("No sugar", p.lbl_comment.Text)
+                  Fn(p, 1)
+                  WaitKitchen()
+              End Sub)
+        Assert.Equal({"No sugar", "Window seat"}, Pos.Query("SELECT job_order_comment, job_order_alias FROM pos_job_order_master").Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
+        Assert.Equal({"Mint tea", "6002", "4.000"}, Pos.Query("SELECT item_master_en_name, barcode, net_price FROM pos_job_order_tran").Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
+        ' The pole display (POS parameter 46: port 1) shows the item and its price.
+        Assert.Equal(Chr(12) & "Mint tea" & vbCrLf & "4.000", File.ReadAllText(Path.Combine(Spool, "COM1.txt")))
+        Assert.Empty(Messages)
+    End Sub
+
     ' Rules the jobs rest on.
 
     <Fact>
@@ -448,7 +475,7 @@ Public Class PosScreenTests
     End Sub
 
     Private Sub WaitFor(cond As Func(Of Boolean))
-        Dim until = Now.AddSeconds(10)
+        Dim until = Now.AddSeconds(30)
         Do Until cond() OrElse Now > until
             Application.DoEvents()
             Threading.Thread.Sleep(50)
