@@ -67,8 +67,10 @@ Public Class frm_current_stock
     ''' </summary>
     Private Sub cmb_branch_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_branch_master.SelectedValueChanged, cmb_warehouse.SelectedValueChanged
         If IsNumeric(cmb_branch_master.SelectedValue) Then
-            load_warehouse()
-            Load_stock()
+            ' Only a new branch reloads the warehouses (reloading them on a warehouse pick undid the
+            ' pick and re-entered here); the stock loads once a warehouse id is chosen.
+            If sender Is cmb_branch_master Then load_warehouse()
+            If IsNumeric(cmb_warehouse.SelectedValue) Then Load_stock()
 
         End If
     End Sub

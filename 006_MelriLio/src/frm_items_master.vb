@@ -654,8 +654,8 @@ Public Class frm_items_master
                 Next
 
                 ' ToTable(True, all columns) drops grid rows that match in every column, so a
-                ' duplicated size line is saved once.
-                dt_price_list = dt_price_list.AsDataView().ToTable(True, cols)
+                ' duplicated size line is saved once. (A new DataView: Mono's AsDataView throws.)
+                dt_price_list = New DataView(dt_price_list).ToTable(True, cols)
                 ' With no rows, one blank row is added so the item still gets a price row, with an
                 ' empty barcode, for every active price list.
                 If dt_price_list.Rows.Count = 0 Then

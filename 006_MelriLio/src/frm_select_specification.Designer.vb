@@ -83,6 +83,7 @@ Partial Class frm_select_specification
         '
         Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), System.Windows.Forms.ImageListStreamer)
         Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
+        If Me.ImageList1.Images.Count = 0 Then Me.ImageList1.Images.AddStrip(New System.Drawing.Bitmap(32, 16)) ' blank placeholders: the resource has no image stream
         Me.ImageList1.Images.SetKeyName(0, "specific_tree_folder.png")
         Me.ImageList1.Images.SetKeyName(1, "specific_tree_folder.png")
         '

@@ -1,0 +1,297 @@
+' Back office, items, menu and inventory (issue 14): each screen opened as frm_backoffice opens a
+' page, by its sys_pages.form_name from the POS assembly, behind the licence check
+' (PosBehindLicence); filled and its buttons pressed as a user would; then what the database holds
+' and what the screen said. The rules these jobs rest on follow, grouped by screen.
+Public Class ItemsInventoryTests
+    Implements IDisposable
+
+    Private ReadOnly Pos As New PosBehindLicence
+    ''' <summary>The texts of the program's message boxes (frmmessage), each answered with Answer.</summary>
+    Private ReadOnly Said As New List(Of String)
+    Private Answer As String = "ok"
+    Private ReadOnly Boxes As New Timer With {.Interval = 100}
+    Private ReadOnly Answered As New HashSet(Of Form)
+
+    Public Sub New()
+        AddHandler Boxes.Tick, Sub()
+                                   Answered.RemoveWhere(Function(x) Not x.Visible)
+                                   For Each f In Application.OpenForms.OfType(Of MelriLio.frmmessage)().Where(Function(x) x.Visible).ToList()
+                                       If Answered.Add(f) Then Said.Add(f.LinkLabel1.Text)
+                                       Find(Of Button)(f, If(f.Controls.Find(Answer, True).FirstOrDefault()?.Visible, Answer, "ok")).PerformClick()
+                                   Next
+                               End Sub
+        Boxes.Start()
+    End Sub
+
+    ''' <summary>The page's form, created as frm_backoffice creates it (by form_name from the POS assembly), and shown.</summary>
+    Private Function Open(Of T As Form)() As T
+        Dim name = Pos.Query("SELECT form_name FROM sys_pages WHERE form_name = @p0 AND parent_page_id IN (2, 3)", GetType(T).Name).Rows(0)(0)
+        Dim f = DirectCast(GetType(MelriLio.frmsplash).Assembly.CreateInstance("MelriLio." & CStr(name)), T)
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    ''' <summary>
+    ''' Picks the value in a bound combo as a user does, so that its SelectedValueChanged runs: Mono
+    ''' raises none when the combo is bound, where Windows raises it for the first row.
+    ''' </summary>
+    Private Shared Sub Pick(combo As ComboBox, value As Object)
+        combo.SelectedIndex = -1
+        combo.SelectedValue = value
+    End Sub
+
+    Private Function Rows(text As String, ParamArray values() As Object) As String()
+        Return Pos.Query(text, values).Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray.Select(Function(v) v.ToString()))).ToArray()
+    End Function
+
+    ''' <summary>Two price lists of branch 1 (Dine In, Delivery) and a menu group Burgers under Food.</summary>
+    Private Sub PriceListsAndGroups()
+        Pos.Query("INSERT INTO inv_price_list_types (price_list_type_id, price_list_type_en_name, active) VALUES (1, N'Sales', 1);
+INSERT INTO inv_price_list_master (price_list_master_id, price_list_type_id, price_list_master_en_name, price_list_master_ar_name, active) VALUES (1, 1, N'Dine In', N'Dine In', 1), (2, 1, N'Delivery', N'Delivery', 1);
+INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, active, sort) VALUES (1, NULL, N'Food', 1, 1), (2, 1, N'Burgers', 1, 1)")
+    End Sub
+
+    <Fact>
+    Public Sub Item_is_saved_with_its_group_and_a_size_priced_in_each_price_list()
+        PriceListsAndGroups()
+        Dim f = Open(Of MelriLio.frm_items_master)()
+        f.txt_item_name.Text = "Cheese Burger"
+        f.txt_other_name.Text = "برجر"
+        f.cmb_categories.SelectedValue = 2
+        Dim size = f.dt_price_list.Rows.Add()
+        size("barcode") = "Regular"
+        size("Dine In") = "12.5"
+        size("Delivery") = "14"
+        f.btn_update_record.PerformClick()
+
+        Assert.Contains("item updated successfully", Said)
+        Assert.Equal({"1|Cheese Burger|برجر|2"}, Rows("SELECT item_master_id, item_master_en_name, item_master_ar_name, group_id FROM inv_item_master"))
+        Assert.Equal({"1|2"}, Rows("SELECT item_master_id, specifications_id FROM inv_item_master_specifications"))
+        Dim barcode = Rows("SELECT barcode_master_id, barcode FROM inv_barcode_master WHERE item_master_id = 1")
+        Assert.Equal({"1|Regular"}, barcode)
+        Assert.Equal({"1|1|12.500", "2|1|14.000"}, Rows("SELECT price_list_master_id, barcode_master_id, sales_price FROM inv_item_price_list WHERE item_master_id = 1 ORDER BY price_list_master_id"))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Unit_is_added()
+        Dim f = Open(Of MelriLio.frm_units_master)()
+        f.txt_unit_name.Text = "Kilogram"
+        f.txt_other_name.Text = "كيلو"
+        f.txt_description.Text = "by weight"
+        f.btn_update_record.PerformClick()
+
+        Assert.Contains("Successfully inserted record", Said)
+        Assert.Contains("Kilogram|كيلو|by weight|True", Rows("SELECT unit_master_en_name, unit_master_ar_name, unit_master_descr, active FROM inv_unit_master"))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Price_list_type_then_a_price_list_of_that_type_used_by_the_branch()
+        Dim t = Open(Of MelriLio.frm_price_list_type)()
+        t.txt_type_name.Text = "Take Away"
+        t.txt_other_name.Text = "سفري"
+        t.btn_update_record.PerformClick()
+        t.Close()
+        Dim typeId = CInt(Pos.Query("SELECT price_list_type_id FROM inv_price_list_types WHERE price_list_type_en_name = N'Take Away'").Rows(0)(0))
+
+        Dim f = Open(Of MelriLio.frm_price_list_names)()
+        f.cmb_type.SelectedValue = typeId
+        f.txt_type_name.Text = "Counter"
+        f.txt_other_name.Text = "الكاونتر"
+        DirectCast(f.DataGridView2.DataSource, DataSet).Tables(2).Select("branch_master_id = 1")(0)("Select") = True
+        f.btn_update_record.PerformClick()
+
+        Assert.Contains("Successfully updated record", Said)
+        Dim id = Pos.Query("SELECT price_list_master_id FROM inv_price_list_master WHERE price_list_master_en_name = N'Counter' AND price_list_type_id = @p0", typeId).Rows(0)(0)
+        Assert.Equal({"1"}, Rows("SELECT branch_master_id FROM sys_branch_price_list WHERE price_list_master_id = @p0", id))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Modifier_groups_are_added_each_under_its_own_id()
+        Dim f = Open(Of MelriLio.frm_pos_modifires_groups)()
+        For Each name In {"Sauces", "Sides"}
+            f.btn_clear_record.PerformClick()
+            f.txt_en_name.Text = name
+            f.chk_auto_popup.Checked = True
+            f.btn_update_record.PerformClick()
+        Next
+
+        Assert.Equal({"1|Sauces|True", "2|Sides|True"}, Rows("SELECT modifire_group_id, modifire_group_name, auto_popup FROM pos_modifier_groups ORDER BY trn"))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Menu_group_is_added_under_its_parent_with_its_cost_centre()
+        Pos.Query("INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, active, sort) VALUES (1, NULL, N'Food', 1, 1);
+INSERT INTO sys_cost_center_master (cost_center_master_en_name, active) VALUES (N'Kitchen', 1)")
+        Dim f = Open(Of MelriLio.frm_menu_category)()
+        f.txt_specific_name.Text = "Pizza"
+        f.txt_other_name.Text = "بيتزا"
+        f.txt_sort.Text = "3"
+        f.cmb_parent_specific.SelectedValue = 1
+        f.cmb_cost_center.SelectedValue = 1
+        f.ToolStripButton2.PerformClick()
+
+        Assert.Equal({"1|Pizza|بيتزا|3|1"}, Rows("SELECT specifications_parent_id, specifications_en_name, specifications_ar_name, sort, cost_center_master_id FROM inv_specifications_master WHERE specifications_id <> 1"))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Warehouse_and_store_are_added_to_the_branch()
+        Dim w = Open(Of MelriLio.frm_warehouse)()
+        w.cmb_branch.SelectedValue = 1
+        w.txt_branch_name.Text = "Cold Room"
+        w.btn_update_record.PerformClick()
+        w.Close()
+        Assert.Contains("Successfully inserted record", Said)
+        Assert.Contains("1|1|Cold Room", Rows("SELECT branch_master_id, company_master_id, inventory_master_name FROM inventory_master"))
+
+        Dim s = Open(Of MelriLio.frm_list_of_store)()
+        Pick(s.cmb_company, 1)
+        Pick(s.cmb_branches, 1)
+        s.txt_depart_en_name.Text = "Dry Store"
+        s.txt_depart_ar_name.Text = "مخزن جاف"
+        s.btn_update_record.PerformClick()
+        Assert.Equal({"1|1|1|Dry Store|مخزن جاف"}, Rows("SELECT sys_store_id, company_master_id, branch_master_id, store_en_name, store_ar_name FROM sys_branch_store_master"))
+        s.Close()
+    End Sub
+
+    ''' <summary>A second branch with its warehouse (2), warehouse 1 of branch 1, and 20 kg of item 1 (Flour) received in warehouse 1 a week ago.</summary>
+    Private Sub FlourInTheMainStore()
+        Pos.Query("INSERT INTO sys_branch_master (company_master_id, branch_master_en_name, branch_master_ar_name) VALUES (1, N'Harbour', N'Harbour');
+INSERT INTO inventory_master (inventory_master_name, branch_master_id, company_master_id) VALUES (N'Main Store', 1, 1), (N'Harbour Store', 2, 1);
+INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name, active) VALUES (1, N'Kg', N'Kg', 1);
+INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, on_hand_qty, active) VALUES (1, N'Flour', N'Flour', 1, 0, 1);
+INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, barcode_name, unit_master_id, factor, active) VALUES (1, 1, N'1001', N'1001', 1, 1, 1);
+INSERT INTO purchase_header (doc_ref, document_type_id, doc_date, branch_master_id, inventory_master_id, status) VALUES (N'1-5-1', 5, @p0, 1, 1, N'p');
+INSERT INTO purchase_details (doc_id, doc_ref, item_master_id, barcode_master_id, unit_master_id, factor, qty, net_price, branch_master_id, inventory_master_id) VALUES (1, N'1-5-1', 1, 1, 1, 1, 20, 200, 1, 1);
+EXEC update_current_inv_item_stock 1, 1, 1;
+EXEC update_inv_item_master_cost 1, 1, 1", Today.AddDays(-7))
+    End Sub
+
+    <Fact>
+    Public Sub Stock_transfer_to_another_branch_moves_the_stock_between_the_warehouses()
+        FlourInTheMainStore()
+        Dim f = Open(Of MelriLio.frm_inv_transfer)()
+        Pick(f.cmb_branch_master, 1)
+        f.cmb_warehouse.SelectedValue = 1
+        Pick(f.cmb_to_branch, 2)
+        f.cmb_to_warehouse.SelectedValue = 2
+        f.txt_description.Text = "to the harbour"
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_select_item_modifier,
+                 Sub(x)
+                     Dim pick = DirectCast(x, MelriLio.frm_select_item_modifier)
+                     pick.txt_find.Text = "Flour"
+                     pick.txt_qty.Text = "5"
+                     pick.btn_select.PerformClick()
+                 End Sub)
+        f.btn_sub_add.PerformClick()
+        Answer = "yes"
+        f.btn_update_record.PerformClick()
+
+        Assert.Contains("Successfully Create New Transfere Document", Said)
+        Assert.Equal({"1-10-1|10|1|1|2|2|to the harbour"}, Rows("SELECT doc_ref, document_type_id, branch_master_id, inventory_master_id, to_branch_master_id, to_inventory_master_id, doc_description FROM inv_transfere_header"))
+        Assert.Equal({"1|5.000"}, Rows("SELECT item_master_id, qty FROM inv_transfere_details WHERE doc_ref = N'1-10-1'"))
+        Assert.Equal({"1|15.000", "2|5.000"}, Rows("SELECT inventory_master_id, SUM(on_hand_qty) FROM inv_item_on_hand WHERE item_master_id = 1 GROUP BY inventory_master_id ORDER BY inventory_master_id"))
+        Assert.Equal({"20.000"}, Rows("SELECT on_hand_qty FROM inv_item_master WHERE item_master_id = 1"))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Stock_tracking_lists_the_receipt_and_the_transfer_out_with_the_running_balance()
+        FlourInTheMainStore()
+        Pos.Query("DECLARE @ref nvarchar(50) = N'', @id int = 0;
+EXEC update_inv_transfere_header @ref OUTPUT, 10, @id OUTPUT, @p0, 1, 1, NULL, N'', 1, N'o', 0, 2, 2;
+EXEC update_inv_transfere_details 0, @id, 10, @ref, 1, 1, N'1001', 1, 1, 0, 8, 10, 1, 1", Today.AddDays(-2))
+        Dim f = Open(Of MelriLio.frm_current_stock)()
+        f.cmb_branch_master.SelectedValue = 1
+        f.cmb_warehouse.SelectedValue = 1
+        f.txt_item_id.Text = "1"
+        f.Button3.PerformClick()
+
+        Assert.Equal("Flour", f.lbl_item_name.Text)
+        Dim cell = Function(r As DataGridViewRow, c As String) CDec(If(IsNumeric(r.Cells(c).Value), r.Cells(c).Value, 0)).ToString("0.###")
+        Assert.Equal({"|0|0|0", "1-5-1|20|0|20", "1-10-1|0|8|12"},
+                     f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("doc_ref").Value.ToString() & "|" & cell(r, "stock_in") & "|" & cell(r, "stock_out") & "|" & cell(r, "on_hand")).ToArray())
+        f.Close()
+    End Sub
+
+    ''' <summary>Raises a grid's DoubleClick, as a user's double-click on its current row does.</summary>
+    Private Shared Sub DoubleClick(grid As DataGridView)
+        GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {EventArgs.Empty})
+    End Sub
+
+    <Fact>
+    Public Sub Item_without_a_name_is_not_saved()
+        PriceListsAndGroups()
+        Dim f = Open(Of MelriLio.frm_items_master)()
+        f.btn_update_record.PerformClick()
+
+        Assert.Contains("Please,enter item name !", Said)
+        Assert.Empty(Rows("SELECT item_master_id FROM inv_item_master"))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Price_list_type_name_in_use_is_refused_and_a_type_in_use_is_only_deactivated()
+        Pos.Query("INSERT INTO inv_price_list_types (price_list_type_id, price_list_type_en_name, price_list_type_ar_name, active) VALUES (1, N'Sales', N'Sales', 1);
+INSERT INTO inv_price_list_master (price_list_master_id, price_list_type_id, price_list_master_en_name, active) VALUES (1, 1, N'Dine In', 1)")
+        Dim f = Open(Of MelriLio.frm_price_list_type)()
+        f.txt_type_name.Text = "Sales"
+        f.txt_other_name.Text = "Other"
+        f.btn_update_record.PerformClick()
+        Assert.Contains("This name Sales is already exist.", Said)
+        Assert.Equal({"1"}, Rows("SELECT COUNT(*) FROM inv_price_list_types"))
+
+        f.DataGridView1.CurrentCell = f.DataGridView1.Rows(0).Cells("price_list_type_en_name")
+        DoubleClick(f.DataGridView1)
+        Answer = "yes"
+        f.btn_delete_record.PerformClick()
+        Assert.Contains("This type is already used you can not delete it,but you can deactivate. are you want to activate it", Said)
+        Assert.Equal({"Sales|False"}, Rows("SELECT price_list_type_en_name, active FROM inv_price_list_types"))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Specification_with_items_under_it_is_not_deleted_and_an_unused_one_is()
+        PriceListsAndGroups()
+        Pos.Query("INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, active, sort) VALUES (3, 1, N'Drinks', 1, 2);
+INSERT INTO inv_item_master (item_master_id, item_master_en_name) VALUES (1, N'Burger');
+INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) VALUES (1, 2)")
+        Dim f = Open(Of MelriLio.frm_specification_master)()
+        For Each used In {"2", "1"}
+            f.TreeView1.SelectedNode = f.TreeView1.Nodes.Find(used, True)(0)
+            f.ToolStripButton3.PerformClick()
+        Next
+        Assert.Equal(2, Said.Where(Function(m) m = "This specific is already used you can not delete it").Count())
+        f.TreeView1.SelectedNode = f.TreeView1.Nodes.Find("3", True)(0)
+        f.ToolStripButton3.PerformClick()
+
+        Assert.Contains("successfully deleted", Said)
+        Assert.Equal({"1", "2"}, Rows("SELECT specifications_id FROM inv_specifications_master ORDER BY specifications_id"))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Store_without_a_name_and_items_picked_before_a_warehouse_are_refused()
+        Dim s = Open(Of MelriLio.frm_list_of_store)()
+        s.btn_update_record.PerformClick()
+        Assert.Contains("Please,enter store name!", Said)
+        Assert.Empty(Rows("SELECT sys_store_id FROM sys_branch_store_master"))
+        s.Close()
+
+        Dim t = Open(Of MelriLio.frm_inv_transfer)()
+        t.btn_sub_add.PerformClick()
+        Assert.Contains("Please select warehouse first!", Said)
+        Assert.False(Application.OpenForms.OfType(Of MelriLio.frm_select_item_modifier)().Any())
+        t.Close()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Boxes.Stop()
+        Pos.Dispose()
+    End Sub
+End Class
