@@ -95,6 +95,7 @@ Public Module TV
         If TypeOf v Is Long Then Return v
         If TypeOf v Is Double Then Return CLng(Math.Truncate(CDbl(v)))
         Dim s = Str(v).Trim()
+        If s = "" Then Return 0L ' as SQL Server: CONVERT(int, '') is 0
         Dim l As Long
         If Long.TryParse(s, NumberStyles.AllowLeadingSign Or NumberStyles.AllowLeadingWhite Or NumberStyles.AllowTrailingWhite, Inv, l) Then Return l
         Dim dd = ToDbl(s)

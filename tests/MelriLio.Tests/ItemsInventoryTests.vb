@@ -219,6 +219,61 @@ EXEC update_inv_transfere_details 0, @id, 10, @ref, 1, 1, N'1001', 1, 1, 0, 8, 1
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub Combo_is_saved_with_an_option_group_and_its_item()
+        Pos.Query("INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name, active) VALUES (1, N'Can', N'Can', 1);
+INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, active) VALUES (1, N'Cola', N'Cola', 1, 1);
+INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, barcode_name, unit_master_id, factor, active) VALUES (1, 1, N'5001', N'5001', 1, 1, 1)")
+        Dim f = Open(Of MelriLio.frm_combo_header)()
+        f.txt_en_name.Text = "Burger Meal"
+        f.txt_ar_name.Text = "وجبة برجر"
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_combo_groups,
+                 Sub(x)
+                     Dim g = DirectCast(x, MelriLio.frm_combo_groups)
+                     g.txt_group_en_name.Text = "Drinks"
+                     g.txt_group_ar_name.Text = "مشروبات"
+                     g.nm_max_choice.Value = 2
+                     g.nm_must_choose.Value = 1
+                     g.btn_ok.PerformClick()
+                 End Sub)
+        f.Button1.PerformClick()
+        f.dg_groups.CurrentCell = f.dg_groups.Rows(0).Cells("group_en_name")
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_select_item_modifier,
+                 Sub(x)
+                     Dim pick = DirectCast(x, MelriLio.frm_select_item_modifier)
+                     pick.txt_find.Text = "Cola"
+                     pick.txt_qty.Text = "1"
+                     pick.btn_select.PerformClick()
+                 End Sub)
+        f.Button2.PerformClick()
+        f.ToolStripButton2.PerformClick()
+
+        Assert.Contains("updated successfully", Said)
+        Assert.Equal({"1|Burger Meal|وجبة برجر"}, Rows("SELECT combo_id, combo_en_name, combo_ar_name FROM inv_item_combo_master"))
+        Assert.Equal({"1|1|Drinks|2|1"}, Rows("SELECT combo_id, group_id, group_en_name, max_select, must_select FROM inv_item_combo_groups"))
+        Assert.Equal({"1|1|1|1.000"}, Rows("SELECT combo_id, group_id, item_master_id, qty FROM inv_item_combo_group_items"))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Cost_centre_and_item_code_type_are_added()
+        Dim c = Open(Of MelriLio.frm_inv_cost_center)()
+        c.txt_en_name.Text = "Kitchen"
+        c.txt_ar_name.Text = "المطبخ"
+        c.ToolStripButton2.PerformClick()
+        Assert.Equal({"Kitchen|المطبخ|True"}, Rows("SELECT cost_center_master_en_name, cost_center_master_ar_name, active FROM sys_cost_center_master"))
+        c.Close()
+
+        Dim t = Open(Of MelriLio.frm_item_code_type_master)()
+        t.txt_type_name.Text = "Supplier code"
+        t.txt_other_name.Text = "كود المورد"
+        t.chk_active.Checked = True
+        t.btn_update_record.PerformClick()
+        Assert.Contains("Successfully inserted record", Said)
+        Assert.Equal({"1|Supplier code|كود المورد|True"}, Rows("SELECT item_code_master_type_id, item_code_type_en_name, item_code_type_ar_name, active FROM inv_item_code_master_types"))
+        t.Close()
+    End Sub
+
     ''' <summary>Raises a grid's DoubleClick, as a user's double-click on its current row does.</summary>
     Private Shared Sub DoubleClick(grid As DataGridView)
         GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {EventArgs.Empty})
