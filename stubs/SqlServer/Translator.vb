@@ -379,9 +379,9 @@ Public Class Translator
         If cr = "dt" AndAlso cl <> "dt" Then l = "tdt(" & l & ")"
         If cl = "bit" AndAlso IsStringy(tr) Then r = "tbit(" & r & ")"
         If cr = "bit" AndAlso IsStringy(tl) Then l = "tbit(" & l & ")"
-        ' Text against a number compares as the number (the text converts), as SQL Server does.
-        If IsStringy(tl) AndAlso IsNumeric0(tr) AndAlso cr <> "bit" Then l = "tconvert(" & l & ", '" & tr & "')"
-        If IsStringy(tr) AndAlso IsNumeric0(tl) AndAlso cl <> "bit" Then r = "tconvert(" & r & ", '" & tl & "')"
+        ' Text against a number literal compares as the number (the text converts), as SQL Server does.
+        If IsStringy(tl) AndAlso IsNumeric0(tr) AndAlso cr <> "bit" AndAlso TypeOf b.R Is ELit Then l = "tconvert(" & l & ", '" & tr & "')"
+        If IsStringy(tr) AndAlso IsNumeric0(tl) AndAlso cl <> "bit" AndAlso TypeOf b.L Is ELit Then r = "tconvert(" & r & ", '" & tl & "')"
         Dim coll = If(Not IsNumeric0(tl) AndAlso Not IsNumeric0(tr) AndAlso cl <> "dt" AndAlso cr <> "dt", " COLLATE TSQL", "")
         Return "(" & l & " " & b.Op & " " & r & coll & ")"
     End Select
