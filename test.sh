@@ -10,7 +10,14 @@ passed=0; failed=0
 for dll in tests/*/bin/Debug/net48/*.Tests.dll; do
   [ -f "$dll" ] || continue
   xml="$(mktemp)"
-  (cd "$(dirname "$dll")" && timeout 3600 mono "$runner" "$(basename "$dll")" -noshadow -parallel none -xml "$xml")
+  log="$(mktemp)"
+  (cd "$(dirname "$dll")" && timeout 3600 mono "$runner" "$(basename "$dll")" -noshadow -parallel none -xml "$xml") 2>&1 | tee "$log"
+  # Mono now and then fails to open the Xvfb display in a test process (every form of that run then
+  # fails): such a run is made once more.
+  if grep -q "Could not open display" "$log"; then
+    (cd "$(dirname "$dll")" && timeout 3600 mono "$runner" "$(basename "$dll")" -noshadow -parallel none -xml "$xml")
+  fi
+  rm -f "$log"
   p=$(grep -o '<assembly [^>]*' "$xml" | grep -o ' passed="[0-9]*"' | grep -o '[0-9]*' | awk '{s+=$1} END {print s+0}')
   f=$(grep -o '<assembly [^>]*' "$xml" | grep -oE ' (failed|errors)="[0-9]*"' | grep -o '[0-9]*' | awk '{s+=$1} END {print s+0}')
   [ -s "$xml" ] || f=1
