@@ -208,7 +208,8 @@ Public Class frm_sys_company_diagram
                 nd = TreeView1.SelectedNode
                 dr("company_diagram_parent_id") = TreeView1.SelectedNode.Name
             End If
-            dr("company_diagram_type_id") = frm.cmb_diagram_type.SelectedValue
+            ' The dialog's type combo is hidden and nothing fills it: the dialog names a section (type 6).
+            dr("company_diagram_type_id") = IsNull(frm.cmb_diagram_type.SelectedValue, 6)
             dr("company_diagram_en_name") = frm.txt_en_name.Text
             dr("company_diagram_ar_name") = frm.txt_ar_name.Text
             dr("company_diagram_id") = get_new_code_id()
@@ -359,7 +360,7 @@ Public Class frm_sys_company_diagram
             frm.txt_en_name.Text = dr("company_diagram_en_name")
             frm.txt_ar_name.Text = dr("company_diagram_ar_name")
             If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
-                dr("company_diagram_type_id") = frm.cmb_diagram_type.SelectedValue
+                dr("company_diagram_type_id") = IsNull(frm.cmb_diagram_type.SelectedValue, dr("company_diagram_type_id"))
                 dr("company_diagram_en_name") = frm.txt_en_name.Text
                 dr("company_diagram_ar_name") = frm.txt_ar_name.Text
                 dst.AcceptChanges()

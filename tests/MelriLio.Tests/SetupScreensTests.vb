@@ -794,6 +794,34 @@ Public Class SetupScreensTests
     End Sub
 
     <Fact>
+    Public Sub Floor_plan_section_added_in_the_tree_takes_a_table()
+        Dim f = Open(Of MelriLio.frm_sys_company_diagram)()
+        Pick(f.cmb_company_master, 1)
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_select_company_diagram,
+                 Sub(x)
+                     Dim d = DirectCast(x, MelriLio.frm_select_company_diagram)
+                     d.txt_en_name.Text = "Terrace"
+                     d.txt_ar_name.Text = "Terrace"
+                     d.btn_ok.PerformClick()
+                 End Sub)
+        f.btn_add.PerformClick()
+        f.btn_update_record.PerformClick()
+        Dim id = Pos.Query("SELECT company_diagram_id FROM sys_company_diagram WHERE company_diagram_en_name = 'Terrace' AND company_diagram_type_id = 6").Rows(0)(0)
+        f.TreeView1.SelectedNode = f.TreeView1.Nodes.Find(CStr(id), True).Single()
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_section_components,
+                 Sub(x)
+                     Dim d = DirectCast(x, MelriLio.frm_section_components)
+                     Raise(d.Usr_functions1.pos_function_button1, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+                     d.Button1.PerformClick()
+                     d.btn_save.PerformClick()
+                     d.btnclose.PerformClick()
+                 End Sub)
+        f.btn_edit_components.PerformClick()
+        Assert.Equal({"New:100"}, Pos.Query("SELECT section_component_en_caption, size_width FROM sys_section_component_master WHERE company_diagram_id = @p0", id).Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString() & ":" & r(1).ToString()).ToArray())
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Terminal_keeps_a_function_shortcut_key_and_its_receipt_settings()
         Dim f = Open(Of MelriLio.frm_sys_pos_master)()
         Pick(f.cmb_company_master, 1)
