@@ -228,16 +228,16 @@ Public Class frm_pu_inv
                     Exit Sub
                 End If
                 Select Case clsParamter.closing_inventory_period_id
-                    ' The purchase account entry carries total buy price less discount in the
-                    ' invoice currency and rate, e.g. 1000 - 50 = 950, in the first amount
-                    ' argument. Payment entries use the second amount argument with each row's own
-                    ' currency and rate.
+                    ' The purchase account entry carries total buy price less discount, e.g.
+                    ' 1000 - 50 = 950, in the first amount argument, at rate 1: update_grid has
+                    ' already converted the total by the invoice rate. Payment entries use the
+                    ' second amount argument with each row's own currency and rate.
                     Case 1 'periodic inventory
                         '--journal--
                         Dim clsJournal As New journal_ledger(Connect, myTrans, cmd, pos_id, login_emp_id, company_master_id, _
                                              cmb_branch_master.SelectedValue, 0, CDate(Format(dt_doc_date.Value, date_frmt)), txt_description.Text, document_type_id, doc_id, doc_ref)
                         'add purchase account
-                        clsJournal.add_journal(clsParamter.purchase_acc_id, (IsNull(txt_total_buy_price.Text, 0) - IsNull(txt_doc_discount.Text, 0)), 0, cmb_currency.SelectedValue, txt_rate.Text, txt_description.Text)
+                        clsJournal.add_journal(clsParamter.purchase_acc_id, (IsNull(txt_total_buy_price.Text, 0) - IsNull(txt_doc_discount.Text, 0)), 0, cmb_currency.SelectedValue, 1, txt_description.Text)
                         'if the supplier isn't credit
                         If Not Check_credit_supplier() Then
                             ' A cash supplier must have at least one payment row before posting;
@@ -259,12 +259,12 @@ Public Class frm_pu_inv
                         Else
                             ' Credit supplier: payments go in as for a cash supplier, then if
                             ' check_total reports the entries unbalanced, the supplier's own
-                            ' account takes get_diff_amount in the invoice currency and rate.
+                            ' account takes get_diff_amount (already converted) at rate 1.
                             For Each r As DataRow In dst_doc.Tables("payment").Rows
                                 clsJournal.add_journal(r("acc_id"), 0, r("amount"), r("currency_id"), r("rate"), txt_description.Text)
                             Next
                             If Not clsJournal.check_total Then
-                                clsJournal.add_journal(cmb_supplier.SelectedItem("account_id"), 0, clsJournal.get_diff_amount, cmb_currency.SelectedValue, txt_rate.Text, txt_description.Text)
+                                clsJournal.add_journal(cmb_supplier.SelectedItem("account_id"), 0, clsJournal.get_diff_amount, cmb_currency.SelectedValue, 1, txt_description.Text)
                             End If
                         End If
                         'close all loop and update journal and account ledger

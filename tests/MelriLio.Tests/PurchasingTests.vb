@@ -417,6 +417,40 @@ Public Class PurchasingTests
     End Sub
 
     <Fact>
+    Public Sub Invoice_in_a_foreign_currency_is_posted_with_entries_balanced_in_local_currency()
+        StockItems()
+        Accounts()
+        Pos.Query("INSERT INTO sys_company_currency (currency_id, company_master_id, currency_en_name, currency_ar_name, currency_rate) VALUES (2, 1, N'US dollar', N'دولار', 0.377)")
+        Pos.Query("INSERT INTO acc_chart_of_account (acc_code, acc_name, acc_ar_name, acc_type_id, acc_kind_master_id, company_master_id, active) VALUES (N'2100', N'Gulf Flour Mills payable', N'دائن', 2, 2, 1, 1)")
+        Dim supplier_id = CInt(Pos.Query("INSERT INTO pu_supplier_master (supplier_name_en, active, account_id) VALUES (N'Gulf Flour Mills', 1, 4); SELECT SCOPE_IDENTITY()").Rows(0)(0))
+        Dim f = OpenPage(Of frm_pu_inv)(307)
+        f.cmb_supplier.SelectedValue = supplier_id
+        f.cmb_currency.SelectedValue = 2
+        PickItem("Flour", "4")
+        f.btn_sub_add.PerformClick()
+        EditCell(f.dg_po_details, 0, "buy_price", "25")
+        f.TabControl1.SelectedTab = f.TabPage2
+        Application.DoEvents()
+        WhenOpen(Function(d) TypeOf d Is frm_pu_cash_payment,
+                 Sub(d)
+                     Dim cash = DirectCast(d, frm_pu_cash_payment)
+                     cash.cmb_acc.SelectedValue = 1
+                     cash.txt_rate.Text = "1"
+                     cash.txt_amt.Text = "20"
+                     cash.btn_ok.PerformClick()
+                 End Sub)
+        f.Button4.PerformClick()
+        ' 100 dollars at 0.377 is 37.7 in local currency
+        Assert.Equal(37.7D, CDec(f.txt_total_buy_price.Text))
+        Answer("yes", "ok")
+        f.btn_post.PerformClick()
+
+        Assert.Equal("Operation was successfully (Create New Document)", Shown(1))
+        Dim journal = Pos.Query("SELECT acc_id, debit_amt * currency_rate, credit_amt * currency_rate FROM acc_journal_ledger_details ORDER BY acc_id").Rows.Cast(Of DataRow).ToList()
+        Assert.Equal({"1:0:20", "3:37.7:0", "4:0:17.7"}, journal.Select(Function(r) r(0) & ":" & CDec(r(1)).ToString("0.##") & ":" & CDec(r(2)).ToString("0.##")).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub Receipt_with_item_specifications_is_saved_as_a_goods_received_note()
         StockItems()
         Dim supplier_id = Supplier("Gulf Flour Mills")
