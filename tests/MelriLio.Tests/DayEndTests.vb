@@ -133,7 +133,7 @@ Public Class DayEndTests
     End Sub
 
     <Fact>
-    Public Sub Drawers_of_a_period_are_listed_with_their_receipts_and_a_drawer_moves_to_another_day()
+    Public Sub Drawers_of_a_period_are_listed_and_a_drawer_moves_to_another_day()
         Pos.Query("INSERT INTO pos_shift_master (pos_shift_id, pos_shift_date, status, branch_master_id, company_master_id) VALUES (2, CONVERT(datetime, @p0), 1, 1, 1)", Today)
         Dim f = Open(Of MelriLio.frm_user_drawer_report)(501)
         f.dt_from.Value = Now.Date
@@ -143,12 +143,6 @@ Public Class DayEndTests
         Assert.Equal(1, x.DataGridView1.Rows.Count)
         x.DataGridView1.Rows(0).Selected = True
         x.DataGridView1.CurrentCell = x.DataGridView1.Rows(0).Cells("open_drawer_master_id")
-        ' The drawer's receipts.
-        x.btn_find_record.PerformClick()
-        Dim r = Application.OpenForms.OfType(Of MelriLio.frm_browse_cashier_receipt)().Single()
-        Assert.Equal(1, r.dg_orders.Rows.Count)
-        Assert.Equal(12.5D, CDec(r.dg_orders.Rows(0).Cells("net").Value))
-        r.Close()
         ' The drawer moved to day 2, its payments with it.
         PickInFinder("pos_shift_id", 2)
         x.btn_update_record.PerformClick()
@@ -156,6 +150,47 @@ Public Class DayEndTests
         Assert.Equal(2, Pos.Query("SELECT pos_shift_id FROM pos_job_order_payment WHERE job_payment_id = 1").Rows(0)(0))
         x.Close()
         f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Receipts_of_a_drawer_are_listed_and_one_is_printed_again_on_the_cashier_printer()
+        ' The terminal's cashier printer (parameter 17), a CUPS queue that Mono knows, reloaded as the
+        ' splash loads it; the PrintUI stand-in (rundll32 on PATH) makes it the default, and the
+        ' report stand-in spools the print as text.
+        Dim spool = IO.Path.Combine(IO.Path.GetTempPath(), "dayend-spool-" & Guid.NewGuid().ToString("N"))
+        Environment.SetEnvironmentVariable("REPORT_SPOOL", spool)
+        Dim printui = IO.Path.GetFullPath(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(DayEndTests).Assembly.Location), "..", "..", "..", "..", "..", "stubs", "PrintUI", "bin", "Debug", "net48"))
+        If Not Environment.GetEnvironmentVariable("PATH").Contains(printui) Then Environment.SetEnvironmentVariable("PATH", printui & IO.Path.PathSeparator & Environment.GetEnvironmentVariable("PATH"))
+        Using cashier As New CupsPrinter
+            For Each name As String In Drawing.Printing.PrinterSettings.InstalledPrinters
+            Next
+            Pos.Query("DELETE FROM sys_pos_parameter_value WHERE sys_parameter_id = 17;" &
+                      "INSERT INTO sys_pos_parameter_value (sys_pos_id, branch_master_id, company_master_id, sys_parameter_id, value) VALUES (1, 1, 1, 17, @p0)", cashier.Name)
+            MelriLio.My.MyProject.Forms.frmsplash.get_sys_pos_parameter_value(1)
+            Dim f = Open(Of MelriLio.frm_user_drawer_report)(501)
+            f.dt_from.Value = Now.Date
+            f.dt_to.Value = Now.Date
+            f.Button6.PerformClick()
+            Dim x = Application.OpenForms.OfType(Of MelriLio.frm_browse_xreport)().Single()
+            x.DataGridView1.Rows(0).Selected = True
+            x.btn_find_record.PerformClick()
+            Dim r = Application.OpenForms.OfType(Of MelriLio.frm_browse_cashier_receipt)().Single()
+            Assert.Equal(1, r.dg_orders.Rows.Count)
+            Assert.Equal(12.5D, CDec(r.dg_orders.Rows(0).Cells("net").Value))
+            r.dg_orders.CurrentCell = r.dg_orders.Rows(0).Cells("job_order_id")
+            r.dg_orders.Rows(0).Selected = True
+            r.Button2.PerformClick()
+            Dim printed = IO.Path.Combine(spool, cashier.Name & ".txt")
+            WaitFor(Function() IO.File.Exists(printed) AndAlso IO.File.Exists(IO.Path.Combine(spool, ".default-printer")))
+            r.Close()
+            x.Close()
+            f.Close()
+            Assert.Empty(Said)
+            Assert.Equal(cashier.Name, IO.File.ReadAllText(IO.Path.Combine(spool, ".default-printer")))
+            Dim text = IO.File.ReadAllText(printed)
+            Assert.Contains("header = Print Paid Receipt", text)
+            Assert.Contains("1-1-1", text)
+        End Using
     End Sub
 
     <Fact>
