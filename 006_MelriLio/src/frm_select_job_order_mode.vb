@@ -82,7 +82,7 @@ Public Class frm_select_job_order_mode
             Dim frm As New frm_car_seller_driver '' Select Waiter
             If frm.ShowDialog = System.Windows.Forms.DialogResult.OK Then
                 'if user press ok set it to user
-                If waiter.emp_id <> 0 Then
+                If frm.ListView1.SelectedItems.Count > 0 Then
                     waiter.emp_id = frm.ListView1.SelectedItems.Item(0).Tag
                     waiter.emp_name = frm.ListView1.SelectedItems.Item(0).Text
                 End If

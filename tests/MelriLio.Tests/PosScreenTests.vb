@@ -100,7 +100,11 @@ Public Class PosScreenTests
         Dim items = CType(grid.GetType().GetProperty("Items").GetValue(grid), IEnumerable).Cast(Of Object)()
         Dim cell = items.First(Function(i) i.Item_Data IsNot Nothing AndAlso fits(CType(i.Item_Data, DataRow)))
         Dim r As Drawing.Rectangle = cell.Rec
-        grid.GetType().GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {New MouseEventArgs(MouseButtons.Left, 1, r.X + 2, r.Y + 2, 0)})
+        MouseDown(grid, r.X + 2, r.Y + 2)
+    End Sub
+
+    Private Shared Sub MouseDown(c As Control, x As Integer, y As Integer)
+        GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
     End Sub
 
     Private Shared Sub Item(p As MelriLio.frm_pos, group As String, name As String)
@@ -377,6 +381,59 @@ Public Class PosScreenTests
         Assert.Equal({"Mint tea", "6002", "4.000"}, Pos.Query("SELECT item_master_en_name, barcode, net_price FROM pos_job_order_tran").Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
         ' The pole display (POS parameter 46: port 1) shows the item and its price.
         Assert.Equal(Chr(12) & "Mint tea" & vbCrLf & "4.000", File.ReadAllText(Path.Combine(Spool, "COM1.txt")))
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
+    Public Sub Dine_in_books_the_table_picked_on_the_floor_plan()
+        Pos.Query("INSERT INTO pos_job_order_mode_list (job_order_mode_id, job_order_mode_en_name, job_order_mode_ar_name, assign_to, branch_master_id, company_master_id, sort, ask_waiter_id, count_of_receipt_copy, count_of_done_copy) VALUES (3, N'Dine In', N'Dine In', 3, 1, 1, 3, 0, 1, 1);
+            INSERT INTO sys_company_diagram (company_diagram_type_id, company_diagram_en_name, company_diagram_ar_name, branch_master_id, require_guest) VALUES (6, N'Hall', N'Hall', 1, 0);
+            INSERT INTO sys_section_component_master (company_diagram_id, section_component_en_caption, loc_x, loc_y, size_width, size_height) VALUES (1, N'T1', 10, 10, 60, 60);")
+        MelriLio.My.MyProject.Forms.frmsplash.load_pos_job_order_mode_list()
+        OnPos(Sub(p)
+                  WhenOpen(Function(f) TypeOf f Is MelriLio.frm_select_job_order_mode, Sub(f)
+                                                                                         WhenOpen(Function(g) TypeOf g Is MelriLio.frm_select_tables, Sub(g) MouseDown(Find(Of Control)(g, "UserControl11"), 30, 30))
+                                                                                         Mode(f, "Dine In")
+                                                                                     End Sub)
+                  p.btn_job_order_mode.PerformClick()
+                  Assert.Equal("T1", p.lbl_table_no.Text)
+                  Item(p, "Sandwiches", "Mint tea")
+                  Fn(p, 1)
+                  WaitKitchen()
+              End Sub)
+        Dim order = Pos.Query("SELECT job_order_id, job_order_mode_id FROM pos_job_order_master").Rows.Cast(Of DataRow).Single()
+        Assert.Equal(3, CInt(order("job_order_mode_id")))
+        Dim book = Pos.Query("SELECT b.section_component_id, j.job_order_id, j.pos_job_order_book_status_id FROM pos_book_master b JOIN pos_job_order_book j ON j.book_master_id = b.book_master_id").Rows.Cast(Of DataRow).Single()
+        Assert.Equal({"1", order("job_order_id").ToString(), "1"}, book.ItemArray.Select(Function(v) v.ToString()).ToArray())
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
+    Public Sub Car_order_keeps_its_car_number_and_the_waiter_asked_for()
+        Pos.Query("INSERT INTO pos_job_order_mode_list (job_order_mode_id, job_order_mode_en_name, job_order_mode_ar_name, assign_to, branch_master_id, company_master_id, sort, ask_waiter_id, count_of_receipt_copy, count_of_done_copy) VALUES (4, N'Car', N'Car', 4, 1, 1, 4, 1, 1, 1);
+            INSERT INTO hr_employee_master (emp_id, emp_name, active) VALUES (7, N'Sami Waiter', 1);")
+        MelriLio.My.MyProject.Forms.frmsplash.load_pos_job_order_mode_list()
+        OnPos(Sub(p)
+                  WhenOpen(Function(f) TypeOf f Is MelriLio.frm_select_job_order_mode, Sub(f)
+                                                                                         WhenOpen(Function(g) TypeOf g Is MelriLio.frm_qty, Sub(g)
+                                                                                                                                             CType(g, MelriLio.frm_qty).TextBox1.Text = "4521"
+                                                                                                                                             Find(Of Button)(g, "btn_ok").PerformClick()
+                                                                                                                                             WhenOpen(Function(h) TypeOf h Is MelriLio.frm_car_seller_driver, Sub(h)
+                                                                                                                                                                                                                    Dim w = CType(h, MelriLio.frm_car_seller_driver)
+                                                                                                                                                                                                                    w.ListView1.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "Sami Waiter").Selected = True
+                                                                                                                                                                                                                    w.btn_ok.PerformClick()
+                                                                                                                                                                                                                End Sub)
+                                                                                                                                         End Sub)
+                                                                                         Mode(f, "Car")
+                                                                                     End Sub)
+                  p.btn_job_order_mode.PerformClick()
+                  Item(p, "Sandwiches", "Mint tea")
+                  Fn(p, 1)
+                  WaitKitchen()
+              End Sub)
+        Dim order = Pos.Query("SELECT job_order_id, job_order_mode_id, emp_waiter_id FROM pos_job_order_master").Rows.Cast(Of DataRow).Single()
+        Assert.Equal({"4", "7"}, {order("job_order_mode_id").ToString(), order("emp_waiter_id").ToString()})
+        Assert.Equal({order("job_order_id").ToString(), "4521"}, Pos.Query("SELECT job_order_id, car_no FROM pos_job_order_car_no_list").Rows.Cast(Of DataRow).Single().ItemArray.Select(Function(v) v.ToString()).ToArray())
         Assert.Empty(Messages)
     End Sub
 
