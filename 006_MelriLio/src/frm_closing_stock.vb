@@ -142,7 +142,7 @@ Public Class frm_closing_stock
             doc_id = cmd.Parameters("@doc_id").Value
             ' Stored detail rows whose tran_id is not in the "old" list are removed before the
             ' grid rows are written again.
-            delete_purchase_details(cmd, doc_id)
+            delete_purchase_details(cmd, doc_ref)
             ' Details must be written before specifications and photos. update_purchase_details
             ' moves their tran_id from the local number to the one returned by the database.
             For Each dr As DataRow In dst_doc.Tables("details").Rows

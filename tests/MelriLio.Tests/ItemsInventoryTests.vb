@@ -220,6 +220,30 @@ EXEC update_inv_transfere_details 0, @id, 10, @ref, 1, 1, N'1001', 1, 1, 0, 8, 1
     End Sub
 
     <Fact>
+    Public Sub Posted_closing_count_sets_the_stock_on_hand_to_the_counted_quantity()
+        FlourInTheMainStore()
+        Dim f = Open(Of MelriLio.frm_closing_stock)()
+        Pick(f.cmb_branch_master, 1)
+        f.cmb_warehouse.SelectedValue = 1
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_select_item_modifier,
+                 Sub(x)
+                     Dim pick = DirectCast(x, MelriLio.frm_select_item_modifier)
+                     pick.txt_find.Text = "Flour"
+                     pick.txt_qty.Text = "17"
+                     pick.btn_select.PerformClick()
+                 End Sub)
+        f.btn_sub_add.PerformClick()
+        Answer = "yes"
+        f.btn_post.PerformClick()
+
+        Assert.Contains("Successfully Create New Close Store Document", Said)
+        Assert.Equal({"1-9-1|p|17.000"}, Rows("SELECT h.doc_ref, h.status, d.qty FROM purchase_header h INNER JOIN purchase_details d ON d.doc_id = h.doc_id WHERE h.document_type_id = 9"))
+        Assert.Equal({"17.000"}, Rows("SELECT SUM(on_hand_qty) FROM inv_item_on_hand WHERE item_master_id = 1 AND inventory_master_id = 1"))
+        Assert.Equal({"17.000"}, Rows("SELECT on_hand_qty FROM inv_item_master WHERE item_master_id = 1"))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Combo_is_saved_with_an_option_group_and_its_item()
         Pos.Query("INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name, active) VALUES (1, N'Can', N'Can', 1);
 INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, active) VALUES (1, N'Cola', N'Cola', 1, 1);
