@@ -133,7 +133,7 @@ Public Class DayEndTests
     End Sub
 
     <Fact>
-    Public Sub Drawers_of_a_period_are_listed_and_a_drawer_moves_to_another_day()
+    Public Sub Drawers_of_a_period_are_listed_with_their_X_reports_and_a_drawer_moves_to_another_day()
         Pos.Query("INSERT INTO pos_shift_master (pos_shift_id, pos_shift_date, status, branch_master_id, company_master_id) VALUES (2, CONVERT(datetime, @p0), 1, 1, 1)", Today)
         Dim f = Open(Of MelriLio.frm_user_drawer_report)(501)
         f.dt_from.Value = Now.Date
@@ -143,6 +143,16 @@ Public Class DayEndTests
         Assert.Equal(1, x.DataGridView1.Rows.Count)
         x.DataGridView1.Rows(0).Selected = True
         x.DataGridView1.CurrentCell = x.DataGridView1.Rows(0).Cells("open_drawer_master_id")
+        ' The drawer's X report: Preview (the browser's print preview, which Mono lacks and the code
+        ' passes over in silence) and Print (through the browser: the code's own message). The HTML
+        ' they show is read back from the report class, for the drawer and branch of the row.
+        x.ToolStripButton1.PerformClick()
+        x.ToolStripButton2.PerformClick()
+        WaitFor(Function() Said.Count > 0)
+        Assert.Equal("The method or operation is not implemented.", Said(0))
+        Dim html = New MelriLio.cls_new_shift_report().GetHTML(1, 1, CStr(x.DataGridView1.Rows(0).Cells("branch_master_en_name").Value))
+        Assert.Contains("Shift End Report", html)
+        Assert.Contains("<td Class='payment_mode_summary_head'> Cash </td><td Class='payment_mode_summary_value'> 12.500 </td>", html)
         ' The drawer moved to day 2, its payments with it.
         PickInFinder("pos_shift_id", 2)
         x.btn_update_record.PerformClick()
