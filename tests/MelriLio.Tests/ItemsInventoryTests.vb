@@ -244,6 +244,31 @@ EXEC update_inv_transfere_details 0, @id, 10, @ref, 1, 1, N'1001', 1, 1, 0, 8, 1
     End Sub
 
     <Fact>
+    Public Sub Close_store_count_keeps_the_difference_from_the_book_stock()
+        FlourInTheMainStore()
+        Pos.Query("INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, active, sort) VALUES (1, NULL, N'Food', 1, 1), (2, 1, N'Dry Goods', 1, 1);
+INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) VALUES (1, 2);
+INSERT INTO inv_item_price_list (price_list_master_id, item_master_id, barcode_master_id, barcode, sales_price) VALUES (1, 1, 1, N'1001', 3)")
+        Dim f = Open(Of MelriLio.frm_close_store)()
+        f.cmb_inventory.SelectedValue = 1
+        Pick(f.cmb_categories, 2)
+        Dim qty = f.DataGridView1.Columns("qty").Index
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_daily_stock_qty,
+                 Sub(x)
+                     Dim keys = DirectCast(x, MelriLio.frm_daily_stock_qty)
+                     keys.TextBox1.Text = "17"
+                     Find(Of Button)(keys, "btn_ok").PerformClick()
+                 End Sub)
+        GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.DataGridView1, {New DataGridViewCellEventArgs(qty, 0)})
+
+        Dim doc = Today.ToString("yyyyMMdd")
+        Assert.Equal({doc & "|1|1|1|17.000|20.000|-3.000"}, Rows("SELECT doc_id, branch_master_id, inventory_master_id, item_master_id, qty, old_qty, variant_qty FROM inventory_close_document"))
+        Assert.Equal({doc & "|CS|1|1|-3.000"}, Rows("SELECT doc_ref, doc_type, item_master_id, inv_master_id, qty FROM sc_tran"))
+        Assert.Equal({"17.000"}, Rows("SELECT CONVERT(decimal(18, 3), qty) FROM sc_qty WHERE item_master_id = 1 AND inv_master_id = 1"))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Combo_is_saved_with_an_option_group_and_its_item()
         Pos.Query("INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name, active) VALUES (1, N'Can', N'Can', 1);
 INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, active) VALUES (1, N'Cola', N'Cola', 1, 1);
