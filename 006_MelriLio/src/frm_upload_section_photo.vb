@@ -39,6 +39,8 @@ Public Class frm_upload_section_photo
             da.Fill(ds, "load_sys_section_photo_master")
             DataGridView1.DataSource = ds
             DataGridView1.DataMember = "load_sys_section_photo_master"
+            ' Mono's grid makes no column for a byte[] field: the photo column by name.
+            If Not DataGridView1.Columns.Contains("photo") Then DataGridView1.Columns.Add(New DataGridViewImageColumn With {.Name = "photo", .DataPropertyName = "photo"})
             ' Columns exist only after DataSource and DataMember are set, so hiding them must come
             ' last. A missing column name throws, and the Catch reports it.
             DataGridView1.Columns("photo_id").Visible = False

@@ -822,6 +822,32 @@ Public Class SetupScreensTests
     End Sub
 
     <Fact>
+    Public Sub Section_photo_is_added_to_a_component_type_and_removed()
+        Pos.Query("INSERT INTO sys_section_component_type_master (section_component_type_id, section_component_en_name, section_component_ar_name) VALUES (1, 'Table', 'Table')")
+        Dim f = Open(Of MelriLio.frm_upload_section_photo)()
+        Pick(f.cmb_section_component_type, 1)
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frmgetimage,
+                 Sub(x)
+                     Dim d = DirectCast(x, MelriLio.frmgetimage)
+                     d.PictureBox1.BackgroundImage = New Drawing.Bitmap(40, 30)
+                     d.ToolStripButton4.PerformClick()
+                 End Sub)
+        ' The picture dialog's Load selects the machine's second drive and there is one here: Mono's
+        ' unhandled-exception box asks whether to go on, and the user goes on.
+        AnswerMsgBox("Yes")
+        f.Button1.PerformClick()
+        Dim png = DirectCast(Pos.Query("SELECT photo FROM sys_section_photo_master WHERE section_component_type_id = 1").Rows.Cast(Of DataRow).Single()(0), Byte())
+        Assert.Equal({&H89, &H50, &H4E, &H47}, png.Take(4).Select(Function(b) CInt(b)).ToArray())
+        Assert.Equal(1, f.DataGridView1.Rows.Count)
+
+        f.DataGridView1.CurrentCell = f.DataGridView1.Rows(0).Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+        f.Button2.PerformClick()
+        Assert.Equal(0, Pos.Query("SELECT COUNT(*) FROM sys_section_photo_master").Rows(0)(0))
+        Assert.Equal(0, f.DataGridView1.Rows.Count)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Terminal_keeps_a_function_shortcut_key_and_its_receipt_settings()
         Dim f = Open(Of MelriLio.frm_sys_pos_master)()
         Pick(f.cmb_company_master, 1)
