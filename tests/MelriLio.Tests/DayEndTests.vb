@@ -204,13 +204,20 @@ Public Class DayEndTests
     End Sub
 
     <Fact>
-    Public Sub Re_declare_opens_the_closing_count_of_the_chosen_drawer()
+    Public Sub Re_declare_counts_the_chosen_closed_drawer_again()
         Dim f = Open(Of MelriLio.frm_re_declare_drawer)(502)
         PickInFinder("open_drawer_master_id", 1)
         f.btn_ok.PerformClick()
         Dim c = Application.OpenForms.OfType(Of MelriLio.frm_closing_drawer)().Single()
         Assert.Equal({1, 1, 1}, {c.open_drawer_master_id, c.pos_shift_id, c.emp_id})
-        c.Close()
+        ' Counted again: 12 in cash (12.500 taken), saved; the drawer's closing count and summary follow.
+        WaitFor(Function() c.dg_payment_types.Rows.Count > 0)
+        c.dg_payment_types.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("branch_payment_type_en_name").Value) = "Cash").Cells("payment_type_qty").Value = 12D
+        c.Button2.PerformClick()
+        Assert.Empty(Said)
+        Assert.Equal(12D, CDec(Pos.Query("SELECT payment_type_value FROM pos_open_drawer_summary_payment_type WHERE open_drawer_master_id = 1 AND branch_payment_type_id = 1 AND value_type = 'c'").Rows(0)(0)))
+        Dim summary = Pos.Query("SELECT cash_sales, declare_cash FROM pos_drawer_summary WHERE open_drawer_master_id = 1").Rows.Cast(Of DataRow).Single()
+        Assert.Equal({12.5D, 12D}, summary.ItemArray.Select(Function(v) CDec(v)).ToArray())
         f.Close()
     End Sub
 
