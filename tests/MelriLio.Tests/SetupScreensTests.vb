@@ -848,6 +848,31 @@ Public Class SetupScreensTests
     End Sub
 
     <Fact>
+    Public Sub Terminal_sticker_printer_is_picked_from_the_installed_printers()
+        Using printer As New CupsPrinter
+            Dim f = Open(Of MelriLio.frm_sys_pos_master)()
+            Pick(f.cmb_company_master, 1)
+            Pick(f.cmb_branch_master, 1)
+            ClickCell(f.DataGridView1, RowOf(f.DataGridView1, "sys_pos_id", 1), "sys_pos_name")
+            Pick(f.cmb_order_mode, 1)
+            Dim unpicked As DialogResult
+            WhenOpen(Function(x) TypeOf x Is MelriLio.frm_printer_list,
+                     Sub(x)
+                         Dim d = DirectCast(x, MelriLio.frm_printer_list)
+                         d.btn_ok.PerformClick()
+                         unpicked = d.DialogResult
+                         d.ListBox1.SelectedItem = printer.Name
+                         d.btn_ok.PerformClick()
+                     End Sub)
+            f.Button2.PerformClick()
+            Assert.Equal(DialogResult.None, unpicked)
+            f.btn_update_record.PerformClick()
+            Assert.Equal(printer.Name, Pos.Query("SELECT sticker_printer FROM sys_pos_master WHERE sys_pos_id = 1").Rows(0)(0))
+            f.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Terminal_keeps_a_function_shortcut_key_and_its_receipt_settings()
         Dim f = Open(Of MelriLio.frm_sys_pos_master)()
         Pick(f.cmb_company_master, 1)
