@@ -773,6 +773,8 @@ Public Class frm_sys_pos_master
             Dim f As New frm_sys_pos_parameters
             f.txt_pos_id.Text = txt_pos_id.Text
             f.txt_pos_name.Text = txt_pos_name.Text
+            ' The dialog's grid is filled by its loader, which nothing else calls.
+            f.load_sys_pos_parameter_value(cmb_company_master.SelectedValue, cmb_branch_master.SelectedValue)
             If f.ShowDialog = Windows.Forms.DialogResult.OK Then
                 ' If the edited POS is this terminal's, its parameters are reloaded.
                 If pos_id = CDbl(txt_pos_id.Text) Then

@@ -873,6 +873,32 @@ Public Class SetupScreensTests
     End Sub
 
     <Fact>
+    Public Sub Terminal_parameter_is_changed_in_the_parameters_dialog()
+        Pos.Query("UPDATE sys_pos_parameter_value SET value = 'Receipts' WHERE sys_pos_id = 1 AND sys_parameter_id = 17")
+        Dim f = Open(Of MelriLio.frm_sys_pos_master)()
+        Pick(f.cmb_company_master, 1)
+        Pick(f.cmb_branch_master, 1)
+        ClickCell(f.DataGridView1, RowOf(f.DataGridView1, "sys_pos_id", 1), "sys_pos_name")
+        Dim shown As String = Nothing
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_sys_pos_parameters,
+                 Sub(x)
+                     Dim d = DirectCast(x, MelriLio.frm_sys_pos_parameters)
+                     Dim g = d.DataGridView1
+                     shown = CStr(g.Rows(RowOf(g, "sys_parameter_id", 17)).Cells("value").Value)
+                     g.CurrentCell = g.Rows(RowOf(g, "sys_parameter_id", 17)).Cells("value")
+                     g.BeginEdit(True)
+                     g.EditingControl.Text = "Counter"
+                     g.EndEdit()
+                     d.Button1.PerformClick()
+                 End Sub)
+        ' Its button "Edit Pos Parameters" is hidden by the designer: its click is raised.
+        Raise(f.btn_edit, "OnClick", EventArgs.Empty)
+        Assert.Equal("Receipts", shown)
+        Assert.Equal("Counter", Pos.Query("SELECT value FROM sys_pos_parameter_value WHERE sys_pos_id = 1 AND sys_parameter_id = 17").Rows(0)(0))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Terminal_keeps_a_function_shortcut_key_and_its_receipt_settings()
         Dim f = Open(Of MelriLio.frm_sys_pos_master)()
         Pick(f.cmb_company_master, 1)
