@@ -190,24 +190,52 @@ Public Class ToolsScreensTests
         Application.DoEvents()
     End Sub
 
-    <Fact>
-    Public Sub Initializing_data_backs_the_database_up_then_clears_the_menu_tables()
-        Pos.Query("INSERT INTO inv_item_master (item_master_id, item_master_en_name) VALUES (900, N'To Clear')")
-        Dim f = OpenPage(703)
-        TickMenuTables(f, "admin@123")
-
+    ''' <summary>Presses Start Delete Process and waits (up to 60 s) until its log tells the end of the deletes or an error.</summary>
+    Private Function StartDelete(f As Form) As String
         Find(Of Button)(f, "Button1").PerformClick()
         Dim log = Find(Of RichTextBox)(f, "RichTextBox1")
         Dim deadline = Now.AddSeconds(60)
         While Not log.Text.Contains("Delete process completed") AndAlso Not log.Text.Contains("Error") AndAlso Now < deadline
             Application.DoEvents()
         End While
+        Return log.Text
+    End Function
 
-        Assert.Contains("Delete process completed successfully.", log.Text)
+    <Fact>
+    Public Sub Initializing_data_backs_the_database_up_then_clears_the_menu_tables()
+        Pos.Query("INSERT INTO inv_item_master (item_master_id, item_master_en_name) VALUES (900, N'To Clear')")
+        Dim f = OpenPage(703)
+        TickMenuTables(f, "admin@123")
+
+        Dim log = StartDelete(f)
+
+        Assert.Contains("Delete process completed successfully.", log)
         Assert.Equal({"Access Granted.", "Delete process completed successfully."}, {Shown(0), Shown(2)})
         Assert.StartsWith("Backup completed successfully.", Shown(1))
         Assert.Equal(0, Pos.Query("SELECT COUNT(*) FROM inv_item_master").Rows(0)(0))
         Assert.Single(IO.Directory.GetFiles(IO.Path.Combine(Pos.Sql.DataDir, "backup"), Pos.Database & "_Backup_*.bak"))
+    End Sub
+
+    <Fact>
+    Public Sub Initializing_data_clears_the_period_s_sales_and_keeps_another_day_s()
+        For Each o In {New With {.id = 7, .day = Today}, New With {.id = 20, .day = #9/9/2025#}}
+            Pos.Query("INSERT INTO pos_job_order_master (job_order_id, branch_master_id, company_master_id, job_order_ref, pos_shift_id, job_order_amt, sales_date) VALUES (@p0, 1, 1, N'R', 1, 9, @p1); " &
+                      "INSERT INTO pos_job_order_tran (job_order_tran_id, job_order_id, item_master_id, qty, branch_master_id, company_master_id, drawer_branch_master_id, sales_date) VALUES (@p0, @p0, 1, 1, 1, 1, 1, @p1); " &
+                      "INSERT INTO pos_job_order_payment (job_payment_id, job_order_id, net_amt, branch_master_id, company_master_id, drawer_branch_master_id, sales_date) VALUES (@p0, @p0, 9, 1, 1, 1, @p1)", o.id, o.day)
+        Next
+        Dim f = OpenPage(703)
+        Find(Of DateTimePicker)(f, "DateTimePickerFrom").Value = Today
+        Find(Of DateTimePicker)(f, "DateTimePickerTo").Value = Today
+        Find(Of CheckBox)(f, "systemSales").Checked = True
+
+        Dim log = StartDelete(f)
+
+        Assert.Contains("Delete process completed successfully.", log)
+        Assert.Contains("Executed query: DELETE FROM pos_kds_tran_status", log)
+        For Each t In {"pos_job_order_master", "pos_job_order_tran", "pos_job_order_payment"}
+            Assert.Equal({20}, Pos.Query("SELECT job_order_id FROM " & t).Rows.Cast(Of DataRow)().Select(Function(r) CInt(r(0))).ToArray())
+        Next
+        Assert.Equal("Delete process completed successfully.", Shown.Last())
     End Sub
 
     <Fact>
