@@ -32,8 +32,8 @@ Public Class fnd_multi_item_master
             Dim dst As New DataSet
             da.Fill(ds, "find_inv_item_master")
 
-            DataGridView1.DataMember = "find_inv_item_master"
             DataGridView1.DataSource = ds
+            DataGridView1.DataMember = "find_inv_item_master"
 
             ' Every column of the result is hidden first and only the name, unit and barcode
             ' columns for the current language are shown; a missing column name throws and lands

@@ -1,0 +1,109 @@
+' Back office, items (issue 14, part B): item prices and their history, recipes and ingredients,
+' export and import of items. Each screen opened as frm_backoffice opens a page, by its
+' sys_pages.form_name from the POS assembly, behind the licence check (PosBehindLicence); filled
+' and its buttons pressed as a user would; then what the database holds and what the screen shows.
+Public Class ItemsPricesRecipesTests
+    Implements IDisposable
+
+    Private ReadOnly Pos As New PosBehindLicence
+    ''' <summary>The texts of the program's message boxes (frmmessage), each answered with Answer.</summary>
+    Private ReadOnly Said As New List(Of String)
+    Private Answer As String = "ok"
+    Private ReadOnly Boxes As New Timer With {.Interval = 100}
+    Private ReadOnly Answered As New HashSet(Of Form)
+
+    Public Sub New()
+        AddHandler Boxes.Tick, Sub()
+                                   Answered.RemoveWhere(Function(x) Not x.Visible)
+                                   For Each f In Application.OpenForms.OfType(Of MelriLio.frmmessage)().Where(Function(x) x.Visible).ToList()
+                                       If Answered.Add(f) Then Said.Add(f.LinkLabel1.Text)
+                                       Find(Of Button)(f, If(f.Controls.Find(Answer, True).FirstOrDefault()?.Visible, Answer, "ok")).PerformClick()
+                                   Next
+                               End Sub
+        Boxes.Start()
+        ' Price lists 1 Dine In and 2 Delivery; item 1 Burger (size Regular, 10.000 in Dine In);
+        ' items 2 Bun and 3 Patty, its ingredients, with their costs.
+        Pos.Query("INSERT INTO inv_price_list_types (price_list_type_id, price_list_type_en_name, active) VALUES (1, N'Sales', 1);
+INSERT INTO inv_price_list_master (price_list_master_id, price_list_type_id, price_list_master_en_name, price_list_master_ar_name, active) VALUES (1, 1, N'Dine In', N'Dine In', 1), (2, 1, N'Delivery', N'Delivery', 1);
+INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name, active) VALUES (1, N'Piece', N'Piece', 1);
+INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, cost, active) VALUES (1, N'Burger', N'Burger', 1, 0, 1), (2, N'Bun', N'Bun', 1, 0.2, 1), (3, N'Patty', N'Patty', 1, 1.5, 1);
+INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, barcode_name, unit_master_id, factor, active) VALUES (1, 1, N'Regular', N'Regular', 1, 1, 1), (2, 2, N'2001', N'2001', 1, 1, 1), (3, 3, N'3001', N'3001', 1, 1, 1);
+INSERT INTO inv_item_price_list (item_master_id, barcode_master_id, barcode, price_list_master_id, sales_price, net_price, max_discount, active, createdate) VALUES (1, 1, N'Regular', 1, 10, 10, 0, 1, '2025-01-05')")
+    End Sub
+
+    ''' <summary>The page's form, created as frm_backoffice creates it (by form_name from the POS assembly), and shown.</summary>
+    Private Function Open(Of T As Form)() As T
+        Dim name = Pos.Query("SELECT form_name FROM sys_pages WHERE form_name = @p0 AND parent_page_id = 2", GetType(T).Name).Rows(0)(0)
+        Dim f = DirectCast(GetType(MelriLio.frmsplash).Assembly.CreateInstance("MelriLio." & CStr(name)), T)
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    Private Function Rows(text As String, ParamArray values() As Object) As String()
+        Return Pos.Query(text, values).Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray.Select(Function(v) v.ToString()))).ToArray()
+    End Function
+
+    ''' <summary>Answers the item finder (fnd_item_master) that opens next with the first item found by this text.</summary>
+    Private Shared Sub FindItem(text As String)
+        WhenOpen(Function(x) TypeOf x Is MelriLio.fnd_item_master,
+                 Sub(x)
+                     Dim fnd = DirectCast(x, MelriLio.fnd_item_master)
+                     fnd.txt_find.Text = text
+                     fnd.btn_ok.PerformClick()
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Item_price_added_in_a_second_price_list_is_saved_and_shown_in_the_price_history()
+        Dim f = Open(Of MelriLio.frm_item_price_list)()
+        FindItem("Burger")
+        f.btn_find_record.PerformClick()
+        Assert.Equal("Burger", f.txt_item_name.Text)
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_edit_item_price,
+                 Sub(x)
+                     Dim e = DirectCast(x, MelriLio.frm_edit_item_price)
+                     e.cmb_price_list.SelectedValue = 2
+                     e.txt_sales_price.Text = "14"
+                     e.txt_net_price.Text = "13.5"
+                     e.txt_discount.Text = "1"
+                     e.btn_ok.PerformClick()
+                 End Sub)
+        f.btn_sub_add.PerformClick()
+        f.btn_update_record.PerformClick()
+
+        Assert.Contains("item updated successfully", Said)
+        Assert.Equal({"1|1|10.000|10.000", "2|1|14.000|13.500"}, Rows("SELECT price_list_master_id, barcode_master_id, sales_price, net_price FROM inv_item_price_list WHERE item_master_id = 1 ORDER BY price_list_master_id"))
+        Assert.Equal(2, f.dg_price_list.Rows.Count)
+        f.Close()
+
+        Dim h = Open(Of MelriLio.frm_item_price_history)()
+        WhenOpen(Function(x) TypeOf x Is MelriLio.fnd_multi_item_master,
+                 Sub(x)
+                     Dim fnd = DirectCast(x, MelriLio.fnd_multi_item_master)
+                     fnd.txt_find.Text = "Burger"
+                     Dim grid = fnd.DataGridView1
+                     GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {New DataGridViewCellEventArgs(grid.Columns("Select").Index, 0)})
+                     fnd.btn_select.PerformClick()
+                 End Sub)
+        h.Button1.PerformClick()
+        Assert.Equal("1,", h.TextBox1.Text)
+        h.dt_from.TextBox1.Text = Today.ToString("dd/MMM/yyyy")
+        h.dt_to.TextBox1.Text = Today.ToString("dd/MMM/yyyy")
+        Dim before = Application.OpenForms.OfType(Of MelriLio.frm_rpt_view)().ToList()
+        h.btn_preview_report.PerformClick()
+        Application.DoEvents()
+        Dim text = Find(Of Control)(Application.OpenForms.OfType(Of MelriLio.frm_rpt_view)().Last(Function(x) Not before.Contains(x)), "CrystalReportViewer1").Controls(0).Text
+        Assert.Empty(Said.Skip(1))
+        ' Save sends every price of the item again, so both are set today.
+        Assert.Contains("Table load_price_list_report (2 rows)", text)
+        Assert.Contains("1 | Burger | Burger | Regular | Dine In | Dine In | 10.000 | 10.000 | 0.000 | 01/05/2025", text)
+        Assert.Contains("1 | Burger | Burger |  | Delivery | Delivery | 14.000 | 13.500 | 1.000 |", text)
+        h.Close()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Boxes.Stop()
+        Pos.Dispose()
+    End Sub
+End Class
