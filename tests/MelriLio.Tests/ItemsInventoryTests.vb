@@ -269,6 +269,29 @@ INSERT INTO inv_item_price_list (price_list_master_id, item_master_id, barcode_m
     End Sub
 
     <Fact>
+    Public Sub Posted_stock_allocation_takes_its_lines_off_the_stock()
+        FlourInTheMainStore()
+        Dim f = Open(Of MelriLio.frm_inv_stock_allocation)()
+        f.txt_description.Text = "kitchen use"
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_select_item_modifier,
+                 Sub(x)
+                     Dim pick = DirectCast(x, MelriLio.frm_select_item_modifier)
+                     pick.txt_find.Text = "Flour"
+                     pick.txt_qty.Text = "4"
+                     pick.btn_select.PerformClick()
+                 End Sub)
+        f.btn_sub_add.PerformClick()
+        Answer = "yes"
+        f.btn_post.PerformClick()
+
+        Assert.Contains("Operation was successfully (Create New Document)", Said)
+        Assert.Equal({"1-10-1|1|p|kitchen use"}, Rows("SELECT doc_ref, branch_master_id, status, doc_description FROM inv_stock_allocation_header"))
+        Assert.Equal({"1|1|4.000"}, Rows("SELECT item_master_id, barcode_master_id, qty FROM inv_stock_allocation_details"))
+        Assert.Equal({"16.000"}, Rows("SELECT on_hand_qty FROM inv_item_master WHERE item_master_id = 1"))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Combo_is_saved_with_an_option_group_and_its_item()
         Pos.Query("INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name, active) VALUES (1, N'Can', N'Can', 1);
 INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, active) VALUES (1, N'Cola', N'Cola', 1, 1);
