@@ -292,6 +292,48 @@ INSERT INTO inv_item_price_list (price_list_master_id, item_master_id, barcode_m
     End Sub
 
     <Fact>
+    Public Sub Recalculated_cost_is_the_average_of_the_receipts_and_a_transfer_carries_the_cost_of_its_date()
+        FlourInTheMainStore()
+        Pos.Query("INSERT INTO purchase_header (doc_ref, document_type_id, doc_date, branch_master_id, inventory_master_id, status) VALUES (N'1-5-2', 5, @p0, 1, 1, N'p');
+INSERT INTO purchase_details (doc_id, doc_ref, item_master_id, barcode_master_id, unit_master_id, factor, qty, net_price, branch_master_id, inventory_master_id) VALUES (2, N'1-5-2', 1, 1, 1, 1, 10, 130, 1, 1);
+INSERT INTO inv_transfere_header (doc_ref, document_type_id, doc_date, branch_master_id, inventory_master_id, to_branch_master_id, to_inventory_master_id, status) VALUES (N'1-10-1', 10, @p1, 1, 1, 2, 2, N'o');
+INSERT INTO inv_transfere_details (doc_id, doc_ref, item_master_id, barcode_master_id, unit_master_id, factor, qty, cost) VALUES (1, N'1-10-1', 1, 1, 1, 1, 5, 0);
+INSERT INTO purchase_header (doc_ref, document_type_id, doc_date, branch_master_id, inventory_master_id, status) VALUES (N'1-5-3', 5, @p2, 1, 1, N'p');
+INSERT INTO purchase_details (doc_id, doc_ref, item_master_id, barcode_master_id, unit_master_id, factor, qty, net_price, branch_master_id, inventory_master_id) VALUES (3, N'1-5-3', 1, 1, 1, 1, 15, 210, 1, 1)", Today.AddDays(-3), Today.AddDays(-2), Today.AddDays(-1))
+        Dim f = Open(Of MelriLio.frm_recalculate_cost)()
+        Pick(f.cmb_branch_master, 1)
+        f.cmb_warehouse.SelectedValue = 1
+        f.txt_item_id.Text = "1"
+        f.Button1.PerformClick()
+
+        Assert.Equal({"11.00000"}, Rows("SELECT cost FROM inv_transfere_details WHERE doc_ref = N'1-10-1'"))
+        Assert.Equal({"12.000|40.000"}, Rows("SELECT avg_cost, on_hand_qty FROM inv_item_on_hand WHERE item_master_id = 1 AND inventory_master_id = 1"))
+        Assert.Equal({"12.000"}, Rows("SELECT avg_cost FROM inv_item_master_cost WHERE item_master_id = 1 AND inventory_master_id = 1"))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Assembly_cost_report_prices_each_recipe_line_at_its_ingredient_s_average_cost()
+        FlourInTheMainStore()
+        Pos.Query("INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, active) VALUES (2, N'Bread', N'Bread', 1, 1);
+INSERT INTO inv_item_master_assembly (main_item_master_id, item_master_id, barcode_master_id, qty, unit_master_id, factor) VALUES (2, 1, 1, 0.5, 1, 1)")
+        Dim f = Open(Of MelriLio.frm_item_assembly_cost)()
+        f.TextBox1.Text = "2,"
+        f.showdetails.Checked = True
+        Dim before = Application.OpenForms.Cast(Of Form)().ToList()
+        f.btn_preview_report.PerformClick()
+        Application.DoEvents()
+
+        Dim viewer = Application.OpenForms.OfType(Of MelriLio.frm_rpt_view)().Last(Function(x) Not before.Contains(x))
+        Dim text = Find(Of Control)(viewer, "CrystalReportViewer1").Controls(0).Text
+        Assert.Empty(Said)
+        Assert.Contains("Bread", text)
+        Assert.Matches("Flour.*\b10(\.0+)?\b.*\b5(\.0+)?\b", text)
+        viewer.Close()
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Combo_is_saved_with_an_option_group_and_its_item()
         Pos.Query("INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name, active) VALUES (1, N'Can', N'Can', 1);
 INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, active) VALUES (1, N'Cola', N'Cola', 1, 1);
