@@ -102,6 +102,41 @@ INSERT INTO inv_item_price_list (item_master_id, barcode_master_id, barcode, pri
         h.Close()
     End Sub
 
+    <Fact>
+    Public Sub Recipe_of_two_ingredients_is_saved_and_listed_on_the_ingredients_screen()
+        Dim f = Open(Of MelriLio.frm_item_master_recipe)()
+        FindItem("Burger")
+        f.btn_find_record.PerformClick()
+        Assert.Equal("Burger", f.txt_item_name.Text)
+        For Each ingredient In {"Bun", "Patty"}
+            FindItem(ingredient)
+            f.btn_sub_add.PerformClick()
+        Next
+        f.dg_recipe_list.CurrentCell = f.dg_recipe_list.Rows(1).Cells("qty")
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_edit_item_recipe,
+                 Sub(x)
+                     Dim e = DirectCast(x, MelriLio.frm_edit_item_recipe)
+                     e.txt_qty.Text = "2"
+                     e.Button2.PerformClick()
+                 End Sub)
+        f.btn_sub_edit.PerformClick()
+        f.btn_update_record.PerformClick()
+
+        Assert.Contains("item updated successfully", Said)
+        Assert.Equal({"1|1|2|2|1.000|1|1.000", "1|1|3|3|2.000|1|1.000"}, Rows("SELECT main_item_master_id, main_barcode_master_id, item_master_id, barcode_master_id, qty, unit_master_id, factor FROM inv_item_master_assembly ORDER BY item_master_id"))
+        Assert.Equal(2, f.dg_recipe_list.Rows.Count)
+        f.Close()
+
+        Dim g = Open(Of MelriLio.frm_ingrediants)()
+        ' Picked as a user picks: Mono raises no change for the bound combo's first row.
+        g.cmb_items.SelectedIndex = -1
+        g.cmb_items.SelectedValue = 1
+        Assert.Equal({"Bun|1.000|Piece", "Patty|2.000|Piece"},
+                     g.dg_item_recipe.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) r.Cells("item_master_en_name").Value.ToString() & "|" & CDec(r.Cells("qty").Value).ToString("0.000") & "|" & r.Cells("unit_master_en_name").Value.ToString()).ToArray())
+        g.Close()
+        Assert.Empty(Said.Skip(1))
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Boxes.Stop()
         Pos.Dispose()
