@@ -1,7 +1,7 @@
 ' The POS screen's drawer jobs, driven from frm_pos's function buttons as a cashier would, behind the
 ' licence check (PosBehindLicence): opening the till opens the day's shift and the cashier's drawer
 ' (frm_open_drawer), the opening cash later (function 8), the drawer kick (14), cash in and out
-' (18) and closing the shift with its X report (19).
+' (18), expenses (17) and closing the shift with its X report (19).
 Public Class PosDrawerTests
     Inherits PosTill
 
@@ -246,5 +246,47 @@ Public Class PosDrawerTests
 
         Assert.Equal({"Please,enter amount more than zero value"}, Messages)
         Assert.Equal(0, CInt(Pos.Query("SELECT COUNT(*) FROM pos_cash_trans").Rows(0)(0)))
+    End Sub
+
+    <Fact>
+    Public Sub Expenses_are_saved_as_a_document_of_the_supplier_with_its_line()
+        ' As the back office keeps them: a warehouse, a unit, an item and its barcode, a supplier. The
+        ' expense is a purchase document of type 13; Save asks open or posted, then to confirm.
+        Pos.Query("INSERT INTO inventory_master (inventory_master_name, branch_master_id, company_master_id) VALUES (N'Main store', 1, 1)")
+        Pos.Query("INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name, active) VALUES (1, N'Bag', N'', 1)")
+        Pos.Query("INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, on_hand_qty, active) VALUES (7, N'Cleaning', N'', 1, 0, 1)")
+        Pos.Query("INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, unit_master_id, factor, active) VALUES (1, 7, N'6281', 1, 1, 1)")
+        Pos.Query("INSERT INTO pu_supplier_master (supplier_name_en, supplier_name_ar, active) VALUES (N'Corner Shop', N'', 1)")
+        Answers.Enqueue("yes")
+        OnTill(100D, Sub(till)
+                         WhenOpen(Function(f) TypeOf f Is MelriLio.frm_pos_expenses AndAlso Find(Of ComboBox)(f, "cmb_warehouse").Items.Count > 0,
+                                  Sub(f)
+                                      Dim e = DirectCast(f, MelriLio.frm_pos_expenses)
+                                      e.cmb_supplier.SelectedIndex = 0
+                                      e.txt_description.Text = "floor cleaner"
+                                      WhenOpen(Function(p) TypeOf p Is MelriLio.frm_select_item_modifier,
+                                               Sub(p)
+                                                   Find(Of TextBox)(p, "txt_find").Text = "Cleaning"
+                                                   Find(Of TextBox)(p, "txt_qty").Text = "2"
+                                                   Find(Of Button)(p, "btn_select").PerformClick()
+                                               End Sub)
+                                      e.btn_sub_add.PerformClick()
+                                      e.dg_grn_details.CurrentCell = e.dg_grn_details.Rows(0).Cells("net_price")
+                                      e.dg_grn_details.BeginEdit(True)
+                                      e.dg_grn_details.EditingControl.Text = "4.5"
+                                      e.dg_grn_details.EndEdit()
+                                      WhenOpen(Function(d) TypeOf d Is MelriLio.frm_docstatus, Sub(d) DirectCast(d, MelriLio.frm_docstatus).btn_open.PerformClick())
+                                      e.btn_update_record.PerformClick()
+                                      f.Close()
+                                  End Sub)
+                         till.Run_Function(17)
+                     End Sub)
+
+        Assert.Equal({"Are you sure you want to save ?", "Successfully Create New Goods Reeceipt Note"}, Messages)
+        Dim head = Pos.Query("SELECT doc_ref, document_type_id, status, doc_description, total_buy_price FROM purchase_header").Rows.Cast(Of DataRow).Single()
+        Assert.Equal({"1-13-1", "13", "o", "floor cleaner"}, head.ItemArray.Take(4).Select(Function(v) v.ToString()).ToArray())
+        Assert.Equal(4.5D, CDec(head("total_buy_price")))
+        Dim line = Pos.Query("SELECT item_master_id, qty, net_price FROM purchase_details WHERE doc_ref = N'1-13-1'").Rows.Cast(Of DataRow).Single()
+        Assert.Equal({7D, 2D, 4.5D}, line.ItemArray.Select(Function(v) CDec(v)).ToArray())
     End Sub
 End Class

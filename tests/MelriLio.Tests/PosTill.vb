@@ -1,24 +1,30 @@
 ' The till behind the licence check (PosBehindLicence), for the tests of the POS screen's jobs that
-' start from its function buttons: message boxes noted and closed, the report spool, the cashier
+' start from its function buttons: message boxes noted and closed (or answered), the report spool, the cashier
 ' printer, the print stand-in for the drawer kick, and the till opened from the main screen.
 Public MustInherit Class PosTill
     Implements IDisposable
 
     Protected ReadOnly Pos As New PosBehindLicence
     Protected ReadOnly Messages As New List(Of String)
+    ''' <summary>The buttons (yes, no) that answer the next Yes/No boxes in turn; with none left a box is closed (No).</summary>
+    Protected ReadOnly Answers As New Queue(Of String)
     Protected ReadOnly Watch As New Timer With {.Interval = 100}
     Protected ReadOnly Spool As String = IO.Path.Combine(IO.Path.GetTempPath(), "pos-spool-" & Guid.NewGuid().ToString("N"))
 
     Public Sub New()
-        ' Every message box the jobs show is noted and closed.
+        ' Every message box the jobs show is noted and closed (a Yes/No box answered from Answers), once.
         AddHandler Watch.Tick, Sub()
                                    For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible).ToList()
                                        If f.GetType().Name = "MessageBoxForm" Then
                                            Messages.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
                                            f.Close()
                                        ElseIf TypeOf f Is MelriLio.frmmessage Then
-                                           Messages.Add(DirectCast(f, MelriLio.frmmessage).LinkLabel1.Text)
-                                           f.Close()
+                                           Dim box = DirectCast(f, MelriLio.frmmessage)
+                                           If box.Tag Is Nothing Then
+                                               Messages.Add(box.LinkLabel1.Text)
+                                               box.Tag = "answered"
+                                               If box.Buttons = MsgBoxStyle.YesNo AndAlso Answers.Count > 0 Then DirectCast(box.Controls.Find(Answers.Dequeue(), True)(0), Button).PerformClick() Else f.Close()
+                                           End If
                                        End If
                                    Next
                                End Sub
