@@ -36,6 +36,18 @@ Public Class frm_imports_items
         End Try
     End Sub
     Function Import_To_Grid(ByVal FilePath As String, ByVal Extension As String, ByVal isHDR As String) As DataTable
+        ' frm_export_item_master writes the sheet as tab-separated text, which Jet does not open (nor
+        ' Mono, which has no OleDb): a file that is no binary workbook is read as that text.
+        If Not File.ReadAllBytes(FilePath).Take(4).SequenceEqual(New Byte() {&HD0, &HCF, &H11, &HE0}) Then
+            Dim lines = File.ReadAllLines(FilePath)
+            dst_items = New DataSet
+            dst_items.Tables.Add("items")
+            For Each header In lines(0).Split(vbTab) : dst_items.Tables("items").Columns.Add(header) : Next
+            For Each line In lines.Skip(1) : dst_items.Tables("items").Rows.Add(line.Split(vbTab)) : Next
+            DataGridView1.DataSource = dst_items
+            DataGridView1.DataMember = "items"
+            Return dst_items.Tables("items")
+        End If
         Dim conStr As String
         ' Jet with Excel 8.0 opens only workbooks in the 97-2003 format. It treats the first row
         ' as headers, which become the column names used below.
@@ -315,7 +327,7 @@ Public Class frm_imports_items
                         cmd.Parameters.Clear()
                         cmd.CommandType = CommandType.Text
                         cmd.Parameters.Add("@item_master_id", item_master_id)
-                        cmd.Parameters.Add("@barcode", dr.Item("SizePrice"))
+                        cmd.Parameters.Add("@barcode", dr.Item("SizeName"))
                         cmd.Parameters.Add("@barcode_master_id", SqlDbType.Int).Direction = ParameterDirection.InputOutput
                         cmd.Parameters("@barcode_master_id").Value = Barcode_Master_id
                         cmd.ExecuteNonQuery()

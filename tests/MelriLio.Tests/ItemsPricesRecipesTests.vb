@@ -164,6 +164,38 @@ UPDATE inv_item_master SET group_id = 2 WHERE item_master_id = 1")
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub Items_sheet_is_imported_its_items_groups_sizes_and_prices_saved()
+        Pos.Query("INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, active, sort) VALUES (1, NULL, N'Food', 1, 1), (2, 1, N'Burgers', 1, 1);
+UPDATE inv_item_master SET group_id = 2 WHERE item_master_id = 1")
+        ' The sheet as the export writes it, edited: the burger's price changed, an item of a new group added.
+        Dim sheet = IO.Path.Combine(IO.Path.GetTempPath(), "menu-" & Guid.NewGuid().ToString("N") & ".xls")
+        IO.File.WriteAllLines(sheet, {String.Join(vbTab, "ItemID", "ItemenName", "ItemarName", "GroupName", "SizeName", "SizePrice", "Status", "group_id"),
+                                      String.Join(vbTab, "1", "Burger", "برجر", "Burgers", "Regular", "11", "", "2"),
+                                      String.Join(vbTab, "4", "Club", "كلوب", "Sandwiches", "Large", "7.5", "", "")})
+        Dim f = Open(Of MelriLio.frm_items_master)()
+        Dim status As String() = Nothing
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_imports_items,
+                 Sub(x)
+                     Dim import = DirectCast(x, MelriLio.frm_imports_items)
+                     PickFile(sheet)
+                     import.Button10.PerformClick()
+                     import.Button1.PerformClick()
+                     status = import.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) r.Cells("Status").Value.ToString()).ToArray()
+                     import.closebutton.PerformClick()
+                 End Sub)
+        f.ToolStripButton1.PerformClick()
+
+        Assert.Contains("Finished Import Process", Said)
+        Assert.Equal({"Imported", "Imported"}, status)
+        Assert.Equal({"1|Burger|برجر|2", "4|Club|كلوب|3"}, Rows("SELECT item_master_id, item_master_en_name, item_master_ar_name, group_id FROM inv_item_master WHERE item_master_id IN (1, 4) ORDER BY item_master_id"))
+        Assert.Equal({"Sandwiches"}, Rows("SELECT specifications_en_name FROM inv_specifications_master WHERE specifications_id = 3"))
+        Assert.Equal({"1|2", "4|3"}, Rows("SELECT item_master_id, specifications_id FROM inv_item_master_specifications ORDER BY item_master_id"))
+        Assert.Equal({"1|Regular|1|11.000", "4|Large|1|7.500"}, Rows("SELECT b.item_master_id, b.barcode, p.price_list_master_id, p.sales_price FROM inv_barcode_master b INNER JOIN inv_item_price_list p ON p.barcode_master_id = b.barcode_master_id WHERE b.item_master_id IN (1, 4) ORDER BY b.item_master_id"))
+        IO.File.Delete(sheet)
+        f.Close()
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Boxes.Stop()
         Pos.Dispose()
