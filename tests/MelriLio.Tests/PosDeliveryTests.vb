@@ -49,13 +49,16 @@ Public Class PosDeliveryTests
         Assert.Equal({5, 2}, status.ItemArray.Select(Function(v) CInt(v)).ToArray())
     End Sub
     <Fact>
-    Public Sub Collecting_from_a_driver_totals_the_ticked_orders()
+    Public Sub Collecting_from_a_driver_totals_the_ticked_orders_and_pays_them()
         Drivers()
         Dim total As String = Nothing
         OnTill(100D, Sub(till)
                          ' Two orders out with the driver on the sales day, as Add leaves them.
                          DeliveryOrder(1, 12.5D)
                          DeliveryOrder(2, 7.25D)
+                         ' Each order has its line, on the price list it was taken in.
+                         Pos.Query("INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name, active) VALUES (1, N'Each', N'', 1); INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, active) VALUES (1, N'Pizza', N'', 1, 1)")
+                         Pos.Query("INSERT INTO pos_job_order_tran (job_order_tran_id, job_order_id, item_master_id, unit_master_id, qty, unit_price, net_price, item_master_en_name, price_list_master_id, branch_master_id, company_master_id, drawer_branch_master_id, job_order_tran_type_id) SELECT job_order_id, job_order_id, 1, 1, 1, job_order_amt, job_order_amt, N'Pizza', 1, 1, 1, 1, 1 FROM pos_job_order_master")
                          Pos.Query("INSERT INTO pos_delivery_master_orders (deliver_master_id, emp_id, job_order_id, branch_master_id, order_date, pos_shift_id, shift_branch_master_id, create_date) SELECT 0, 2, job_order_id, 1, (SELECT pos_shift_date FROM pos_shift_master WHERE pos_shift_id = 1), 1, 1, getdate() FROM pos_job_order_master")
                          WhenOpen(Function(f) TypeOf f Is MelriLio.frm_driver_managment,
                                   Sub(f)
@@ -69,7 +72,13 @@ Public Class PosDeliveryTests
                                                Sub(c)
                                                    Find(Of CheckBox)(c, "CheckBox1").Checked = True
                                                    total = Find(Of Button)(c, "btn_total").Text
-                                                   DirectCast(c, MelriLio.frm_payall_delivery_orders).btn_close.PerformClick()
+                                                   ' The total pays the ticked orders in the branch's default payment type, no receipts printed.
+                                                   WhenOpen(Function(m) TypeOf m Is MelriLio.frm_multi_payment AndAlso DirectCast(m, MelriLio.frm_multi_payment).Ctn_payment_types1.SelectedItem IsNot Nothing,
+                                                            Sub(m)
+                                                                WhenOpen(Function(p) TypeOf p Is MelriLio.frm_deriver_collection_print_selection, Sub(p) Find(Of Button)(p, "Button1").PerformClick())
+                                                                DirectCast(m, MelriLio.frm_multi_payment).Button1.PerformClick()
+                                                            End Sub)
+                                                   Find(Of Button)(c, "btn_total").PerformClick()
                                                End Sub)
                                       Find(Of Button)(f, "Button6").PerformClick()
                                       f.Close()
@@ -79,6 +88,8 @@ Public Class PosDeliveryTests
 
         Assert.Empty(Messages)
         Assert.Equal("19.750", total)
+        Dim paid = Pos.Query("SELECT m.job_order_id, m.paid_status, p.net_amt, p.branch_payment_type_id, p.open_drawer_master_id FROM pos_job_order_master m JOIN pos_job_order_payment p ON p.job_order_id = m.job_order_id ORDER BY m.job_order_id").Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray.Select(Function(v) If(TypeOf v Is Decimal, CDec(v).ToString("0.00", Globalization.CultureInfo.InvariantCulture), v.ToString())))).ToArray()
+        Assert.Equal({"1|1|12.50|1|1", "2|1|7.25|1|1"}, paid)
     End Sub
 
     <Fact>
