@@ -462,7 +462,8 @@ Public Class frm_item_master_recipe
     Private Sub btn_sub_delete_Click(sender As System.Object, e As System.EventArgs) Handles btn_sub_delete.Click
         If Not IsNothing(dg_recipe_list.CurrentRow) Then
             If MsgBox("Are you sure you want to remove selected recipe?", MsgBoxStyle.YesNo) = DialogResult.Yes Then
-                dg_recipe_list.Rows.Remove(dg_recipe_list.CurrentRow)
+                ' The bound row's DataRow is deleted: Mono's grid, told to remove the row, drops only its own.
+                dg_recipe_list.CurrentRow.DataBoundItem.Delete()
                 dg_recipe_list.EndEdit()
                 ' AcceptChanges drops the removed row from the table, so it leaves both the old id
                 ' list and the save loop.

@@ -372,9 +372,10 @@ Public Class frm_item_price_list
         If Not IsNothing(dg_price_list.CurrentRow) Then
             Dim msg = MsgBox("Are you sure you want to remove current price list for selected item?", MsgBoxStyle.YesNo, MessageBoxIcon.None)
             If msg = Windows.Forms.DialogResult.Yes Then
-                ' Removing the bound grid row deletes its DataRow. AcceptChanges then drops it
+                ' The bound row's DataRow is deleted (Mono's grid, told to remove the row, drops only
+                ' its own). AcceptChanges then drops it
                 ' from itemprice, so Save leaves it out of both the id list and the updates.
-                dg_price_list.Rows.Remove(dg_price_list.CurrentRow)
+                dg_price_list.CurrentRow.DataBoundItem.Delete()
                 dg_price_list.EndEdit()
                 dst_item.AcceptChanges()
                 Exit Sub

@@ -196,6 +196,62 @@ UPDATE inv_item_master SET group_id = 2 WHERE item_master_id = 1")
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub Price_dialog_offers_only_lists_not_yet_priced_and_a_removed_price_is_deleted_on_save()
+        Dim f = Open(Of MelriLio.frm_item_price_list)()
+        FindItem("Burger")
+        f.btn_find_record.PerformClick()
+        Dim offered As String() = Nothing
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_edit_item_price,
+                 Sub(x)
+                     Dim e = DirectCast(x, MelriLio.frm_edit_item_price)
+                     offered = e.cmb_price_list.Items.Cast(Of DataRowView).Select(Function(r) r("price_list_master_en_name").ToString()).ToArray()
+                     e.btn_cancel.PerformClick()
+                 End Sub)
+        f.btn_sub_add.PerformClick()
+        Assert.Equal({"Delivery"}, offered)
+        Assert.Equal(1, f.dg_price_list.Rows.Count)
+
+        f.dg_price_list.CurrentCell = f.dg_price_list.Rows(0).Cells("sales_price")
+        Answer = "yes"
+        f.btn_sub_delete.PerformClick()
+        f.btn_update_record.PerformClick()
+
+        Assert.Equal({"Are you sure you want to remove current price list for selected item?", "item updated successfully"}, Said)
+        Assert.Empty(Rows("SELECT item_price_list_id FROM inv_item_price_list WHERE item_master_id = 1"))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Recipe_quantity_of_zero_is_refused_and_a_removed_ingredient_is_deleted_on_save()
+        Pos.Query("INSERT INTO inv_item_master_assembly (main_item_master_id, main_barcode_master_id, item_master_id, barcode_master_id, qty, unit_master_id, factor) VALUES (1, 1, 2, 2, 1, 1, 1), (1, 1, 3, 3, 1, 1, 1)")
+        Dim f = Open(Of MelriLio.frm_item_master_recipe)()
+        FindItem("Burger")
+        f.btn_find_record.PerformClick()
+        Assert.Equal(2, f.dg_recipe_list.Rows.Count)
+        Dim stayedOpen As Boolean
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_edit_item_recipe,
+                 Sub(x)
+                     Dim e = DirectCast(x, MelriLio.frm_edit_item_recipe)
+                     e.txt_qty.Text = "0"
+                     e.Button2.PerformClick()
+                     stayedOpen = e.Visible
+                     e.Button3.PerformClick()
+                 End Sub)
+        f.btn_sub_edit.PerformClick()
+        Assert.Equal({"You should enter qty more than 0 !"}, Said)
+        Assert.True(stayedOpen)
+
+        f.dg_recipe_list.CurrentCell = f.dg_recipe_list.Rows(1).Cells("qty")
+        Answer = "yes"
+        f.btn_sub_delete.PerformClick()
+        f.btn_update_record.PerformClick()
+
+        Assert.Contains("item updated successfully", Said)
+        Assert.Equal({"2|1.000"}, Rows("SELECT item_master_id, qty FROM inv_item_master_assembly WHERE main_item_master_id = 1"))
+        f.Close()
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Boxes.Stop()
         Pos.Dispose()
