@@ -289,4 +289,26 @@ Public Class PosDrawerTests
         Dim line = Pos.Query("SELECT item_master_id, qty, net_price FROM purchase_details WHERE doc_ref = N'1-13-1'").Rows.Cast(Of DataRow).Single()
         Assert.Equal({7D, 2D, 4.5D}, line.ItemArray.Select(Function(v) CDec(v)).ToArray())
     End Sub
+
+    <Fact>
+    Public Sub Shift_summary_totals_the_payments_of_the_open_shift_by_payment_type()
+        Dim rows As New List(Of String)
+        OnTill(100D, Sub(till)
+                         ' Payments as the till saves them: two in cash and one by card on this shift, one on another.
+                         Pos.Query("INSERT INTO pos_job_order_payment (job_payment_id, job_order_id, net_amt, branch_payment_type_id, open_drawer_master_id, branch_master_id, company_master_id, pos_shift_id) VALUES (1, 1, 12, 1, 1, 1, 1, 1), (2, 2, 8, 1, 1, 1, 1, 1), (3, 3, 30, 2, 1, 1, 1, 1), (4, 4, 5, 1, 1, 1, 1, 2)")
+                         ' Opened as the order finder's summary opens it (its button is hidden in the designer).
+                         WhenOpen(Function(x) TypeOf x Is MelriLio.frm_shfit_summary_report,
+                                  Sub(x)
+                                      For Each row As DataGridViewRow In Find(Of DataGridView)(x, "DataGridView1").Rows
+                                          rows.Add(row.Cells("branch_payment_type_en_name").Value & " " & row.Cells("payments").Value & " " & CDec(row.Cells("net_amt").Value).ToString("0.###", Globalization.CultureInfo.InvariantCulture))
+                                      Next
+                                      x.Close()
+                                  End Sub)
+                         Dim f As New MelriLio.frm_shfit_summary_report
+                         f.ShowDialog()
+                     End Sub)
+
+        Assert.Empty(Messages)
+        Assert.Equal({"Card 1 30", "Cash 2 20"}, rows.OrderBy(Function(x) x).ToArray())
+    End Sub
 End Class

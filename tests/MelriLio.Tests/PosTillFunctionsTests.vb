@@ -1,5 +1,5 @@
 ' The till's own function buttons besides the drawer, delivery and call-centre jobs: Menu (function
-' 15, the order's price list) and Logout (16, another cashier takes the till).
+' 15, the order's price list), Logout (16, another cashier takes the till) and the printer list.
 Public Class PosTillFunctionsTests
     Inherits PosTill
 
@@ -42,5 +42,28 @@ Public Class PosTillFunctionsTests
         Assert.Empty(Messages)
         Assert.Equal(2, MelriLio.mymodule.login_emp_id)
         Assert.Contains("User Name :Cashier Two", title)
+    End Sub
+
+    <Fact>
+    Public Sub Printers_lists_the_kitchen_printers_of_the_picked_branch_and_returns_the_chosen_one()
+        ' As the back office keeps them: two printers in the main branch, one in a second branch.
+        Pos.Query("INSERT INTO sys_branch_master (branch_master_id, company_master_id, branch_master_en_name, branch_master_ar_name) VALUES (2, 1, N'Harbour', N'')")
+        Pos.Query("INSERT INTO pos_kitchen_printer_master (pos_kitchen_printer_name, pos_kitchen_printer_path, branch_master_id) VALUES (N'Grill', N'G', 1), (N'Bar', N'B', 1), (N'Pizza oven', N'P', 2)")
+        Dim listed As New List(Of String)
+        Dim picker As New MelriLio.frm_printers
+        ' Opened as the item screen's printer button opens it (that button is no longer on the screen).
+        WhenOpen(Function(f) f Is picker AndAlso picker.DataGridView1.Rows.Count > 0,
+                 Sub(f)
+                     listed.Add(String.Join(",", picker.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("pos_kitchen_printer_name").Value))))
+                     picker.cmb_branches.SelectedValue = 2
+                     listed.Add(String.Join(",", picker.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("pos_kitchen_printer_name").Value))))
+                     picker.DataGridView1.Rows(0).Selected = True
+                     picker.btn_sub_add.PerformClick()
+                 End Sub)
+
+        Assert.Equal(DialogResult.OK, picker.ShowDialog())
+        Assert.Empty(Messages)
+        Assert.Equal({"Grill,Bar", "Pizza oven"}, listed)
+        Assert.Equal("Pizza oven", picker.DataGridView1.SelectedRows(0).Cells("pos_kitchen_printer_name").Value)
     End Sub
 End Class
