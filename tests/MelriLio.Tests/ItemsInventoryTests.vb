@@ -334,6 +334,31 @@ INSERT INTO inv_item_master_assembly (main_item_master_id, item_master_id, barco
     End Sub
 
     <Fact>
+    Public Sub Items_are_exported_with_their_group_sizes_and_prices_to_the_file_chosen()
+        PriceListsAndGroups()
+        Pos.Query("INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, group_id, active) VALUES (1, N'Cheese Burger', N'برجر', 2, 1);
+INSERT INTO inv_item_price_list (price_list_master_id, item_master_id, barcode_master_id, barcode, sales_price) VALUES (1, 1, 1, N'Regular', 12.5)")
+        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), "menu-" & Guid.NewGuid().ToString("N") & ".xls")
+        Dim f = Open(Of MelriLio.frm_items_master)()
+        ' Mono's save dialog (CommonDialog.DialogForm): the file name typed in its name box, then Save.
+        WhenOpen(Function(x) x.GetType().Name = "DialogForm",
+                 Sub(x)
+                     Dim box = x.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                     box.Text = file
+                     x.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
+                 End Sub)
+        f.ToolStripButton3.PerformClick()
+        Try
+            Assert.Contains("Export process completed successfully ", Said)
+            Assert.Equal({"ItemID	ItemenName	ItemarName	GroupName	SizeName	SizePrice	Status	group_id", "1	Cheese Burger	برجر	Burgers	Regular	12.500		2"},
+                         IO.File.ReadAllLines(file))
+        Finally
+            IO.File.Delete(file)
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Combo_is_saved_with_an_option_group_and_its_item()
         Pos.Query("INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name, active) VALUES (1, N'Can', N'Can', 1);
 INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, active) VALUES (1, N'Cola', N'Cola', 1, 1);
