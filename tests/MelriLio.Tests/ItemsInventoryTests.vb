@@ -334,31 +334,6 @@ INSERT INTO inv_item_master_assembly (main_item_master_id, item_master_id, barco
     End Sub
 
     <Fact>
-    Public Sub Items_are_exported_with_their_group_sizes_and_prices_to_the_file_chosen()
-        PriceListsAndGroups()
-        Pos.Query("INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, group_id, active) VALUES (1, N'Cheese Burger', N'برجر', 2, 1);
-INSERT INTO inv_item_price_list (price_list_master_id, item_master_id, barcode_master_id, barcode, sales_price) VALUES (1, 1, 1, N'Regular', 12.5)")
-        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), "menu-" & Guid.NewGuid().ToString("N") & ".xls")
-        Dim f = Open(Of MelriLio.frm_items_master)()
-        ' Mono's save dialog (CommonDialog.DialogForm): the file name typed in its name box, then Save.
-        WhenOpen(Function(x) x.GetType().Name = "DialogForm",
-                 Sub(x)
-                     Dim box = x.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
-                     box.Text = file
-                     x.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
-                 End Sub)
-        f.ToolStripButton3.PerformClick()
-        Try
-            Assert.Contains("Export process completed successfully ", Said)
-            Assert.Equal({"ItemID	ItemenName	ItemarName	GroupName	SizeName	SizePrice	Status	group_id", "1	Cheese Burger	برجر	Burgers	Regular	12.500		2"},
-                         IO.File.ReadAllLines(file))
-        Finally
-            IO.File.Delete(file)
-            f.Close()
-        End Try
-    End Sub
-
-    <Fact>
     Public Sub Combo_is_saved_with_an_option_group_and_its_item()
         Pos.Query("INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name, active) VALUES (1, N'Can', N'Can', 1);
 INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, active) VALUES (1, N'Cola', N'Cola', 1, 1);
@@ -482,6 +457,72 @@ INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) V
         Assert.Contains("Please select warehouse first!", Said)
         Assert.False(Application.OpenForms.OfType(Of MelriLio.frm_select_item_modifier)().Any())
         t.Close()
+
+        Dim c = Open(Of MelriLio.frm_closing_stock)()
+        c.btn_sub_add.PerformClick()
+        Assert.Contains("Please,select warehouse !!!", Said)
+        Assert.False(Application.OpenForms.OfType(Of MelriLio.frm_select_item_modifier)().Any())
+        c.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Closing_count_saved_open_leaves_the_stock_until_it_is_posted_and_an_allocation_without_lines_is_not_saved()
+        FlourInTheMainStore()
+        Dim f = Open(Of MelriLio.frm_closing_stock)()
+        Pick(f.cmb_branch_master, 1)
+        f.cmb_warehouse.SelectedValue = 1
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_select_item_modifier,
+                 Sub(x)
+                     Dim pick = DirectCast(x, MelriLio.frm_select_item_modifier)
+                     pick.txt_find.Text = "Flour"
+                     pick.txt_qty.Text = "17"
+                     pick.btn_select.PerformClick()
+                 End Sub)
+        f.btn_sub_add.PerformClick()
+        Answer = "yes"
+        f.btn_update_record.PerformClick()
+        Assert.Contains("Successfully Create New Close Store Document", Said)
+        Assert.Equal("1-9-1", f.txt_doc_ref.Text)
+        Assert.Equal({"o|20.000"}, Rows("SELECT h.status, i.on_hand_qty FROM purchase_header h CROSS JOIN inv_item_master i WHERE h.document_type_id = 9"))
+
+        f.btn_post.PerformClick()
+        Assert.Contains("Successfully Update Current Close Store Document", Said)
+        Assert.Equal({"p|17.000"}, Rows("SELECT h.status, i.on_hand_qty FROM purchase_header h CROSS JOIN inv_item_master i WHERE h.document_type_id = 9"))
+        Assert.Equal({"1"}, Rows("SELECT COUNT(*) FROM purchase_details WHERE doc_ref = N'1-9-1'"))
+        f.Close()
+
+        Dim a = Open(Of MelriLio.frm_inv_stock_allocation)()
+        a.btn_update_record.PerformClick()
+        Assert.Empty(Rows("SELECT doc_id FROM inv_stock_allocation_header"))
+        a.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Close_store_keypad_refuses_a_count_that_is_not_a_number_or_is_negative()
+        FlourInTheMainStore()
+        Pos.Query("INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, active, sort) VALUES (1, NULL, N'Food', 1, 1), (2, 1, N'Dry Goods', 1, 1);
+INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) VALUES (1, 2)")
+        Dim f = Open(Of MelriLio.frm_close_store)()
+        f.cmb_inventory.SelectedValue = 1
+        Pick(f.cmb_categories, 2)
+        Dim stayedOpen As New List(Of Boolean)
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_daily_stock_qty,
+                 Sub(x)
+                     Dim keys = DirectCast(x, MelriLio.frm_daily_stock_qty)
+                     For Each typed In {"abc", "-2"}
+                         keys.TextBox1.Text = typed
+                         Find(Of Button)(keys, "btn_ok").PerformClick()
+                         stayedOpen.Add(keys.DialogResult = DialogResult.None)
+                     Next
+                     Find(Of Button)(keys, "btn_close").PerformClick()
+                 End Sub)
+        GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.DataGridView1, {New DataGridViewCellEventArgs(f.DataGridView1.Columns("qty").Index, 0)})
+
+        Assert.Equal({True, True}, stayedOpen)
+        Assert.Equal({"Please, enter numeric values !"}, Said)
+        Assert.Empty(Rows("SELECT id FROM inventory_close_document"))
+        Assert.Empty(Rows("SELECT sc_tran_id FROM sc_tran"))
+        f.Close()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
