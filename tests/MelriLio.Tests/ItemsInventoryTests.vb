@@ -124,6 +124,29 @@ INSERT INTO inv_specifications_master (specifications_id, specifications_parent_
     End Sub
 
     <Fact>
+    Public Sub Modifier_group_is_given_to_the_items_of_the_menu_groups_ticked()
+        PriceListsAndGroups()
+        Pos.Query("INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, active, sort) VALUES (3, 1, N'Drinks', 1, 2);
+INSERT INTO inv_item_master (item_master_id, item_master_en_name, modifire_group_id) VALUES (1, N'Cheese Burger', 0), (2, N'Cola', 0);
+INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) VALUES (1, 2), (2, 3)")
+        Dim f = Open(Of MelriLio.frm_pos_modifires_groups)()
+        f.txt_en_name.Text = "Sauces"
+        f.btn_update_record.PerformClick()
+        Dim group = f.lbl_id.Text
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_load_pos_groups,
+                 Sub(x)
+                     Dim tree = DirectCast(x, MelriLio.frm_load_pos_groups)
+                     tree.TreeView1.Nodes.Find("2", True)(0).Checked = True
+                     tree.Button1.PerformClick()
+                 End Sub)
+        f.Button4.PerformClick()
+
+        Assert.Contains("Item Updated", Said)
+        Assert.Equal({"1|" & group, "2|0"}, Rows("SELECT item_master_id, modifire_group_id FROM inv_item_master ORDER BY item_master_id"))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Menu_group_is_added_under_its_parent_with_its_cost_centre()
         Pos.Query("INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, active, sort) VALUES (1, NULL, N'Food', 1, 1);
 INSERT INTO sys_cost_center_master (cost_center_master_en_name, active) VALUES (N'Kitchen', 1)")
@@ -136,6 +159,30 @@ INSERT INTO sys_cost_center_master (cost_center_master_en_name, active) VALUES (
         f.ToolStripButton2.PerformClick()
 
         Assert.Equal({"1|Pizza|بيتزا|3|1"}, Rows("SELECT specifications_parent_id, specifications_en_name, specifications_ar_name, sort, cost_center_master_id FROM inv_specifications_master WHERE specifications_id <> 1"))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Menu_group_s_items_are_moved_to_the_group_picked()
+        PriceListsAndGroups()
+        Pos.Query("INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, active, sort) VALUES (3, 1, N'Sandwiches', 1, 2);
+INSERT INTO inv_item_master (item_master_id, item_master_en_name) VALUES (1, N'Cheese Burger'), (2, N'Chicken Burger');
+INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) VALUES (1, 2), (2, 2)")
+        Dim f = Open(Of MelriLio.frm_menu_category)()
+        f.DataGridView1.CurrentCell = f.DataGridView1.Rows(0).Cells("specifications_en_name")
+        Assert.Equal("Burgers", f.txt_specific_name.Text)
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_select_category,
+                 Sub(x)
+                     Dim pick = DirectCast(x, MelriLio.frm_select_category)
+                     Dim row = pick.DataGridView1.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CStr(r.Cells("specifications_en_name").Value) = "Sandwiches")
+                     pick.DataGridView1.CurrentCell = row.Cells("specifications_en_name")
+                     row.Selected = True
+                     pick.btn_ok.PerformClick()
+                 End Sub)
+        f.btn_transfere.PerformClick()
+
+        Assert.Equal({"1|3", "2|3"}, Rows("SELECT item_master_id, specifications_id FROM inv_item_master_specifications ORDER BY item_master_id"))
+        Assert.Equal({"Burgers|0", "Sandwiches|2"}, f.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells("specifications_en_name").Value.ToString() & "|" & r.Cells("Items").Value.ToString()).ToArray())
         f.Close()
     End Sub
 
