@@ -50,6 +50,12 @@ Public Class frmmessage
                     yes.Visible = True
                     yes.Focus()
 
+                Case MsgBoxStyle.YesNoCancel
+                    no.Visible = True
+                    yes.Visible = True
+                    cancel.Visible = True
+                    yes.Focus()
+
                 Case MsgBoxStyle.OkCancel
                     ok.Focus()
                     ok.Visible = True

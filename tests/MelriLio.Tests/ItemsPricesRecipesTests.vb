@@ -6,7 +6,7 @@ Public Class ItemsPricesRecipesTests
     Implements IDisposable
 
     Private ReadOnly Pos As New PosBehindLicence
-    ''' <summary>The texts of the program's message boxes (frmmessage), each answered with Answer.</summary>
+    ''' <summary>The texts of the program's message boxes (frmmessage), each answered with Answer (or ok).</summary>
     Private ReadOnly Said As New List(Of String)
     Private Answer As String = "ok"
     Private ReadOnly Boxes As New Timer With {.Interval = 100}
@@ -17,7 +17,9 @@ Public Class ItemsPricesRecipesTests
                                    Answered.RemoveWhere(Function(x) Not x.Visible)
                                    For Each f In Application.OpenForms.OfType(Of MelriLio.frmmessage)().Where(Function(x) x.Visible).ToList()
                                        If Answered.Add(f) Then Said.Add(f.LinkLabel1.Text)
-                                       Find(Of Button)(f, If(f.Controls.Find(Answer, True).FirstOrDefault()?.Visible, Answer, "ok")).PerformClick()
+                                       Dim button = Find(Of Button)(f, If(f.Controls.Find(Answer, True).FirstOrDefault()?.Visible, Answer, "ok"))
+                                       ' A box with no answer button shown would hang the test: it is closed.
+                                       If button.Visible Then button.PerformClick() Else f.Close()
                                    Next
                                End Sub
         Boxes.Start()
@@ -250,6 +252,52 @@ UPDATE inv_item_master SET group_id = 2 WHERE item_master_id = 1")
         Assert.Contains("item updated successfully", Said)
         Assert.Equal({"2|1.000"}, Rows("SELECT item_master_id, qty FROM inv_item_master_assembly WHERE main_item_master_id = 1"))
         f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Import_makes_a_price_list_of_a_new_price_column_and_a_row_without_a_group_takes_the_one_above()
+        Dim sheet = IO.Path.Combine(IO.Path.GetTempPath(), "menu-" & Guid.NewGuid().ToString("N") & ".xls")
+        IO.File.WriteAllLines(sheet, {String.Join(vbTab, "ItemID", "ItemenName", "ItemarName", "GroupName", "SizeName", "SizePrice", "Kiosk Price", "Status"),
+                                      String.Join(vbTab, "5", "Tea", "شاي", "Drinks", "Cup", "1", "1.2", ""),
+                                      String.Join(vbTab, "6", "Coffee", "قهوة", "", "Cup", "2", "2.5", "")})
+        Dim f = Open(Of MelriLio.frm_items_master)()
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_imports_items,
+                 Sub(x)
+                     Dim import = DirectCast(x, MelriLio.frm_imports_items)
+                     PickFile(sheet)
+                     import.Button10.PerformClick()
+                     import.Button1.PerformClick()
+                     import.closebutton.PerformClick()
+                 End Sub)
+        f.ToolStripButton1.PerformClick()
+
+        Assert.Contains("Finished Import Process", Said)
+        Assert.Equal({"3|Kiosk Price"}, Rows("SELECT price_list_master_id, price_list_master_en_name FROM inv_price_list_master WHERE price_list_master_id > 2"))
+        Assert.Equal({"5|1|1.000", "5|3|1.200", "6|1|2.000", "6|3|2.500"}, Rows("SELECT item_master_id, price_list_master_id, sales_price FROM inv_item_price_list WHERE item_master_id IN (5, 6) ORDER BY item_master_id, price_list_master_id"))
+        Dim drinks = Pos.Query("SELECT specifications_id FROM inv_specifications_master WHERE specifications_en_name = N'Drinks'").Rows(0)(0)
+        Assert.Equal({"5|" & drinks.ToString(), "6|" & drinks.ToString()}, Rows("SELECT item_master_id, group_id FROM inv_item_master WHERE item_master_id IN (5, 6) ORDER BY item_master_id"))
+        IO.File.Delete(sheet)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Price_history_asks_before_a_second_pick_and_No_replaces_the_items_picked()
+        Dim h = Open(Of MelriLio.frm_item_price_history)()
+        For Each item In {"Burger", "Patty"}
+            WhenOpen(Function(x) TypeOf x Is MelriLio.fnd_multi_item_master,
+                     Sub(x)
+                         Dim fnd = DirectCast(x, MelriLio.fnd_multi_item_master)
+                         fnd.txt_find.Text = item
+                         GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(fnd.DataGridView1, {New DataGridViewCellEventArgs(fnd.DataGridView1.Columns("Select").Index, 0)})
+                         fnd.btn_select.PerformClick()
+                     End Sub)
+            Answer = "no"
+            h.Button1.PerformClick()
+        Next
+
+        Assert.Equal({"You already select some item ,are you want to append selected item list with currenct  item list?"}, Said)
+        Assert.Equal("3,", h.TextBox1.Text)
+        h.Close()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
