@@ -1,0 +1,91 @@
+' The POS screen's order-editing jobs (issue 11, part B), driven from frm_new_main's Point Of Sale
+' button (PosTill) as a cashier would: modifiers (function 3), sizes and quantity, split.
+' The menu: group "Sandwiches" with "Falafel wrap" (10.000, no VAT, modifier group "Sauces": "Garlic"
+' at 1.500) and "Juice" in two sizes (Small 3.000, Large 5.000).
+Public Class PosOrderEditTests
+    Inherits PosTill
+    Implements IDisposable
+
+    Private ReadOnly Cashier As New CupsPrinter
+
+    Public Sub New()
+        ' The bill copy goes to the cashier printer, a CUPS queue made the default by the PrintUI
+        ' stand-in (Mono reads the printer list again when the installed printers are read).
+        Dim printui = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(PosTill).Assembly.Location), "..", "..", "..", "..", "..", "stubs", "PrintUI", "bin", "Debug", "net48")
+        Environment.SetEnvironmentVariable("PATH", IO.Path.GetFullPath(printui) & IO.Path.PathSeparator & Environment.GetEnvironmentVariable("PATH"))
+        For Each name As String In Drawing.Printing.PrinterSettings.InstalledPrinters
+        Next
+        Pos.Query("UPDATE sys_pos_parameter_value SET value = @p0 WHERE sys_parameter_id = 17", Cashier.Name)
+        ' The branch's menu (parameter 24) is 1, all groups; a new order is take-away (POS parameter 27).
+        Pos.Query("DELETE FROM sys_parameter_value WHERE sys_parameter_id = 24; INSERT INTO sys_parameter_value (company_master_id, branch_master_id, sys_parameter_id, value) VALUES (1, 1, 24, N'1');
+            INSERT INTO sys_pos_parameter_value (sys_pos_id, branch_master_id, company_master_id, sys_parameter_id, value) VALUES (1, 1, 1, 27, N'1');
+            INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name) VALUES (1, N'Piece', N'Piece');
+            INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, specifications_ar_name, sort) VALUES (11, 0, N'Sandwiches', N'Sandwiches', 1);
+            INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, tax_group_id, vat_mode, modifire_group_id) VALUES (101, N'Falafel wrap', N'Falafel wrap', 1, 0, 0, N'1'), (102, N'Juice', N'Juice', 1, 0, 0, N'0'), (103, N'Garlic sauce', N'Garlic sauce', 1, 0, 0, N'0');
+            INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) VALUES (101, 11), (102, 11);
+            INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, barcode_name, unit_master_id, factor) VALUES (1, 101, N'6001', N'', 1, 1), (2, 102, N'6002', N'Small', 1, 1), (3, 102, N'6003', N'Large', 1, 1);
+            INSERT INTO inv_item_price_list (item_master_id, barcode_master_id, price_list_master_id, barcode, unit_master_id, factor, sales_price, net_price) VALUES (101, 1, 1, N'6001', 1, 1, 10, 10), (102, 2, 1, N'6002', 1, 1, 3, 3), (102, 3, 1, N'6003', 1, 1, 5, 5);
+            INSERT INTO pos_modifier_groups (modifire_group_id, modifire_group_name, auto_popup) VALUES (N'1', N'Sauces', 0);
+            INSERT INTO pos_modifier_header (pos_modifier_name, pos_modifier_alt_name, pos_modifier_descr, modifire_group_id) VALUES (N'Sauces', N'+', N'', N'1');
+            INSERT INTO pos_modifier_details (pos_modifier_id, item_master_id, barcode_master_id, unit_master_id, caption_name, qty, factor, price, min_qty, max_qty) VALUES (1, 103, 0, 1, N'Garlic', 1, 1, 1.5, 1, 1);")
+        ' The menu and modifiers are read at login: the cashier logs in again.
+        WhenOpen(Function(f) TypeOf f Is MelriLio.frm_login, Sub(f)
+                                                                Find(Of TextBox)(f, "txt_password").Text = PosBehindLicence.Password
+                                                                Find(Of Button)(f, "btn_ok").PerformClick()
+                                                            End Sub)
+        MelriLio.My.MyProject.Forms.frmsplash.Login()
+    End Sub
+
+    ''' <summary>OnTill, with a failure inside act given back to the test.</summary>
+    Private Sub OnPos(act As Action(Of MelriLio.frm_pos))
+        Dim failure As Exception = Nothing
+        OnTill(100D, Sub(p)
+                         Try
+                             act(p)
+                         Catch ex As Exception
+                             failure = ex
+                         End Try
+                     End Sub)
+        If failure IsNot Nothing Then Throw New Exception("On the POS screen: " & failure.Message, failure)
+    End Sub
+
+    ''' <summary>A mouse click on the cell of a button grid (pos_menu_button / pos_function_button) whose row fits.</summary>
+    Private Shared Sub Press(grid As Control, fits As Func(Of DataRow, Boolean))
+        Dim items = CType(grid.GetType().GetProperty("Items").GetValue(grid), IEnumerable).Cast(Of Object)()
+        Dim r As Drawing.Rectangle = items.First(Function(i) i.Item_Data IsNot Nothing AndAlso fits(CType(i.Item_Data, DataRow))).Rec
+        GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {New MouseEventArgs(MouseButtons.Left, 1, r.X + 2, r.Y + 2, 0)})
+    End Sub
+
+    Private Shared Sub Item(p As MelriLio.frm_pos, name As String)
+        Press(p.Usr_menu_groups.Pos_menu_button1, Function(r) CStr(r("specifications_en_name")) = "Sandwiches")
+        Press(p.Usr_menu1.Pos_menu_button1, Function(r) CStr(r("item_master_en_name")) = name)
+    End Sub
+
+    Private Function Rows(sql As String) As String()
+        Return Pos.Query(sql).Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray.Select(Function(v) v.ToString().Trim()))).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub Modifier_picked_from_the_panel_goes_on_the_line_and_the_order()
+        Dim shown As Boolean, total As String = Nothing
+        OnPos(Sub(p)
+                  Item(p, "Falafel wrap")
+                  p.Run_Function(3)
+                  shown = p.Usr_selected_item_modifier1.Visible
+                  Press(p.Usr_selected_item_modifier1.usr_items.pos_function_button1, Function(r) CStr(r("caption_name")) = "Garlic")
+                  total = p.txt_total_bill.Text
+                  p.Run_Function(1)
+              End Sub)
+        Assert.Empty(Messages)
+        Assert.True(shown)
+        Assert.Equal("11.500", total)
+        Assert.Equal({"11.500"}, Rows("SELECT job_order_amt FROM pos_job_order_master"))
+        Assert.Equal({"101|1.000|11.500"}, Rows("SELECT item_master_id, qty, net_price FROM pos_job_order_tran"))
+        Assert.Equal({"103|1.000|1.500"}, Rows("SELECT item_master_id, qty, unit_price FROM pos_job_order_modifiers"))
+    End Sub
+
+    Private Sub DisposeAll() Implements IDisposable.Dispose
+        MyBase.Dispose()
+        Cashier.Dispose()
+    End Sub
+End Class
