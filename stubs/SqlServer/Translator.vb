@@ -176,6 +176,9 @@ Public Class Translator
           sb.Append(" AS " & Q(it.Alias))
         ElseIf it.AssignVar Is Nothing AndAlso Not TypeOf it.E Is ECol Then
           sb.Append(" AS """"")
+        ElseIf it.AssignVar Is Nothing Then
+          ' A column keeps its own name: through a join nested on the right SQLite names it "x:1".
+          sb.Append(" AS " & Q(DirectCast(it.E, ECol).Name))
         End If
       Next
       If spec.From.Count > 0 Then sb.Append(" FROM " & fromText)

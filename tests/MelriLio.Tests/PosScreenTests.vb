@@ -116,9 +116,17 @@ Public Class PosScreenTests
         Press(p.Usr_functions1.pos_function_button1, Function(r) CInt(r("function_id")) = function_id)
     End Sub
 
-    ''' <summary>An order-mode button of a dialog's mode bar (Usr_functions1).</summary>
-    Private Shared Sub Mode(f As Form, name As String)
-        Press(Find(Of MelriLio.pos_function_button)(f, "pos_function_button1"), Function(r) CStr(r("job_order_mode_en_name")) = name)
+    ''' <summary>
+    ''' An order-mode button of a dialog's mode bar (Usr_functions1). What it raises is kept as a
+    ''' message and the dialog closed, so that no modal dialog is left waiting.
+    ''' </summary>
+    Private Sub Mode(f As Form, name As String)
+        Try
+            Press(Find(Of MelriLio.pos_function_button)(f, "pos_function_button1"), Function(r) CStr(r("job_order_mode_en_name")) = name)
+        Catch ex As Exception
+            Messages.Add(ex.GetBaseException().Message)
+            f.Close()
+        End Try
     End Sub
 
     ''' <summary>The payment dialog, answered with this amount tendered and Save and Print.</summary>
@@ -434,6 +442,37 @@ Public Class PosScreenTests
         Dim order = Pos.Query("SELECT job_order_id, job_order_mode_id, emp_waiter_id FROM pos_job_order_master").Rows.Cast(Of DataRow).Single()
         Assert.Equal({"4", "7"}, {order("job_order_mode_id").ToString(), order("emp_waiter_id").ToString()})
         Assert.Equal({order("job_order_id").ToString(), "4521"}, Pos.Query("SELECT job_order_id, car_no FROM pos_job_order_car_no_list").Rows.Cast(Of DataRow).Single().ItemArray.Select(Function(v) v.ToString()).ToArray())
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
+    Public Sub Delivery_saves_a_new_customer_with_the_address_and_gives_them_the_order()
+        ' The city (load_sys_city_master, read at login) and the branch's delivery mode (parameter 22)
+        ' and default city (25).
+        Pos.Query("INSERT INTO sys_city_master (city_id, city_en_name, city_ar_name, branch_master_id, srv_amount, srv_percentage) VALUES (1, N'Manama', N'Manama', 1, 0, 0);
+            INSERT INTO sys_parameter_value (company_master_id, branch_master_id, sys_parameter_id, value) VALUES (1, 1, 22, N'2'), (1, 1, 25, N'1');")
+        MelriLio.My.MyProject.Forms.frmsplash.get_company_sys_parameter_value(1, 1)
+        MelriLio.My.MyProject.Forms.frmsplash.load_cities_master()
+        OnPos(Sub(p)
+                  WhenOpen(Function(f) TypeOf f Is MelriLio.frm_select_job_order_mode, Sub(f)
+                                                                                         WhenOpen(Function(g) TypeOf g Is MelriLio.frm_pos_customer_master, Sub(g)
+                                                                                                                                                              Dim c = CType(g, MelriLio.frm_pos_customer_master)
+                                                                                                                                                              c.txt_mobile.Text = "33445566"
+                                                                                                                                                              c.txt_customer_name.Text = "Ali Hasan"
+                                                                                                                                                              c.txt_block.Text = "304"
+                                                                                                                                                              c.txt_road.Text = "12"
+                                                                                                                                                              c.btn_delivery.PerformClick()
+                                                                                                                                                          End Sub)
+                                                                                         Mode(f, "Delivery")
+                                                                                     End Sub)
+                  p.btn_job_order_mode.PerformClick()
+                  Assert.Equal("Ali Hasan", p.lbl_customer.Text)
+                  Item(p, "Sandwiches", "Mint tea")
+                  Fn(p, 1)
+                  WaitKitchen()
+              End Sub)
+        Dim order = Pos.Query("SELECT m.job_order_mode_id, c.customer_name_en, a.mobile, a.block, a.road, a.city_id FROM pos_job_order_master m JOIN sl_customer_master c ON c.customer_id = m.customer_id JOIN sys_address_master a ON a.address_id = m.address_id AND a.objectid = c.customer_id").Rows.Cast(Of DataRow).Single()
+        Assert.Equal({"2", "Ali Hasan", "33445566", "304", "12", "1"}, order.ItemArray.Select(Function(v) v.ToString()).ToArray())
         Assert.Empty(Messages)
     End Sub
 
