@@ -187,6 +187,45 @@ INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) V
     End Sub
 
     <Fact>
+    Public Sub Vat_mode_and_tax_group_chosen_on_the_menu_groups_screen_go_to_every_item()
+        PriceListsAndGroups()
+        Pos.Query("INSERT INTO inv_item_master (item_master_id, item_master_en_name, vat_mode, tax_group_id) VALUES (1, N'Cheese Burger', 0, 1), (2, N'Cola', 1, 1)")
+        Dim f = Open(Of MelriLio.frm_menu_category)()
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_items_vat_mode AndAlso DirectCast(x, MelriLio.frm_items_vat_mode).cmb_tax_group.Items.Count > 0,
+                 Sub(x)
+                     Dim vat = DirectCast(x, MelriLio.frm_items_vat_mode)
+                     vat.rd_vat_inclued.Checked = True
+                     vat.cmb_tax_group.SelectedValue = 0
+                     vat.Button1.PerformClick()
+                 End Sub)
+        f.Button1.PerformClick()
+
+        Assert.Contains("All items updated", Said)
+        Assert.Equal({"1|2|0", "2|2|0"}, Rows("SELECT item_master_id, vat_mode, tax_group_id FROM inv_item_master ORDER BY item_master_id"))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Menu_group_s_layout_is_saved_and_shown_again_when_the_group_is_picked()
+        PriceListsAndGroups()
+        Dim f = Open(Of MelriLio.frm_menu_category)()
+        f.DataGridView1.CurrentCell = f.DataGridView1.Rows(0).Cells("specifications_en_name")
+        Dim design = DirectCast(f.PropertyGrid1.SelectedObject, MelriLio.cl_menu_design)
+        design.ItemsColumnsCount = 5
+        design.GroupBackColor = Drawing.Color.FromArgb(200, 30, 40)
+        f.ToolStripButton2.PerformClick()
+        Assert.Contains("Successfully updated record", Said)
+
+        f.ToolStripButton1.PerformClick()
+        f.DataGridView1.CurrentCell = f.DataGridView1.Rows(0).Cells("specifications_en_name")
+        design = DirectCast(f.PropertyGrid1.SelectedObject, MelriLio.cl_menu_design)
+        Assert.Equal(5, design.ItemsColumnsCount)
+        Assert.Equal(Drawing.Color.FromArgb(200, 30, 40).ToArgb(), design.GroupBackColor.ToArgb())
+        Assert.NotEmpty(Rows("SELECT specifications_id FROM inv_specifications_master WHERE specifications_id = 2 AND menu_design LIKE N'%200,30,40%'"))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Warehouse_and_store_are_added_to_the_branch()
         Dim w = Open(Of MelriLio.frm_warehouse)()
         w.cmb_branch.SelectedValue = 1
