@@ -84,6 +84,32 @@ Public Class PosOrderEditTests
         Assert.Equal({"103|1.000|1.500"}, Rows("SELECT item_master_id, qty, unit_price FROM pos_job_order_modifiers"))
     End Sub
 
+    <Fact>
+    Public Sub Size_picked_and_quantity_entered_price_the_line()
+        Dim sizes As String() = Nothing, total As String = Nothing
+        OnPos(Sub(p)
+                  WhenOpen(Function(f) TypeOf f Is MelriLio.frm_select_pos_item_price_list,
+                           Sub(f)
+                               Dim buttons = Find(Of FlowLayoutPanel)(f, "FlowLayoutPanel1").Controls.OfType(Of Button)().ToList()
+                               sizes = buttons.Select(Function(b) b.Text.Replace(vbCrLf, " ")).ToArray()
+                               buttons.First(Function(b) b.Text.StartsWith("6003")).PerformClick()
+                           End Sub)
+                  Item(p, "Juice")
+                  WhenOpen(Function(f) TypeOf f Is MelriLio.frm_qty,
+                           Sub(f)
+                               CType(f, MelriLio.frm_qty).TextBox1.Text = "3"
+                               Find(Of Button)(f, "btn_ok").PerformClick()
+                           End Sub)
+                  p.btn_qty.PerformClick()
+                  total = p.txt_total_bill.Text
+                  p.Run_Function(1)
+              End Sub)
+        Assert.Empty(Messages)
+        Assert.Equal({"6002 3.000", "6003 5.000"}, sizes)
+        Assert.Equal("15.000", total)
+        Assert.Equal({"102|3|3.000|15.000"}, Rows("SELECT item_master_id, barcode_master_id, qty, net_price FROM pos_job_order_tran"))
+    End Sub
+
     Private Sub DisposeAll() Implements IDisposable.Dispose
         MyBase.Dispose()
         Cashier.Dispose()
