@@ -75,6 +75,35 @@ INSERT INTO inv_specifications_master (specifications_id, specifications_parent_
     End Sub
 
     <Fact>
+    Public Sub Item_photo_picked_in_the_open_dialog_is_saved_with_the_item()
+        PriceListsAndGroups()
+        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), "burger-" & Guid.NewGuid().ToString("N") & ".png")
+        Using bmp As New Drawing.Bitmap(12, 7)
+            bmp.Save(file, Drawing.Imaging.ImageFormat.Png)
+        End Using
+        Dim f = Open(Of MelriLio.frm_items_master)()
+        f.txt_item_name.Text = "Cheese Burger"
+        f.cmb_categories.SelectedValue = 2
+        ' Mono's open dialog (CommonDialog.DialogForm): the file name typed in its name box, then Open.
+        WhenOpen(Function(x) x.GetType().Name = "DialogForm",
+                 Sub(x)
+                     x.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+                     x.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open").PerformClick()
+                 End Sub)
+        f.btn_open_foto.PerformClick()
+        Assert.Equal(New Drawing.Size(12, 7), f.pic_photo.Image.Size)
+        f.btn_update_record.PerformClick()
+
+        Assert.Contains("item updated successfully", Said)
+        Dim photo = DirectCast(Pos.Query("SELECT photo FROM inv_item_master_photos WHERE item_master_id = 1 AND barcode_master_id = 0").Rows(0)(0), Byte())
+        Using saved As New Drawing.Bitmap(New IO.MemoryStream(photo))
+            Assert.Equal(New Drawing.Size(12, 7), saved.Size)
+        End Using
+        f.Close()
+        IO.File.Delete(file)
+    End Sub
+
+    <Fact>
     Public Sub Unit_is_added()
         Dim f = Open(Of MelriLio.frm_units_master)()
         f.txt_unit_name.Text = "Kilogram"
