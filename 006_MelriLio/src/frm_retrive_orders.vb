@@ -626,7 +626,7 @@ Public Class frm_retrive_orders
         mail.rpt = get_rpt_file()
         Dim frm As New frm_mail
         frm.txt_sender.Text = mail.Mail_Setting.id
-        frm.txt_receiver.Text = mail.Mail_Setting.T_mail.ToString
+        frm.txt_receiver.Text = String.Join(",", mail.Mail_Setting.T_mail)
         frm.txt_subjet.Text = ""
         ' The leading blank lines leave room for staff to type above the customer details taken
         ' from the selected order.

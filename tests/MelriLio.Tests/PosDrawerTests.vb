@@ -311,4 +311,35 @@ Public Class PosDrawerTests
         Assert.Empty(Messages)
         Assert.Equal({"Card 1 30", "Cash 2 20"}, rows.OrderBy(Function(x) x).ToArray())
     End Sub
+
+    <Fact>
+    Public Sub Order_finder_mails_through_the_composer_to_the_recipients_of_the_mail_settings()
+        Pos.Query("INSERT INTO sys_parameter_value (company_master_id, branch_master_id, sys_parameter_id, value) VALUES (1, 1, 38, @p0)", MaxSecurity.MySecurity.Crypt("pos@acme.test;pw;localhost;25;False;True;;boss@acme.test,manager@acme.test"))
+        Dim drop = IO.Path.Combine(Spool, "mail")
+        Environment.SetEnvironmentVariable("MAXMAIL_DROP", drop)
+        Dim sender As String = Nothing
+        OnTill(100D, Sub(till)
+                         WhenOpen(Function(f) TypeOf f Is MelriLio.frm_retrive_orders,
+                                  Sub(f)
+                                      WhenOpen(Function(m) TypeOf m Is MelriLio.frm_mail,
+                                               Sub(m)
+                                                   Dim mail = DirectCast(m, MelriLio.frm_mail)
+                                                   sender = mail.txt_sender.Text & " > " & mail.txt_receiver.Text
+                                                   mail.txt_subjet.Text = "Late delivery"
+                                                   mail.btn_ok.PerformClick()
+                                               End Sub)
+                                      Find(Of Button)(f, "Button3").PerformClick()
+                                      f.Close()
+                                  End Sub)
+                         till.Run_Function(2)
+                     End Sub)
+
+        Assert.Equal({"Mail Sent Successfuly"}, Messages)
+        Assert.Equal("pos@acme.test > boss@acme.test,manager@acme.test", sender)
+        ' Sent to the recipients of the settings, with the composer's subject and body.
+        Dim eml = IO.File.ReadAllText(IO.Directory.GetFiles(drop, "*.eml").Single())
+        Assert.Contains("boss@acme.test", eml)
+        Assert.Contains("Late delivery", eml)
+        Assert.Contains("Customer Name :", eml)
+    End Sub
 End Class
