@@ -18,12 +18,20 @@ Public MustInherit Class PosTill
                                        If f.GetType().Name = "MessageBoxForm" Then
                                            Messages.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
                                            f.Close()
-                                       ElseIf TypeOf f Is MelriLio.frmmessage Then
+                                       ElseIf TypeOf f Is MelriLio.frmmessage AndAlso Not Equals(f.Tag, "answered") Then
                                            Dim box = DirectCast(f, MelriLio.frmmessage)
-                                           If box.Tag Is Nothing Then
-                                               Messages.Add(box.LinkLabel1.Text)
-                                               box.Tag = "answered"
-                                               If box.Buttons = MsgBoxStyle.YesNo AndAlso Answers.Count > 0 Then DirectCast(box.Controls.Find(Answers.Dequeue(), True)(0), Button).PerformClick() Else f.Close()
+                                           ' A button takes a click once the box has shown it (in its Load).
+                                           Dim answer = If(box.Buttons = MsgBoxStyle.YesNo AndAlso Answers.Count > 0, DirectCast(box.Controls.Find(Answers.Peek(), True)(0), Button), Nothing)
+                                           If answer Is Nothing OrElse answer.CanSelect Then
+                                               If box.Tag Is Nothing Then Messages.Add(box.LinkLabel1.Text)
+                                               If answer Is Nothing Then
+                                                   box.Tag = "noted"
+                                                   f.Close()
+                                               Else
+                                                   box.Tag = "answered"
+                                                   Answers.Dequeue()
+                                                   answer.PerformClick()
+                                               End If
                                            End If
                                        End If
                                    Next
