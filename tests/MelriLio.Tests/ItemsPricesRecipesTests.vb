@@ -17,9 +17,7 @@ Public Class ItemsPricesRecipesTests
                                    Answered.RemoveWhere(Function(x) Not x.Visible)
                                    For Each f In Application.OpenForms.OfType(Of MelriLio.frmmessage)().Where(Function(x) x.Visible).ToList()
                                        If Answered.Add(f) Then Said.Add(f.LinkLabel1.Text)
-                                       Dim button = Find(Of Button)(f, If(f.Controls.Find(Answer, True).FirstOrDefault()?.Visible, Answer, "ok"))
-                                       ' A box with no answer button shown would hang the test: it is closed.
-                                       If button.Visible Then button.PerformClick() Else f.Close()
+                                       Find(Of Button)(f, If(f.Controls.Find(Answer, True).FirstOrDefault()?.Visible, Answer, "ok")).PerformClick()
                                    Next
                                End Sub
         Boxes.Start()
