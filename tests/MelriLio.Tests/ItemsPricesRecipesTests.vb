@@ -57,6 +57,7 @@ INSERT INTO inv_item_price_list (item_master_id, barcode_master_id, barcode, pri
     <Fact>
     Public Sub Item_price_added_in_a_second_price_list_is_saved_and_shown_in_the_price_history()
         Dim f = Open(Of MelriLio.frm_item_price_list)()
+        f.btn_clear_record.PerformClick()
         FindItem("Burger")
         f.btn_find_record.PerformClick()
         Assert.Equal("Burger", f.txt_item_name.Text)
