@@ -23,7 +23,7 @@ Public Class PosOrderEditTests
             INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, specifications_ar_name, sort) VALUES (11, 0, N'Sandwiches', N'Sandwiches', 1);
             INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, tax_group_id, vat_mode, modifire_group_id) VALUES (101, N'Falafel wrap', N'Falafel wrap', 1, 0, 0, N'1'), (102, N'Juice', N'Juice', 1, 0, 0, N'0'), (103, N'Garlic sauce', N'Garlic sauce', 1, 0, 0, N'0');
             INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) VALUES (101, 11), (102, 11);
-            INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, barcode_name, unit_master_id, factor) VALUES (1, 101, N'6001', N'', 1, 1), (2, 102, N'6002', N'Small', 1, 1), (3, 102, N'6003', N'Large', 1, 1);
+            INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, barcode_name, unit_master_id, factor) VALUES (1, 101, N'6001', N'', 1, 1), (2, 102, N'6002', N'Small', 1, 1), (3, 102, N'6003', N'Large', 1, 1), (4, 103, N'6004', N'', 1, 1);
             INSERT INTO inv_item_price_list (item_master_id, barcode_master_id, price_list_master_id, barcode, unit_master_id, factor, sales_price, net_price) VALUES (101, 1, 1, N'6001', 1, 1, 10, 10), (102, 2, 1, N'6002', 1, 1, 3, 3), (102, 3, 1, N'6003', 1, 1, 5, 5);
             INSERT INTO pos_modifier_groups (modifire_group_id, modifire_group_name, auto_popup) VALUES (N'1', N'Sauces', 0);
             INSERT INTO pos_modifier_header (pos_modifier_name, pos_modifier_alt_name, pos_modifier_descr, modifire_group_id) VALUES (N'Sauces', N'+', N'', N'1');
@@ -82,6 +82,57 @@ Public Class PosOrderEditTests
         Assert.Equal({"11.500"}, Rows("SELECT job_order_amt FROM pos_job_order_master"))
         Assert.Equal({"101|1.000|11.500"}, Rows("SELECT item_master_id, qty, net_price FROM pos_job_order_tran"))
         Assert.Equal({"103|1.000|1.500"}, Rows("SELECT item_master_id, qty, unit_price FROM pos_job_order_modifiers"))
+    End Sub
+
+    <Fact>
+    Public Sub A_modifier_list_is_saved_with_its_items_and_their_captions_and_prices()
+        ' As the modifier groups screen opens it (frm_pos_modifires_groups, Add) for its group.
+        Dim list As New MelriLio.frm_pos_modifiers With {.Selected_Group = "1"}
+        WhenOpen(Function(f) f Is list AndAlso list.mydst IsNot Nothing,
+                 Sub(f)
+                     list.txt_name.Text = "Dips"
+                     list.txt_alt.Text = "with"
+                     WhenOpen(Function(g) TypeOf g Is MelriLio.fnd_item_master,
+                              Sub(g)
+                                  CType(g, MelriLio.fnd_item_master).txt_find.Text = "Garlic"
+                                  CType(g, MelriLio.fnd_item_master).btn_ok.PerformClick()
+                              End Sub)
+                     list.btn_sub_add.PerformClick()
+                     list.dg_details.Rows(0).Cells("caption_name").Value = "Garlic dip"
+                     list.dg_details.Rows(0).Cells("price").Value = 0.75D
+                     list.ToolStripButton3.PerformClick()
+                     list.Close()
+                 End Sub)
+        list.ShowDialog()
+        Assert.Empty(Messages)
+        Assert.Equal({"2|Dips|with|1"}, Rows("SELECT pos_modifier_id, pos_modifier_name, pos_modifier_alt_name, modifire_group_id FROM pos_modifier_header WHERE pos_modifier_id > 1"))
+        Assert.Equal({"2|103|4|Garlic dip|0.750|1.000"}, Rows("SELECT pos_modifier_id, item_master_id, barcode_master_id, caption_name, price, qty FROM pos_modifier_details WHERE pos_modifier_id > 1"))
+    End Sub
+
+    <Fact>
+    Public Sub Items_of_a_menu_group_are_given_a_modifier_list_in_frm_pick_items_modifiers()
+        ' A root group of the specification tree (no parent), "Drinks", holds the juice.
+        Pos.Query("INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, specifications_ar_name, sort) VALUES (12, NULL, N'Drinks', N'Drinks', 2);
+            INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) VALUES (102, 12);")
+        Dim pick As New MelriLio.frm_pick_items_modifiers
+        WhenOpen(Function(f) f Is pick,
+                 Sub(f)
+                     WhenOpen(Function(g) TypeOf g Is MelriLio.frm_select_specification,
+                              Sub(g)
+                                  Dim drinks = Find(Of TreeView)(g, "TreeView1").Nodes.Cast(Of TreeNode).FirstOrDefault(Function(n) n.Text = "Drinks")
+                                  If drinks IsNot Nothing Then drinks.Checked = True
+                                  Find(Of Button)(g, If(drinks Is Nothing, "Button2", "Button1")).PerformClick()
+                              End Sub)
+                     pick.btn_find_record.PerformClick()
+                     For Each grid In {pick.DataGridView1, pick.DataGridView2}
+                         If grid.Rows.Count > 0 Then grid.Rows(0).Cells("Select").Value = True
+                     Next
+                     pick.btn_update_record.PerformClick()
+                     pick.Close()
+                 End Sub)
+        pick.ShowDialog()
+        Assert.Equal({"successfully updated"}, Messages)
+        Assert.Equal({"102|1"}, Rows("SELECT item_master_id, pos_modifier_id FROM pos_modifiers_item"))
     End Sub
 
     <Fact>
