@@ -153,6 +153,42 @@ INSERT INTO inv_specifications_master (specifications_id, specifications_parent_
     End Sub
 
     <Fact>
+    Public Sub Modifier_list_of_a_new_group_is_saved_with_an_item_found_in_the_item_finder()
+        Pos.Query("INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name, active) VALUES (1, N'Slice', N'Slice', 1);
+INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, active) VALUES (1, N'Cheese', N'Cheese', 1, 1);
+INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, barcode_name, unit_master_id, factor, active) VALUES (1, 1, N'7001', N'7001', 1, 1, 1)")
+        Dim f = Open(Of MelriLio.frm_pos_modifires_groups)()
+        f.txt_en_name.Text = "Toppings"
+        Dim shown As New List(Of String)
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_pos_modifiers,
+                 Sub(x)
+                     Dim m = DirectCast(x, MelriLio.frm_pos_modifiers)
+                     m.txt_name.Text = "Extra cheese"
+                     m.txt_alt.Text = "جبنة"
+                     m.txt_descr.Text = "one slice"
+                     WhenOpen(Function(y) TypeOf y Is MelriLio.fnd_item_master,
+                              Sub(y)
+                                  Dim fnd = DirectCast(y, MelriLio.fnd_item_master)
+                                  fnd.txt_find.Text = "Cheese"
+                                  fnd.btn_ok.PerformClick()
+                              End Sub)
+                     m.btn_sub_add.PerformClick()
+                     m.ToolStripButton3.PerformClick()
+                     shown.AddRange(m.dg_details.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells("caption_name").Value.ToString() & "|" & r.Cells("status").Value.ToString()))
+                     m.btn_close.PerformClick()
+                 End Sub)
+        f.Button1.PerformClick()
+
+        Dim group = Rows("SELECT modifire_group_id FROM pos_modifier_groups WHERE modifire_group_name = N'Toppings'")
+        Assert.Equal({"Extra cheese|جبنة|one slice|" & group(0)}, Rows("SELECT pos_modifier_name, pos_modifier_alt_name, pos_modifier_descr, modifire_group_id FROM pos_modifier_header"))
+        Assert.Equal({"1|1|Cheese|1.000|0.000|1.000|1.000"}, Rows("SELECT item_master_id, barcode_master_id, caption_name, qty, price, min_qty, max_qty FROM pos_modifier_details"))
+        Assert.Equal({"Cheese|old"}, shown)
+        Assert.Empty(Said)
+        Assert.Equal({"Extra cheese"}, f.dg_header.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells("pos_modifier_name").Value.ToString()).ToArray())
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Modifier_group_is_given_to_the_items_of_the_menu_groups_ticked()
         PriceListsAndGroups()
         Pos.Query("INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, active, sort) VALUES (3, 1, N'Drinks', 1, 2);
