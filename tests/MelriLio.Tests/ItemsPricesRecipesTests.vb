@@ -54,6 +54,17 @@ INSERT INTO inv_item_price_list (item_master_id, barcode_master_id, barcode, pri
                  End Sub)
     End Sub
 
+    ''' <summary>Answers the item picker (fnd_multi_item_master) that opens next: the first item found by this text added (its Add cell clicked), then Select.</summary>
+    Private Shared Sub PickItems(text As String)
+        WhenOpen(Function(x) TypeOf x Is MelriLio.fnd_multi_item_master,
+                 Sub(x)
+                     Dim fnd = DirectCast(x, MelriLio.fnd_multi_item_master)
+                     fnd.txt_find.Text = text
+                     GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(fnd.DataGridView1, {New DataGridViewCellEventArgs(fnd.DataGridView1.Columns("Select").Index, 0)})
+                     fnd.btn_select.PerformClick()
+                 End Sub)
+    End Sub
+
     <Fact>
     Public Sub Item_price_added_in_a_second_price_list_is_saved_and_shown_in_the_price_history()
         Dim f = Open(Of MelriLio.frm_item_price_list)()
@@ -79,14 +90,7 @@ INSERT INTO inv_item_price_list (item_master_id, barcode_master_id, barcode, pri
         f.Close()
 
         Dim h = Open(Of MelriLio.frm_item_price_history)()
-        WhenOpen(Function(x) TypeOf x Is MelriLio.fnd_multi_item_master,
-                 Sub(x)
-                     Dim fnd = DirectCast(x, MelriLio.fnd_multi_item_master)
-                     fnd.txt_find.Text = "Burger"
-                     Dim grid = fnd.DataGridView1
-                     GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {New DataGridViewCellEventArgs(grid.Columns("Select").Index, 0)})
-                     fnd.btn_select.PerformClick()
-                 End Sub)
+        PickItems("Burger")
         h.Button1.PerformClick()
         Assert.Equal("1,", h.TextBox1.Text)
         h.dt_from.TextBox1.Text = Today.ToString("dd/MMM/yyyy")
@@ -283,13 +287,7 @@ UPDATE inv_item_master SET group_id = 2 WHERE item_master_id = 1")
     Public Sub Price_history_asks_before_a_second_pick_and_No_replaces_the_items_picked()
         Dim h = Open(Of MelriLio.frm_item_price_history)()
         For Each item In {"Burger", "Patty"}
-            WhenOpen(Function(x) TypeOf x Is MelriLio.fnd_multi_item_master,
-                     Sub(x)
-                         Dim fnd = DirectCast(x, MelriLio.fnd_multi_item_master)
-                         fnd.txt_find.Text = item
-                         GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(fnd.DataGridView1, {New DataGridViewCellEventArgs(fnd.DataGridView1.Columns("Select").Index, 0)})
-                         fnd.btn_select.PerformClick()
-                     End Sub)
+            PickItems(item)
             Answer = "no"
             h.Button1.PerformClick()
         Next
