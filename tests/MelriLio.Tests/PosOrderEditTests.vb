@@ -61,6 +61,18 @@ Public Class PosOrderEditTests
         Press(p.Usr_menu1.Pos_menu_button1, Function(r) CStr(r("item_master_en_name")) = name)
     End Sub
 
+    ''' <summary>Acts on the next T shown; what the act raises is kept as a message and the dialog closed, so that none is left waiting.</summary>
+    Private Sub Answer(Of T As Form)(act As Action(Of T))
+        WhenOpen(Function(f) TypeOf f Is T, Sub(f)
+                                                Try
+                                                    act(CType(f, T))
+                                                Catch ex As Exception
+                                                    Messages.Add(ex.GetBaseException().Message)
+                                                    f.Close()
+                                                End Try
+                                            End Sub)
+    End Sub
+
     Private Function Rows(sql As String) As String()
         Return Pos.Query(sql).Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray.Select(Function(v) v.ToString().Trim()))).ToArray()
     End Function
@@ -159,6 +171,66 @@ Public Class PosOrderEditTests
         Assert.Equal({"6002 3.000", "6003 5.000"}, sizes)
         Assert.Equal("15.000", total)
         Assert.Equal({"102|3|3.000|15.000"}, Rows("SELECT item_master_id, barcode_master_id, qty, net_price FROM pos_job_order_tran"))
+    End Sub
+
+    <Fact>
+    Public Sub A_table_bill_split_on_the_floor_plan_is_picked_again_from_its_bills()
+        Pos.Query("INSERT INTO pos_job_order_mode_list (job_order_mode_id, job_order_mode_en_name, job_order_mode_ar_name, assign_to, branch_master_id, company_master_id, sort, ask_waiter_id, count_of_receipt_copy, count_of_done_copy) VALUES (3, N'Dine In', N'Dine In', 3, 1, 1, 3, 0, 1, 1);
+            INSERT INTO sys_company_diagram (company_diagram_type_id, company_diagram_en_name, company_diagram_ar_name, branch_master_id, require_guest) VALUES (6, N'Hall', N'Hall', 1, 0);
+            INSERT INTO sys_section_component_master (company_diagram_id, section_component_en_caption, loc_x, loc_y, size_width, size_height) VALUES (1, N'T1', 10, 10, 60, 60);
+            INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, tax_group_id, vat_mode, modifire_group_id) VALUES (104, N'Mint tea', N'Mint tea', 1, 0, 0, N'0');
+            INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) VALUES (104, 11);
+            INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, barcode_name, unit_master_id, factor) VALUES (5, 104, N'6005', N'', 1, 1);
+            INSERT INTO inv_item_price_list (item_master_id, barcode_master_id, price_list_master_id, barcode, unit_master_id, factor, sales_price, net_price) VALUES (104, 5, 1, N'6005', 1, 1, 4, 4);")
+        MelriLio.My.MyProject.Forms.frmsplash.load_pos_job_order_mode_list()
+        ' A click on table T1 of the floor plan; the Dine In button of the order-mode dialog.
+        Dim table = Sub(f As Form) GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Find(Of Control)(f, "UserControl11"), {New MouseEventArgs(MouseButtons.Left, 1, 30, 30, 0)})
+        Dim dineIn = Sub(f As MelriLio.frm_select_job_order_mode) Press(f.Usr_functions1.pos_function_button1, Function(r) CStr(r("job_order_mode_en_name")) = "Dine In")
+        Dim bills As New List(Of String), total As String = Nothing
+        OnPos(Sub(p)
+                  ' The order at T1: falafel and tea.
+                  Answer(Of MelriLio.frm_select_job_order_mode)(Sub(f)
+                                                                    Answer(Of MelriLio.frm_select_tables)(table)
+                                                                    dineIn(f)
+                                                                End Sub)
+                  p.btn_job_order_mode.PerformClick()
+                  Item(p, "Falafel wrap")
+                  Item(p, "Mint tea")
+                  p.Run_Function(1)
+                  ' Split on the floor plan: the tea to a bill of its own; then T1 asks which bill.
+                  Answer(Of MelriLio.frm_select_job_order_mode)(
+                      Sub(f)
+                          Answer(Of MelriLio.frm_select_tables)(
+                              Sub(floor)
+                                  Answer(Of MelriLio.frm_split_job_order)(
+                                      Sub(sp)
+                                          sp.Button2.PerformClick()
+                                          sp.Usr_bill2.dg_bill.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("item_master_en_name").Value).StartsWith("Mint")).Selected = True
+                                          Answer(Of MelriLio.frm_select_split_order)(Sub(h) h.FlowLayoutPanel1.Controls.OfType(Of Button).Single().PerformClick())
+                                          sp.btn_send_to.PerformClick()
+                                          sp.btn_submite.PerformClick()
+                                      End Sub)
+                                  floor.btn_split.PerformClick()
+                                  table(floor)
+                                  Answer(Of MelriLio.frm_splited_bill)(
+                                      Sub(sb)
+                                          For i = 0 To sb.TabControl1.TabPages.Count - 1
+                                              sb.TabControl1.SelectedIndex = i
+                                              bills.Add(sb.TabControl1.SelectedTab.Controls.OfType(Of MelriLio.usr_bill).Single().txt_total_bill.Text)
+                                          Next
+                                          sb.btn_select.PerformClick()
+                                      End Sub)
+                                  table(floor)
+                              End Sub)
+                          dineIn(f)
+                      End Sub)
+                  p.btn_job_order_mode.PerformClick()
+                  total = p.txt_total_bill.Text
+              End Sub)
+        Assert.Equal({"Split Process Successfully"}, Messages)
+        Assert.Equal({"10.000", "4.000"}, bills)
+        Assert.Equal("4.000", total)
+        Assert.Equal({"10.000", "4.000"}, Rows("SELECT job_order_amt FROM pos_job_order_master ORDER BY job_order_id"))
     End Sub
 
     Private Sub DisposeAll() Implements IDisposable.Dispose
