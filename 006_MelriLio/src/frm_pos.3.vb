@@ -380,6 +380,10 @@ Partial Public Class frm_pos
         dd("vat_amt") = (qty * tax_amt)
         dd("line_discount") = (qty * Discount)
         dd("net_price") = (qty * net)
+        ' The line's modifiers follow its quantity, as in Update_Row_Prices.
+        For Each m As DataRow In dst_job_order.Tables("tran").Select("job_order_tran_id=" & job_order_tran_id & " and job_order_tran_type_id<>1")
+            m("modifiers_qty") = qty
+        Next
         dst_job_order.AcceptChanges()
 
         update_job_total()

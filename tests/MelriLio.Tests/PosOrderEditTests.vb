@@ -233,6 +233,32 @@ Public Class PosOrderEditTests
         Assert.Equal({"10.000", "4.000"}, Rows("SELECT job_order_amt FROM pos_job_order_master ORDER BY job_order_id"))
     End Sub
 
+    <Fact>
+    Public Sub A_modifier_follows_the_line_quantity_and_never_takes_the_line_below_zero()
+        Pos.Query("INSERT INTO pos_modifier_details (pos_modifier_id, item_master_id, barcode_master_id, unit_master_id, caption_name, qty, factor, price, min_qty, max_qty) VALUES (1, 103, 0, 1, N'No wrap', 1, 1, -12, 1, 1)")
+        Dim totals As New List(Of String)
+        OnPos(Sub(p)
+                  Item(p, "Falafel wrap")
+                  p.Run_Function(3)
+                  For Each caption In {"No wrap", "Garlic"}
+                      Press(p.Usr_selected_item_modifier1.usr_items.pos_function_button1, Function(r) CStr(r("caption_name")) = caption)
+                      totals.Add(p.txt_total_bill.Text)
+                  Next
+                  Answer(Of MelriLio.frm_qty)(Sub(f)
+                                                  f.TextBox1.Text = "2"
+                                                  Find(Of Button)(f, "btn_ok").PerformClick()
+                                              End Sub)
+                  p.btn_qty.PerformClick()
+                  totals.Add(p.txt_total_bill.Text)
+                  p.Run_Function(1)
+              End Sub)
+        Assert.Empty(Messages)
+        ' -12.000 on a 10.000 line is refused; garlic 1.500 is added; two wraps with garlic: 23.000.
+        Assert.Equal({"10.000", "11.500", "23.000"}, totals)
+        Assert.Equal({"101|2.000|23.000"}, Rows("SELECT item_master_id, qty, net_price FROM pos_job_order_tran"))
+        Assert.Equal({"103|2.000|1.500"}, Rows("SELECT item_master_id, qty, unit_price FROM pos_job_order_modifiers"))
+    End Sub
+
     Private Sub DisposeAll() Implements IDisposable.Dispose
         MyBase.Dispose()
         Cashier.Dispose()
