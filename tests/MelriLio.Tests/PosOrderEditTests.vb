@@ -1,7 +1,7 @@
 ' The POS screen's order-editing jobs (issue 11, part B), driven from frm_new_main's Point Of Sale
 ' button (PosTill) as a cashier would: modifiers (function 3), sizes and quantity, split.
 ' The menu: group "Sandwiches" with "Falafel wrap" (10.000, no VAT, modifier group "Sauces": "Garlic"
-' at 1.500) and "Juice" in two sizes (Small 3.000, Large 5.000).
+' at 1.500), "Juice" in two sizes (Small 3.000, Large 5.000) and "Mint tea" (4.000).
 Public Class PosOrderEditTests
     Inherits PosTill
     Implements IDisposable
@@ -21,10 +21,10 @@ Public Class PosOrderEditTests
             INSERT INTO sys_pos_parameter_value (sys_pos_id, branch_master_id, company_master_id, sys_parameter_id, value) VALUES (1, 1, 1, 27, N'1');
             INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name) VALUES (1, N'Piece', N'Piece');
             INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, specifications_ar_name, sort) VALUES (11, 0, N'Sandwiches', N'Sandwiches', 1);
-            INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, tax_group_id, vat_mode, modifire_group_id) VALUES (101, N'Falafel wrap', N'Falafel wrap', 1, 0, 0, N'1'), (102, N'Juice', N'Juice', 1, 0, 0, N'0'), (103, N'Garlic sauce', N'Garlic sauce', 1, 0, 0, N'0');
-            INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) VALUES (101, 11), (102, 11);
-            INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, barcode_name, unit_master_id, factor) VALUES (1, 101, N'6001', N'', 1, 1), (2, 102, N'6002', N'Small', 1, 1), (3, 102, N'6003', N'Large', 1, 1), (4, 103, N'6004', N'', 1, 1);
-            INSERT INTO inv_item_price_list (item_master_id, barcode_master_id, price_list_master_id, barcode, unit_master_id, factor, sales_price, net_price) VALUES (101, 1, 1, N'6001', 1, 1, 10, 10), (102, 2, 1, N'6002', 1, 1, 3, 3), (102, 3, 1, N'6003', 1, 1, 5, 5);
+            INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, tax_group_id, vat_mode, modifire_group_id) VALUES (101, N'Falafel wrap', N'Falafel wrap', 1, 0, 0, N'1'), (102, N'Juice', N'Juice', 1, 0, 0, N'0'), (103, N'Garlic sauce', N'Garlic sauce', 1, 0, 0, N'0'), (104, N'Mint tea', N'Mint tea', 1, 0, 0, N'0');
+            INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) VALUES (101, 11), (102, 11), (104, 11);
+            INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, barcode_name, unit_master_id, factor) VALUES (1, 101, N'6001', N'', 1, 1), (2, 102, N'6002', N'Small', 1, 1), (3, 102, N'6003', N'Large', 1, 1), (4, 103, N'6004', N'', 1, 1), (5, 104, N'6005', N'', 1, 1);
+            INSERT INTO inv_item_price_list (item_master_id, barcode_master_id, price_list_master_id, barcode, unit_master_id, factor, sales_price, net_price) VALUES (101, 1, 1, N'6001', 1, 1, 10, 10), (102, 2, 1, N'6002', 1, 1, 3, 3), (102, 3, 1, N'6003', 1, 1, 5, 5), (104, 5, 1, N'6005', 1, 1, 4, 4);
             INSERT INTO pos_modifier_groups (modifire_group_id, modifire_group_name, auto_popup) VALUES (N'1', N'Sauces', 0);
             INSERT INTO pos_modifier_header (pos_modifier_name, pos_modifier_alt_name, pos_modifier_descr, modifire_group_id) VALUES (N'Sauces', N'+', N'', N'1');
             INSERT INTO pos_modifier_details (pos_modifier_id, item_master_id, barcode_master_id, unit_master_id, caption_name, qty, factor, price, min_qty, max_qty) VALUES (1, 103, 0, 1, N'Garlic', 1, 1, 1.5, 1, 1);")
@@ -173,64 +173,102 @@ Public Class PosOrderEditTests
         Assert.Equal({"102|3|3.000|15.000"}, Rows("SELECT item_master_id, barcode_master_id, qty, net_price FROM pos_job_order_tran"))
     End Sub
 
-    <Fact>
-    Public Sub A_table_bill_split_on_the_floor_plan_is_picked_again_from_its_bills()
+    ''' <summary>Dine-in (mode 3) with table T1 in the hall, as the back office keeps them.</summary>
+    Private Sub DineInHall()
         Pos.Query("INSERT INTO pos_job_order_mode_list (job_order_mode_id, job_order_mode_en_name, job_order_mode_ar_name, assign_to, branch_master_id, company_master_id, sort, ask_waiter_id, count_of_receipt_copy, count_of_done_copy) VALUES (3, N'Dine In', N'Dine In', 3, 1, 1, 3, 0, 1, 1);
             INSERT INTO sys_company_diagram (company_diagram_type_id, company_diagram_en_name, company_diagram_ar_name, branch_master_id, require_guest) VALUES (6, N'Hall', N'Hall', 1, 0);
-            INSERT INTO sys_section_component_master (company_diagram_id, section_component_en_caption, loc_x, loc_y, size_width, size_height) VALUES (1, N'T1', 10, 10, 60, 60);
-            INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, tax_group_id, vat_mode, modifire_group_id) VALUES (104, N'Mint tea', N'Mint tea', 1, 0, 0, N'0');
-            INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) VALUES (104, 11);
-            INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, barcode_name, unit_master_id, factor) VALUES (5, 104, N'6005', N'', 1, 1);
-            INSERT INTO inv_item_price_list (item_master_id, barcode_master_id, price_list_master_id, barcode, unit_master_id, factor, sales_price, net_price) VALUES (104, 5, 1, N'6005', 1, 1, 4, 4);")
+            INSERT INTO sys_section_component_master (company_diagram_id, section_component_en_caption, loc_x, loc_y, size_width, size_height) VALUES (1, N'T1', 10, 10, 60, 60);")
         MelriLio.My.MyProject.Forms.frmsplash.load_pos_job_order_mode_list()
-        ' A click on table T1 of the floor plan; the Dine In button of the order-mode dialog.
-        Dim table = Sub(f As Form) GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Find(Of Control)(f, "UserControl11"), {New MouseEventArgs(MouseButtons.Left, 1, 30, 30, 0)})
-        Dim dineIn = Sub(f As MelriLio.frm_select_job_order_mode) Press(f.Usr_functions1.pos_function_button1, Function(r) CStr(r("job_order_mode_en_name")) = "Dine In")
-        Dim bills As New List(Of String), total As String = Nothing
+    End Sub
+
+    ''' <summary>The order-mode button, Dine In, and act on the floor plan.</summary>
+    Private Sub OnFloor(p As MelriLio.frm_pos, act As Action(Of MelriLio.frm_select_tables))
+        Answer(Of MelriLio.frm_select_job_order_mode)(Sub(f)
+                                                          Answer(act)
+                                                          Press(f.Usr_functions1.pos_function_button1, Function(r) CStr(r("job_order_mode_en_name")) = "Dine In")
+                                                      End Sub)
+        p.btn_job_order_mode.PerformClick()
+    End Sub
+
+    ''' <summary>A click on table T1 of the floor plan.</summary>
+    Private Shared Sub T1(floor As Form)
+        GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Find(Of Control)(floor, "UserControl11"), {New MouseEventArgs(MouseButtons.Left, 1, 30, 30, 0)})
+    End Sub
+
+    ''' <summary>
+    ''' On the floor plan, Split at T1: the line named so (qty of it, when given) goes to a new bill.
+    ''' Then T1 again asks which bill: the bills' totals are given back and the bill at index pick is opened on the till.
+    ''' </summary>
+    Private Function SplitAtT1(p As MelriLio.frm_pos, name As String, qty As String, pick As Integer) As List(Of String)
+        Dim bills As New List(Of String)
+        OnFloor(p, Sub(floor)
+                       Answer(Of MelriLio.frm_split_job_order)(
+                           Sub(sp)
+                               sp.Button2.PerformClick()
+                               sp.Usr_bill2.dg_bill.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("item_master_en_name").Value).StartsWith(name)).Selected = True
+                               Answer(Of MelriLio.frm_select_split_order)(Sub(h) h.FlowLayoutPanel1.Controls.OfType(Of Button).Single().PerformClick())
+                               If qty IsNot Nothing Then Answer(Of MelriLio.frm_qty)(Sub(q)
+                                                                                       q.TextBox1.Text = qty
+                                                                                       Find(Of Button)(q, "btn_ok").PerformClick()
+                                                                                   End Sub)
+                               sp.btn_send_to.PerformClick()
+                               sp.btn_submite.PerformClick()
+                           End Sub)
+                       floor.btn_split.PerformClick()
+                       T1(floor)
+                       Answer(Of MelriLio.frm_splited_bill)(
+                           Sub(sb)
+                               For i = 0 To sb.TabControl1.TabPages.Count - 1
+                                   sb.TabControl1.SelectedIndex = i
+                                   bills.Add(sb.TabControl1.SelectedTab.Controls.OfType(Of MelriLio.usr_bill).Single().txt_total_bill.Text)
+                               Next
+                               sb.TabControl1.SelectedIndex = pick
+                               sb.btn_select.PerformClick()
+                           End Sub)
+                       T1(floor)
+                   End Sub)
+        Return bills
+    End Function
+
+    <Fact>
+    Public Sub A_table_bill_split_on_the_floor_plan_is_picked_again_from_its_bills()
+        DineInHall()
+        Dim bills As List(Of String) = Nothing, total As String = Nothing
         OnPos(Sub(p)
-                  ' The order at T1: falafel and tea.
-                  Answer(Of MelriLio.frm_select_job_order_mode)(Sub(f)
-                                                                    Answer(Of MelriLio.frm_select_tables)(table)
-                                                                    dineIn(f)
-                                                                End Sub)
-                  p.btn_job_order_mode.PerformClick()
+                  OnFloor(p, AddressOf T1)
                   Item(p, "Falafel wrap")
                   Item(p, "Mint tea")
                   p.Run_Function(1)
-                  ' Split on the floor plan: the tea to a bill of its own; then T1 asks which bill.
-                  Answer(Of MelriLio.frm_select_job_order_mode)(
-                      Sub(f)
-                          Answer(Of MelriLio.frm_select_tables)(
-                              Sub(floor)
-                                  Answer(Of MelriLio.frm_split_job_order)(
-                                      Sub(sp)
-                                          sp.Button2.PerformClick()
-                                          sp.Usr_bill2.dg_bill.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("item_master_en_name").Value).StartsWith("Mint")).Selected = True
-                                          Answer(Of MelriLio.frm_select_split_order)(Sub(h) h.FlowLayoutPanel1.Controls.OfType(Of Button).Single().PerformClick())
-                                          sp.btn_send_to.PerformClick()
-                                          sp.btn_submite.PerformClick()
-                                      End Sub)
-                                  floor.btn_split.PerformClick()
-                                  table(floor)
-                                  Answer(Of MelriLio.frm_splited_bill)(
-                                      Sub(sb)
-                                          For i = 0 To sb.TabControl1.TabPages.Count - 1
-                                              sb.TabControl1.SelectedIndex = i
-                                              bills.Add(sb.TabControl1.SelectedTab.Controls.OfType(Of MelriLio.usr_bill).Single().txt_total_bill.Text)
-                                          Next
-                                          sb.btn_select.PerformClick()
-                                      End Sub)
-                                  table(floor)
-                              End Sub)
-                          dineIn(f)
-                      End Sub)
-                  p.btn_job_order_mode.PerformClick()
+                  bills = SplitAtT1(p, "Mint", Nothing, 1)
                   total = p.txt_total_bill.Text
               End Sub)
         Assert.Equal({"Split Process Successfully"}, Messages)
         Assert.Equal({"10.000", "4.000"}, bills)
         Assert.Equal("4.000", total)
         Assert.Equal({"10.000", "4.000"}, Rows("SELECT job_order_amt FROM pos_job_order_master ORDER BY job_order_id"))
+    End Sub
+
+    <Fact>
+    Public Sub Part_of_a_line_split_off_takes_its_share_of_the_price_and_its_modifiers()
+        DineInHall()
+        Dim bills As List(Of String) = Nothing
+        OnPos(Sub(p)
+                  OnFloor(p, AddressOf T1)
+                  Item(p, "Falafel wrap")
+                  p.Run_Function(3)
+                  Press(p.Usr_selected_item_modifier1.usr_items.pos_function_button1, Function(r) CStr(r("caption_name")) = "Garlic")
+                  Answer(Of MelriLio.frm_qty)(Sub(f)
+                                                  f.TextBox1.Text = "3"
+                                                  Find(Of Button)(f, "btn_ok").PerformClick()
+                                              End Sub)
+                  p.btn_qty.PerformClick()
+                  p.Run_Function(1)
+                  bills = SplitAtT1(p, "Falafel", "2", 0)
+              End Sub)
+        Assert.Equal({"Split Process Successfully"}, Messages)
+        ' Three wraps with garlic, 34.500: two of them (23.000) go to the new bill with two garlics.
+        Assert.Equal({"11.500", "23.000"}, bills)
+        Assert.Equal({"11.500|1.000", "23.000|2.000"}, Rows("SELECT m.job_order_amt, d.qty FROM pos_job_order_master m JOIN pos_job_order_modifiers d ON d.job_order_id = m.job_order_id ORDER BY m.job_order_id"))
     End Sub
 
     <Fact>
