@@ -62,8 +62,8 @@ Public Class PosOrderEditTests
     End Sub
 
     ''' <summary>Acts on the next T shown; what the act raises is kept as a message and the dialog closed, so that none is left waiting.</summary>
-    Private Sub Answer(Of T As Form)(act As Action(Of T))
-        WhenOpen(Function(f) TypeOf f Is T, Sub(f)
+    Private Sub Answer(Of T As Form)(act As Action(Of T), Optional ready As Func(Of T, Boolean) = Nothing)
+        WhenOpen(Function(f) TypeOf f Is T AndAlso (ready Is Nothing OrElse ready(CType(f, T))), Sub(f)
                                                 Try
                                                     act(CType(f, T))
                                                 Catch ex As Exception
@@ -184,9 +184,9 @@ Public Class PosOrderEditTests
     ''' <summary>The order-mode button, Dine In, and act on the floor plan.</summary>
     Private Sub OnFloor(p As MelriLio.frm_pos, act As Action(Of MelriLio.frm_select_tables))
         Answer(Of MelriLio.frm_select_job_order_mode)(Sub(f)
-                                                          Answer(act)
+                                                          Answer(act, Function(floor) floor.Tables IsNot Nothing AndAlso floor.Tables.Count > 0)
                                                           Press(f.Usr_functions1.pos_function_button1, Function(r) CStr(r("job_order_mode_en_name")) = "Dine In")
-                                                      End Sub)
+                                                      End Sub, Function(f) f.Usr_functions1.pos_function_button1.Items.Any(Function(i) i.Item_Data IsNot Nothing))
         p.btn_job_order_mode.PerformClick()
     End Sub
 
@@ -295,6 +295,36 @@ Public Class PosOrderEditTests
         Assert.Equal({"10.000", "11.500", "23.000"}, totals)
         Assert.Equal({"101|2.000|23.000"}, Rows("SELECT item_master_id, qty, net_price FROM pos_job_order_tran"))
         Assert.Equal({"103|2.000|1.500"}, Rows("SELECT item_master_id, qty, unit_price FROM pos_job_order_modifiers"))
+    End Sub
+
+    <Fact>
+    Public Sub Lines_brought_back_by_Find_keep_their_quantity_and_take_no_modifier()
+        Dim shown As Boolean = True, total As String = Nothing, selected As String = Nothing
+        OnPos(Sub(p)
+                  Item(p, "Falafel wrap")
+                  p.Run_Function(1)
+                  Answer(Of MelriLio.frm_retrive_orders)(Sub(find)
+                                                             Press(find.Usr_functions1.pos_function_button1, Function(r) CStr(r("job_order_mode_en_name")) = "Take Away")
+                                                             find.dg_orders.Rows(0).Selected = True
+                                                             find.btn_retrieve.PerformClick()
+                                                         End Sub, Function(find) find.Usr_functions1.pos_function_button1.Items.Any(Function(i) i.Item_Data IsNot Nothing))
+                  p.Run_Function(2)
+                  p.select_grid_row(1)
+                  selected = String.Join(" ", p.dg_order_details.SelectedRows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("item_master_en_name").Value).Trim() & " " & CStr(r.Cells("status").Value)))
+                  p.Run_Function(3)
+                  shown = p.Usr_selected_item_modifier1.Visible
+                  Answer(Of MelriLio.frm_qty)(Sub(f)
+                                                  f.TextBox1.Text = "3"
+                                                  Find(Of Button)(f, "btn_ok").PerformClick()
+                                              End Sub)
+                  p.btn_qty.PerformClick()
+                  total = p.txt_total_bill.Text
+              End Sub)
+        Assert.Empty(Messages)
+        Assert.Equal("Falafel wrap old", selected)
+        Assert.False(shown)
+        Assert.Equal("10.000", total)
+        Assert.Equal({"1.000"}, Rows("SELECT qty FROM pos_job_order_tran"))
     End Sub
 
     Private Sub DisposeAll() Implements IDisposable.Dispose
