@@ -61,16 +61,26 @@ Public Class PosOrderEditTests
         Press(p.Usr_menu1.Pos_menu_button1, Function(r) CStr(r("item_master_en_name")) = name)
     End Sub
 
-    ''' <summary>Acts on the next T shown; what the act raises is kept as a message and the dialog closed, so that none is left waiting.</summary>
+    ''' <summary>
+    ''' Acts on the next T shown, once ready (at most 30 s after it shows); what the act raises, or a
+    ''' dialog not ready in time, is kept as a message and the dialog closed, so that none is left waiting.
+    ''' </summary>
     Private Sub Answer(Of T As Form)(act As Action(Of T), Optional ready As Func(Of T, Boolean) = Nothing)
-        WhenOpen(Function(f) TypeOf f Is T AndAlso (ready Is Nothing OrElse ready(CType(f, T))), Sub(f)
-                                                Try
-                                                    act(CType(f, T))
-                                                Catch ex As Exception
-                                                    Messages.Add(ex.GetBaseException().Message)
-                                                    f.Close()
-                                                End Try
-                                            End Sub)
+        Dim shown As Date = Date.MaxValue
+        WhenOpen(Function(f)
+                     If Not TypeOf f Is T Then Return False
+                     If shown = Date.MaxValue Then shown = Now
+                     Return ready Is Nothing OrElse ready(CType(f, T)) OrElse Now > shown.AddSeconds(30)
+                 End Function,
+                 Sub(f)
+                     Try
+                         If ready IsNot Nothing AndAlso Not ready(CType(f, T)) Then Throw New TimeoutException(f.Name & " did not load")
+                         act(CType(f, T))
+                     Catch ex As Exception
+                         Messages.Add(ex.GetBaseException().Message)
+                         f.Close()
+                     End Try
+                 End Sub)
     End Sub
 
     Private Function Rows(sql As String) As String()
@@ -100,21 +110,20 @@ Public Class PosOrderEditTests
     Public Sub A_modifier_list_is_saved_with_its_items_and_their_captions_and_prices()
         ' As the modifier groups screen opens it (frm_pos_modifires_groups, Add) for its group.
         Dim list As New MelriLio.frm_pos_modifiers With {.Selected_Group = "1"}
-        WhenOpen(Function(f) f Is list AndAlso list.mydst IsNot Nothing,
+        Answer(Of MelriLio.frm_pos_modifiers)(
                  Sub(f)
                      list.txt_name.Text = "Dips"
                      list.txt_alt.Text = "with"
-                     WhenOpen(Function(g) TypeOf g Is MelriLio.fnd_item_master,
-                              Sub(g)
-                                  CType(g, MelriLio.fnd_item_master).txt_find.Text = "Garlic"
-                                  CType(g, MelriLio.fnd_item_master).btn_ok.PerformClick()
-                              End Sub)
+                     Answer(Of MelriLio.fnd_item_master)(Sub(g)
+                                                             g.txt_find.Text = "Garlic"
+                                                             g.btn_ok.PerformClick()
+                                                         End Sub)
                      list.btn_sub_add.PerformClick()
                      list.dg_details.Rows(0).Cells("caption_name").Value = "Garlic dip"
                      list.dg_details.Rows(0).Cells("price").Value = 0.75D
                      list.ToolStripButton3.PerformClick()
                      list.Close()
-                 End Sub)
+                 End Sub, Function(f) f.mydst IsNot Nothing)
         list.ShowDialog()
         Assert.Empty(Messages)
         Assert.Equal({"2|Dips|with|1"}, Rows("SELECT pos_modifier_id, pos_modifier_name, pos_modifier_alt_name, modifire_group_id FROM pos_modifier_header WHERE pos_modifier_id > 1"))
@@ -127,9 +136,9 @@ Public Class PosOrderEditTests
         Pos.Query("INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, specifications_ar_name, sort) VALUES (12, NULL, N'Drinks', N'Drinks', 2);
             INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) VALUES (102, 12);")
         Dim pick As New MelriLio.frm_pick_items_modifiers
-        WhenOpen(Function(f) f Is pick,
+        Answer(Of MelriLio.frm_pick_items_modifiers)(
                  Sub(f)
-                     WhenOpen(Function(g) TypeOf g Is MelriLio.frm_select_specification,
+                     Answer(Of MelriLio.frm_select_specification)(
                               Sub(g)
                                   Dim drinks = Find(Of TreeView)(g, "TreeView1").Nodes.Cast(Of TreeNode).FirstOrDefault(Function(n) n.Text = "Drinks")
                                   If drinks IsNot Nothing Then drinks.Checked = True
@@ -151,16 +160,16 @@ Public Class PosOrderEditTests
     Public Sub Size_picked_and_quantity_entered_price_the_line()
         Dim sizes As String() = Nothing, total As String = Nothing
         OnPos(Sub(p)
-                  WhenOpen(Function(f) TypeOf f Is MelriLio.frm_select_pos_item_price_list,
+                  Answer(Of MelriLio.frm_select_pos_item_price_list)(
                            Sub(f)
                                Dim buttons = Find(Of FlowLayoutPanel)(f, "FlowLayoutPanel1").Controls.OfType(Of Button)().ToList()
                                sizes = buttons.Select(Function(b) b.Text.Replace(vbCrLf, " ")).ToArray()
                                buttons.First(Function(b) b.Text.StartsWith("6003")).PerformClick()
                            End Sub)
                   Item(p, "Juice")
-                  WhenOpen(Function(f) TypeOf f Is MelriLio.frm_qty,
+                  Answer(Of MelriLio.frm_qty)(
                            Sub(f)
-                               CType(f, MelriLio.frm_qty).TextBox1.Text = "3"
+                               f.TextBox1.Text = "3"
                                Find(Of Button)(f, "btn_ok").PerformClick()
                            End Sub)
                   p.btn_qty.PerformClick()
