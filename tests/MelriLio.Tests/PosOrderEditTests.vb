@@ -107,6 +107,29 @@ Public Class PosOrderEditTests
     End Sub
 
     <Fact>
+    Public Sub An_auto_popup_group_opens_the_panel_by_itself_and_its_lists_switch_the_items()
+        Pos.Query("UPDATE pos_modifier_groups SET auto_popup = 1;
+            INSERT INTO pos_modifier_header (pos_modifier_name, pos_modifier_alt_name, pos_modifier_descr, modifire_group_id) VALUES (N'Extras', N'+', N'', N'1');
+            INSERT INTO pos_modifier_details (pos_modifier_id, item_master_id, barcode_master_id, unit_master_id, caption_name, qty, factor, price, min_qty, max_qty) VALUES (2, 103, 0, 1, N'Lemon', 1, 1, 0.5, 1, 1);")
+        Dim shown As Boolean, captions As New List(Of String), total As String = Nothing
+        OnPos(Sub(p)
+                  Dim panel = p.Usr_selected_item_modifier1
+                  Dim items = Function() String.Join(",", panel.usr_items.pos_function_button1.Items.Where(Function(i) i.Item_Data IsNot Nothing).Select(Function(i) CStr(i.Item_Data("caption_name"))))
+                  Item(p, "Falafel wrap")
+                  shown = panel.Visible
+                  captions.Add(items())
+                  Press(panel.usr_groups.pos_function_button1, Function(r) CStr(r("pos_modifier_name")) = "Extras")
+                  captions.Add(items())
+                  Press(panel.usr_items.pos_function_button1, Function(r) CStr(r("caption_name")) = "Lemon")
+                  total = p.txt_total_bill.Text
+              End Sub)
+        Assert.Empty(Messages)
+        Assert.True(shown)
+        Assert.Equal({"Garlic", "Lemon"}, captions)
+        Assert.Equal("10.500", total)
+    End Sub
+
+    <Fact>
     Public Sub A_modifier_list_is_saved_with_its_items_and_their_captions_and_prices()
         ' As the modifier groups screen opens it (frm_pos_modifires_groups, Add) for its group.
         Dim list As New MelriLio.frm_pos_modifiers With {.Selected_Group = "1"}
