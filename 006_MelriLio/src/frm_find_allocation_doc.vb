@@ -58,8 +58,8 @@ Public Class frm_find_allocation_doc
 
 
             ' The member name must match the table name given to Fill, or the grid binds nothing.
-            Me.DataGridView1.DataMember = "find_inv_allocation_header"
             Me.DataGridView1.DataSource = ds
+            Me.DataGridView1.DataMember = "find_inv_allocation_header"
             If DataGridView1.Rows.Count > 0 Then
                 DataGridView1.Focus()
                 DataGridView1.Rows(0).Selected = True

@@ -443,6 +443,46 @@ INSERT INTO inv_item_price_list (price_list_master_id, item_master_id, barcode_m
     End Sub
 
     <Fact>
+    Public Sub Stock_allocation_saved_open_is_found_again_and_posted()
+        FlourInTheMainStore()
+        Dim f = Open(Of MelriLio.frm_inv_stock_allocation)()
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_select_item_modifier,
+                 Sub(x)
+                     Dim pick = DirectCast(x, MelriLio.frm_select_item_modifier)
+                     pick.txt_find.Text = "Flour"
+                     pick.txt_qty.Text = "6"
+                     pick.btn_select.PerformClick()
+                 End Sub)
+        f.btn_sub_add.PerformClick()
+        Answer = "yes"
+        f.btn_update_record.PerformClick()
+        Assert.Equal({"1-10-1|o|20.000"}, Rows("SELECT h.doc_ref, h.status, i.on_hand_qty FROM inv_stock_allocation_header h CROSS JOIN inv_item_master i"))
+
+        f.btn_clear_record.PerformClick()
+        Assert.Equal("", f.txt_doc_ref.Text)
+        Dim found As New List(Of String)
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_find_allocation_doc,
+                 Sub(x)
+                     Dim find = DirectCast(x, MelriLio.frm_find_allocation_doc)
+                     find.txt_find.Text = "1-10"
+                     found.AddRange(find.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells("doc_ref").Value.ToString()))
+                     If found.Count > 0 Then find.DataGridView1.CurrentCell = find.DataGridView1.Rows(0).Cells("doc_ref")
+                     find.btn_select.PerformClick()
+                     If find.DialogResult = DialogResult.None Then find.btn_cancel.PerformClick()
+                 End Sub)
+        f.btn_find_record.PerformClick()
+        Assert.Equal({"1-10-1"}, found)
+        Assert.Equal("1-10-1", f.txt_doc_ref.Text)
+        Assert.Equal(1, f.dg_po_details.Rows.Count)
+        f.btn_post.PerformClick()
+
+        Assert.Contains("Operation was successfully (Update Current Document)", Said)
+        Assert.Equal({"1-10-1|p|14.000"}, Rows("SELECT h.doc_ref, h.status, i.on_hand_qty FROM inv_stock_allocation_header h CROSS JOIN inv_item_master i"))
+        Assert.Equal({"6.000"}, Rows("SELECT qty FROM inv_stock_allocation_details"))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Recalculated_cost_is_the_average_of_the_receipts_and_a_transfer_carries_the_cost_of_its_date()
         FlourInTheMainStore()
         Pos.Query("INSERT INTO purchase_header (doc_ref, document_type_id, doc_date, branch_master_id, inventory_master_id, status) VALUES (N'1-5-2', 5, @p0, 1, 1, N'p');
