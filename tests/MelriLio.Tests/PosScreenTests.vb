@@ -59,7 +59,8 @@ Public Class PosScreenTests
                                                             End Sub)
         MelriLio.My.MyProject.Forms.frmsplash.Login()
         AddHandler Watch.Tick, Sub()
-                                   For Each f In Application.OpenForms.OfType(Of MelriLio.frmmessage)().Where(Function(x) x.Visible AndAlso x.Tag Is Nothing).ToList()
+                                   ' A box shows its Yes or Ok button in its Load: a click before that is lost.
+                                   For Each f In Application.OpenForms.OfType(Of MelriLio.frmmessage)().Where(Function(x) x.Visible AndAlso x.Tag Is Nothing AndAlso (x.yes.Visible OrElse x.ok.Visible)).ToList()
                                        f.Tag = "answered"
                                        ' A print thread's box runs on that thread: the click goes there.
                                        f.BeginInvoke(Sub()
