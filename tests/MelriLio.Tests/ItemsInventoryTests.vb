@@ -395,10 +395,11 @@ EXEC update_inv_transfere_details 0, @id, 10, @ref, 1, 1, N'1001', 1, 1, 0, 8, 1
     End Sub
 
     <Fact>
-    Public Sub Close_store_count_keeps_the_difference_from_the_book_stock()
+    Public Sub Close_store_count_keeps_the_difference_from_the_book_stock_and_is_printed()
         FlourInTheMainStore()
         Pos.Query("INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, active, sort) VALUES (1, NULL, N'Food', 1, 1), (2, 1, N'Dry Goods', 1, 1);
 INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) VALUES (1, 2);
+UPDATE inv_item_master SET group_id = 2;
 INSERT INTO inv_item_price_list (price_list_master_id, item_master_id, barcode_master_id, barcode, sales_price) VALUES (1, 1, 1, N'1001', 3)")
         Dim f = Open(Of MelriLio.frm_close_store)()
         f.cmb_inventory.SelectedValue = 1
@@ -416,6 +417,15 @@ INSERT INTO inv_item_price_list (price_list_master_id, item_master_id, barcode_m
         Assert.Equal({doc & "|1|1|1|17.000|20.000|-3.000"}, Rows("SELECT doc_id, branch_master_id, inventory_master_id, item_master_id, qty, old_qty, variant_qty FROM inventory_close_document"))
         Assert.Equal({doc & "|CS|1|1|-3.000"}, Rows("SELECT doc_ref, doc_type, item_master_id, inv_master_id, qty FROM sc_tran"))
         Assert.Equal({"17.000"}, Rows("SELECT CONVERT(decimal(18, 3), qty) FROM sc_qty WHERE item_master_id = 1 AND inv_master_id = 1"))
+        Dim printed = ""
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_report_viewer,
+                 Sub(x)
+                     printed = Find(Of Control)(x, "CrystalReportViewer1").Controls(0).Text
+                     x.Close()
+                 End Sub)
+        f.btn_print.PerformClick()
+        Assert.Matches("Flour.*Dry Goods|Dry Goods.*Flour", printed)
+        Assert.Matches("\b17(\.0+)?\b", printed)
         f.Close()
     End Sub
 
@@ -657,7 +667,7 @@ INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) V
     End Sub
 
     <Fact>
-    Public Sub Closing_count_saved_open_leaves_the_stock_until_it_is_posted_and_an_allocation_without_lines_is_not_saved()
+    Public Sub Closing_count_saved_open_is_printed_and_leaves_the_stock_until_it_is_posted_and_an_allocation_without_lines_is_not_saved()
         FlourInTheMainStore()
         Dim f = Open(Of MelriLio.frm_closing_stock)()
         Pick(f.cmb_branch_master, 1)
@@ -675,6 +685,11 @@ INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) V
         Assert.Contains("Successfully Create New Close Store Document", Said)
         Assert.Equal("1-9-1", f.txt_doc_ref.Text)
         Assert.Equal({"o|20.000"}, Rows("SELECT h.status, i.on_hand_qty FROM purchase_header h CROSS JOIN inv_item_master i WHERE h.document_type_id = 9"))
+        Dim before = Application.OpenForms.Cast(Of Form)().ToList()
+        f.btn_print.PerformClick()
+        Dim viewer = Application.OpenForms.OfType(Of MelriLio.frm_rpt_view)().Last(Function(x) Not before.Contains(x))
+        Assert.Matches("1-9-1.*Main Store.*Flour.*\b17(\.0+)?\b", Find(Of Control)(viewer, "CrystalReportViewer1").Controls(0).Text)
+        viewer.Close()
 
         f.btn_post.PerformClick()
         Assert.Contains("Successfully Update Current Close Store Document", Said)
