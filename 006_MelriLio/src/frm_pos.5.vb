@@ -228,8 +228,9 @@ Partial Public Class frm_pos
                                     local_delivery("reservation_delay_time") = frm.cmb_member.SelectedItem("reservation_delay_time")
                                     ' The member's discount_perc is reapplied to every order line
                                     ' before the totals are recalculated.
-                                    For Each row As DataGridViewRow In dg_order_details.Rows
-                                        Apply_Line_Discount(row, IsNull(local_delivery("discount_perc"), 0))
+                                    ' By index: under Mono a line's saved prices (AcceptChanges) rebuild the grid's rows.
+                                    For i = 0 To dg_order_details.Rows.Count - 1
+                                        Apply_Line_Discount(dg_order_details.Rows(i), IsNull(local_delivery("discount_perc"), 0))
                                     Next
 
 

@@ -465,8 +465,9 @@ clean:
 
                         If frm.rd_all.Checked Then
 
-                            For Each row In dg_order_details.Rows
-                                Apply_Line_Discount(row, frm.txt_disc_perc.Text)
+                            ' By index: under Mono a line's saved prices (AcceptChanges) rebuild the grid's rows.
+                            For i = 0 To dg_order_details.Rows.Count - 1
+                                Apply_Line_Discount(dg_order_details.Rows(i), frm.txt_disc_perc.Text)
                             Next
                         Else
                             Apply_Line_Discount(row, frm.txt_disc_perc.Text)
@@ -507,8 +508,9 @@ clean:
     End Sub
     ''' <summary>The order discount: the percentage taken off every line, as a line discount of all.</summary>
     Public Sub ApplyDiscountToAll(ByVal disc_val As Double)
-        For Each row As DataGridViewRow In dg_order_details.Rows
-            Apply_Line_Discount(row, disc_val)
+        ' By index: under Mono a line's saved prices (AcceptChanges) rebuild the grid's rows.
+        For i = 0 To dg_order_details.Rows.Count - 1
+            Apply_Line_Discount(dg_order_details.Rows(i), disc_val)
         Next
     End Sub
 

@@ -38,9 +38,8 @@ Partial Class frm_select_job_order_mode
         '
         Me.img_items.ImageStream = CType(resources.GetObject("img_items.ImageStream"), System.Windows.Forms.ImageListStreamer)
         Me.img_items.TransparentColor = System.Drawing.Color.Transparent
-#If False Then ' no image stream ships (the .resx placeholders hold none), so the list has no image to name
+        If Me.img_items.Images.Count = 0 Then Me.img_items.Images.AddStrip(New System.Drawing.Bitmap(16, 16)) ' blank placeholders: the resource has no image stream
         Me.img_items.Images.SetKeyName(0, "folder_blue.png")
-#End If
         '
         'Usr_functions1
         '

@@ -46,11 +46,10 @@ Partial Class frm_select_pos_item_price_list
         '
         Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), System.Windows.Forms.ImageListStreamer)
         Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
-#If False Then ' no image stream ships (the .resx placeholders hold none), so the list has no image to name
+        If Me.ImageList1.Images.Count = 0 Then Me.ImageList1.Images.AddStrip(New System.Drawing.Bitmap(48, 16)) ' blank placeholders: the resource has no image stream
         Me.ImageList1.Images.SetKeyName(0, "specific_tree_folder.png")
         Me.ImageList1.Images.SetKeyName(1, "specific_tree_folder.png")
         Me.ImageList1.Images.SetKeyName(2, "dollar.png")
-#End If
         '
         'lbl_item_name
         '

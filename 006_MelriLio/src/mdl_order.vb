@@ -761,6 +761,21 @@ where pos_job_order_master.job_order_id=@job_order_id and drawer_branch_master_i
 
             Dim tran_id As Integer
             tran_id = cmd.Parameters("@job_order_tran_id").Value
+            ' A line returned from an invoice is kept against the invoice line it came from
+            ' (from_tran), whose returned quantity the return screens read back.
+            If tran_mode = mdl_order.pos_job_order_type_id.Return_order AndAlso original_invoice.job_order_id <> 0 Then
+                cmd.Parameters.Clear()
+                cmd.CommandText = "insert into pos_job_order_tran_return (job_order_tran_id, job_order_id, item_master_id, qty, return_job_order_id, branch_master_id, company_master_id, drawer_branch_master_id) values (@job_order_tran_id, @job_order_id, @item_master_id, @qty, @return_job_order_id, @branch_master_id, @company_master_id, @drawer_branch_master_id)"
+                cmd.Parameters.Add("@job_order_tran_id", IsNull(dr("from_tran"), dr("job_order_tran_id")))
+                cmd.Parameters.Add("@job_order_id", original_invoice.job_order_id)
+                cmd.Parameters.Add("@item_master_id", dr("item_master_id"))
+                cmd.Parameters.Add("@qty", qty)
+                cmd.Parameters.Add("@return_job_order_id", job_order_id)
+                cmd.Parameters.Add("@branch_master_id", original_invoice.branch_master_id)
+                cmd.Parameters.Add("@company_master_id", original_invoice.company_master_id)
+                cmd.Parameters.Add("@drawer_branch_master_id", original_invoice.drawer_branch_master_id)
+                cmd.ExecuteNonQuery()
+            End If
 
 
             Dim dr_Modifiers_array As DataRow()

@@ -39,9 +39,8 @@ Partial Class usr_selected_item_modifier
         '
         Me.img_items.ImageStream = CType(resources.GetObject("img_items.ImageStream"), System.Windows.Forms.ImageListStreamer)
         Me.img_items.TransparentColor = System.Drawing.Color.Transparent
-#If False Then ' no image stream ships (the .resx placeholders hold none), so the list has no image to name
+        If Me.img_items.Images.Count = 0 Then Me.img_items.Images.AddStrip(New System.Drawing.Bitmap(16, 16)) ' blank placeholders: the resource has no image stream
         Me.img_items.Images.SetKeyName(0, "clear_copmonents.png")
-#End If
         '
         'Panel1
         '

@@ -53,18 +53,20 @@ Public Class PosScreenTests
             INSERT INTO pos_shift_master (pos_shift_id, pos_shift_date, status, branch_master_id, company_master_id, emp_id, sys_pos_id) VALUES (1, CONVERT(date, GETDATE()), 1, 1, 1, 1, 1);
             INSERT INTO pos_open_drawer_master (open_drawer_master_id, pos_shift_id, emp_id, sys_pos_id, status, open_time, sales_date, branch_master_id, company_master_id) VALUES (1, 1, 1, 1, 1, GETDATE(), CONVERT(date, GETDATE()), 1, 1);", Cashier.Name, Grill.Name)
         ' The menu, printers and parameters are read at login: the cashier logs in again.
-        WhenOpen(Function(f) TypeOf f Is MelriLio.frm_login, Sub(f)
+        WhenShown(Function(f) TypeOf f Is MelriLio.frm_login, Sub(f)
                                                                 Find(Of TextBox)(f, "txt_password").Text = PosBehindLicence.Password
                                                                 Find(Of Button)(f, "btn_ok").PerformClick()
                                                             End Sub)
         MelriLio.My.MyProject.Forms.frmsplash.Login()
         AddHandler Watch.Tick, Sub()
-                                   ' A box shows its Yes or Ok button in its Load: a click before that is lost.
-                                   For Each f In Application.OpenForms.OfType(Of MelriLio.frmmessage)().Where(Function(x) x.Visible AndAlso x.Tag Is Nothing AndAlso (x.yes.Visible OrElse x.ok.Visible)).ToList()
-                                       f.Tag = "answered"
+                                   ' A box shows its Yes or Ok button in its Load: a click before that is lost. A box still
+                                   ' open a second after its answer is answered again; its text is noted once.
+                                   For Each f In Application.OpenForms.OfType(Of MelriLio.frmmessage)().Where(Function(x) x.Visible AndAlso (x.yes.Visible OrElse x.ok.Visible) AndAlso (x.Tag Is Nothing OrElse Now > CDate(x.Tag))).ToList()
+                                       Dim first = f.Tag Is Nothing
+                                       f.Tag = Now.AddSeconds(1)
                                        ' A print thread's box runs on that thread: the click goes there.
                                        f.BeginInvoke(Sub()
-                                                         Messages.Add(f.LinkLabel1.Text)
+                                                         If first Then Messages.Add(f.LinkLabel1.Text)
                                                          If f.yes.Visible Then f.yes.PerformClick() Else f.ok.PerformClick()
                                                      End Sub)
                                    Next
@@ -80,10 +82,19 @@ Public Class PosScreenTests
         Watch.Start()
     End Sub
 
+    ''' <summary>
+    ''' WhenOpen once the form has been shown (Mono's Form.shown_raised; Shown comes after Load): a
+    ''' step taken while Load still runs (myform's translation pumps events) is undone by what Load
+    ''' and Shown set after it.
+    ''' </summary>
+    Private Shared Sub WhenShown(fits As Func(Of Form, Boolean), act As Action(Of Form))
+        WhenOpen(Function(f) fits(f) AndAlso CBool(GetType(Form).GetField("shown_raised", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)), act)
+    End Sub
+
     ''' <summary>Opens the POS screen from the main form and runs act on it once it has loaded.</summary>
     Private Sub OnPos(act As Action(Of MelriLio.frm_pos))
         Dim failure As Exception = Nothing
-        WhenOpen(Function(f) TypeOf f Is MelriLio.frm_pos AndAlso CType(f, MelriLio.frm_pos).Is_loaded AndAlso Not CType(f, MelriLio.frm_pos).frmwait.Visible,
+        WhenShown(Function(f) TypeOf f Is MelriLio.frm_pos AndAlso CType(f, MelriLio.frm_pos).Is_loaded AndAlso Not CType(f, MelriLio.frm_pos).frmwait.Visible,
                  Sub(f)
                      Try
                          act(CType(f, MelriLio.frm_pos))
@@ -122,8 +133,13 @@ Public Class PosScreenTests
     ''' message and the dialog closed, so that no modal dialog is left waiting.
     ''' </summary>
     Private Sub Mode(f As Form, name As String)
+        Answer(f, Sub() Press(Find(Of MelriLio.pos_function_button)(f, "pos_function_button1"), Function(r) CStr(r("job_order_mode_en_name")) = name))
+    End Sub
+
+    ''' <summary>Runs act on a dialog; what it raises is kept as a message and the dialog closed.</summary>
+    Private Sub Answer(f As Form, act As Action)
         Try
-            Press(Find(Of MelriLio.pos_function_button)(f, "pos_function_button1"), Function(r) CStr(r("job_order_mode_en_name")) = name)
+            act()
         Catch ex As Exception
             Messages.Add(ex.GetBaseException().Message)
             f.Close()
@@ -132,7 +148,7 @@ Public Class PosScreenTests
 
     ''' <summary>The payment dialog, answered with this amount tendered and Save and Print.</summary>
     Private Shared Sub PayWhenAsked(amount As String, Optional seen As Action(Of MelriLio.frm_pos_job_payment) = Nothing)
-        WhenOpen(Function(f) TypeOf f Is MelriLio.frm_pos_job_payment, Sub(f)
+        WhenShown(Function(f) TypeOf f Is MelriLio.frm_pos_job_payment, Sub(f)
                                                                           Dim pay = CType(f, MelriLio.frm_pos_job_payment)
                                                                           pay.txt_collect.Text = amount
                                                                           pay.btn_save_print.PerformClick()
@@ -198,12 +214,12 @@ Public Class PosScreenTests
                   Item(p, "Sandwiches", "Falafel wrap")
                   Fn(p, 1)
                   WaitKitchen()
-                  WhenOpen(Function(f) TypeOf f Is MelriLio.frm_retrive_orders, Sub(f)
-                                                                                  Dim find = CType(f, MelriLio.frm_retrive_orders)
-                                                                                  Mode(find, "Take Away")
-                                                                                  find.dg_orders.Rows(0).Selected = True
-                                                                                  find.btn_retrieve.PerformClick()
-                                                                              End Sub)
+                  WhenShown(Function(f) TypeOf f Is MelriLio.frm_retrive_orders, Sub(f)
+                                                  Dim find = CType(f, MelriLio.frm_retrive_orders)
+                                                  Mode(find, "Take Away")
+                                                  find.dg_orders.Rows(0).Selected = True
+                                                  find.btn_retrieve.PerformClick()
+                                              End Sub)
                   Fn(p, 2)
                   Assert.Equal("11.500", p.txt_total_bill.Text)
                   Item(p, "Sandwiches", "Mint tea")
@@ -229,30 +245,37 @@ Public Class PosScreenTests
                   Fn(p, 7)
                   WaitBalance()
                   WaitKitchen()
-                  WhenOpen(Function(f) TypeOf f Is MelriLio.frm_receipt, Sub(f)
-                                                                           Dim rc = CType(f, MelriLio.frm_receipt)
-                                                                           Mode(rc, "Take Away")
-                                                                           rc.dg_orders.Rows(0).Selected = True
-                                                                           WhenOpen(Function(g) TypeOf g Is MelriLio.frm_return_job_order, Sub(g)
-                                                                                                                                             Dim ret = CType(g, MelriLio.frm_return_job_order)
-                                                                                                                                             ret.Usr_bill2.dg_bill.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("item_master_en_name").Value).StartsWith("Falafel")).Selected = True
-                                                                                                                                             ret.btn_return.PerformClick()
-                                                                                                                                             Assert.Equal("11.500", ret.Usr_bill1.txt_total_bill.Text)
-                                                                                                                                             PayWhenAsked("11.500")
-                                                                                                                                             ret.btn_total.PerformClick()
-                                                                                                                                         End Sub)
-                                                                           rc.btn_return.PerformClick()
-                                                                           rc.Close()
-                                                                       End Sub)
-                  Fn(p, 4)
+                  ReturnFromReceipts(p, Sub(ret)
+                                            ret.Usr_bill2.dg_bill.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("item_master_en_name").Value).StartsWith("Falafel")).Selected = True
+                                            ret.btn_return.PerformClick()
+                                            Assert.Equal("11.500", ret.Usr_bill1.txt_total_bill.Text)
+                                            PayWhenAsked("11.500")
+                                            ret.btn_total.PerformClick()
+                                        End Sub)
                   WaitKitchen()
               End Sub)
         Dim ret_order = Pos.Query("SELECT job_order_amt, vat_amt, paid_status FROM pos_job_order_master WHERE pos_job_order_type_id = 2").Rows.Cast(Of DataRow).Single()
         Assert.Equal({"-11.500", "-1.500", "1"}, ret_order.ItemArray.Select(Function(v) v.ToString()).ToArray())
         Assert.Equal("-1.000", Pos.Query("SELECT qty FROM pos_job_order_tran t JOIN pos_job_order_master m ON m.job_order_id = t.job_order_id WHERE m.pos_job_order_type_id = 2").Rows(0)(0).ToString())
         Assert.Equal("11.500", Pos.Query("SELECT net_amt FROM pos_job_order_payment WHERE pos_job_order_type_id = 2").Rows(0)(0).ToString())
+        ' The returned line is kept against the invoice line it came from.
+        Dim back = Pos.Query("SELECT r.qty FROM pos_job_order_tran_return r JOIN pos_job_order_tran t ON t.job_order_tran_id = r.job_order_tran_id AND t.job_order_id = r.job_order_id JOIN pos_job_order_master m ON m.job_order_id = r.return_job_order_id WHERE t.item_master_id = 101 AND m.pos_job_order_type_id = 2")
+        Assert.Equal("-1.000", back.Rows.Cast(Of DataRow).Single()(0).ToString())
         Assert.Contains("header = Return Invoice", Printed(Cashier.Name))
         Assert.Empty(Messages)
+    End Sub
+
+    ''' <summary>Opens the return screen from the receipts (function 4) on the paid sale of the day and runs act on it.</summary>
+    Private Sub ReturnFromReceipts(p As MelriLio.frm_pos, act As Action(Of MelriLio.frm_return_job_order))
+        WhenShown(Function(f) TypeOf f Is MelriLio.frm_receipt, Sub(f)
+                                                                 Dim rc = CType(f, MelriLio.frm_receipt)
+                                                                 Mode(rc, "Take Away")
+                                                                 rc.dg_orders.Rows.Cast(Of DataGridViewRow).First(Function(r) CDec(CType(r.DataBoundItem, DataRowView)("job_order_amt")) > 0).Selected = True
+                                                                 WhenShown(Function(g) TypeOf g Is MelriLio.frm_return_job_order, Sub(g) act(CType(g, MelriLio.frm_return_job_order)))
+                                                                 rc.btn_return.PerformClick()
+                                                                 rc.Close()
+                                                             End Sub)
+        Fn(p, 4)
     End Sub
 
     <Fact>
@@ -263,7 +286,7 @@ Public Class PosScreenTests
                   Fn(p, 7)
                   WaitBalance()
                   WaitKitchen()
-                  WhenOpen(Function(f) TypeOf f Is MelriLio.frm_receipt, Sub(f)
+                  WhenShown(Function(f) TypeOf f Is MelriLio.frm_receipt, Sub(f)
                                                                            Dim rc = CType(f, MelriLio.frm_receipt)
                                                                            Mode(rc, "Take Away")
                                                                            rc.dg_orders.Rows(0).Selected = True
@@ -304,9 +327,9 @@ Public Class PosScreenTests
     <Fact>
     Public Sub A_credit_customer_pays_and_gets_a_receipt_voucher()
         OnPos(Sub(p)
-                  WhenOpen(Function(f) TypeOf f Is MelriLio.frm_credit_customer, Sub(f)
+                  WhenShown(Function(f) TypeOf f Is MelriLio.frm_credit_customer, Sub(f)
                                                                                    Dim cc = CType(f, MelriLio.frm_credit_customer)
-                                                                                   WhenOpen(Function(g) TypeOf g Is MelriLio.frm_select_credit_customer, Sub(g)
+                                                                                   WhenShown(Function(g) TypeOf g Is MelriLio.frm_select_credit_customer, Sub(g)
                                                                                                                                                            Dim pick = CType(g, MelriLio.frm_select_credit_customer)
                                                                                                                                                            pick.txt_find.Text = "Huda"
                                                                                                                                                            pick.DataGridView1.CurrentCell = pick.DataGridView1.Rows(0).Cells("customer_id")
@@ -332,7 +355,7 @@ Public Class PosScreenTests
                   Item(p, "Sandwiches", "Falafel wrap")
                   Fn(p, 1)
                   WaitKitchen()
-                  WhenOpen(Function(f) TypeOf f Is MelriLio.frm_print_sticker, Sub(f)
+                  WhenShown(Function(f) TypeOf f Is MelriLio.frm_print_sticker, Sub(f)
                                                                                  Dim st = CType(f, MelriLio.frm_print_sticker)
                                                                                  Mode(st, "Take Away")
                                                                                  st.dg_orders.Rows(0).Selected = True
@@ -351,7 +374,7 @@ Public Class PosScreenTests
     Public Sub Daily_market_keeps_the_day_quantities_of_a_store()
         Pos.Query("INSERT INTO inventory_master (inventory_master_name, branch_master_id, company_master_id) VALUES (N'Main store', 1, 1)")
         OnPos(Sub(p)
-                  WhenOpen(Function(f) TypeOf f Is MelriLio.frm_daily_market, Sub(f)
+                  WhenShown(Function(f) TypeOf f Is MelriLio.frm_daily_market, Sub(f)
                                                                                 Dim dm = CType(f, MelriLio.frm_daily_market)
                                                                                 dm.DateTimePicker1.Value = Today.AddDays(-1)
                                                                                 dm.DateTimePicker1.Value = Today
@@ -372,12 +395,12 @@ Public Class PosScreenTests
         OnPos(Sub(p)
                   p.txt_barcode.Text = "6002"
                   p.Button26.PerformClick()
-                  WhenOpen(Function(f) TypeOf f Is MelriLio.frm_job_order_comment, Sub(f)
+                  WhenShown(Function(f) TypeOf f Is MelriLio.frm_job_order_comment, Sub(f)
                                                                                      CType(f, MelriLio.frm_job_order_comment).txt_comment.Text = "No sugar"
                                                                                      CType(f, MelriLio.frm_job_order_comment).btn_ok.PerformClick()
                                                                                  End Sub)
                   Fn(p, 5)
-                  WhenOpen(Function(f) TypeOf f Is MelriLio.frm_job_order_alias, Sub(f)
+                  WhenShown(Function(f) TypeOf f Is MelriLio.frm_job_order_alias, Sub(f)
                                                                                    CType(f, MelriLio.frm_job_order_alias).txt_alias.Text = "Window seat"
                                                                                    CType(f, MelriLio.frm_job_order_alias).btn_ok.PerformClick()
                                                                                End Sub)
@@ -393,18 +416,28 @@ Public Class PosScreenTests
         Assert.Empty(Messages)
     End Sub
 
-    <Fact>
-    Public Sub Dine_in_books_the_table_picked_on_the_floor_plan()
+    ''' <summary>The dine-in mode (3), a floor section and its table T1.</summary>
+    Private Sub DineInFloor()
         Pos.Query("INSERT INTO pos_job_order_mode_list (job_order_mode_id, job_order_mode_en_name, job_order_mode_ar_name, assign_to, branch_master_id, company_master_id, sort, ask_waiter_id, count_of_receipt_copy, count_of_done_copy) VALUES (3, N'Dine In', N'Dine In', 3, 1, 1, 3, 0, 1, 1);
             INSERT INTO sys_company_diagram (company_diagram_type_id, company_diagram_en_name, company_diagram_ar_name, branch_master_id, require_guest) VALUES (6, N'Hall', N'Hall', 1, 0);
             INSERT INTO sys_section_component_master (company_diagram_id, section_component_en_caption, loc_x, loc_y, size_width, size_height) VALUES (1, N'T1', 10, 10, 60, 60);")
         MelriLio.My.MyProject.Forms.frmsplash.load_pos_job_order_mode_list()
+    End Sub
+
+    ''' <summary>Dine-in at table T1, picked on the floor plan of the order-mode dialog.</summary>
+    Private Sub AtTable(p As MelriLio.frm_pos)
+        WhenShown(Function(f) TypeOf f Is MelriLio.frm_select_job_order_mode, Sub(f)
+                                                                               WhenShown(Function(g) TypeOf g Is MelriLio.frm_select_tables, Sub(g) MouseDown(Find(Of Control)(g, "UserControl11"), 30, 30))
+                                                                               Mode(f, "Dine In")
+                                                                           End Sub)
+        p.btn_job_order_mode.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub Dine_in_books_the_table_picked_on_the_floor_plan()
+        DineInFloor()
         OnPos(Sub(p)
-                  WhenOpen(Function(f) TypeOf f Is MelriLio.frm_select_job_order_mode, Sub(f)
-                                                                                         WhenOpen(Function(g) TypeOf g Is MelriLio.frm_select_tables, Sub(g) MouseDown(Find(Of Control)(g, "UserControl11"), 30, 30))
-                                                                                         Mode(f, "Dine In")
-                                                                                     End Sub)
-                  p.btn_job_order_mode.PerformClick()
+                  AtTable(p)
                   Assert.Equal("T1", p.lbl_table_no.Text)
                   Item(p, "Sandwiches", "Mint tea")
                   Fn(p, 1)
@@ -423,11 +456,11 @@ Public Class PosScreenTests
             INSERT INTO hr_employee_master (emp_id, emp_name, active) VALUES (7, N'Sami Waiter', 1);")
         MelriLio.My.MyProject.Forms.frmsplash.load_pos_job_order_mode_list()
         OnPos(Sub(p)
-                  WhenOpen(Function(f) TypeOf f Is MelriLio.frm_select_job_order_mode, Sub(f)
-                                                                                         WhenOpen(Function(g) TypeOf g Is MelriLio.frm_qty, Sub(g)
+                  WhenShown(Function(f) TypeOf f Is MelriLio.frm_select_job_order_mode, Sub(f)
+                                                                                         WhenShown(Function(g) TypeOf g Is MelriLio.frm_qty, Sub(g)
                                                                                                                                              CType(g, MelriLio.frm_qty).TextBox1.Text = "4521"
                                                                                                                                              Find(Of Button)(g, "btn_ok").PerformClick()
-                                                                                                                                             WhenOpen(Function(h) TypeOf h Is MelriLio.frm_car_seller_driver, Sub(h)
+                                                                                                                                             WhenShown(Function(h) TypeOf h Is MelriLio.frm_car_seller_driver, Sub(h)
                                                                                                                                                                                                                     Dim w = CType(h, MelriLio.frm_car_seller_driver)
                                                                                                                                                                                                                     w.ListView1.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "Sami Waiter").Selected = True
                                                                                                                                                                                                                     w.btn_ok.PerformClick()
@@ -455,8 +488,8 @@ Public Class PosScreenTests
         MelriLio.My.MyProject.Forms.frmsplash.get_company_sys_parameter_value(1, 1)
         MelriLio.My.MyProject.Forms.frmsplash.load_cities_master()
         OnPos(Sub(p)
-                  WhenOpen(Function(f) TypeOf f Is MelriLio.frm_select_job_order_mode, Sub(f)
-                                                                                         WhenOpen(Function(g) TypeOf g Is MelriLio.frm_pos_customer_master, Sub(g)
+                  WhenShown(Function(f) TypeOf f Is MelriLio.frm_select_job_order_mode, Sub(f)
+                                                                                         WhenShown(Function(g) TypeOf g Is MelriLio.frm_pos_customer_master, Sub(g)
                                                                                                                                                               Dim c = CType(g, MelriLio.frm_pos_customer_master)
                                                                                                                                                               c.txt_mobile.Text = "33445566"
                                                                                                                                                               c.txt_customer_name.Text = "Ali Hasan"
@@ -477,7 +510,99 @@ Public Class PosScreenTests
         Assert.Empty(Messages)
     End Sub
 
+    <Fact>
+    Public Sub Order_discount_takes_its_percentage_off_every_line()
+        ' The discount dialog's "All items" (the order-discount button btn_discount is hidden on the
+        ' screen: nothing shows it).
+        OnPos(Sub(p)
+                  Item(p, "Sandwiches", "Falafel wrap")
+                  Item(p, "Sandwiches", "Mint tea")
+                  WhenShown(Function(f) TypeOf f Is MelriLio.frm_line_discount, Sub(f)
+                                                                                 Dim d = CType(f, MelriLio.frm_line_discount)
+                                                                                 d.rd_all.Checked = True
+                                                                                 d.txt_disc_perc.Text = "10"
+                                                                                 d.btn_ok.PerformClick()
+                                                                             End Sub)
+                  p.btn_line_discount.PerformClick()
+                  Assert.Equal({"1.400", "13.950"}, {p.btn_discount.Text, p.txt_total_bill.Text})
+                  Fn(p, 1)
+                  WaitKitchen()
+              End Sub)
+        ' (10.000 - 1.000) * 1.15 and 4.000 - 0.400; the order keeps the sum of the lines' discounts.
+        Assert.Equal({"1.000 10.350", "0.400 3.600"}, Pos.Query("SELECT line_discount, net_price FROM pos_job_order_tran ORDER BY job_order_tran_id").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString() & " " & r(1).ToString()).ToArray())
+        Assert.Equal({"1.400", "13.950"}, Pos.Query("SELECT job_order_discount, job_order_amt FROM pos_job_order_master").Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
+        Assert.Empty(Messages)
+    End Sub
+
+    ''' <summary>Find (function 2) on the first order of the mode; act presses one of its buttons, then Find is closed.</summary>
+    Private Sub FromFind(p As MelriLio.frm_pos, mode_name As String, act As Action(Of MelriLio.frm_retrive_orders))
+        WhenShown(Function(f) TypeOf f Is MelriLio.frm_retrive_orders, Sub(f)
+                                        Dim find = CType(f, MelriLio.frm_retrive_orders)
+                                        Mode(find, mode_name)
+                                        Answer(find, Sub()
+                                                         find.dg_orders.Rows(0).Selected = True
+                                                         act(find)
+                                                     End Sub)
+                                        find.Close()
+                                    End Sub)
+        Fn(p, 2)
+    End Sub
+
+    <Fact>
+    Public Sub Modify_from_Find_takes_a_line_off_an_unpaid_order()
+        OnPos(Sub(p)
+                  Item(p, "Sandwiches", "Falafel wrap")
+                  Item(p, "Sandwiches", "Mint tea")
+                  Fn(p, 1)
+                  WaitKitchen()
+                  FromFind(p, "Take Away", Sub(find)
+                                               WhenShown(Function(g) TypeOf g Is MelriLio.frm_return_job_order, Sub(g)
+                                                                                                                 Dim ret = CType(g, MelriLio.frm_return_job_order)
+                                                                                                                 ret.Usr_bill2.dg_bill.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("item_master_en_name").Value).StartsWith("Mint")).Selected = True
+                                                                                                                 ret.btn_return.PerformClick()
+                                                                                                                 ret.btn_submite.PerformClick()
+                                                                                                             End Sub)
+                                               find.Button1.PerformClick()
+                                           End Sub)
+              End Sub)
+        ' The order keeps the falafel; the tea is taken off by a line of minus one.
+        Assert.Equal("11.500", Pos.Query("SELECT job_order_amt FROM pos_job_order_master").Rows.Cast(Of DataRow).Single()(0).ToString())
+        Assert.Equal({"Falafel wrap 1.000", "Mint tea 1.000", "Mint tea -1.000"}, Pos.Query("SELECT item_master_en_name, qty FROM pos_job_order_tran ORDER BY job_order_tran_id").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0)).Trim() & " " & r(1).ToString()).ToArray())
+        Assert.Contains("header = Modifiy Bill", Printed(Cashier.Name))
+        Assert.Empty(Messages)
+    End Sub
+
     ' Rules the jobs rest on.
+
+    <Fact>
+    Public Sub A_line_returned_once_is_not_returned_again()
+        Dim left As String = Nothing, again As String = Nothing
+        OnPos(Sub(p)
+                  Item(p, "Sandwiches", "Falafel wrap")
+                  PayWhenAsked("20")
+                  Fn(p, 7)
+                  WaitBalance()
+                  WaitKitchen()
+                  Dim pick = Sub(ret As MelriLio.frm_return_job_order) ret.Usr_bill2.dg_bill.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("item_master_en_name").Value).StartsWith("Falafel")).Selected = True
+                  ReturnFromReceipts(p, Sub(ret)
+                                            pick(ret)
+                                            ret.btn_return.PerformClick()
+                                            PayWhenAsked("11.500")
+                                            ret.btn_total.PerformClick()
+                                        End Sub)
+                  ReturnFromReceipts(p, Sub(ret)
+                                            pick(ret)
+                                            left = ret.Usr_bill2.dg_bill.SelectedRows(0).Cells("qty").Value.ToString()
+                                            ret.btn_return.PerformClick()
+                                            again = ret.Usr_bill1.txt_total_bill.Text
+                                            ret.Close()
+                                        End Sub)
+              End Sub)
+        ' The invoice's line shows what is left of it (none), and Return moves nothing.
+        Assert.Equal({"0", "0.000"}, {CDec(left).ToString("0"), again})
+        Assert.Equal(1, Pos.Query("SELECT COUNT(*) FROM pos_job_order_master WHERE pos_job_order_type_id = 2").Rows(0)(0))
+        Assert.Empty(Messages)
+    End Sub
 
     <Fact>
     Public Sub Payment_under_the_bill_is_refused_and_the_change_is_not_a_sale()
@@ -485,7 +610,7 @@ Public Class PosScreenTests
         OnPos(Sub(p)
                   Item(p, "Sandwiches", "Falafel wrap")
                   Item(p, "Sandwiches", "Mint tea")
-                  WhenOpen(Function(f) TypeOf f Is MelriLio.frm_pos_job_payment, Sub(f)
+                  WhenShown(Function(f) TypeOf f Is MelriLio.frm_pos_job_payment, Sub(f)
                                                                                    dlg = CType(f, MelriLio.frm_pos_job_payment)
                                                                                    dlg.txt_collect.Text = "10"
                                                                                    dlg.btn_save.PerformClick()
@@ -519,7 +644,7 @@ Public Class PosScreenTests
                   Item(p, "Sandwiches", "Lentil soup")
                   Item(p, "Sandwiches", "Mint tea")
                   Item(p, "Sandwiches", "Falafel wrap")
-                  WhenOpen(Function(f) TypeOf f Is MelriLio.frm_line_discount, Sub(f)
+                  WhenShown(Function(f) TypeOf f Is MelriLio.frm_line_discount, Sub(f)
                                                                                  Dim d = CType(f, MelriLio.frm_line_discount)
                                                                                  d.txt_disc_perc.Text = "10"
                                                                                  d.btn_ok.PerformClick()
@@ -542,7 +667,7 @@ Public Class PosScreenTests
         Dim shown As String = Nothing
         OnPos(Sub(p)
                   Item(p, "Sandwiches", "Falafel wrap")
-                  WhenOpen(Function(f) TypeOf f Is MelriLio.frm_line_discount, Sub(f)
+                  WhenShown(Function(f) TypeOf f Is MelriLio.frm_line_discount, Sub(f)
                                                                                  Dim d = CType(f, MelriLio.frm_line_discount)
                                                                                  shown = d.lbl_permited_discount.Text
                                                                                  d.txt_disc_perc.Text = "10"
