@@ -130,7 +130,7 @@ Public Class PosDrawerTests
 
         Assert.Equal("Administrator|0", shown)
         ' The X report is an HTML page printed through a WebBrowser on the default printer; Mono's
-        ' WebBrowser has no engine and cannot print it.
+        ' WebBrowser.Print throws NotImplementedException.
         Assert.Equal({"The method or operation is not implemented."}, Messages)
         Dim drawer = Pos.Query("SELECT status, close_time FROM pos_open_drawer_master WHERE open_drawer_master_id = 1").Rows(0)
         Assert.Equal(0, CInt(drawer("status")))
