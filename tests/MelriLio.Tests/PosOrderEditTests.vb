@@ -205,6 +205,28 @@ Public Class PosOrderEditTests
         Assert.Equal({"102|3|3.000|15.000"}, Rows("SELECT item_master_id, barcode_master_id, qty, net_price FROM pos_job_order_tran"))
     End Sub
 
+    <Fact>
+    Public Sub A_size_cancelled_adds_nothing_and_a_quantity_of_no_number_or_zero_leaves_the_line()
+        Dim lines As Integer = -1, total As String = Nothing
+        OnPos(Sub(p)
+                  Answer(Of MelriLio.frm_select_pos_item_price_list)(Sub(f) f.Button1.PerformClick())
+                  Item(p, "Juice")
+                  lines = p.dst_job_order.Tables("tran").Rows.Count
+                  Item(p, "Falafel wrap")
+                  Answer(Of MelriLio.frm_qty)(Sub(f)
+                                                  f.TextBox1.Text = "two"
+                                                  Find(Of Button)(f, "btn_ok").PerformClick()
+                                                  f.TextBox1.Text = "0"
+                                                  Find(Of Button)(f, "btn_ok").PerformClick()
+                                              End Sub)
+                  p.btn_qty.PerformClick()
+                  total = p.txt_total_bill.Text
+              End Sub)
+        Assert.Equal({"Please,enter numeric value"}, Messages)
+        Assert.Equal(0, lines)
+        Assert.Equal("10.000", total)
+    End Sub
+
     ''' <summary>Dine-in (mode 3) with table T1 in the hall, as the back office keeps them.</summary>
     Private Sub DineInHall()
         Pos.Query("INSERT INTO pos_job_order_mode_list (job_order_mode_id, job_order_mode_en_name, job_order_mode_ar_name, assign_to, branch_master_id, company_master_id, sort, ask_waiter_id, count_of_receipt_copy, count_of_done_copy) VALUES (3, N'Dine In', N'Dine In', 3, 1, 1, 3, 0, 1, 1);
