@@ -295,7 +295,8 @@ Public Class PurchasingTests
         Assert.Equal("Flour", f.dg_grn_details.Rows(0).Cells("item_master_en_name").Value)
         f.btn_print.PerformClick()
 
-        Dim view = Application.OpenForms.OfType(Of frm_rpt_view)().Single()
+        ' the preview this print opened (a preview that an earlier test class left open stays listed before it)
+        Dim view = Application.OpenForms.OfType(Of frm_rpt_view)().Last()
         Dim text = view.CrystalReportViewer1.Controls(0).Text
         Assert.Contains("rpt_purchase_grn_report", text)
         Assert.Contains("goods_receipt_note_report", text)
