@@ -479,14 +479,50 @@ Public Class PosScreenTests
         Assert.Empty(Messages)
     End Sub
 
+    ''' <summary>The city Manama (load_sys_city_master, written at login), the branch's default city (parameter 25) and these parameter rows.</summary>
+    Private Sub Cities(parameters As String)
+        Pos.Query("INSERT INTO sys_city_master (city_id, city_en_name, city_ar_name, branch_master_id, srv_amount, srv_percentage) VALUES (1, N'Manama', N'Manama', 1, 0, 0);
+            INSERT INTO sys_parameter_value (company_master_id, branch_master_id, sys_parameter_id, value) VALUES (1, 1, 25, N'1'), " & parameters)
+        MelriLio.My.MyProject.Forms.frmsplash.get_company_sys_parameter_value(1, 1)
+        MelriLio.My.MyProject.Forms.frmsplash.load_cities_master()
+    End Sub
+
+    <Fact>
+    Public Sub A_member_asked_for_before_payment_gets_the_member_discount()
+        ' The branch asks the customer type before payment (parameter 58); the Gold members take 10% off.
+        Pos.Query("INSERT INTO sys_member_master (member_ref, member_en_name, member_ar_name, credit_limit, discount_perc, point_system, reservation_delay_time) VALUES (N'G1', N'Gold', N'Gold', 0, 10, 0, 0)")
+        Cities("(1, 1, 58, N'1')")
+        OnPos(Sub(p)
+                  Item(p, "Sandwiches", "Falafel wrap")
+                  WhenShown(Function(f) TypeOf f Is MelriLio.frm_ask_customer_type, Sub(f)
+                                                                                      WhenShown(Function(g) TypeOf g Is MelriLio.frm_pos_customer_master, Sub(g)
+                                                                                                                                                            Dim c = CType(g, MelriLio.frm_pos_customer_master)
+                                                                                                                                                            Answer(c, Sub()
+                                                                                                                                                                          c.txt_mobile.Text = "39001122"
+                                                                                                                                                                          c.txt_customer_name.Text = "Mona Ali"
+                                                                                                                                                                          c.txt_block.Text = "210"
+                                                                                                                                                                          c.cmb_member.SelectedValue = "G1"
+                                                                                                                                                                          c.btn_save.PerformClick()
+                                                                                                                                                                      End Sub)
+                                                                                                                                                        End Sub)
+                                                                                      CType(f, MelriLio.frm_ask_customer_type).btn_member.PerformClick()
+                                                                                  End Sub)
+                  PayWhenAsked("20")
+                  Fn(p, 7)
+                  WaitBalance()
+                  WaitKitchen()
+              End Sub)
+        ' (10.000 - 1.000) * 1.15, paid by the member saved with the order.
+        Dim order = Pos.Query("SELECT m.job_order_amt, t.line_discount, c.customer_name_en, c.member_ref FROM pos_job_order_master m JOIN pos_job_order_tran t ON t.job_order_id = m.job_order_id JOIN sl_customer_master c ON c.customer_id = m.customer_id").Rows.Cast(Of DataRow).Single()
+        Assert.Equal({"10.350", "1.000", "Mona Ali", "G1"}, order.ItemArray.Select(Function(v) v.ToString()).ToArray())
+        Assert.Empty(Messages)
+    End Sub
+
     <Fact>
     Public Sub Delivery_saves_a_new_customer_with_the_address_and_gives_them_the_order()
         ' The city (load_sys_city_master, read at login) and the branch's delivery mode (parameter 22)
         ' and default city (25).
-        Pos.Query("INSERT INTO sys_city_master (city_id, city_en_name, city_ar_name, branch_master_id, srv_amount, srv_percentage) VALUES (1, N'Manama', N'Manama', 1, 0, 0);
-            INSERT INTO sys_parameter_value (company_master_id, branch_master_id, sys_parameter_id, value) VALUES (1, 1, 22, N'2'), (1, 1, 25, N'1');")
-        MelriLio.My.MyProject.Forms.frmsplash.get_company_sys_parameter_value(1, 1)
-        MelriLio.My.MyProject.Forms.frmsplash.load_cities_master()
+        Cities("(1, 1, 22, N'2')")
         OnPos(Sub(p)
                   WhenShown(Function(f) TypeOf f Is MelriLio.frm_select_job_order_mode, Sub(f)
                                                                                          WhenShown(Function(g) TypeOf g Is MelriLio.frm_pos_customer_master, Sub(g)
