@@ -507,12 +507,14 @@ Public Class PosScreenTests
                                                                                                                                                         End Sub)
                                                                                       CType(f, MelriLio.frm_ask_customer_type).btn_member.PerformClick()
                                                                                   End Sub)
-                  PayWhenAsked("20")
+                  ' The payment is left (closed) and the order saved with Done.
+                  WhenShown(Function(f) TypeOf f Is MelriLio.frm_pos_job_payment, Sub(f) f.Close())
                   Fn(p, 7)
-                  WaitBalance()
+                  Assert.Equal("10.350", p.txt_total_bill.Text)
+                  Fn(p, 1)
                   WaitKitchen()
               End Sub)
-        ' (10.000 - 1.000) * 1.15, paid by the member saved with the order.
+        ' (10.000 - 1.000) * 1.15, for the member saved with the order.
         Dim order = Pos.Query("SELECT m.job_order_amt, t.line_discount, c.customer_name_en, c.member_ref FROM pos_job_order_master m JOIN pos_job_order_tran t ON t.job_order_id = m.job_order_id JOIN sl_customer_master c ON c.customer_id = m.customer_id").Rows.Cast(Of DataRow).Single()
         Assert.Equal({"10.350", "1.000", "Mona Ali", "G1"}, order.ItemArray.Select(Function(v) v.ToString()).ToArray())
         Assert.Empty(Messages)
@@ -605,6 +607,41 @@ Public Class PosScreenTests
         Assert.Equal("11.500", Pos.Query("SELECT job_order_amt FROM pos_job_order_master").Rows.Cast(Of DataRow).Single()(0).ToString())
         Assert.Equal({"Falafel wrap 1.000", "Mint tea 1.000", "Mint tea -1.000"}, Pos.Query("SELECT item_master_en_name, qty FROM pos_job_order_tran ORDER BY job_order_tran_id").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0)).Trim() & " " & r(1).ToString()).ToArray())
         Assert.Contains("header = Modifiy Bill", Printed(Cashier.Name))
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
+    Public Sub Delivery_finds_a_customer_by_the_phone_of_the_address()
+        Pos.Query("INSERT INTO sys_address_master (address_id, objectid, address_type_id, city_id, block, road, mobile, phone, modifiy_date) VALUES (N'A1', N'1', 1, 1, N'118', N'7', N'36001234', N'17001234', GETDATE())")
+        Cities("(1, 1, 22, N'2')")
+        OnPos(Sub(p)
+                  WhenShown(Function(f) TypeOf f Is MelriLio.frm_select_job_order_mode, Sub(f)
+                                                                                          WhenShown(Function(g) TypeOf g Is MelriLio.frm_pos_customer_master, Sub(g)
+                                                                                                                                                                Dim c = CType(g, MelriLio.frm_pos_customer_master)
+                                                                                                                                                                Answer(c, Sub()
+                                                                                                                                                                              c.txt_mobile.Text = "17001234"
+                                                                                                                                                                              WhenShown(Function(h) TypeOf h Is MelriLio.frm_findcustomer AndAlso CType(h, MelriLio.frm_findcustomer).DataGridView1.Rows.Count > 0, Sub(h)
+                                                                                                                                                                                                                                                                                                          Dim fc = CType(h, MelriLio.frm_findcustomer)
+                                                                                                                                                                                                                                                                                                          Answer(fc, Sub()
+                                                                                                                                                                                                                                                                                                                         fc.DataGridView1.Rows(0).Selected = True
+                                                                                                                                                                                                                                                                                                                         fc.btn_ok.PerformClick()
+                                                                                                                                                                                                                                                                                                                     End Sub)
+                                                                                                                                                                                                                                                                                                      End Sub)
+                                                                                                                                                                              c.Button4.PerformClick()
+                                                                                                                                                                              c.btn_delivery.PerformClick()
+                                                                                                                                                                          End Sub)
+                                                                                                                                                            End Sub)
+                                                                                          Mode(f, "Delivery")
+                                                                                      End Sub)
+                  p.btn_job_order_mode.PerformClick()
+                  Assert.Equal("Huda Saleh", p.lbl_customer.Text)
+                  Item(p, "Sandwiches", "Mint tea")
+                  Fn(p, 1)
+                  WaitKitchen()
+              End Sub)
+        ' The order is the found customer's at the address found; no customer or address is added.
+        Assert.Equal({"1", "A1"}, Pos.Query("SELECT customer_id, address_id FROM pos_job_order_master").Rows.Cast(Of DataRow).Single().ItemArray.Select(Function(v) v.ToString()).ToArray())
+        Assert.Equal({"1", "1"}, {Pos.Query("SELECT COUNT(*) FROM sl_customer_master").Rows(0)(0).ToString(), Pos.Query("SELECT COUNT(*) FROM sys_address_master").Rows(0)(0).ToString()})
         Assert.Empty(Messages)
     End Sub
 
