@@ -611,6 +611,36 @@ Public Class PosScreenTests
     End Sub
 
     <Fact>
+    Public Sub Customer_mode_saves_the_customer_on_the_order()
+        Pos.Query("INSERT INTO pos_job_order_mode_list (job_order_mode_id, job_order_mode_en_name, job_order_mode_ar_name, assign_to, branch_master_id, company_master_id, sort, ask_waiter_id, count_of_receipt_copy, count_of_done_copy) VALUES (7, N'Customer', N'Customer', 7, 1, 1, 7, 0, 1, 1)")
+        MelriLio.My.MyProject.Forms.frmsplash.load_pos_job_order_mode_list()
+        Cities("(1, 1, 22, N'2')")
+        OnPos(Sub(p)
+                  WhenShown(Function(f) TypeOf f Is MelriLio.frm_select_job_order_mode, Sub(f)
+                                                                                          WhenShown(Function(g) TypeOf g Is MelriLio.frm_pos_customer_master, Sub(g)
+                                                                                                                                                                Dim c = CType(g, MelriLio.frm_pos_customer_master)
+                                                                                                                                                                Answer(c, Sub()
+                                                                                                                                                                              c.txt_mobile.Text = "39887766"
+                                                                                                                                                                              c.txt_customer_name.Text = "Sara Jaber"
+                                                                                                                                                                              c.txt_block.Text = "512"
+                                                                                                                                                                              c.btn_save.PerformClick()
+                                                                                                                                                                          End Sub)
+                                                                                                                                                            End Sub)
+                                                                                          Mode(f, "Customer")
+                                                                                      End Sub)
+                  p.btn_job_order_mode.PerformClick()
+                  Assert.Equal("Sara Jaber", p.lbl_customer.Text)
+                  Item(p, "Sandwiches", "Mint tea")
+                  Fn(p, 1)
+                  WaitKitchen()
+              End Sub)
+        ' The mode is the button's (7), not the delivery mode of the branch.
+        Dim order = Pos.Query("SELECT m.job_order_mode_id, c.customer_name_en, a.block FROM pos_job_order_master m JOIN sl_customer_master c ON c.customer_id = m.customer_id JOIN sys_address_master a ON a.address_id = m.address_id").Rows.Cast(Of DataRow).Single()
+        Assert.Equal({"7", "Sara Jaber", "512"}, order.ItemArray.Select(Function(v) v.ToString()).ToArray())
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
     Public Sub Delivery_finds_a_customer_by_the_phone_of_the_address()
         Pos.Query("INSERT INTO sys_address_master (address_id, objectid, address_type_id, city_id, block, road, mobile, phone, modifiy_date) VALUES (N'A1', N'1', 1, 1, N'118', N'7', N'36001234', N'17001234', GETDATE())")
         Cities("(1, 1, 22, N'2')")
