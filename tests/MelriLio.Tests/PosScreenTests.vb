@@ -641,6 +641,40 @@ Public Class PosScreenTests
     End Sub
 
     <Fact>
+    Public Sub Live_healthy_mode_saves_the_subscription_period_and_weekdays_on_the_address()
+        Pos.Query("INSERT INTO pos_job_order_mode_list (job_order_mode_id, job_order_mode_en_name, job_order_mode_ar_name, assign_to, branch_master_id, company_master_id, sort, ask_waiter_id, count_of_receipt_copy, count_of_done_copy) VALUES (6, N'Live Healthy', N'Live Healthy', 6, 1, 1, 6, 0, 1, 1)")
+        MelriLio.My.MyProject.Forms.frmsplash.load_pos_job_order_mode_list()
+        Cities("(1, 1, 22, N'2')")
+        OnPos(Sub(p)
+                  WhenShown(Function(f) TypeOf f Is MelriLio.frm_select_job_order_mode, Sub(f)
+                                                                                          WhenShown(Function(g) TypeOf g Is MelriLio.frm_pos_customer_master, Sub(g)
+                                                                                                                                                                Dim c = CType(g, MelriLio.frm_pos_customer_master)
+                                                                                                                                                                Answer(c, Sub()
+                                                                                                                                                                              c.txt_mobile.Text = "34112233"
+                                                                                                                                                                              c.txt_customer_name.Text = "Noor Isa"
+                                                                                                                                                                              c.txt_block.Text = "226"
+                                                                                                                                                                              c.DateTimePicker1.Value = New Date(2027, 3, 1)
+                                                                                                                                                                              c.chk_mon.Checked = True
+                                                                                                                                                                              c.chk_wed.Checked = True
+                                                                                                                                                                              c.NumericUpDown1.Value = 4
+                                                                                                                                                                              c.btn_save.PerformClick()
+                                                                                                                                                                          End Sub)
+                                                                                                                                                            End Sub)
+                                                                                          Mode(f, "Live Healthy")
+                                                                                      End Sub)
+                  p.btn_job_order_mode.PerformClick()
+                  Assert.Equal("Noor Isa", p.lbl_customer.Text)
+                  Item(p, "Sandwiches", "Mint tea")
+                  Fn(p, 1)
+                  WaitKitchen()
+              End Sub)
+        ' Four Mondays and Wednesdays from Monday 1 March: the screen's end date is the day after the fourth.
+        Dim order = Pos.Query("SELECT m.job_order_mode_id, c.customer_name_en, a.startdate, a.end_date, a.duration, a.Monday, a.Tuesday, a.Wednesday FROM pos_job_order_master m JOIN sl_customer_master c ON c.customer_id = m.customer_id JOIN sys_address_master a ON a.address_id = m.address_id").Rows.Cast(Of DataRow).Single()
+        Assert.Equal({"6", "Noor Isa", "2027-03-01", "2027-03-09", "4", "True", "False", "True"}, order.ItemArray.Select(Function(v) If(TypeOf v Is Date, CDate(v).ToString("yyyy-MM-dd"), v.ToString())).ToArray())
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
     Public Sub Delivery_finds_a_customer_by_the_phone_of_the_address()
         Pos.Query("INSERT INTO sys_address_master (address_id, objectid, address_type_id, city_id, block, road, mobile, phone, modifiy_date) VALUES (N'A1', N'1', 1, 1, N'118', N'7', N'36001234', N'17001234', GETDATE())")
         Cities("(1, 1, 22, N'2')")
