@@ -11,12 +11,21 @@ for dll in tests/*/bin/Debug/net48/*.Tests.dll; do
   [ -f "$dll" ] || continue
   xml="$(mktemp)"
   log="$(mktemp)"
-  (cd "$(dirname "$dll")" && timeout 3600 mono "$runner" "$(basename "$dll")" -noshadow -parallel none -xml "$xml") 2>&1 | tee "$log"
   # Mono now and then fails to open the Xvfb display in a test process (every form of that run then
-  # fails): such a run is made once more.
-  if grep -q "Could not open display" "$log"; then
-    (cd "$(dirname "$dll")" && timeout 3600 mono "$runner" "$(basename "$dll")" -noshadow -parallel none -xml "$xml")
-  fi
+  # fails), or crashes in native code (libgdiplus) and hangs in its crash reporter, which is then
+  # stopped: such a run is made once more.
+  run() {
+    (cd "$(dirname "$dll")" && exec timeout 3600 mono "$runner" "$(basename "$dll")" -noshadow -parallel none -xml "$xml") > "$log" 2>&1 &
+    local pid=$!
+    tail -n +1 -f --pid=$pid "$log" &
+    while kill -0 $pid 2>/dev/null; do
+      if grep -q "Native Crash Reporting" "$log"; then sleep 10; pkill -KILL -P $pid; fi
+      sleep 5
+    done
+    wait $pid
+  }
+  run
+  if grep -q "Could not open display\|Native Crash Reporting" "$log"; then run; fi
   rm -f "$log"
   p=$(grep -o '<assembly [^>]*' "$xml" | grep -o ' passed="[0-9]*"' | grep -o '[0-9]*' | awk '{s+=$1} END {print s+0}')
   f=$(grep -o '<assembly [^>]*' "$xml" | grep -oE ' (failed|errors)="[0-9]*"' | grep -o '[0-9]*' | awk '{s+=$1} END {print s+0}')
