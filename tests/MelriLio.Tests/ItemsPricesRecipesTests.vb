@@ -110,6 +110,7 @@ INSERT INTO inv_item_price_list (item_master_id, barcode_master_id, barcode, pri
     <Fact>
     Public Sub Recipe_of_two_ingredients_is_saved_and_listed_on_the_ingredients_screen()
         Dim f = Open(Of MelriLio.frm_item_master_recipe)()
+        f.btn_clear_record.PerformClick() ' New: a blank item row (the first columns of inv_item_master)
         FindItem("Burger")
         f.btn_find_record.PerformClick()
         Assert.Equal("Burger", f.txt_item_name.Text)
