@@ -832,9 +832,9 @@ Public Class SetupScreensTests
                      d.PictureBox1.BackgroundImage = New Drawing.Bitmap(40, 30)
                      d.ToolStripButton4.PerformClick()
                  End Sub)
-        ' The picture dialog's Load selects the machine's second drive and there is one here: Mono's
-        ' unhandled-exception box asks whether to go on, and the user goes on.
-        AnswerMsgBox("Yes")
+        ' The picture dialog's Load selects the machine's second drive: where the machine has one
+        ' drive, Mono's unhandled-exception box asks whether to go on, and the user goes on.
+        If IO.DriveInfo.GetDrives().Length < 2 Then AnswerMsgBox("Yes")
         f.Button1.PerformClick()
         Dim png = DirectCast(Pos.Query("SELECT photo FROM sys_section_photo_master WHERE section_component_type_id = 1").Rows.Cast(Of DataRow).Single()(0), Byte())
         Assert.Equal({&H89, &H50, &H4E, &H47}, png.Take(4).Select(Function(b) CInt(b)).ToArray())

@@ -8,6 +8,10 @@ Public Class StartTests
 
     Private ReadOnly Reg As New MyRegistery
     Private ReadOnly Names As New List(Of String)
+
+    Public Sub New()
+        RemoveTestProfiles()
+    End Sub
     Private Shared ReadOnly Program As Reflection.Assembly = GetType(MelriLio.frmsplash).Assembly
 
     Private Shared Function ConnModule() As Type

@@ -8,6 +8,10 @@ Public Class ConnectionManagerTests
     Private ReadOnly Names As New List(Of String)
     Private ReadOnly Opened As New List(Of Form)
 
+    Public Sub New()
+        RemoveTestProfiles()
+    End Sub
+
     Private Function NewName() As String
         Dim name As String = "selrefen-test-" & Guid.NewGuid().ToString("N").Substring(0, 8)
         Names.Add(name)

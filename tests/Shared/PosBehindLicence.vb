@@ -46,6 +46,7 @@ Public Class PosBehindLicence
                           Next
                         End Sub
     Try
+      RemoveTestProfiles()
       Install()
       Dim splash = MelriLio.My.MyProject.Forms.frmsplash
       ' Its Load runs steps 1-6, which end at the licence refusal; here they stand done.
