@@ -127,7 +127,8 @@ Public Class frm_update_branches
             dst_sys_parameter_master = New DataSet()
             dst_pr_header = New DataSet()
             dst_pr_details = New DataSet()
-            mainprogress.Maximum = 14
+            ' One step a task, two for the privileges (types and privileges): 15 with every task.
+            mainprogress.Maximum = 15
             mainprogress.Value = 0
             ' Seconds are dropped from the start but kept in the end, and BETWEEN includes both
             ' ends. Example: a from time of 10:15:42 and a to time of 18:30:07 query 10:15:00

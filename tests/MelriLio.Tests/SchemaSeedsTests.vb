@@ -1,0 +1,168 @@
+' Schema and seeds on a new install (issue 26), behind the licence check (PosTill): the HQ screens
+' with the tasks they tick by default, Promotions' Add Items as the POS then prices the items, and
+' the POS screen's menu groups with branch 1's seeded menu type (parameter 24, set by no test here).
+' A branch is a second database on the same SQL Server stand-in, a copy of the head office's, as in
+' ToolsScreensTests. The menu: group "Sandwiches" with "Falafel wrap" (10.000) and "Mint tea" (4.000).
+Imports System.Data.SqlClient
+
+Public Class SchemaSeedsTests
+    Inherits PosTill
+    Implements IDisposable
+
+    Private ReadOnly Before As List(Of Form) = Application.OpenForms.Cast(Of Form)().ToList()
+
+    ''' <summary>A back-office page's form, by its sys_pages.form_name, as frm_backoffice opens it.</summary>
+    Private Function OpenPage(formName As String) As Form
+        Dim name = CStr(Pos.Query("SELECT form_name FROM sys_pages WHERE form_name = @p0", formName).Rows(0)(0))
+        Dim f = DirectCast(GetType(MelriLio.frmsplash).Assembly.CreateInstance("MelriLio." & name), Form)
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    ''' <summary>Branch 2 ("Second"): a copy of the head office's database, known to the head office with its connection string.</summary>
+    Private Function Branch() As String
+        Dim db = Pos.Database & "_b2"
+        Pos.Query("BACKUP DATABASE " & Pos.Database & " TO DISK = 'branch_seed.bak' WITH FORMAT, INIT; RESTORE DATABASE " & db & " FROM DISK = 'branch_seed.bak' WITH REPLACE")
+        Pos.Query("SET IDENTITY_INSERT sys_branch_master ON; INSERT INTO sys_branch_master (branch_master_id, company_master_id, branch_master_en_name, branch_master_ar_name) VALUES (2, 1, N'Second', N'Second'); SET IDENTITY_INSERT sys_branch_master OFF; " &
+                  "INSERT INTO sys_branch_master_options (branch_master_id, con_string, connect_hq) VALUES (2, @p0, 1)", Pos.Sql.ConnectionString(db))
+        Return db
+    End Function
+
+    Private Function OnBranch(db As String, text As String) As String()
+        Using cn As New SqlConnection(Pos.Sql.ConnectionString(db))
+            cn.Open()
+            Dim t As New DataTable
+            t.Load(New SqlCommand(text, cn).ExecuteReader())
+            Return Rows(t)
+        End Using
+    End Function
+
+    ''' <summary>Each row as its values joined by "|" (decimals as 0.000).</summary>
+    Private Shared Function Rows(t As DataTable) As String()
+        Return t.Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray.Select(Function(v) If(TypeOf v Is Decimal, CDec(v).ToString("0.000", Globalization.CultureInfo.InvariantCulture), CStr(If(IsDBNull(v), "", v)))))).ToArray()
+    End Function
+
+    ''' <summary>
+    ''' The menu, made after the first login: the root "Menu", named the branch's menu-group root
+    ''' (parameter 14), with the group "Sandwiches" under it. The cashier logs in again (the menu is
+    ''' read at login).
+    ''' </summary>
+    Private Sub Menu()
+        Pos.Query("INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name) VALUES (1, N'Piece', N'Piece');
+            INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, specifications_ar_name, sort) VALUES (10, NULL, N'Menu', N'Menu', 1), (11, 10, N'Sandwiches', N'Sandwiches', 1);
+            UPDATE sys_parameter_value SET value = N'10' WHERE branch_master_id = 1 AND sys_parameter_id = 14;
+            INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, tax_group_id, vat_mode) VALUES (101, N'Falafel wrap', N'Falafel wrap', 1, 0, 0), (102, N'Mint tea', N'Mint tea', 1, 0, 0);
+            INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) VALUES (101, 11), (102, 11);
+            INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, barcode_name, unit_master_id, factor) VALUES (1, 101, N'6001', N'', 1, 1), (2, 102, N'6002', N'', 1, 1);
+            INSERT INTO inv_item_price_list (item_master_id, barcode_master_id, price_list_master_id, barcode, unit_master_id, factor, sales_price, net_price) VALUES (101, 1, 1, N'6001', 1, 1, 10, 10), (102, 2, 1, N'6002', 1, 1, 4, 4);
+            INSERT INTO sys_pos_parameter_value (sys_pos_id, branch_master_id, company_master_id, sys_parameter_id, value) VALUES (1, 1, 1, 27, N'1');")
+        WhenOpen(Function(f) TypeOf f Is MelriLio.frm_login, Sub(f)
+                                                                Find(Of TextBox)(f, "txt_password").Text = PosBehindLicence.Password
+                                                                Find(Of Button)(f, "btn_ok").PerformClick()
+                                                            End Sub)
+        MelriLio.My.MyProject.Forms.frmsplash.Login()
+    End Sub
+
+    ''' <summary>The rows (DataRow) of a button grid (pos_menu_button) of the POS screen.</summary>
+    Private Shared Function Buttons(grid As Control) As IEnumerable(Of DataRow)
+        Dim items = CType(grid.GetType().GetProperty("Items").GetValue(grid), IEnumerable).Cast(Of Object)()
+        Return items.Where(Function(i) i.Item_Data IsNot Nothing).Select(Function(i) CType(i.Item_Data, DataRow)).ToList()
+    End Function
+
+    ''' <summary>A mouse click on the button of a button grid whose row fits.</summary>
+    Private Shared Sub Press(grid As Control, fits As Func(Of DataRow, Boolean))
+        Dim items = CType(grid.GetType().GetProperty("Items").GetValue(grid), IEnumerable).Cast(Of Object)()
+        Dim r As Drawing.Rectangle = items.First(Function(i) i.Item_Data IsNot Nothing AndAlso fits(CType(i.Item_Data, DataRow))).Rec
+        GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {New MouseEventArgs(MouseButtons.Left, 1, r.X + 2, r.Y + 2, 0)})
+    End Sub
+
+    ''' <summary>OnTill, with a failure inside act given back to the test.</summary>
+    Private Sub OnPos(act As Action(Of MelriLio.frm_pos))
+        Dim failure As Exception = Nothing
+        OnTill(100D, Sub(p)
+                         Try
+                             act(p)
+                         Catch ex As Exception
+                             failure = ex
+                         End Try
+                     End Sub)
+        If failure IsNot Nothing Then Throw New Exception("On the POS screen: " & failure.Message, failure)
+    End Sub
+
+    <Fact>
+    Public Sub Download_sales_with_its_default_tasks_brings_a_branch_s_orders_lines_payments_shifts_and_drawers()
+        Dim db = Branch()
+        OnBranch(db, "INSERT INTO pos_shift_master (pos_shift_id, pos_shift_date, status, emp_id, sys_pos_id, branch_master_id, company_master_id, modifiy_date) VALUES (4, '2025-09-09', 1, 1, 1, 2, 1, getdate()); " &
+                     "INSERT INTO pos_open_drawer_master (open_drawer_master_id, pos_shift_id, emp_id, sys_pos_id, status, open_time, close_time, modifiy_date, branch_master_id, company_master_id, short_excess, pinding_orders, pinding_amt, order_count) VALUES (5, 4, 1, 1, 2, getdate(), getdate(), getdate(), 2, 1, -1.5, 0, 0, 1); " &
+                     "INSERT INTO pos_open_drawer_summary_payment_type (open_drawer_master_id, branch_master_id, company_master_id, branch_payment_type_id, payment_type_value, value_type, modifiy_date, branch_payment_type_en_name, branch_payment_type_ar_name) VALUES (5, 2, 1, 1, 9, N'S', getdate(), N'Cash', N'Cash'); " &
+                     "INSERT INTO pos_job_order_master (job_order_id, branch_master_id, company_master_id, job_order_ref, pos_shift_id, job_order_mode_id, job_order_amt, job_order_tran_amt, emp_id, pos_job_order_type_id, drawer_branch_master_id, stamp, modifiy_date) VALUES (7, 2, 1, N'B2-7', 4, 1, 9, 9, 1, 1, 2, getdate(), getdate()); " &
+                     "INSERT INTO pos_job_order_tran (job_order_tran_id, job_order_id, item_master_id, qty, unit_price, net_price, item_master_en_name, branch_master_id, company_master_id, drawer_branch_master_id, job_order_tran_type_id, createdaetime) VALUES (3, 7, 1, 3, 3, 9, N'Tea', 2, 1, 2, 1, getdate()); " &
+                     "INSERT INTO pos_job_order_payment (job_payment_id, job_order_id, paid, net_amt, emp_id, branch_payment_type_id, open_drawer_master_id, branch_master_id, company_master_id, drawer_branch_master_id, modifiy_date) VALUES (2, 7, 9, 9, 1, 1, 5, 2, 1, 2, getdate())")
+        Dim f = OpenPage("frm_download_branches")
+        ' The tasks as the screen ticks them; the period ends in the next minute.
+        Find(Of DateTimePicker)(f, "dtto").Value = Now.AddMinutes(1)
+
+        Find(Of Button)(f, "Button4").PerformClick()
+
+        Dim log = Find(Of RichTextBox)(f, "RichTextBox1").Text
+        Assert.Contains("Last Update On", log)
+        Assert.Empty(Messages)
+        Assert.Equal({"4|1"}, Rows(Pos.Query("SELECT pos_shift_id, status FROM pos_shift_master WHERE branch_master_id = 2")))
+        Assert.Equal({"5|4|-1.500|1"}, Rows(Pos.Query("SELECT open_drawer_master_id, pos_shift_id, short_excess, order_count FROM pos_open_drawer_master WHERE branch_master_id = 2")))
+        Assert.Equal({"5|Cash|9.000"}, Rows(Pos.Query("SELECT open_drawer_master_id, branch_payment_type_en_name, payment_type_value FROM pos_open_drawer_summary_payment_type WHERE branch_master_id = 2")))
+        Assert.Equal({"B2-7|9.000"}, Rows(Pos.Query("SELECT job_order_ref, job_order_amt FROM pos_job_order_master WHERE job_order_id = 7 AND branch_master_id = 2")))
+        Assert.Equal({"Tea|3.000"}, Rows(Pos.Query("SELECT item_master_en_name, qty FROM pos_job_order_tran WHERE job_order_id = 7 AND branch_master_id = 2")))
+        Assert.Equal({"9.000|5"}, Rows(Pos.Query("SELECT net_amt, open_drawer_master_id FROM pos_job_order_payment WHERE job_order_id = 7 AND branch_master_id = 2")))
+    End Sub
+
+    <Fact>
+    Public Sub Update_branches_with_its_default_tasks_sends_every_ticked_table()
+        Dim db = Branch()
+        ' Made at the head office after the branch's copy: rows stamped on insert (createdate) or
+        ' changed (modifiy_date) in the period; parameters and privileges go whole.
+        Pos.Query("UPDATE sys_branch_master SET branch_master_en_name = N'Main', modifiy_date = getdate() WHERE branch_master_id = 1;
+            INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name, unit_master_descr, active, modifiy_date) VALUES (50, N'Bowl', N'Bowl', N'', 1, getdate());
+            INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, specifications_ar_name, specifications_description, active, sort) VALUES (20, NULL, N'Soups', N'Soups', N'', 1, 2);
+            INSERT INTO inv_price_list_types (price_list_type_id, price_list_type_en_name, price_list_type_ar_name, active) VALUES (5, N'Delivery', N'Delivery', 1);
+            INSERT INTO inv_price_list_master (price_list_master_id, price_list_type_id, price_list_master_en_name, price_list_master_ar_name, price_list_master_descr, active) VALUES (5, 5, N'Delivery prices', N'Delivery prices', N'', 1);
+            INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, active, item_code) VALUES (200, N'Lentil soup', N'Lentil soup', 50, 1, N'S200');
+            INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) VALUES (200, 20);
+            INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, barcode_name, unit_master_id, factor, active) VALUES (9, 200, N'7001', N'Bowl', 50, 1, 1);
+            INSERT INTO inv_item_price_list (item_master_id, barcode_master_id, price_list_master_id, sales_price, net_price, max_discount) VALUES (200, 9, 5, 2.5, 2.5, 0);
+            INSERT INTO pos_modifier_header (pos_modifier_name, pos_modifier_alt_name, pos_modifier_descr, modifiy_date) VALUES (N'Toppings', N'+', N'', getdate());
+            INSERT INTO pos_modifier_details (pos_modifier_id, item_master_id, unit_master_id, qty, factor, price, min_qty, max_qty, modifiy_date) VALUES (1, 200, 50, 1, 1, 0.5, 1, 1, getdate());
+            INSERT INTO pos_modifiers_item (pos_modifier_item_id, item_master_id, pos_modifier_id) VALUES (1, 200, 1);
+            INSERT INTO hr_employee_master (emp_id, emp_name, active, modifiy_date) VALUES (9, N'Sami', 1, getdate());
+            INSERT INTO hr_emp_login_data (emp_id, login_id, password, sys_privilage_type_id) VALUES (9, N'sami', N'99', 1);
+            INSERT INTO hr_employee_pos_discount (emp_id, disc_amt, disc_per, max_amt, modifiy_date) VALUES (9, 1, 5, 10, getdate());
+            INSERT INTO sys_parameter_master (sys_parameter_id, parameter_en_name, parameter_ar_name) VALUES (99, N'Head office parameter', N'Head office parameter');
+            INSERT INTO sys_privilage_master (sys_privilage_id, sys_privilage_name) VALUES (999, N'Head office privilege');")
+        Dim f = OpenPage("frm_update_branches")
+        ' The tasks as the screen ticks them; the period ends in the next minute.
+        Find(Of DateTimePicker)(f, "dtto").Value = Now.AddMinutes(1)
+
+        Find(Of Button)(f, "Button4").PerformClick()
+
+        Assert.Contains("Last Update On", Find(Of RichTextBox)(f, "RichTextBox1").Text)
+        Assert.Empty(Messages)
+        Assert.Equal({"Main"}, OnBranch(db, "SELECT branch_master_en_name FROM sys_branch_master WHERE branch_master_id = 1"))
+        Assert.Equal({"Bowl"}, OnBranch(db, "SELECT unit_master_en_name FROM inv_unit_master WHERE unit_master_id = 50"))
+        Assert.Equal({"Soups"}, OnBranch(db, "SELECT specifications_en_name FROM inv_specifications_master WHERE specifications_id = 20"))
+        Assert.Equal({"Delivery|Delivery prices"}, OnBranch(db, "SELECT t.price_list_type_en_name, m.price_list_master_en_name FROM inv_price_list_master m INNER JOIN inv_price_list_types t ON t.price_list_type_id = m.price_list_type_id WHERE m.price_list_master_id = 5"))
+        Assert.Equal({"Lentil soup|20"}, OnBranch(db, "SELECT i.item_master_en_name, s.specifications_id FROM inv_item_master i INNER JOIN inv_item_master_specifications s ON s.item_master_id = i.item_master_id WHERE i.item_master_id = 200"))
+        Assert.Equal({"7001|2.500"}, OnBranch(db, "SELECT b.barcode, p.sales_price FROM inv_barcode_master b INNER JOIN inv_item_price_list p ON p.item_master_id = b.item_master_id AND p.barcode_master_id = b.barcode_master_id WHERE b.item_master_id = 200 AND p.price_list_master_id = 5"))
+        Assert.Equal({"Toppings|0.500|200"}, OnBranch(db, "SELECT h.pos_modifier_name, d.price, i.item_master_id FROM pos_modifier_header h INNER JOIN pos_modifier_details d ON d.pos_modifier_id = h.pos_modifier_id INNER JOIN pos_modifiers_item i ON i.pos_modifier_id = h.pos_modifier_id"))
+        Assert.Equal({"Sami|sami|5.000"}, OnBranch(db, "SELECT e.emp_name, l.login_id, d.disc_per FROM hr_employee_master e INNER JOIN hr_emp_login_data l ON l.emp_id = e.emp_id INNER JOIN hr_employee_pos_discount d ON d.emp_id = e.emp_id WHERE e.emp_id = 9"))
+        Assert.Equal({"Head office parameter"}, OnBranch(db, "SELECT parameter_en_name FROM sys_parameter_master WHERE sys_parameter_id = 99"))
+        Assert.Equal({"Head office privilege"}, OnBranch(db, "SELECT sys_privilage_name FROM sys_privilage_master WHERE sys_privilage_id = 999"))
+    End Sub
+
+    Private Sub DisposeAll() Implements IDisposable.Dispose
+        ' The screens this test opened go, so that no later test finds them open.
+        For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) Not Before.Contains(x) AndAlso Not TypeOf x Is MelriLio.frm_new_main AndAlso Not TypeOf x Is MelriLio.frmsplash).ToList()
+            f.Dispose()
+        Next
+        MyBase.Dispose()
+    End Sub
+End Class
