@@ -158,6 +158,20 @@ Public Class SchemaSeedsTests
         Assert.Equal({"Head office privilege"}, OnBranch(db, "SELECT sys_privilage_name FROM sys_privilage_master WHERE sys_privilage_id = 999"))
     End Sub
 
+    <Fact>
+    Public Sub The_pos_screen_shows_the_menu_groups_and_their_items_with_the_seeded_menu_type()
+        Menu()
+        Dim groups As String() = Nothing, shown As String() = Nothing
+        OnPos(Sub(p)
+                  groups = Buttons(p.Usr_menu_groups.Pos_menu_button1).Select(Function(r) CStr(r("specifications_en_name"))).ToArray()
+                  Press(p.Usr_menu_groups.Pos_menu_button1, Function(r) CStr(r("specifications_en_name")) = "Sandwiches")
+                  shown = Buttons(p.Usr_menu1.Pos_menu_button1).Select(Function(r) CStr(r("item_master_en_name"))).OrderBy(Function(s) s).ToArray()
+              End Sub)
+        Assert.Equal({"Sandwiches"}, groups)
+        Assert.Equal({"Falafel wrap", "Mint tea"}, shown)
+        Assert.Equal({"1"}, Rows(Pos.Query("SELECT value FROM sys_parameter_value WHERE branch_master_id = 1 AND sys_parameter_id = 24")))
+    End Sub
+
     Private Sub DisposeAll() Implements IDisposable.Dispose
         ' The screens this test opened go, so that no later test finds them open.
         For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) Not Before.Contains(x) AndAlso Not TypeOf x Is MelriLio.frm_new_main AndAlso Not TypeOf x Is MelriLio.frmsplash).ToList()
