@@ -303,9 +303,9 @@ Module mymodule
         End If
     End Function
     ''' <summary>
-    ''' Converts minutes back to "h:m" through a two-decimal hours value, e.g. 135 gives 2.25 and
-    ''' "2:15". Minutes aren't padded and carry that rounding: 125 gives 2.08, then 4.8 rounds to 5,
-    ''' giving "2:5".
+    ''' Converts minutes back to "HH:mm" through a two-decimal hours value, e.g. 135 gives 2.25 and
+    ''' "02:15". Minutes carry that rounding: 125 gives 2.08, then 4.8 rounds to 5, giving "02:05".
+    ''' The time pickers (format HH:mm) read only this form: Mono refuses "0:0".
     ''' </summary>
     Public Function SetTime(ByVal vl As Integer) As String
         Dim e = Format(CDec(vl / 60), "0.00").ToString
@@ -320,7 +320,7 @@ Module mymodule
             h = CInt(e)
         End If
 
-        Return h & ":" & m
+        Return Format(h, "00") & ":" & Format(m, "00")
 
     End Function
     Public Sub Set_Sales_Date()

@@ -159,6 +159,44 @@ Public Class SchemaSeedsTests
     End Sub
 
     <Fact>
+    Public Sub A_promotion_given_its_items_by_add_items_prices_them_on_the_pos_screen()
+        Menu()
+        Dim f = DirectCast(OpenPage("frm_system_promotions"), MelriLio.frm_system_promotions)
+        WhenOpen(Function(g) TypeOf g Is MelriLio.frm_select_specification AndAlso Find(Of TreeView)(g, "TreeView1").Nodes.Count > 0,
+                 Sub(g)
+                     Find(Of TreeView)(g, "TreeView1").Nodes.Cast(Of TreeNode).SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)).First(Function(n) n.Text = "Sandwiches").Checked = True
+                     Find(Of Button)(g, "Button1").PerformClick()
+                 End Sub)
+        f.Button1.PerformClick()
+        Assert.Equal({"Falafel wrap", "Mint tea"}, f.dg_items.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("item_master_en_name").Value)).OrderBy(Function(s) s).ToArray())
+        ' 25% off, all day, every day.
+        f.dt_fromdate.Value = Today.AddDays(-1)
+        f.dt_todate.Value = Today.AddDays(1)
+        f.dt_totime.Value = Today.AddHours(23).AddMinutes(59)
+        f.cmb_promotion.SelectedIndex = 0
+        f.txt_perc.Text = "25"
+        f.CheckBox2.Checked = False
+        f.CheckBox2.Checked = True
+
+        f.btn_update_record.PerformClick()
+        Application.DoEvents()
+
+        Assert.Equal({"Promotion updated successfully"}, Messages)
+        Assert.Equal(2, CInt(Pos.Query("SELECT COUNT(*) FROM pos_promotion_items").Rows(0)(0)))
+        ' (OnTill takes a message as the till's load stopped.)
+        Messages.Clear()
+        Dim lines As String() = Nothing
+        OnPos(Sub(p)
+                  Press(p.Usr_menu_groups.Pos_menu_button1, Function(r) CStr(r("specifications_en_name")) = "Sandwiches")
+                  Press(p.Usr_menu1.Pos_menu_button1, Function(r) CStr(r("item_master_en_name")) = "Mint tea")
+                  Press(p.Usr_menu1.Pos_menu_button1, Function(r) CStr(r("item_master_en_name")) = "Falafel wrap")
+                  lines = p.dst_job_order.Tables("tran").Rows.Cast(Of DataRow).Select(Function(r) $"{CStr(r("item_master_en_name")).Trim()} {CDec(r("net_price")):0.000}").ToArray()
+              End Sub)
+        Assert.Equal({"Mint tea 3.000", "Falafel wrap 7.500"}, lines)
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
     Public Sub The_pos_screen_shows_the_menu_groups_and_their_items_with_the_seeded_menu_type()
         Menu()
         Dim groups As String() = Nothing, shown As String() = Nothing
