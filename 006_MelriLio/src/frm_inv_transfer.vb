@@ -610,7 +610,9 @@ Public Class frm_inv_transfer
     End Sub
 
 
-    Private Sub cmb_branch_master_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmb_branch_master.SelectedValueChanged
+    ' Setting ValueMember raises SelectedValueChanged on .NET but only ValueMemberChanged on Mono,
+    ' hence both (here and for the to-branch).
+    Private Sub cmb_branch_master_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmb_branch_master.SelectedValueChanged, cmb_branch_master.ValueMemberChanged
         If IsNumeric(cmb_branch_master.SelectedValue) Then
             load_warehouse()
             load_to_branch_master()
@@ -618,7 +620,7 @@ Public Class frm_inv_transfer
     End Sub
 
 
-    Private Sub cmb_to_branch_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmb_to_branch.SelectedValueChanged
+    Private Sub cmb_to_branch_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmb_to_branch.SelectedValueChanged, cmb_to_branch.ValueMemberChanged
         If IsNumeric(cmb_to_branch.SelectedValue) Then
             load_to_warehouse()
         End If

@@ -47,9 +47,10 @@ Public Class frm_pos_deposit_amount
     ''' <summary>
     ''' Binding the data source raises this event before ValueMember is set, while SelectedValue is
     ''' still a row object; the numeric test skips those calls and loads branches only for a real
-    ''' company id.
+    ''' company id. Setting ValueMember raises SelectedValueChanged on .NET but only
+    ''' ValueMemberChanged on Mono, hence both.
     ''' </summary>
-    Private Sub cmb_company_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company.SelectedValueChanged
+    Private Sub cmb_company_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company.SelectedValueChanged, cmb_company.ValueMemberChanged
         If IsNumeric(cmb_company.SelectedValue) Then
             load_sys_branch_master(cmb_company.SelectedValue)
         End If

@@ -344,9 +344,11 @@ Public Class frm_pu_LPO
 
     End Sub
 
-    Private Sub cmb_branch_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_branch_master.SelectedValueChanged
+    Private Sub cmb_branch_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_branch_master.SelectedValueChanged, cmb_branch_master.ValueMemberChanged
         ' While DataSource and ValueMember are being assigned, SelectedValue can briefly be a
         ' DataRowView rather than the id, so the warehouse load waits for a numeric value.
+        ' Setting ValueMember raises SelectedValueChanged on .NET but only ValueMemberChanged on
+        ' Mono, hence both.
         If IsNumeric(cmb_branch_master.SelectedValue) Then
             load_warehouse()
         End If

@@ -129,9 +129,11 @@ Public Class frm_pu_cash_payment
         End If
     End Sub
 
-    Private Sub cmb_currency_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_currency.SelectedValueChanged
+    Private Sub cmb_currency_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_currency.SelectedValueChanged, cmb_currency.ValueMemberChanged
         ' Setting DataSource before ValueMember raises this event while SelectedValue is still a
-        ' DataRowView, so only a numeric value is treated as a real selection.
+        ' DataRowView, so only a numeric value is treated as a real selection. Setting
+        ' ValueMember raises SelectedValueChanged on .NET but only ValueMemberChanged on Mono,
+        ' hence both (here and for the account).
         If IsNumeric(Me.cmb_currency.SelectedValue) = True Then
             ' SelectedItem is the bound DataRowView and its column value replaces any rate already
             ' typed in.
@@ -161,7 +163,7 @@ Public Class frm_pu_cash_payment
 
     End Sub
 
-    Private Sub cmb_acc_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_acc.SelectedValueChanged
+    Private Sub cmb_acc_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_acc.SelectedValueChanged, cmb_acc.ValueMemberChanged
         If IsNumeric(Me.cmb_acc.SelectedValue) = True Then
             ' Setting the currency here raises cmb_currency_SelectedValueChanged, which fills the
             ' rate, so picking an account sets both currency and rate. The account rows must carry

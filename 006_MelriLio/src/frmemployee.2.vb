@@ -118,8 +118,8 @@ Partial Public Class frmemployee
             End If
             cmb_company_master.ValueMember = "company_master_id"
             ' SelectedIndex = 0 on an empty list would throw. With rows present, it selects the
-            ' first company. That raises SelectedValueChanged, which fills the branch list, so the
-            ' branch list needs no separate load in frmemployee_Load.
+            ' first company. Setting ValueMember (on Mono) or the pick raises a change event that
+            ' fills the branch list, so the branch list needs no separate load in frmemployee_Load.
             If (ds.Tables.Count > 0 AndAlso ds.Tables(0).Rows.Count > 0) Then
                 cmb_company_master.SelectedIndex = 0
             End If
@@ -128,10 +128,11 @@ Partial Public Class frmemployee
         End Try
     End Function
 
-    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged
+    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged, cmb_company_master.ValueMemberChanged
         ' Setting the DataSource raises this event before ValueMember is set. At that point
         ' SelectedValue is a DataRowView, not an id. The numeric check skips that call, and
-        ' branches load only for a real company id.
+        ' branches load only for a real company id. Setting ValueMember raises
+        ' SelectedValueChanged on .NET but only ValueMemberChanged on Mono, hence both.
         If IsNumeric(cmb_company_master.SelectedValue) Then
             load_sys_company_branches_list(cmb_company_master.SelectedValue)
         End If

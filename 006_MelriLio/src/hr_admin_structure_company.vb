@@ -321,8 +321,8 @@ Public Class hr_admin_structure_company
             Dim ds As New DataSet
             Dim da As New SqlDataAdapter(sqlcm)
             da.Fill(ds, "options")
-            ' Binding raises SelectedValueChanged, which loads the branches and, through them, the
-            ' tree.
+            ' Binding raises SelectedValueChanged (ValueMemberChanged on Mono), which loads the
+            ' branches and, through them, the tree.
             cmbcompany.DataSource = ds.Tables("options")
             cmbcompany.DisplayMember = "name"
             cmbcompany.ValueMember = "code"
@@ -359,7 +359,7 @@ Public Class hr_admin_structure_company
         End Try
     End Sub
 
-    Private Sub cmbbranch_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmbbranch.SelectedValueChanged
+    Private Sub cmbbranch_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmbbranch.SelectedValueChanged, cmbbranch.ValueMemberChanged
         On Error Resume Next
         Load_Tree()
     End Sub
@@ -368,7 +368,7 @@ Public Class hr_admin_structure_company
 
     End Sub
 
-    Private Sub cmbcompany_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmbcompany.SelectedValueChanged
+    Private Sub cmbcompany_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmbcompany.SelectedValueChanged, cmbcompany.ValueMemberChanged
         On Error Resume Next
         ' Conversion errors raised during binding, before ValueMember is set, are ignored here; a
         ' later change event carries the code.

@@ -224,10 +224,6 @@ Public Class DayEndTests
     <Fact>
     Public Sub Bank_deposit_is_kept_per_day_and_branch()
         Dim f = Open(Of MelriLio.frm_pos_deposit_amount)(503)
-        ' Mono raises no SelectedValueChanged when the list's ValueMember is set (which fills the
-        ' branches under .NET): the company is picked again, as a user would.
-        f.cmb_company.SelectedIndex = -1
-        f.cmb_company.SelectedIndex = 0
         PickInFinder("pos_shift_id", 1)
         f.Button2.PerformClick()
         Assert.Equal("1", f.txt_to_shift_id.Text)

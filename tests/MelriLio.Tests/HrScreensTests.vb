@@ -263,10 +263,6 @@ Public Class HrScreensTests
     <Fact>
     Public Sub Company_structure_saves_a_function_under_its_parent_and_refuses_a_minimum_above_the_maximum()
         Dim f = Open(Of MelriLio.hr_admin_structure_company)(403)
-        ' Mono raises no SelectedValueChanged when the list's ValueMember is set (which fills the
-        ' branches under .NET): the company is picked again, as a user would.
-        f.cmbcompany.SelectedIndex = -1
-        f.cmbcompany.SelectedIndex = 0
         f.txtname.Text = "Kitchen"
         f.txtarabicname.Text = "Kitchen"
         f.txtminimumsalary.Text = "300"

@@ -332,6 +332,7 @@ Public Class PurchasingTests
         Dim supplier_id = Supplier("Gulf Flour Mills")
         Dim lpo = OpenPage(Of frm_pu_LPO)(303)
         lpo.cmb_branch_master.SelectedValue = 1
+        Assert.Equal("Main store", lpo.cmb_warehouse.Text)
         WhenOpen(Function(d) TypeOf d Is fnd_item_master,
                  Sub(d)
                      Dim find = DirectCast(d, fnd_item_master)
@@ -561,6 +562,7 @@ Public Class PurchasingTests
         f.btn_transfere.PerformClick()
 
         Dim t = Application.OpenForms.OfType(Of frm_inv_transfer)().Single()
+        Assert.Equal({"Main store", "Harbour", "Harbour store"}, {t.cmb_warehouse.Text, t.cmb_to_branch.Text, t.cmb_to_warehouse.Text})
         Dim lines = t.dg_grn_details.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("item_master_en_name").Value & ":" & CDec(r.Cells("qty").Value).ToString("0") & ":" & CStr(r.Cells("tran_id").Value)).ToArray()
         Assert.Equal({"Flour:10:1", "Sugar:4:2"}, lines)
         t.Close()
