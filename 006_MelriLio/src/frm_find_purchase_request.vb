@@ -35,8 +35,8 @@ Public Class frm_find_purchase_request
             Dim Ds = New DataSet
             ' Each call fills a new DataSet, so earlier results are replaced, not added to.
             dt_da.Fill(dt, "inv_transfere_header")
-            DataGridView1.DataMember = "inv_transfere_header"
             DataGridView1.DataSource = dt
+            DataGridView1.DataMember = "inv_transfere_header"
             If DataGridView1.Rows.Count > 0 Then
                 DataGridView1.Focus()
                 ' Selecting the first row raises SelectionChanged, which loads that document's

@@ -11,8 +11,8 @@ Public Class frm_item_code_type_master
             Dim da As New SqlDataAdapter(cmd)
             Dim ds As New DataSet
             da.Fill(ds, "load_inv_item_code_master_types")
-            DataGridView1.DataMember = "load_inv_item_code_master_types"
             DataGridView1.DataSource = ds
+            DataGridView1.DataMember = "load_inv_item_code_master_types"
             ' These names must match the columns the procedure returns, and DataMember must match
             ' the table name given to Fill, or the grid shows nothing.
             DataGridView1.Columns("item_code_master_type_id").Visible = False

@@ -582,7 +582,6 @@ INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, barc
         Dim t = Open(Of MelriLio.frm_item_code_type_master)()
         t.txt_type_name.Text = "Supplier code"
         t.txt_other_name.Text = "كود المورد"
-        t.chk_active.Checked = True
         t.btn_update_record.PerformClick()
         Assert.Contains("Successfully inserted record", Said)
         Assert.Equal({"1|Supplier code|كود المورد|True"}, Rows("SELECT item_code_master_type_id, item_code_type_en_name, item_code_type_ar_name, active FROM inv_item_code_master_types"))

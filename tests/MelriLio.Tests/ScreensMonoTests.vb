@@ -65,6 +65,30 @@ Public Class ScreensMonoTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub Transfer_takes_the_lines_of_a_purchase_request_found_for_its_destination_branch()
+        Pos.Query("INSERT INTO inventory_master (inventory_master_name, branch_master_id, company_master_id) VALUES (N'Main store', 1, 1)")
+        Pos.Query("INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name, active) VALUES (1, N'Bag', N'كيس', 1)")
+        Pos.Query("INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, on_hand_qty, active) VALUES (7, N'Flour', N'طحين', 1, 0, 1)")
+        Dim harbour = CInt(Pos.Query("INSERT INTO sys_branch_master (company_master_id, branch_master_en_name, branch_master_ar_name) VALUES (1, N'Harbour', N'الميناء'); SELECT SCOPE_IDENTITY()").Rows(0)(0))
+        ' The harbour branch's open request for 6 Flour, dated today.
+        Pos.Query("INSERT INTO inv_transfere_header (doc_ref, document_type_id, doc_date, status, branch_master_id, to_branch_master_id) VALUES (N'2-1-1', 1, CONVERT(datetime, CONVERT(nvarchar(10), GETDATE(), 120)), N'o', @p0, 1);" &
+                  "INSERT INTO inv_transfere_details (doc_id, doc_ref, document_type_id, item_master_id, unit_master_id, factor, qty) VALUES (1, N'2-1-1', 1, 7, 1, 1, 6)", harbour)
+        Dim t = Open(Of frm_inv_transfer)()
+        WhenOpen(Function(d) TypeOf d Is frm_find_purchase_request,
+                 Sub(d)
+                     Dim find = DirectCast(d, frm_find_purchase_request)
+                     find.rd_open_doc.Checked = True
+                     Application.DoEvents()
+                     If find.DataGridView1.CurrentRow Is Nothing Then find.btn_cancel.PerformClick() Else find.btn_select.PerformClick()
+                 End Sub)
+        t.Button1.PerformClick()
+
+        Dim lines = t.dg_grn_details.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) r.Cells("item_master_en_name").Value & ":" & CDec(r.Cells("request_qty").Value).ToString("0")).ToArray()
+        Assert.Equal({"Flour:6"}, lines)
+        t.Close()
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Boxes.Stop()
         Pos.Dispose()
