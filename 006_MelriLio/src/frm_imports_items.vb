@@ -309,11 +309,11 @@ Public Class frm_imports_items
                     cmd.ExecuteNonQuery()
 
 
-                    ' Every sheet row with this item id is one size of the item. Rows are matched
-                    ' against the id returned by update_inv_item_master, compared as text. An item
-                    ' spread over three rows is reprocessed once per row. Each pass first deletes
-                    ' its barcodes and prices and then rebuilds all three sizes.
-                    Dim item_list() As DataRow = dst_items.Tables(0).Select("ItemID='" & item_master_id & "'")
+                    ' Every sheet row with this row's ItemID is one size of the item, compared as
+                    ' text. An item spread over three rows is reprocessed once per row. Each pass
+                    ' first deletes its barcodes and prices and then rebuilds all three sizes. A new
+                    ' item (ItemID 0) gets a new id on each row, so its row alone is its size.
+                    Dim item_list() As DataRow = If(CStr(dtR.Item("ItemID")) = "0", {dtR}, dst_items.Tables(0).Select("ItemID='" & dtR.Item("ItemID") & "'"))
                     For Each dr As DataRow In item_list
                         Dim curren_sql As String = "declare @counter int ; set @counter = (select count(*) from inv_barcode_master where barcode=@barcode and item_master_id=@item_master_id ) ;"
                         curren_sql &= "if @counter = 0 begin "

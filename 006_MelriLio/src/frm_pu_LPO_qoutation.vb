@@ -277,6 +277,7 @@ Public Class frm_pu_LPO_qoutation
                 End If
                 txt_description.Text = IsNull(dr("doc_description"), "")
                 txt_lpo_doc_ref.Text = IsNull(dr("from_doc_ref"), Nothing)
+                cmb_supplier.SelectedValue = IsNull(dr("supplier_id"), 0)
 
 
             End If

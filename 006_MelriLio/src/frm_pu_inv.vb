@@ -530,6 +530,12 @@ Public Class frm_pu_inv
                     from_doc_ref = IsNull(.Item("from_doc_ref"))
                     from_doc_type = IsNull(.Item("from_doc_type"), 0)
                     txt_doc_discount.Text = IsNull(.Item("total_discount"), 0)
+                    cmb_supplier.SelectedValue = IsNull(.Item("supplier_id"), 0)
+                    txt_supp_ref.Text = IsNull(.Item("supp_ref"), "")
+                    cmb_branch_master.SelectedValue = IsNull(.Item("branch_master_id"), branch_master_id)
+                    cmb_currency.SelectedValue = IsNull(.Item("currency_id"), 0)
+                    ' The rate last: picking the currency puts that currency's stored rate in txt_rate.
+                    txt_rate.Text = IsNull(.Item("currency_rate"), 0)
                     ' A posted invoice keeps the Post button disabled; any other or missing status
                     ' enables it.
                     If IsNull(.Item("status"), "o") = "p" Then

@@ -173,6 +173,7 @@ Public Class frm_pu_supplier_master
         ' The guard keeps the designer from running the database loads.
         If Not Me.DesignMode Then
             load_contact_kind()
+            load_supplier_sub_ledger_account()
             Me.Clear_form()
         End If
 

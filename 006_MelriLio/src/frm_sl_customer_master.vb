@@ -135,7 +135,37 @@ Public Class frm_sl_customer_master
         ' connection.
         If DesignMode Then Exit Sub
 
+        load_customer_sub_ledger_account()
         Clear_form()
+    End Sub
+
+    ''' <summary>
+    ''' Fills the account list with the customers' sub-ledger accounts (type 2, kind 3, as the
+    ''' suppliers' are kind 2 and cash accounts kind 1) of the company. The display column follows
+    ''' the selected language, and the value is acc_id.
+    ''' </summary>
+    Sub load_customer_sub_ledger_account()
+        Try
+            Dim myCmd As New SqlCommand("load_acc_chart_of_account", Connect)
+            myCmd.CommandType = CommandType.StoredProcedure
+            myCmd.Parameters.Add("@company_master_id", company_master_id)
+            myCmd.Parameters.Add("@branch_master_id", branch_master_id)
+            myCmd.Parameters.Add("@acc_type_id", SqlDbType.Int).Value = 2
+            myCmd.Parameters.Add("@acc_kind_master_id", SqlDbType.Int).Value = 3
+            myCmd.Parameters.Add("@active", SqlDbType.Int).Value = 1
+            Dim myDst As New DataSet
+            Dim myAdapter As New SqlDataAdapter(myCmd)
+            myAdapter.Fill(myDst, "load_acc_chart_of_account")
+            Me.cmb_account.DataSource = myDst.Tables("load_acc_chart_of_account")
+            If Selected_Language = "arabic" Then
+                Me.cmb_account.DisplayMember = "acc_ar_name"
+            Else
+                Me.cmb_account.DisplayMember = "acc_name"
+            End If
+            Me.cmb_account.ValueMember = "acc_id"
+        Catch ex As Exception
+            MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
+        End Try
     End Sub
 
     Sub select_customer(customer_id As Integer)
@@ -202,7 +232,8 @@ Public Class frm_sl_customer_master
         txt_other_name.Text = ""
         txt_cr.Text = ""
         chk_active.Checked = True
-        cmb_account.SelectedValue = Nothing
+        ' The list is bound: no account is no row selected (a bound list takes no Nothing).
+        cmb_account.SelectedIndex = -1
 
         ' This loads an empty address table so that addresses can be added before the customer is
         ' first saved.
