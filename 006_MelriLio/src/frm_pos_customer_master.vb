@@ -81,7 +81,7 @@ Public Class frm_pos_customer_master
             End If
             If txt_block.Text = "" Then
                 MsgBox("can not save information without block no ,please enter block no!", MsgBoxStyle.OkOnly, MessageBoxIcon.None)
-                txt_block_Click(Me, New EventArgs)
+                txt_block_Click(txt_block, New EventArgs)
                 Exit Sub
             End If
             Dim Transaction As SqlTransaction
@@ -491,10 +491,10 @@ Public Class frm_pos_customer_master
     ''' </summary>
     Public Function addDays_WithoutWeekend(Dateinput As Date, NumofDays As Integer, weeknd As List(Of Day)) As Date
         ' The start date counts as the first day, and the loop stops when one day is left, so the
-        ' date returned is the last one stepped to. Example: a Monday start, 3 days, nothing
-        ' excluded. Monday counts (3 to 2), Tuesday counts (2 to 1), and the loop ends on
-        ' Wednesday. NumofDays must be at least 1 and at least one weekday must be allowed, or the
-        ' loop never ends.
+        ' date returned is the last one stepped to, or the first day after it that is not
+        ' excluded. Example: a Monday start, 3 days, nothing excluded. Monday counts (3 to 2),
+        ' Tuesday counts (2 to 1), and the loop ends on Wednesday. NumofDays must be at least 1
+        ' and at least one weekday must be allowed, or the loop never ends.
         Do Until NumofDays = 1
             ' DayOfWeek counts from Sunday = 0. Adding 6 and taking mod 7 shifts this so Monday =
             ' 0 … Sunday = 6, the same numbering as the Tag values on the day check boxes.
@@ -502,6 +502,9 @@ Public Class frm_pos_customer_master
             If weeknd.Contains(CType((CInt(Dateinput.DayOfWeek) + 6) Mod 7, Day)) = False Then
                 NumofDays = NumofDays - 1
             End If
+            Dateinput = Dateinput.AddDays(1)
+        Loop
+        Do While weeknd.Contains(CType((CInt(Dateinput.DayOfWeek) + 6) Mod 7, Day))
             Dateinput = Dateinput.AddDays(1)
         Loop
         Return Dateinput

@@ -668,9 +668,9 @@ Public Class PosScreenTests
                   Fn(p, 1)
                   WaitKitchen()
               End Sub)
-        ' Four Mondays and Wednesdays from Monday 1 March: the screen's end date is the day after the fourth.
+        ' Four Mondays and Wednesdays from Monday 1 March: the screen's end date is the fourth, Wednesday 10 March.
         Dim order = Pos.Query("SELECT m.job_order_mode_id, c.customer_name_en, a.startdate, a.end_date, a.duration, a.Monday, a.Tuesday, a.Wednesday FROM pos_job_order_master m JOIN sl_customer_master c ON c.customer_id = m.customer_id JOIN sys_address_master a ON a.address_id = m.address_id").Rows.Cast(Of DataRow).Single()
-        Assert.Equal({"6", "Noor Isa", "2027-03-01", "2027-03-09", "4", "True", "False", "True"}, order.ItemArray.Select(Function(v) If(TypeOf v Is Date, CDate(v).ToString("yyyy-MM-dd"), v.ToString())).ToArray())
+        Assert.Equal({"6", "Noor Isa", "2027-03-01", "2027-03-10", "4", "True", "False", "True"}, order.ItemArray.Select(Function(v) If(TypeOf v Is Date, CDate(v).ToString("yyyy-MM-dd"), v.ToString())).ToArray())
         Assert.Empty(Messages)
     End Sub
 
