@@ -87,7 +87,7 @@ Public Class frm_closing_day
     Sub send_closing_by_mail()
         Dim msg As New MailSender(Now.ToString)
         msg.rpt = (get_rpt_file(current_date, current_date, company_master_id, branch_master_id))
-        If msg.Send_Report("Grapes Mail Service [Sales] For Company :" + frm_new_main.lbl_company_name.Text + "  " + Format(current_date, date_frmt), "Grapes Mail Serives Report For Period :" + Format(current_date, date_frmt)) = Windows.Forms.DialogResult.OK Then
+        If msg.Send_Report("Grapes Mail Service [Sales] For Company :" + company_name + "  " + Format(current_date, date_frmt), "Grapes Mail Serives Report For Period :" + Format(current_date, date_frmt)) = Windows.Forms.DialogResult.OK Then
             MsgBox("Mail Sent Successfuly")
         Else
             MsgBox("Faild To Send Mail")
@@ -120,7 +120,7 @@ Public Class frm_closing_day
 
             salesrpt.SetParameterValue("fromdate", CDate(from_date))
             salesrpt.SetParameterValue("todate", CDate(to_date))
-            salesrpt.SetParameterValue("company", frm_new_main.lbl_company_name.Text)
+            salesrpt.SetParameterValue("company", company_name)
 
 
             ' close connection

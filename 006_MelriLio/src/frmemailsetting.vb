@@ -31,8 +31,37 @@ Public Class frmemailsetting
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click   ' ok 
-        ' Setting DialogResult closes a form shown with ShowDialog.
-        Me.DialogResult = Windows.Forms.DialogResult.OK
+        Try
+            ' Kept for the branch as parameter 38, encrypted, in the fields load_mail_parameters
+            ' splits: id;pass;host;port;SSL;Send;times;receivers (times and receivers
+            ' comma-separated).
+            Dim cn As SqlClient.SqlConnection = conn.Get_Connection
+            Dim cmd As New SqlClient.SqlCommand("delete sys_parameter_value where branch_master_id=@branch_master_id and sys_parameter_id=38;" & _
+                "insert into sys_parameter_value ( branch_master_id, company_master_id, sys_parameter_id, value) values ( @branch_master_id, @company_master_id, 38, @value)", cn)
+            cmd.Parameters.AddWithValue("@branch_master_id", branch_master_id)
+            cmd.Parameters.AddWithValue("@company_master_id", company_master_id)
+            cmd.Parameters.AddWithValue("@value", MaxSecurity.MySecurity.Crypt(String.Join(";", {txt_sender_mail.Text, txt_password.Text, txt_host_name.Text, txt_port.Text, chk_ssl.Checked, chk_send_after_shift.Checked, String.Join(",", ListBox1.Items.Cast(Of String)), String.Join(",", lst_receiver.Items.Cast(Of String))})))
+            cmd.ExecuteNonQuery()
+            cn.Close()
+            ' Setting DialogResult closes a form shown with ShowDialog.
+            Me.DialogResult = Windows.Forms.DialogResult.OK
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
+        End Try
+    End Sub
+
+    Private Sub frmemailsetting_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ' What Ok kept for the branch, as the mails read it; nothing kept leaves the defaults.
+        Dim m As M_Setting = load_mail_parameters()
+        If IsNothing(m.id) Then Exit Sub
+        txt_sender_mail.Text = m.id
+        txt_password.Text = m.pass
+        txt_host_name.Text = m.host
+        txt_port.Text = m.port
+        chk_ssl.Checked = m.SSL
+        chk_send_after_shift.Checked = m.Send
+        ListBox1.Items.AddRange(m.Sch.Where(Function(t) t <> "").ToArray())
+        lst_receiver.Items.AddRange(m.T_mail.Where(Function(t) t <> "").ToArray())
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click   'cancel

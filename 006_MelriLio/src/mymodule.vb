@@ -35,7 +35,7 @@ Module mymodule
     End Structure
 
     ''' <summary>
-    ''' T_mail holds the recipients. Sch is not filled by load_mail_parameters.
+    ''' T_mail holds the recipients, Sch the schedule times (Mail Settings shows them).
     ''' </summary>
     Public Structure M_Setting
         Dim Send As Boolean
@@ -234,8 +234,9 @@ Module mymodule
 
                     ' A decrypted value of "vl" leaves m_set empty.
                     If d <> "vl" Then
-                        ' The semicolon fields are id, pass, host, port, SSL, Send, one field not
-                        ' read, then comma-separated recipients. Fewer than eight fields throws
+                        ' The semicolon fields are id, pass, host, port, SSL, Send, the
+                        ' comma-separated schedule times, then comma-separated recipients, as
+                        ' Mail Settings' Ok writes them. Fewer than eight fields throws
                         ' and ends in the catch.
                         Dim junk() = d.Split(";")
                         m_set.id = junk(0)
@@ -244,6 +245,7 @@ Module mymodule
                         m_set.port = junk(3)
                         m_set.SSL = junk(4)
                         m_set.Send = junk(5)
+                        m_set.Sch = junk(6).Split(",")
                         m_set.T_mail = junk(7).Split(",")
                     End If
                 End If

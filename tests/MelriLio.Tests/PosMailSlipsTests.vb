@@ -1,4 +1,5 @@
-' Issue 27, items 7-11: the customer screen's keypad for a missing block number. Each screen is opened as the program opens it: from the
+' Issue 27, items 7-11: the customer screen's keypad for a missing block number, the Close Day sales
+' mail's company and the Mail Settings page. Each screen is opened as the program opens it: from the
 ' till (PosTill) or as frm_backoffice opens a page (by its sys_pages.form_name, from the POS
 ' assembly), behind the licence check.
 Public Class PosMailSlipsTests
@@ -73,5 +74,48 @@ Public Class PosMailSlipsTests
         Assert.Equal({"can not save information without block no ,please enter block no!"}, Messages)
         Assert.Equal("512", block)
         Assert.NotEqual("512", title)
+    End Sub
+    <Fact>
+    Public Sub Close_day_mails_the_sales_report_under_the_company_name()
+        ' The branch's open day and its mail receiver (parameter 38, encrypted as Mail Settings keeps it).
+        Dim drop = IO.Path.Combine(Spool, "mail")
+        Environment.SetEnvironmentVariable("MAXMAIL_DROP", drop)
+        Dim settings = MaxSecurity.MySecurity.Crypt("pos;x;localhost;25;False;True;;manager@example.com")
+        Pos.Query("INSERT INTO pos_shift_master (pos_shift_id, pos_shift_date, status, branch_master_id, company_master_id, emp_id, sys_pos_id, open_time) VALUES (1, CONVERT(date, GETDATE()), 1, 1, 1, 1, 1, GETDATE());" &
+                  "INSERT INTO sys_parameter_value (company_master_id, branch_master_id, sys_parameter_id, value) VALUES (1, 1, 38, @p0)", settings)
+        Dim f = Open(Of MelriLio.frm_closing_day)()
+        f.btn_ok.PerformClick()
+        WaitFor(Function() Messages.Contains("Mail Sent Successfuly"))
+        f.Close()
+        Environment.SetEnvironmentVariable("MAXMAIL_DROP", Nothing)
+        Dim eml = IO.File.ReadAllText(IO.Directory.GetFiles(drop, "*.eml").Single())
+        Assert.Contains("[Sales] For Company :Acme Foods", eml)
+    End Sub
+
+    <Fact>
+    Public Sub Mail_settings_keep_what_is_typed_for_the_branch_mails()
+        Dim f = Open(Of MelriLio.frmemailsetting)()
+        f.txt_sender_mail.Text = "pos@example.com"
+        f.txt_password.Text = "secret"
+        f.txt_host_name.Text = "mail.example.com"
+        f.txt_port.Text = "587"
+        f.chk_send_after_shift.Checked = True
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_inputbox,
+                 Sub(x)
+                     DirectCast(x, MelriLio.frm_inputbox).TextBox1.Text = "ops@example.com"
+                     DirectCast(x, MelriLio.frm_inputbox).btn_ok.PerformClick()
+                 End Sub)
+        f.btn_add_mail.PerformClick()
+        f.Button2.PerformClick()
+        f.Close()
+        ' What the X report, Close Day and order-finder mails read.
+        Dim m = MelriLio.mymodule.load_mail_parameters()
+        Assert.Equal({"pos@example.com", "secret", "mail.example.com", "587", "True", "True", "ops@example.com"}, {m.id, m.pass, m.host, CStr(m.port), CStr(m.SSL), CStr(m.Send), String.Join(",", m.T_mail)})
+        ' Opened again, the page shows them.
+        f = Open(Of MelriLio.frmemailsetting)()
+        Assert.Equal({"pos@example.com", "mail.example.com", "587"}, {f.txt_sender_mail.Text, f.txt_host_name.Text, f.txt_port.Text})
+        Assert.Equal({"ops@example.com"}, f.lst_receiver.Items.Cast(Of String).ToArray())
+        f.Close()
+        Assert.Empty(Messages)
     End Sub
 End Class
