@@ -55,7 +55,7 @@ Public Class frm_call_centre_branch_menue
 
     End Function
 
-    Private Sub cmb_branches_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmb_branches.SelectedValueChanged
+    Private Sub cmb_branches_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmb_branches.SelectedValueChanged, cmb_branches.ValueMemberChanged
         ' Skips the non-numeric value seen while the list is being bound; only a real branch id
         ' loads a menu.
         If IsNumeric(cmb_branches.SelectedValue) = True Then
@@ -63,7 +63,7 @@ Public Class frm_call_centre_branch_menue
         End If
     End Sub
 
-    Private Sub cmb_company_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmb_company.SelectedValueChanged
+    Private Sub cmb_company_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmb_company.SelectedValueChanged, cmb_company.ValueMemberChanged
         If IsNumeric(cmb_company.SelectedValue) = True Then
             load_sys_branch_master(cmb_company.SelectedValue)
         End If

@@ -74,7 +74,7 @@ Public Class frm_pos_kitchen_printer_master
         End If
     End Sub
 
-    Private Sub cmb_company_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company.SelectedValueChanged
+    Private Sub cmb_company_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company.SelectedValueChanged, cmb_company.ValueMemberChanged
         ' When DataSource is bound before ValueMember, this event is raised with a DataRowView or
         ' Nothing as SelectedValue. IsNumeric lets only a real company id through.
         If IsNumeric(Me.cmb_company.SelectedValue) Then
@@ -170,7 +170,7 @@ Public Class frm_pos_kitchen_printer_master
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
         End Try
     End Sub
-    Private Sub cmb_branches_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_branches.SelectedValueChanged
+    Private Sub cmb_branches_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_branches.SelectedValueChanged, cmb_branches.ValueMemberChanged
         ' During rebinding in load_sys_branch_master, SelectedValue can be a DataRowView or
         ' Nothing, so only a numeric branch id triggers a reload.
         If IsNumeric(Me.cmb_branches.SelectedValue) Then

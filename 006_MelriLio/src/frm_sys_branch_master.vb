@@ -5,7 +5,8 @@
 Public Class frm_sys_branch_master
     Dim branch_master_id As String
 
-    Public company_master_id As Integer
+    ' The program's company unless the caller names another (frm_backoffice names none).
+    Public company_master_id As Integer = mymodule.company_master_id
     Public Sub load_sys_branch_master(ByVal company_master_id As Integer)
         Try
             Dim ds As DataSet = New DataSet
@@ -201,7 +202,7 @@ Public Class frm_sys_branch_master
         End Try
     End Function
 
-    Private Sub cmb_currency_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged
+    Private Sub cmb_currency_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged, cmb_company_master.ValueMemberChanged
         ' Setting DataSource fires this before ValueMember is set, and SelectedValue is then a row
         ' object rather than an id, so only numeric values reload the grid.
         If IsNumeric(cmb_company_master.SelectedValue) Then

@@ -194,7 +194,8 @@ Public Class frm_sys_branch_master_payment_types
             Exit Sub
         End If
         ' Only the company list is loaded here. Branches and payment types follow through the
-        ' combo SelectedValueChanged handlers.
+        ' combos' change handlers (setting ValueMember raises SelectedValueChanged on .NET but only
+        ' ValueMemberChanged on Mono, hence both).
         load_sys_company_master()
         Exit Sub
     End Sub
@@ -263,7 +264,7 @@ Public Class frm_sys_branch_master_payment_types
 
     End Sub
 
-    Private Sub cmb_branches_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_branches.SelectedValueChanged
+    Private Sub cmb_branches_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_branches.SelectedValueChanged, cmb_branches.ValueMemberChanged
         ' While DataSource is being bound, SelectedValue can be a DataRowView rather than an id.
         ' The numeric check skips those intermediate events.
         If Not IsNumeric(cmb_branches.SelectedValue) Then
@@ -328,13 +329,12 @@ Public Class frm_sys_branch_master_payment_types
         End If
     End Sub
 
-    Private Sub cmb_company_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company.SelectedValueChanged
+    Private Sub cmb_company_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company.SelectedValueChanged, cmb_company.ValueMemberChanged
         If Not IsNumeric(cmb_company.SelectedValue) Then
             Exit Sub
         End If
-        ' The grid is emptied first. Binding the branch list then raises
-        ' cmb_branches.SelectedValueChanged, which loads payment types for the first branch of the
-        ' new company.
+        ' The grid is emptied first. Binding the branch list then raises cmb_branches'
+        ' change handler, which loads payment types for the first branch of the new company.
         sys_branch_payment_type_master = New DataSet
         DataGridView1.DataSource = sys_branch_payment_type_master
         load_sys_branch_master(cmb_company.SelectedValue)

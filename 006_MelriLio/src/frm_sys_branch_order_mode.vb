@@ -249,8 +249,9 @@ Public Class frm_sys_branch_order_mode
     Private Sub frm_sys_branch_master_payment_types_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' This keeps the designer from touching the database.
         If Not Me.DesignMode Then
-            ' Price lists load first. Loading companies fires cmb_company's SelectedValueChanged,
-            ' which loads the branches, which in turn loads the mode list.
+            ' Price lists load first. Loading companies fires cmb_company's SelectedValueChanged
+            ' (ValueMemberChanged on Mono), which loads the branches, which in turn loads the mode
+            ' list.
             load_price_list_master()
             load_sys_company_master()
         End If
@@ -357,14 +358,14 @@ Public Class frm_sys_branch_order_mode
 
     End Sub
 
-    Private Sub cmb_branches_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_branches.SelectedValueChanged
+    Private Sub cmb_branches_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_branches.SelectedValueChanged, cmb_branches.ValueMemberChanged
         ' The same binding order applies to cmb_branches. Only a numeric id reloads the grid.
         If IsNumeric(cmb_branches.SelectedValue) Then
             load_pos_job_order_mode_list(cmb_branches.SelectedValue)
         End If
     End Sub
 
-    Private Sub cmb_company_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company.SelectedValueChanged
+    Private Sub cmb_company_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company.SelectedValueChanged, cmb_company.ValueMemberChanged
         ' While cmb_company is being bound, SelectedValue can be a DataRowView because DataSource
         ' is set before ValueMember. Loading branches then would pass a row instead of an id.
         If Not TypeOf cmb_company.SelectedValue Is DataRowView Then

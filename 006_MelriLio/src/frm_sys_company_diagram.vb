@@ -133,7 +133,7 @@ Public Class frm_sys_company_diagram
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
         End Try
     End Sub
-    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged
+    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged, cmb_company_master.ValueMemberChanged
         ' While the DataSource is being bound, SelectedValue can be a DataRowView rather than an
         ' id. This check skips that case.
         If IsNumeric(cmb_company_master.SelectedValue) Then

@@ -140,7 +140,7 @@ Public Class frm_sys_pos_master
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
         End Try
     End Sub
-    Private Sub cmb_company_master_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmb_company_master.SelectedValueChanged
+    Private Sub cmb_company_master_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmb_company_master.SelectedValueChanged, cmb_company_master.ValueMemberChanged
         ' Setting DataSource before ValueMember raises this event while SelectedValue is still the
         ' row object. IsNumeric skips those calls and handles only real ids.
         If IsNumeric(cmb_company_master.SelectedValue) Then
@@ -570,7 +570,7 @@ Public Class frm_sys_pos_master
         End Try
         Return Nothing
     End Function
-    Private Sub cmb_branch_master_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmb_branch_master.SelectedValueChanged
+    Private Sub cmb_branch_master_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmb_branch_master.SelectedValueChanged, cmb_branch_master.ValueMemberChanged
         If IsNumeric(cmb_branch_master.SelectedValue) Then
             load_sys_pos_master(cmb_branch_master.SelectedValue)
 

@@ -46,7 +46,7 @@ Public Class frm_system_promotions
     ''' While DataSource is set and ValueMember is not yet set, SelectedValue is a row object, not
     ''' an id. IsNumeric skips those calls.
     ''' </summary>
-    Private Sub cmb_company_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmb_company.SelectedValueChanged
+    Private Sub cmb_company_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmb_company.SelectedValueChanged, cmb_company.ValueMemberChanged
         'the selected company changed, so load the branches according to the selected company
         If IsNumeric(cmb_company.SelectedValue) Then
             load_sys_branch_master(cmb_company.SelectedValue)

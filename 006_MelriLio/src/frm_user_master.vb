@@ -113,7 +113,7 @@ Public Class frm_user_master
         End Try
     End Function
 
-    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged
+    Private Sub cmb_company_master_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company_master.SelectedValueChanged, cmb_company_master.ValueMemberChanged
         If IsNumeric(cmb_company_master.SelectedValue) Then
             load_sys_company_branches_list(cmb_company_master.SelectedValue)
         End If

@@ -1,0 +1,126 @@
+' Set-up pages that list a company's branches, and grids whose removed rows must stay removed (issue
+' 25 items 1 and 5): each page opened by its sys_pages.form_name behind the licence check, with the
+' one company the install makes, as a user finds it; no list is picked for it.
+
+Public Class SetupListsMonoTests
+    Implements IDisposable
+
+    Private ReadOnly Pos As New PosBehindLicence
+    Private ReadOnly Said As New List(Of String)
+    Private ReadOnly Boxes As New Timer With {.Interval = 100}
+
+    ''' <summary>Each of the program's message boxes (frmmessage) is answered Yes, or OK where it asks nothing.</summary>
+    Public Sub New()
+        AddHandler Boxes.Tick, Sub()
+                                   For Each f In Application.OpenForms.OfType(Of MelriLio.frmmessage)().Where(Function(x) x.Visible).ToList()
+                                       Said.Add(f.LinkLabel1.Text)
+                                       Dim b = Find(Of Button)(f, "yes")
+                                       If Not b.Visible Then b = f.ok
+                                       b.PerformClick()
+                                   Next
+                               End Sub
+        Boxes.Start()
+    End Sub
+
+    Private Function Open(Of T As Form)() As T
+        Dim name = Pos.Query("SELECT form_name FROM sys_pages WHERE form_name = @p0", GetType(T).Name).Rows(0)(0)
+        Dim f = DirectCast(GetType(MelriLio.frmsplash).Assembly.CreateInstance("MelriLio." & CStr(name)), T)
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    Private Shared Function Column(grid As DataGridView, name As String) As String()
+        Return grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(name).Value)).ToArray()
+    End Function
+
+    Private Shared Sub SelectRow(grid As DataGridView, column As String, value As String)
+        Dim r = grid.Rows.Cast(Of DataGridViewRow).First(Function(x) CStr(x.Cells(column).Value) = value)
+        grid.CurrentCell = r.Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+        r.Selected = True
+    End Sub
+
+    <Fact>
+    Public Sub Branch_payment_types_open_on_the_branch_with_its_types()
+        Dim f = Open(Of MelriLio.frm_sys_branch_master_payment_types)()
+        Assert.Equal(1, CInt(f.cmb_branches.SelectedValue))
+        Assert.Equal(2, f.DataGridView1.Rows.Count)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Branch_order_modes_open_on_the_branch_with_its_modes()
+        Dim modes = Pos.Query("SELECT job_order_mode_en_name FROM pos_job_order_mode_list WHERE branch_master_id = 1 ORDER BY job_order_mode_en_name").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray()
+        Assert.NotEmpty(modes)
+        Dim f = Open(Of MelriLio.frm_sys_branch_order_mode)()
+        Assert.Equal(1, CInt(f.cmb_branches.SelectedValue))
+        Assert.Equal(modes, Column(f.DataGridView1, "job_order_mode_en_name").OrderBy(Function(x) x).ToArray())
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Terminals_open_on_the_branch_with_its_terminal()
+        Dim f = Open(Of MelriLio.frm_sys_pos_master)()
+        Assert.Equal(1, CInt(f.cmb_branch_master.SelectedValue))
+        Assert.Equal({"Till 1"}, Column(f.DataGridView1, "sys_pos_name"))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Kitchen_printers_open_on_the_branch_with_its_printer()
+        Pos.Query("INSERT INTO pos_kitchen_printer_master (pos_kitchen_printer_name, pos_kitchen_printer_path, branch_master_id) VALUES ('Grill', 'GrillPrinter', 1)")
+        Dim f = Open(Of MelriLio.frm_pos_kitchen_printer_master)()
+        Assert.Equal(1, CInt(f.cmb_branches.SelectedValue))
+        Assert.Equal({"Grill"}, Column(f.DataGridView1, "pos_kitchen_printer_name"))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Call_centre_branch_menu_opens_on_the_branch_with_its_groups()
+        Pos.Query("INSERT INTO inv_specifications_master (specifications_id, specifications_en_name, specifications_ar_name, active, sort) VALUES (1, 'Burgers', 'Burgers', 1, 1)")
+        Pos.Query("INSERT INTO sys_call_centre_branch_menu (branch_master_id, specifications_id) VALUES (1, 1)")
+        Dim f = Open(Of MelriLio.frm_call_centre_branch_menue)()
+        Assert.Equal(1, CInt(f.cmb_branches.SelectedValue))
+        Assert.Equal({"Burgers"}, Column(f.DataGridView1, "specifications_en_name"))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Floor_plan_opens_on_the_branch_with_its_sections()
+        Pos.Query("INSERT INTO sys_company_diagram (company_diagram_id, company_diagram_type_id, company_diagram_en_name, company_diagram_ar_name, branch_master_id) VALUES (21, 6, 'Hall', 'Hall', 1)")
+        Dim f = Open(Of MelriLio.frm_sys_company_diagram)()
+        Assert.Equal(1, CInt(f.cmb_branch_master.SelectedValue))
+        Assert.Single(f.TreeView1.Nodes.Find("21", True))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Promotions_list_the_company_branches()
+        Dim f = Open(Of MelriLio.frm_system_promotions)()
+        Assert.Equal(1, f.cmb_branches.Items.Count)
+        Assert.Equal(1, CInt(f.cmb_branches.SelectedValue))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Users_list_the_company_branches()
+        Dim f = Open(Of MelriLio.frm_user_master)()
+        Assert.Equal(1, f.cmb_branch_master.Items.Count)
+        f.cmb_branch_master.SelectedIndex = 0
+        Assert.Equal(1, CInt(f.cmb_branch_master.SelectedValue))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Branches_open_on_the_company_with_its_branches()
+        Dim f = Open(Of MelriLio.frm_sys_branch_master)()
+        Assert.Equal(1, CInt(f.cmb_company_master.SelectedValue))
+        Assert.Equal({"Main Branch"}, Column(f.DataGridView1, "branch_master_en_name"))
+        f.Close()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Boxes.Stop()
+        Pos.Dispose()
+    End Sub
+End Class
