@@ -419,15 +419,16 @@ Public Class frm_sys_branch_master_payment_types
         Dim r As DataGridViewRow = DataGridView1.CurrentRow
         ' A "new" row exists only in the grid and is just removed. An "old" row is deleted in the
         ' database immediately through its own command, outside the Save transaction, so Save is
-        ' not needed and cannot undo it.
+        ' not needed and cannot undo it. The bound row's DataRow is deleted: Mono's grid, told to
+        ' remove the row, drops only its own.
         Select Case r.Cells("status").Value
             Case "new"
-                DataGridView1.Rows.Remove(r)
+                r.DataBoundItem.Delete()
                 DataGridView1.EndEdit()
                 sys_branch_payment_type_master.AcceptChanges()
             Case "old"
                 delete_sys_branch_payment_type_master(r.Cells("branch_payment_type_id").Value)
-                DataGridView1.Rows.Remove(r)
+                r.DataBoundItem.Delete()
                 DataGridView1.EndEdit()
                 sys_branch_payment_type_master.AcceptChanges()
         End Select

@@ -181,8 +181,9 @@ Public Class frm_tax_groups
         ' With nothing selected, SelectedRows(0) throws and the error is ignored, so the click
         ' does nothing.
         On Error Resume Next
-        DataGridView2.Rows.Remove(DataGridView2.SelectedRows(0))
-        ' AcceptChanges drops the row marked deleted from the table.
+        ' The bound row's DataRow is deleted (Mono's grid, told to remove the row, drops only its
+        ' own). AcceptChanges drops it from the table.
+        DataGridView2.SelectedRows(0).DataBoundItem.Delete()
         dst_taxes.AcceptChanges()
     End Sub
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click

@@ -49,6 +49,19 @@ Public Class SetupListsMonoTests
     End Sub
 
     <Fact>
+    Public Sub Branch_payment_type_deleted_stays_deleted_after_save()
+        Pos.Query("INSERT INTO sys_branch_payment_type_master (payment_type_id, branch_master_id, company_master_id, branch_payment_type_en_name, branch_payment_type_ar_name, payment_type_rate, assign_to, rounding, decimal, percentage_taxes, amount_taxes) VALUES (2, 1, 1, 'Gift Card', 'Gift Card', 1, 0, 0, 3, 0, 0)")
+        Dim f = Open(Of MelriLio.frm_sys_branch_master_payment_types)()
+        SelectRow(f.DataGridView1, "branch_payment_type_en_name", "Gift Card")
+        f.btn_sub_delete.PerformClick()
+        f.btn_update_record.PerformClick()
+        Assert.Equal("Updated successfully", Said.Last())
+        Assert.Equal(0, Pos.Query("SELECT COUNT(*) FROM sys_branch_payment_type_master WHERE branch_payment_type_en_name = 'Gift Card'").Rows(0)(0))
+        Assert.DoesNotContain("Gift Card", Column(f.DataGridView1, "branch_payment_type_en_name"))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Branch_order_modes_open_on_the_branch_with_its_modes()
         Dim modes = Pos.Query("SELECT job_order_mode_en_name FROM pos_job_order_mode_list WHERE branch_master_id = 1 ORDER BY job_order_mode_en_name").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray()
         Assert.NotEmpty(modes)
@@ -116,6 +129,22 @@ Public Class SetupListsMonoTests
         Dim f = Open(Of MelriLio.frm_sys_branch_master)()
         Assert.Equal(1, CInt(f.cmb_company_master.SelectedValue))
         Assert.Equal({"Main Branch"}, Column(f.DataGridView1, "branch_master_en_name"))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Tax_removed_from_a_group_stays_removed_after_save()
+        Pos.Query("INSERT INTO sys_tax_master (tax_id, tax_en_name, tax_ar_name, percentage) VALUES (1, 'VAT', 'VAT', 10), (2, 'Service', 'Service', 5)")
+        Pos.Query("INSERT INTO sys_tax_group_master (tax_group_id, tax_group_en_name, tax_group_ar_name) VALUES (1, 'Dine In', 'Dine In')")
+        Pos.Query("INSERT INTO sys_tax_group_details (tax_group_id, tax_id) VALUES (1, 1), (1, 2)")
+        Dim f = Open(Of MelriLio.frm_tax_groups)()
+        SelectRow(f.DataGridView1, "tax_group_id", "1")
+        f.DataGridView1.GetType().GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.DataGridView1, {EventArgs.Empty})
+        SelectRow(f.DataGridView2, "tax_en_name", "Service")
+        f.Button2.PerformClick()
+        f.btn_update_record.PerformClick()
+        Assert.Equal("Updated successfully", Said.Last())
+        Assert.Equal({1}, Pos.Query("SELECT tax_id FROM sys_tax_group_details WHERE tax_group_id = 1").Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))).ToArray())
         f.Close()
     End Sub
 
