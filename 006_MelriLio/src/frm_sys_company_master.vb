@@ -499,7 +499,12 @@ Public Class frm_sys_company_master
                     MsgBox("can not remove selected branch, its already used in current pos!", MsgBoxStyle.OkOnly, MessageBoxIcon.None)
                     Exit Sub
                 End If
-                dg_branches.Rows.RemoveAt(dg_branches.CurrentCell.RowIndex)
+                ' The bound row's DataRow is deleted: Mono's grid, told to remove the row, drops only
+                ' its own. The current cell is let go first: Mono keeps a deleted row's cell as the
+                ' current one when the new-branch row follows it, and the reload after Save fails.
+                Dim branch_row = dg_branches.Rows(dg_branches.CurrentCell.RowIndex).DataBoundItem
+                dg_branches.CurrentCell = Nothing
+                branch_row.Delete()
                 dg_branches.EndEdit()
                 dg_branches.Update()
             End If

@@ -133,6 +133,19 @@ Public Class SetupListsMonoTests
     End Sub
 
     <Fact>
+    Public Sub Company_branch_deleted_stays_deleted_after_save()
+        Pos.Query("INSERT INTO sys_branch_master (branch_master_id, company_master_id, branch_master_en_name, branch_master_ar_name) VALUES (2, 1, 'Harbour Branch', 'Harbour Branch')")
+        Dim f = Open(Of MelriLio.frm_sys_company_master)()
+        f.cmb_bussiness_type.SelectedValue = 2
+        SelectRow(f.dg_branches, "branch_master_id", "2")
+        f.Button4.PerformClick()
+        f.btn_save.PerformClick()
+        Assert.Equal("item updated successfully", Said.Last())
+        Assert.Equal({"Main Branch"}, Pos.Query("SELECT branch_master_en_name FROM sys_branch_master").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Tax_removed_from_a_group_stays_removed_after_save()
         Pos.Query("INSERT INTO sys_tax_master (tax_id, tax_en_name, tax_ar_name, percentage) VALUES (1, 'VAT', 'VAT', 10), (2, 'Service', 'Service', 5)")
         Pos.Query("INSERT INTO sys_tax_group_master (tax_group_id, tax_group_en_name, tax_group_ar_name) VALUES (1, 'Dine In', 'Dine In')")
