@@ -146,7 +146,7 @@ Public Class frm_pay_master
     End Sub
 
     Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs) Handles ToolStripButton3.Click
-        Me.Dispose()
+        Me.Close()
     End Sub
 
 End Class

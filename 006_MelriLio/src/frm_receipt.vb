@@ -379,9 +379,9 @@ Public Class frm_receipt
 
                             End If
 
-                            ' The screen disposes itself only after a successful submit. A failed
+                            ' The screen closes itself only after a successful submit. A failed
                             ' status leaves it open.
-                            Me.Dispose()
+                            Me.Close()
                         End If
                     End If
                 Else

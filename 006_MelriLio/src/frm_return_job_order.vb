@@ -387,7 +387,7 @@ Public Class frm_return_job_order
 
     Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
-        MyBase.Dispose()
+        Me.Close()
     End Sub
 
 End Class

@@ -266,7 +266,7 @@ Public Class frm_split_job_order
     End Sub
 
     Private Sub btn_exit_Click(sender As Object, e As EventArgs) Handles btn_exit.Click
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub btn_desktop_Click(sender As Object, e As EventArgs) Handles btn_desktop.Click
