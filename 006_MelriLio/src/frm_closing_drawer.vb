@@ -586,6 +586,7 @@ Public Class frm_closing_drawer
     Private Sub frm_closing_drawer_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         emp_id = login_emp_id
         load_shift_details()
+        TabControl1.SelectedTab = TabPage2
         TabPage1.Dispose()
     End Sub
 

@@ -193,6 +193,7 @@ insert into pos_open_drawer_master (open_drawer_master_id,pos_shift_id,emp_id,sy
 
     Private Sub frm_open_drawer_Load(sender As Object, e As EventArgs) Handles Me.Load
         load_shift_details()
+        TabControl1.SelectedTab = TabPage2
         TabPage1.Dispose()
     End Sub
 

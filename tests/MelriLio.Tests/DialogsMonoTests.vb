@@ -76,4 +76,56 @@ Public Class DialogsMonoTests
         Assert.True(usable)
         Assert.Empty(Messages)
     End Sub
+
+    ''' <summary>Types this amount in the Cash row of a drawer dialog's payment-types grid, as a cashier does; whether the grid was on screen.</summary>
+    Private Shared Function TypeCash(f As Form, amount As String) As Boolean
+        Dim grid = Find(Of DataGridView)(f, "dg_payment_types")
+        Dim shown = grid.Visible
+        grid.CurrentCell = PaymentRow(f, "Cash").Cells("payment_type_qty")
+        grid.BeginEdit(True)
+        If grid.EditingControl IsNot Nothing Then grid.EditingControl.Text = amount
+        grid.EndEdit()
+        Return shown
+    End Function
+
+    <Fact>
+    Public Sub Open_cash_takes_the_amount_typed_in_the_payment_types_grid()
+        Dim shown As Boolean
+        OnTill(100D, Sub(till)
+                         WhenOpen(Function(f) TypeOf f Is MelriLio.frm_open_drawer AndAlso Loaded(f),
+                                  Sub(f)
+                                      shown = TypeCash(f, "120")
+                                      Find(Of Button)(f, "Button3").PerformClick()
+                                      f.Close()
+                                  End Sub)
+                         till.Run_Function(8)
+                     End Sub)
+        Assert.True(shown)
+        Assert.Equal(120D, CDec(Pos.Query("SELECT payment_type_qty FROM pos_open_drawer_details_payment_type WHERE branch_payment_type_id = 1 AND drawer_type = 'o'").Rows(0)(0)))
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
+    Public Sub Close_shift_takes_the_declared_cash_typed_in_the_payment_types_grid()
+        Dim shown As Boolean
+        ' After the close the main screen asks for a login.
+        WhenOpen(Function(f) TypeOf f Is MelriLio.frm_privilage_login,
+                 Sub(f)
+                     Find(Of TextBox)(f, "txt_pass").Text = PosBehindLicence.Password
+                     Find(Of Button)(f, "btn_ok").PerformClick()
+                 End Sub)
+        OnTill(100D, Sub(till)
+                         WhenOpen(Function(f) TypeOf f Is MelriLio.frm_close_xreport AndAlso Find(Of Label)(f, "lbl_drawer_id").Text = "1",
+                                  Sub(f) Find(Of Button)(f, "btn_ok").PerformClick())
+                         WhenOpen(Function(f) TypeOf f Is MelriLio.frm_closing_drawer AndAlso Loaded(f),
+                                  Sub(f)
+                                      shown = TypeCash(f, "95")
+                                      Find(Of Button)(f, "Button2").PerformClick()
+                                  End Sub)
+                         till.Run_Function(19)
+                     End Sub)
+        Assert.True(shown)
+        Assert.Equal(95D, CDec(Pos.Query("SELECT declare_cash FROM pos_drawer_summary WHERE open_drawer_master_id = 1").Rows(0)(0)))
+        Assert.Empty(Messages)
+    End Sub
 End Class
