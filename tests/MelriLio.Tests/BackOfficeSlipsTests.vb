@@ -25,15 +25,6 @@ Public Class BackOfficeSlipsTests
         Boxes.Start()
     End Sub
 
-    ''' <summary>The page's form, created as frm_backoffice creates it (by form_name from the POS assembly), and shown.</summary>
-    Private Function Open(Of T As Form)() As T
-        Dim name = Pos.Query("SELECT form_name FROM sys_pages WHERE form_name = @p0", GetType(T).Name).Rows(0)(0)
-        Dim f = DirectCast(GetType(frmsplash).Assembly.CreateInstance("MelriLio." & CStr(name)), T)
-        f.Show()
-        Application.DoEvents()
-        Return f
-    End Function
-
     Private Function Rows(text As String, ParamArray values() As Object) As String()
         Return Pos.Query(text, values).Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray.Select(Function(v) v.ToString()))).ToArray()
     End Function
@@ -58,10 +49,10 @@ Public Class BackOfficeSlipsTests
         Pos.Query("INSERT INTO inventory_master (inventory_master_name, branch_master_id, company_master_id) VALUES (N'Main store', 1, 1);
 INSERT INTO inv_transfere_header (doc_ref, document_type_id, doc_date, status, branch_master_id, inventory_master_id, to_branch_master_id, to_inventory_master_id) VALUES (N'1-10-1', 10, @p0, N'p', 1, 1, 1, 1), (N'1-1-1', 1, @p0, N'p', 1, 1, 1, 1)", Today)
         Dim transfers As New List(Of String), requests As New List(Of String)
-        Dim t = Open(Of frm_inv_transfer)()
+        Dim t = Pos.Open(Of frm_inv_transfer)()
         PickFirstDocument(transfers)
         t.btn_find_record.PerformClick()
-        Dim pr = Open(Of frm_pu_PR)()
+        Dim pr = Pos.Open(Of frm_pu_PR)()
         PickFirstDocument(requests)
         pr.btn_find_record.PerformClick()
 
@@ -76,7 +67,7 @@ INSERT INTO inv_transfere_header (doc_ref, document_type_id, doc_date, status, b
     <Fact>
     Public Sub Supplier_account_list_offers_the_payable_accounts_and_the_one_picked_is_saved()
         Pos.Query("INSERT INTO acc_chart_of_account (acc_code, acc_name, acc_ar_name, acc_type_id, acc_kind_master_id, company_master_id, active) VALUES (N'1100', N'Cash box', N'الصندوق', 2, 1, 1, 1), (N'2100', N'Mills payable', N'دائن', 2, 2, 1, 1)")
-        Dim f = Open(Of frm_pu_supplier_master)()
+        Dim f = Pos.Open(Of frm_pu_supplier_master)()
         Assert.Equal({"Mills payable"}, Listed(f.cmb_account))
         f.txt_supplier_name.Text = "Gulf Flour Mills"
         f.cmb_account.SelectedValue = 2
@@ -90,7 +81,7 @@ INSERT INTO inv_transfere_header (doc_ref, document_type_id, doc_date, status, b
     <Fact>
     Public Sub Customer_account_list_offers_the_customer_accounts_and_the_one_picked_is_saved()
         Pos.Query("INSERT INTO acc_chart_of_account (acc_code, acc_name, acc_ar_name, acc_type_id, acc_kind_master_id, company_master_id, active) VALUES (N'2100', N'Mills payable', N'دائن', 2, 2, 1, 1), (N'1200', N'Marina Cafe receivable', N'مدين', 2, 3, 1, 1)")
-        Dim f = Open(Of frm_sl_customer_master)()
+        Dim f = Pos.Open(Of frm_sl_customer_master)()
         Assert.Equal({"Marina Cafe receivable"}, Listed(f.cmb_account))
         f.txt_customer_name.Text = "Marina Cafe"
         f.cmb_account.SelectedValue = 2
@@ -114,7 +105,7 @@ INSERT INTO inv_transfere_header (doc_ref, document_type_id, doc_date, status, b
     Public Sub Quotation_reopened_shows_its_own_supplier()
         Dim mills = Supplier("Gulf Flour Mills"), bakery = Supplier("Harbour Bakery")
         Pos.Query("INSERT INTO purchase_header (doc_ref, document_type_id, doc_date, branch_master_id, status, supplier_id, from_doc_ref) VALUES (N'1-3-1', 3, @p0, 1, N'o', @p1, N'1-2-1')", Today, mills)
-        Dim q = Open(Of frm_pu_LPO_qoutation)()
+        Dim q = Pos.Open(Of frm_pu_LPO_qoutation)()
         q.cmb_supplier.SelectedValue = bakery
         FindPurchaseDocument()
         q.btn_find_record.PerformClick()
@@ -130,7 +121,7 @@ INSERT INTO inv_transfere_header (doc_ref, document_type_id, doc_date, status, b
         Pos.Query("INSERT INTO sys_company_currency (currency_id, company_master_id, currency_en_name, currency_ar_name, currency_rate) VALUES (2, 1, N'US dollar', N'دولار', 0.4)")
         Pos.Query("INSERT INTO purchase_header (doc_ref, document_type_id, doc_date, branch_master_id, status, supplier_id, supp_ref, currency_id, currency_rate) VALUES (N'1-7-1', 7, @p0, 1, N'o', @p1, N'INV-553', 2, 0.377);
 INSERT INTO purchase_details (doc_id, doc_ref, item_master_id, qty, buy_price, net_price) VALUES (1, N'1-7-1', 7, 4, 25, 100)", Today, mills)
-        Dim f = Open(Of frm_pu_inv)()
+        Dim f = Pos.Open(Of frm_pu_inv)()
         f.cmb_supplier.SelectedValue = bakery
         f.cmb_currency.SelectedValue = 1
         FindPurchaseDocument()
@@ -154,7 +145,7 @@ INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar
         IO.File.WriteAllLines(sheet, {String.Join(vbTab, "ItemID", "ItemenName", "ItemarName", "GroupName", "SizeName", "SizePrice", "Status"),
                                       String.Join(vbTab, "0", "Club", "كلوب", "Sandwiches", "Large", "7.5", ""),
                                       String.Join(vbTab, "0", "Wrap", "لفافة", "Sandwiches", "Regular", "5", "")})
-        Dim f = Open(Of frm_items_master)()
+        Dim f = Pos.Open(Of frm_items_master)()
         WhenOpen(Function(x) TypeOf x Is frm_imports_items,
                  Sub(x)
                      Dim import = DirectCast(x, frm_imports_items)

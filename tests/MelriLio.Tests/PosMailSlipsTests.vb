@@ -5,15 +5,6 @@
 Public Class PosMailSlipsTests
     Inherits PosTill
 
-    ''' <summary>The page's form, created by its sys_pages.form_name as frm_backoffice creates it, and shown.</summary>
-    Private Function Open(Of T As Form)() As T
-        Dim name = Pos.Query("SELECT form_name FROM sys_pages WHERE form_name = @p0", GetType(T).Name).Rows(0)(0)
-        Dim f = DirectCast(GetType(MelriLio.frmsplash).Assembly.CreateInstance("MelriLio." & CStr(name)), T)
-        f.Show()
-        Application.DoEvents()
-        Return f
-    End Function
-
     ''' <summary>Lets the modal loops, timers and threads run until cond holds (at most 30 s).</summary>
     Private Shared Sub WaitFor(cond As Func(Of Boolean))
         Dim t = Now.AddSeconds(30)
@@ -83,7 +74,7 @@ Public Class PosMailSlipsTests
         Dim settings = MaxSecurity.MySecurity.Crypt("pos;x;localhost;25;False;True;;manager@example.com")
         Pos.Query("INSERT INTO pos_shift_master (pos_shift_id, pos_shift_date, status, branch_master_id, company_master_id, emp_id, sys_pos_id, open_time) VALUES (1, CONVERT(date, GETDATE()), 1, 1, 1, 1, 1, GETDATE());" &
                   "INSERT INTO sys_parameter_value (company_master_id, branch_master_id, sys_parameter_id, value) VALUES (1, 1, 38, @p0)", settings)
-        Dim f = Open(Of MelriLio.frm_closing_day)()
+        Dim f = Pos.Open(Of MelriLio.frm_closing_day)()
         f.btn_ok.PerformClick()
         WaitFor(Function() Messages.Contains("Mail Sent Successfuly"))
         f.Close()
@@ -94,7 +85,7 @@ Public Class PosMailSlipsTests
 
     <Fact>
     Public Sub Mail_settings_keep_what_is_typed_for_the_branch_mails()
-        Dim f = Open(Of MelriLio.frmemailsetting)()
+        Dim f = Pos.Open(Of MelriLio.frmemailsetting)()
         f.txt_sender_mail.Text = "pos@example.com"
         f.txt_password.Text = "secret"
         f.txt_host_name.Text = "mail.example.com"
@@ -112,7 +103,7 @@ Public Class PosMailSlipsTests
         Dim m = MelriLio.mymodule.load_mail_parameters()
         Assert.Equal({"pos@example.com", "secret", "mail.example.com", "587", "True", "True", "ops@example.com"}, {m.id, m.pass, m.host, CStr(m.port), CStr(m.SSL), CStr(m.Send), String.Join(",", m.T_mail)})
         ' Opened again, the page shows them.
-        f = Open(Of MelriLio.frmemailsetting)()
+        f = Pos.Open(Of MelriLio.frmemailsetting)()
         Assert.Equal({"pos@example.com", "mail.example.com", "587"}, {f.txt_sender_mail.Text, f.txt_host_name.Text, f.txt_port.Text})
         Assert.Equal({"ops@example.com"}, f.lst_receiver.Items.Cast(Of String).ToArray())
         f.Close()

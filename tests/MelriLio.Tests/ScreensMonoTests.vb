@@ -22,18 +22,9 @@ Public Class ScreensMonoTests
         Boxes.Start()
     End Sub
 
-    ''' <summary>The page's form, created by its sys_pages.form_name as frm_backoffice creates it, and shown.</summary>
-    Private Function Open(Of T As Form)() As T
-        Dim name = Pos.Query("SELECT form_name FROM sys_pages WHERE form_name = @p0", GetType(T).Name).Rows(0)(0)
-        Dim f = DirectCast(GetType(frmsplash).Assembly.CreateInstance("MelriLio." & CStr(name)), T)
-        f.Show()
-        Application.DoEvents()
-        Return f
-    End Function
-
     <Fact>
     Public Sub Employee_is_saved_under_a_branch_of_the_list_filled_at_opening()
-        Dim f = Open(Of frmemployee)()
+        Dim f = Pos.Open(Of frmemployee)()
         f.btn_clear_record.PerformClick()
         f.txt_short_name.Text = "Omar"
         f.txt_full_name.Text = "Omar Ali"
@@ -49,7 +40,7 @@ Public Class ScreensMonoTests
     Public Sub Cash_payment_opens_with_the_rate_of_the_account_currency()
         Pos.Query("INSERT INTO sys_company_currency (currency_id, company_master_id, currency_en_name, currency_ar_name, currency_rate) VALUES (2, 1, N'US dollar', N'دولار', 0.377)")
         Pos.Query("INSERT INTO acc_chart_of_account (acc_code, acc_name, acc_ar_name, acc_type_id, acc_kind_master_id, default_currency_master_id, company_master_id, active) VALUES (N'1100', N'Dollar box', N'صندوق الدولار', 2, 1, 2, 1, 1)")
-        Dim f = Open(Of frm_pu_inv)()
+        Dim f = Pos.Open(Of frm_pu_inv)()
         f.TabControl1.SelectedTab = f.TabPage2
         Application.DoEvents()
         Dim rate As String = Nothing
@@ -74,7 +65,7 @@ Public Class ScreensMonoTests
         ' The harbour branch's open request for 6 Flour, dated today.
         Pos.Query("INSERT INTO inv_transfere_header (doc_ref, document_type_id, doc_date, status, branch_master_id, to_branch_master_id) VALUES (N'2-1-1', 1, CONVERT(datetime, CONVERT(nvarchar(10), GETDATE(), 120)), N'o', @p0, 1);" &
                   "INSERT INTO inv_transfere_details (doc_id, doc_ref, document_type_id, item_master_id, unit_master_id, factor, qty) VALUES (1, N'2-1-1', 1, 7, 1, 1, 6)", harbour)
-        Dim t = Open(Of frm_inv_transfer)()
+        Dim t = Pos.Open(Of frm_inv_transfer)()
         WhenOpen(Function(d) TypeOf d Is frm_find_purchase_request,
                  Sub(d)
                      Dim find = DirectCast(d, frm_find_purchase_request)

@@ -22,14 +22,6 @@ Public Class SetupListsMonoTests
         Boxes.Start()
     End Sub
 
-    Private Function Open(Of T As Form)() As T
-        Dim name = Pos.Query("SELECT form_name FROM sys_pages WHERE form_name = @p0", GetType(T).Name).Rows(0)(0)
-        Dim f = DirectCast(GetType(MelriLio.frmsplash).Assembly.CreateInstance("MelriLio." & CStr(name)), T)
-        f.Show()
-        Application.DoEvents()
-        Return f
-    End Function
-
     Private Shared Function Column(grid As DataGridView, name As String) As String()
         Return grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(name).Value)).ToArray()
     End Function
@@ -42,7 +34,7 @@ Public Class SetupListsMonoTests
 
     <Fact>
     Public Sub Branch_payment_types_open_on_the_branch_with_its_types()
-        Dim f = Open(Of MelriLio.frm_sys_branch_master_payment_types)()
+        Dim f = Pos.Open(Of MelriLio.frm_sys_branch_master_payment_types)()
         Assert.Equal(1, CInt(f.cmb_branches.SelectedValue))
         Assert.Equal(2, f.DataGridView1.Rows.Count)
         f.Close()
@@ -51,7 +43,7 @@ Public Class SetupListsMonoTests
     <Fact>
     Public Sub Branch_payment_type_deleted_stays_deleted_after_save()
         Pos.Query("INSERT INTO sys_branch_payment_type_master (payment_type_id, branch_master_id, company_master_id, branch_payment_type_en_name, branch_payment_type_ar_name, payment_type_rate, assign_to, rounding, decimal, percentage_taxes, amount_taxes) VALUES (2, 1, 1, 'Gift Card', 'Gift Card', 1, 0, 0, 3, 0, 0)")
-        Dim f = Open(Of MelriLio.frm_sys_branch_master_payment_types)()
+        Dim f = Pos.Open(Of MelriLio.frm_sys_branch_master_payment_types)()
         SelectRow(f.DataGridView1, "branch_payment_type_en_name", "Gift Card")
         f.btn_sub_delete.PerformClick()
         f.btn_update_record.PerformClick()
@@ -65,7 +57,7 @@ Public Class SetupListsMonoTests
     Public Sub Branch_order_modes_open_on_the_branch_with_its_modes()
         Dim modes = Pos.Query("SELECT job_order_mode_en_name FROM pos_job_order_mode_list WHERE branch_master_id = 1 ORDER BY job_order_mode_en_name").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray()
         Assert.NotEmpty(modes)
-        Dim f = Open(Of MelriLio.frm_sys_branch_order_mode)()
+        Dim f = Pos.Open(Of MelriLio.frm_sys_branch_order_mode)()
         Assert.Equal(1, CInt(f.cmb_branches.SelectedValue))
         Assert.Equal(modes, Column(f.DataGridView1, "job_order_mode_en_name").OrderBy(Function(x) x).ToArray())
         f.Close()
@@ -73,7 +65,7 @@ Public Class SetupListsMonoTests
 
     <Fact>
     Public Sub Terminals_open_on_the_branch_with_its_terminal()
-        Dim f = Open(Of MelriLio.frm_sys_pos_master)()
+        Dim f = Pos.Open(Of MelriLio.frm_sys_pos_master)()
         Assert.Equal(1, CInt(f.cmb_branch_master.SelectedValue))
         Assert.Equal({"Till 1"}, Column(f.DataGridView1, "sys_pos_name"))
         f.Close()
@@ -82,7 +74,7 @@ Public Class SetupListsMonoTests
     <Fact>
     Public Sub Kitchen_printers_open_on_the_branch_with_its_printer()
         Pos.Query("INSERT INTO pos_kitchen_printer_master (pos_kitchen_printer_name, pos_kitchen_printer_path, branch_master_id) VALUES ('Grill', 'GrillPrinter', 1)")
-        Dim f = Open(Of MelriLio.frm_pos_kitchen_printer_master)()
+        Dim f = Pos.Open(Of MelriLio.frm_pos_kitchen_printer_master)()
         Assert.Equal(1, CInt(f.cmb_branches.SelectedValue))
         Assert.Equal({"Grill"}, Column(f.DataGridView1, "pos_kitchen_printer_name"))
         f.Close()
@@ -92,7 +84,7 @@ Public Class SetupListsMonoTests
     Public Sub Call_centre_branch_menu_opens_on_the_branch_with_its_groups()
         Pos.Query("INSERT INTO inv_specifications_master (specifications_id, specifications_en_name, specifications_ar_name, active, sort) VALUES (1, 'Burgers', 'Burgers', 1, 1)")
         Pos.Query("INSERT INTO sys_call_centre_branch_menu (branch_master_id, specifications_id) VALUES (1, 1)")
-        Dim f = Open(Of MelriLio.frm_call_centre_branch_menue)()
+        Dim f = Pos.Open(Of MelriLio.frm_call_centre_branch_menue)()
         Assert.Equal(1, CInt(f.cmb_branches.SelectedValue))
         Assert.Equal({"Burgers"}, Column(f.DataGridView1, "specifications_en_name"))
         f.Close()
@@ -101,7 +93,7 @@ Public Class SetupListsMonoTests
     <Fact>
     Public Sub Floor_plan_opens_on_the_branch_with_its_sections()
         Pos.Query("INSERT INTO sys_company_diagram (company_diagram_id, company_diagram_type_id, company_diagram_en_name, company_diagram_ar_name, branch_master_id) VALUES (21, 6, 'Hall', 'Hall', 1)")
-        Dim f = Open(Of MelriLio.frm_sys_company_diagram)()
+        Dim f = Pos.Open(Of MelriLio.frm_sys_company_diagram)()
         Assert.Equal(1, CInt(f.cmb_branch_master.SelectedValue))
         Assert.Single(f.TreeView1.Nodes.Find("21", True))
         f.Close()
@@ -109,7 +101,7 @@ Public Class SetupListsMonoTests
 
     <Fact>
     Public Sub Promotions_list_the_company_branches()
-        Dim f = Open(Of MelriLio.frm_system_promotions)()
+        Dim f = Pos.Open(Of MelriLio.frm_system_promotions)()
         Assert.Equal(1, f.cmb_branches.Items.Count)
         Assert.Equal(1, CInt(f.cmb_branches.SelectedValue))
         f.Close()
@@ -117,7 +109,7 @@ Public Class SetupListsMonoTests
 
     <Fact>
     Public Sub Users_list_the_company_branches()
-        Dim f = Open(Of MelriLio.frm_user_master)()
+        Dim f = Pos.Open(Of MelriLio.frm_user_master)()
         Assert.Equal(1, f.cmb_branch_master.Items.Count)
         f.cmb_branch_master.SelectedIndex = 0
         Assert.Equal(1, CInt(f.cmb_branch_master.SelectedValue))
@@ -126,7 +118,7 @@ Public Class SetupListsMonoTests
 
     <Fact>
     Public Sub Branches_open_on_the_company_with_its_branches()
-        Dim f = Open(Of MelriLio.frm_sys_branch_master)()
+        Dim f = Pos.Open(Of MelriLio.frm_sys_branch_master)()
         Assert.Equal(1, CInt(f.cmb_company_master.SelectedValue))
         Assert.Equal({"Main Branch"}, Column(f.DataGridView1, "branch_master_en_name"))
         f.Close()
@@ -135,7 +127,7 @@ Public Class SetupListsMonoTests
     <Fact>
     Public Sub Company_branch_deleted_stays_deleted_after_save()
         Pos.Query("INSERT INTO sys_branch_master (branch_master_id, company_master_id, branch_master_en_name, branch_master_ar_name) VALUES (2, 1, 'Harbour Branch', 'Harbour Branch')")
-        Dim f = Open(Of MelriLio.frm_sys_company_master)()
+        Dim f = Pos.Open(Of MelriLio.frm_sys_company_master)()
         f.cmb_bussiness_type.SelectedValue = 2
         SelectRow(f.dg_branches, "branch_master_id", "2")
         f.Button4.PerformClick()
@@ -150,7 +142,7 @@ Public Class SetupListsMonoTests
         Pos.Query("INSERT INTO sys_tax_master (tax_id, tax_en_name, tax_ar_name, percentage) VALUES (1, 'VAT', 'VAT', 10), (2, 'Service', 'Service', 5)")
         Pos.Query("INSERT INTO sys_tax_group_master (tax_group_id, tax_group_en_name, tax_group_ar_name) VALUES (1, 'Dine In', 'Dine In')")
         Pos.Query("INSERT INTO sys_tax_group_details (tax_group_id, tax_id) VALUES (1, 1), (1, 2)")
-        Dim f = Open(Of MelriLio.frm_tax_groups)()
+        Dim f = Pos.Open(Of MelriLio.frm_tax_groups)()
         SelectRow(f.DataGridView1, "tax_group_id", "1")
         f.DataGridView1.GetType().GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.DataGridView1, {EventArgs.Empty})
         SelectRow(f.DataGridView2, "tax_en_name", "Service")

@@ -23,15 +23,6 @@ Public Class SetupScreensTests
         Boxes.Start()
     End Sub
 
-    ''' <summary>The page's form, created as frm_backoffice creates it, and shown.</summary>
-    Private Function Open(Of T As Form)() As T
-        Dim name = Pos.Query("SELECT form_name FROM sys_pages WHERE form_name = @p0", GetType(T).Name).Rows(0)(0)
-        Dim f = DirectCast(GetType(MelriLio.frmsplash).Assembly.CreateInstance("MelriLio." & CStr(name)), T)
-        f.Show()
-        Application.DoEvents()
-        Return f
-    End Function
-
     ''' <summary>Lets the modal loops and timers run until cond holds (at most 10 s).</summary>
     Private Shared Sub WaitFor(cond As Func(Of Boolean))
         Dim t = Now.AddSeconds(10)
@@ -73,7 +64,7 @@ Public Class SetupScreensTests
 
     <Fact>
     Public Sub Company_is_saved_with_its_branches()
-        Dim f = Open(Of MelriLio.frm_sys_company_master)()
+        Dim f = Pos.Open(Of MelriLio.frm_sys_company_master)()
         f.txt_Company_name.Text = "Acme Trading"
         f.txt_other_name.Text = "Acme AR"
         f.txt_cr_no.Text = "CR-77"
@@ -95,7 +86,7 @@ Public Class SetupScreensTests
 
     <Fact>
     Public Sub Branch_is_added_renamed_and_deleted()
-        Dim f = Open(Of MelriLio.frm_sys_branch_master)()
+        Dim f = Pos.Open(Of MelriLio.frm_sys_branch_master)()
         f.cmb_company_master.SelectedValue = 1
         f.btn_clear_record.PerformClick()
         f.txt_branch_name.Text = "Harbour"
@@ -121,7 +112,7 @@ Public Class SetupScreensTests
 
     <Fact>
     Public Sub Branch_rules_name_required_unique_and_a_terminal_branch_stays()
-        Dim f = Open(Of MelriLio.frm_sys_branch_master)()
+        Dim f = Pos.Open(Of MelriLio.frm_sys_branch_master)()
         f.cmb_company_master.SelectedValue = 1
         f.btn_clear_record.PerformClick()
         f.btn_update_record.PerformClick()
@@ -141,7 +132,7 @@ Public Class SetupScreensTests
 
     <Fact>
     Public Sub Payment_type_is_added_under_its_parent_renamed_and_deleted()
-        Dim f = Open(Of MelriLio.frm_sys_payment_type_master)()
+        Dim f = Pos.Open(Of MelriLio.frm_sys_payment_type_master)()
         f.btn_clear_record.PerformClick()
         f.txt_specific_name.Text = "Visa"
         f.txt_other_name.Text = "Visa AR"
@@ -168,7 +159,7 @@ Public Class SetupScreensTests
 
     <Fact>
     Public Sub Payment_type_that_a_branch_takes_is_not_deleted_nor_is_its_parent()
-        Dim f = Open(Of MelriLio.frm_sys_payment_type_master)()
+        Dim f = Pos.Open(Of MelriLio.frm_sys_payment_type_master)()
         ' Cash (1) is taken by the branch; Cash (3) is its parent.
         For Each id In {"1", "3"}
             f.TreeView1.SelectedNode = f.TreeView1.Nodes.Find(id, True).Single()
@@ -181,7 +172,7 @@ Public Class SetupScreensTests
 
     <Fact>
     Public Sub Tax_is_added_and_edited()
-        Dim f = Open(Of MelriLio.frm_tax_master)()
+        Dim f = Pos.Open(Of MelriLio.frm_tax_master)()
         f.txt_en_name.Text = "VAT"
         f.txt_ar_name.Text = "VAT AR"
         f.NumericUpDown1.Value = 15
@@ -201,7 +192,7 @@ Public Class SetupScreensTests
 
     <Fact>
     Public Sub Privilege_type_is_saved_with_its_values_and_its_page_rights()
-        Dim f = Open(Of MelriLio.frm_user_privilage)()
+        Dim f = Pos.Open(Of MelriLio.frm_user_privilage)()
         f.ToolStripButton1.PerformClick()
         f.txt_privilage_name.Text = "Cashier"
         f.CheckBox1.Checked = True
@@ -228,7 +219,7 @@ Public Class SetupScreensTests
 
     <Fact>
     Public Sub Branch_payment_type_is_added_edited_and_deleted()
-        Dim f = Open(Of MelriLio.frm_sys_branch_master_payment_types)()
+        Dim f = Pos.Open(Of MelriLio.frm_sys_branch_master_payment_types)()
         Pick(f.cmb_company, 1)
         Pick(f.cmb_branches, 1)
         Assert.Equal(2, f.DataGridView1.Rows.Count)
@@ -270,7 +261,7 @@ Public Class SetupScreensTests
 
     <Fact>
     Public Sub Branch_order_mode_is_added_and_edited()
-        Dim f = Open(Of MelriLio.frm_sys_branch_order_mode)()
+        Dim f = Pos.Open(Of MelriLio.frm_sys_branch_order_mode)()
         Pick(f.cmb_company, 1)
         Pick(f.cmb_branches, 1)
         f.btn_clear_record.PerformClick()
@@ -294,7 +285,7 @@ Public Class SetupScreensTests
 
     <Fact>
     Public Sub Currency_denomination_is_added_and_deleted()
-        Dim f = Open(Of MelriLio.frm_sys_currency_denomination)()
+        Dim f = Pos.Open(Of MelriLio.frm_sys_currency_denomination)()
         Assert.Equal(1, CInt(f.cmb_payment_type.SelectedValue))
         f.txt_denom_name.Text = "One Dinar"
         f.txt_other_name.Text = "One Dinar AR"
@@ -314,7 +305,7 @@ Public Class SetupScreensTests
     <Fact>
     Public Sub Currency_denomination_rules_a_value_above_zero_and_once_per_currency()
         Pos.Query("INSERT INTO sys_currency_denomination (payment_type_id, denomination_en_name, denomination_ar_name, denomination_value) VALUES (1, 'Five', 'Five', 5)")
-        Dim f = Open(Of MelriLio.frm_sys_currency_denomination)()
+        Dim f = Pos.Open(Of MelriLio.frm_sys_currency_denomination)()
         f.txt_denom_name.Text = "Nothing"
         f.txt_other_name.Text = "Nothing"
         f.txt_denom_value.Text = "0"
@@ -335,7 +326,7 @@ Public Class SetupScreensTests
 
     <Fact>
     Public Sub Terminal_is_renamed_with_its_functions_and_parameters()
-        Dim f = Open(Of MelriLio.frm_sys_pos_master)()
+        Dim f = Pos.Open(Of MelriLio.frm_sys_pos_master)()
         Pick(f.cmb_company_master, 1)
         Pick(f.cmb_branch_master, 1)
         ClickCell(f.DataGridView1, RowOf(f.DataGridView1, "sys_pos_id", 1), "sys_pos_name")
@@ -359,7 +350,7 @@ Public Class SetupScreensTests
 
     <Fact>
     Public Sub Terminal_screen_adds_no_terminal()
-        Dim f = Open(Of MelriLio.frm_sys_pos_master)()
+        Dim f = Pos.Open(Of MelriLio.frm_sys_pos_master)()
         f.btn_clear_record.PerformClick()
         f.btn_update_record.PerformClick()
         Assert.Equal("sorry,can not add new pos ,please call System Administrator!", Said.Last())
@@ -371,7 +362,7 @@ Public Class SetupScreensTests
     Public Sub User_is_added_with_login_and_privilege_type()
         ' A position, as the HR screens keep them.
         Pos.Query("INSERT INTO hr_emp_position_master (hr_emp_position_master_id, hr_emp_position_master_en_name, hr_emp_position_master_ar_name) VALUES (1, 'Cashier', 'Cashier')")
-        Dim f = Open(Of MelriLio.frm_user_master)()
+        Dim f = Pos.Open(Of MelriLio.frm_user_master)()
         f.btn_clear_record.PerformClick()
         f.txt_full_name.Text = "Sara Ali"
         f.txt_login_id.Text = "sara"
@@ -394,7 +385,7 @@ Public Class SetupScreensTests
 
     <Fact>
     Public Sub Call_centre_extension_is_added_edited_and_deleted()
-        Dim f = Open(Of MelriLio.frm_sys_call_center_ext_master)()
+        Dim f = Pos.Open(Of MelriLio.frm_sys_call_center_ext_master)()
         f.btn_clear_record.PerformClick()
         f.txt_ext_name.Text = "Ext 201"
         f.txt_display_name.Text = "Front Desk"
@@ -427,7 +418,7 @@ Public Class SetupScreensTests
     Public Sub Delivery_zone_takes_the_picked_cities_with_their_service_charge()
         Pos.Query("INSERT INTO sys_city_master (city_id, city_en_name, city_ar_name) VALUES (1, 'Riffa', 'Riffa'), (2, 'Sitra', 'Sitra')")
         Dim riffa = Pos.Query("SELECT city_id FROM sys_city_master WHERE city_en_name = 'Riffa'").Rows(0)(0)
-        Dim f = Open(Of MelriLio.frm_sys_zone_master)()
+        Dim f = Pos.Open(Of MelriLio.frm_sys_zone_master)()
         Pick(f.cmb_branches, 1)
         Dim r = f.dg_city.Rows(RowOf(f.dg_city, "city_id", riffa))
         r.Cells("Select").Value = True
@@ -441,7 +432,7 @@ Public Class SetupScreensTests
 
     <Fact>
     Public Sub Kitchen_printer_is_added_edited_and_deleted()
-        Dim f = Open(Of MelriLio.frm_pos_kitchen_printer_master)()
+        Dim f = Pos.Open(Of MelriLio.frm_pos_kitchen_printer_master)()
         Pick(f.cmb_company, 1)
         Pick(f.cmb_branches, 1)
         WhenOpen(Function(x) TypeOf x Is MelriLio.frm_config_pos_kitchen_printer_master,
@@ -474,7 +465,7 @@ Public Class SetupScreensTests
 
     <Fact>
     Public Sub Waiter_settings_keep_the_checked_order_modes_and_the_printer()
-        Dim f = Open(Of MelriLio.max_waitres_settings)()
+        Dim f = Pos.Open(Of MelriLio.max_waitres_settings)()
         WhenOpen(Function(x) TypeOf x Is MelriLio.frm_select_order_mode_list,
                  Sub(x)
                      Dim d = DirectCast(x, MelriLio.frm_select_order_mode_list)
@@ -495,7 +486,7 @@ Public Class SetupScreensTests
 
     <Fact>
     Public Sub System_page_is_added_changed_and_deleted()
-        Dim f = Open(Of MelriLio.frmsystempages)()
+        Dim f = Pos.Open(Of MelriLio.frmsystempages)()
         Answer = "yes"
         f.Button4.PerformClick()
         f.txticonnam.Text = "Shift Notes"
@@ -524,7 +515,7 @@ Public Class SetupScreensTests
         Dim drop = IO.Path.Combine(IO.Path.GetTempPath(), "setup-mail-" & Guid.NewGuid().ToString("N"))
         Environment.SetEnvironmentVariable("MAXMAIL_DROP", drop)
         Try
-            Dim f = Open(Of MelriLio.frmemailsetting)()
+            Dim f = Pos.Open(Of MelriLio.frmemailsetting)()
             f.btn_test_mail.PerformClick()
             Assert.Equal("please,enter receiver e_mail ! ", Said.Last())
             WhenOpen(Function(x) TypeOf x Is MelriLio.frm_inputbox,
@@ -551,7 +542,7 @@ Public Class SetupScreensTests
         ' Button1 collects a form's controls from the entry assembly (the program's, not the test
         ' runner's); here one control is recorded by the same call it makes for each.
         MelriLio.My.MyProject.Forms.myform.check_control_information("frm_tax_master", "Label1", "Label", "ID")
-        Dim f = Open(Of MelriLio.frm_translations)()
+        Dim f = Pos.Open(Of MelriLio.frm_translations)()
         Pick(f.cmb_language, 1)
         f.cmbformname.SelectedItem = "frm_tax_master"
         Assert.Equal("ID", Pos.Query("SELECT control_caption FROM sys_controls WHERE form_name = 'frm_tax_master' AND control_name = 'Label1'").Rows(0)(0))
@@ -564,7 +555,7 @@ Public Class SetupScreensTests
 
     <Fact>
     Public Sub Promotion_is_saved_with_its_days_and_order_modes()
-        Dim f = Open(Of MelriLio.frm_system_promotions)()
+        Dim f = Pos.Open(Of MelriLio.frm_system_promotions)()
         f.dt_fromdate.Value = #2027-01-01#
         f.dt_todate.Value = #2027-01-31#
         f.cmb_promotion.SelectedIndex = 0
@@ -586,7 +577,7 @@ Public Class SetupScreensTests
 
     <Fact>
     Public Sub Membership_type_is_added_under_the_next_reference_and_edited()
-        Dim f = Open(Of MelriLio.frm_member_master)()
+        Dim f = Pos.Open(Of MelriLio.frm_member_master)()
         f.btn_clear_record.PerformClick()
         f.txt_en_name.Text = "Gold"
         f.txt_ar_name.Text = "Gold AR"
@@ -606,7 +597,7 @@ Public Class SetupScreensTests
     <Fact>
     Public Sub Loyalty_card_is_issued_to_the_picked_customer_once()
         Pos.Query("INSERT INTO sl_customer_master (customer_id, customer_name_en, customer_name_ar) VALUES (7, 'Mona', 'Mona'), (8, 'Omar', 'Omar')")
-        Dim f = Open(Of MelriLio.frm_loyalty_card_generator)()
+        Dim f = Pos.Open(Of MelriLio.frm_loyalty_card_generator)()
         f.btn_update_record.PerformClick()
         Assert.Equal("Please,Select customer !", Said.Last())
         Dim pickCustomer = Sub(name As String)
@@ -639,7 +630,7 @@ Public Class SetupScreensTests
 
     <Fact>
     Public Sub Cash_pay_type_is_added_and_edited()
-        Dim f = Open(Of MelriLio.frm_pay_master)()
+        Dim f = Pos.Open(Of MelriLio.frm_pay_master)()
         f.btn_clear_record.PerformClick()
         f.txt_en_name.Text = "Petty Cash"
         f.txt_ar_name.Text = "Petty Cash AR"
@@ -660,7 +651,7 @@ Public Class SetupScreensTests
     <Fact>
     Public Sub Tax_group_is_saved_with_the_taxes_picked()
         Pos.Query("INSERT INTO sys_tax_master (tax_en_name, tax_ar_name, percentage) VALUES ('VAT', 'VAT', 10), ('Service', 'Service', 5)")
-        Dim f = Open(Of MelriLio.frm_tax_groups)()
+        Dim f = Pos.Open(Of MelriLio.frm_tax_groups)()
         f.TextBox2.Text = "Dine In"
         f.TextBox3.Text = "Dine In AR"
         For Each tax In {"VAT", "Service"}
@@ -683,7 +674,7 @@ Public Class SetupScreensTests
 
     <Fact>
     Public Sub Country_city_and_area_are_added_and_what_is_used_stays()
-        Dim c = Open(Of MelriLio.frm_sys_country_master)()
+        Dim c = Pos.Open(Of MelriLio.frm_sys_country_master)()
         c.btn_clear_record.PerformClick()
         c.txt_country_name.Text = "Bahrain"
         c.txt_other_name.Text = "Bahrain AR"
@@ -692,7 +683,7 @@ Public Class SetupScreensTests
         Assert.Equal("Successfully inserted record", Said.Last())
         Dim country = Pos.Query("SELECT country_id FROM sys_country_master WHERE country_en_name = 'Bahrain' AND country_prefix_code = '973'").Rows(0)(0)
 
-        Dim t = Open(Of MelriLio.frm_sys_cities_master)()
+        Dim t = Pos.Open(Of MelriLio.frm_sys_cities_master)()
         Pick(t.cmb_country, country)
         t.btn_clear_record.PerformClick()
         t.txt_city_name.Text = "Manama"
@@ -702,7 +693,7 @@ Public Class SetupScreensTests
         Assert.Equal("Successfully inserted record", Said.Last())
         Dim city = Pos.Query("SELECT city_id FROM sys_city_master WHERE city_en_name = 'Manama' AND country_id = @p0", country).Rows(0)(0)
 
-        Dim a = Open(Of MelriLio.frm_sys_area_master)()
+        Dim a = Pos.Open(Of MelriLio.frm_sys_area_master)()
         Pick(a.cmb_city, city)
         a.btn_clear_record.PerformClick()
         a.txt_area_name.Text = "Seef"
@@ -728,7 +719,7 @@ Public Class SetupScreensTests
     <Fact>
     Public Sub Country_phone_prefix_is_taken_once()
         Pos.Query("INSERT INTO sys_country_master (country_id, country_en_name, country_ar_name, country_prefix_code) VALUES (1, 'Bahrain', 'Bahrain', '973')")
-        Dim c = Open(Of MelriLio.frm_sys_country_master)()
+        Dim c = Pos.Open(Of MelriLio.frm_sys_country_master)()
         c.btn_clear_record.PerformClick()
         c.txt_country_name.Text = "Other"
         c.txt_other_name.Text = "Other"
@@ -746,7 +737,7 @@ Public Class SetupScreensTests
     <Fact>
     Public Sub Call_centre_branch_menu_takes_the_groups_checked_and_drops_one()
         Pos.Query("INSERT INTO inv_specifications_master (specifications_id, specifications_en_name, specifications_ar_name, active, sort) VALUES (1, 'Burgers', 'Burgers', 1, 1), (2, 'Drinks', 'Drinks', 1, 2)")
-        Dim f = Open(Of MelriLio.frm_call_centre_branch_menue)()
+        Dim f = Pos.Open(Of MelriLio.frm_call_centre_branch_menue)()
         Pick(f.cmb_company, 1)
         Pick(f.cmb_branches, 1)
         WhenOpen(Function(x) TypeOf x Is MelriLio.frm_load_pos_groups,
@@ -773,7 +764,7 @@ Public Class SetupScreensTests
     Public Sub Floor_plan_section_is_saved_with_its_tables_and_deleted_with_them()
         Pos.Query("INSERT INTO sys_company_diagram (company_diagram_id, company_diagram_type_id, company_diagram_en_name, company_diagram_ar_name, branch_master_id) VALUES (21, 6, 'Hall', 'Hall', 1)")
         Pos.Query("INSERT INTO sys_section_component_master (section_component_id, company_diagram_id, section_component_type_id, section_component_en_caption, loc_x, loc_y, size_width, size_height) VALUES (1, 21, 1, 'T1', 10, 10, 80, 80)")
-        Dim f = Open(Of MelriLio.frm_sys_company_diagram)()
+        Dim f = Pos.Open(Of MelriLio.frm_sys_company_diagram)()
         Pick(f.cmb_company_master, 1)
         Pick(f.cmb_branch_master, 1)
         Dim hall = f.TreeView1.Nodes.Find("21", True).Single()
@@ -795,7 +786,7 @@ Public Class SetupScreensTests
 
     <Fact>
     Public Sub Floor_plan_section_added_in_the_tree_takes_a_table()
-        Dim f = Open(Of MelriLio.frm_sys_company_diagram)()
+        Dim f = Pos.Open(Of MelriLio.frm_sys_company_diagram)()
         Pick(f.cmb_company_master, 1)
         WhenOpen(Function(x) TypeOf x Is MelriLio.frm_select_company_diagram,
                  Sub(x)
@@ -824,7 +815,7 @@ Public Class SetupScreensTests
     <Fact>
     Public Sub Section_photo_is_added_to_a_component_type_and_removed()
         Pos.Query("INSERT INTO sys_section_component_type_master (section_component_type_id, section_component_en_name, section_component_ar_name) VALUES (1, 'Table', 'Table')")
-        Dim f = Open(Of MelriLio.frm_upload_section_photo)()
+        Dim f = Pos.Open(Of MelriLio.frm_upload_section_photo)()
         Pick(f.cmb_section_component_type, 1)
         WhenOpen(Function(x) TypeOf x Is MelriLio.frmgetimage,
                  Sub(x)
@@ -850,7 +841,7 @@ Public Class SetupScreensTests
     <Fact>
     Public Sub Terminal_sticker_printer_is_picked_from_the_installed_printers()
         Using printer As New CupsPrinter
-            Dim f = Open(Of MelriLio.frm_sys_pos_master)()
+            Dim f = Pos.Open(Of MelriLio.frm_sys_pos_master)()
             Pick(f.cmb_company_master, 1)
             Pick(f.cmb_branch_master, 1)
             ClickCell(f.DataGridView1, RowOf(f.DataGridView1, "sys_pos_id", 1), "sys_pos_name")
@@ -875,7 +866,7 @@ Public Class SetupScreensTests
     <Fact>
     Public Sub Terminal_parameter_is_changed_in_the_parameters_dialog()
         Pos.Query("UPDATE sys_pos_parameter_value SET value = 'Receipts' WHERE sys_pos_id = 1 AND sys_parameter_id = 17")
-        Dim f = Open(Of MelriLio.frm_sys_pos_master)()
+        Dim f = Pos.Open(Of MelriLio.frm_sys_pos_master)()
         Pick(f.cmb_company_master, 1)
         Pick(f.cmb_branch_master, 1)
         ClickCell(f.DataGridView1, RowOf(f.DataGridView1, "sys_pos_id", 1), "sys_pos_name")
@@ -900,7 +891,7 @@ Public Class SetupScreensTests
 
     <Fact>
     Public Sub Terminal_keeps_a_function_shortcut_key_and_its_receipt_settings()
-        Dim f = Open(Of MelriLio.frm_sys_pos_master)()
+        Dim f = Pos.Open(Of MelriLio.frm_sys_pos_master)()
         Pick(f.cmb_company_master, 1)
         Pick(f.cmb_branch_master, 1)
         ClickCell(f.DataGridView1, RowOf(f.DataGridView1, "sys_pos_id", 1), "sys_pos_name")
@@ -931,7 +922,7 @@ Public Class SetupScreensTests
     <Fact>
     Public Sub Studio_schedule_takes_a_time_slot()
         Pos.Query("INSERT INTO sys_company_diagram (company_diagram_id, company_diagram_type_id, company_diagram_en_name, company_diagram_ar_name, branch_master_id) VALUES (30, 10, 'Studio A', 'Studio A', 1)")
-        Dim f = Open(Of MelriLio.frm_sys_company_diagram)()
+        Dim f = Pos.Open(Of MelriLio.frm_sys_company_diagram)()
         Pick(f.cmb_company_master, 1)
         Pick(f.cmb_branch_master, 1)
         f.TreeView1.SelectedNode = f.TreeView1.Nodes.Find("30", True).Single()
@@ -956,7 +947,7 @@ Public Class SetupScreensTests
 
     <Fact>
     Public Sub Branch_address_is_kept()
-        Dim f = Open(Of MelriLio.frm_sys_branch_master)()
+        Dim f = Pos.Open(Of MelriLio.frm_sys_branch_master)()
         Pick(f.cmb_company_master, 1)
         DoubleClickRow(f.DataGridView1, RowOf(f.DataGridView1, "branch_master_id", 1))
         WhenOpen(Function(x) TypeOf x Is MelriLio.frm_sys_address_master,
@@ -976,7 +967,7 @@ Public Class SetupScreensTests
     Public Sub Kitchen_printer_prints_the_groups_checked_and_drops_one()
         Pos.Query("INSERT INTO inv_specifications_master (specifications_id, specifications_en_name, specifications_ar_name, active, sort) VALUES (1, 'Burgers', 'Burgers', 1, 1), (2, 'Drinks', 'Drinks', 1, 2)")
         Pos.Query("INSERT INTO pos_kitchen_printer_master (pos_kitchen_printer_name, pos_kitchen_printer_path, branch_master_id) VALUES ('Grill', 'GrillPrinter', 1)")
-        Dim f = Open(Of MelriLio.frm_pos_kitchen_printer_master)()
+        Dim f = Pos.Open(Of MelriLio.frm_pos_kitchen_printer_master)()
         Pick(f.cmb_company, 1)
         Pick(f.cmb_branches, 1)
         f.DataGridView1.CurrentCell = f.DataGridView1.Rows(RowOf(f.DataGridView1, "pos_kitchen_printer_name", "Grill")).Cells("pos_kitchen_printer_name")
@@ -1004,7 +995,7 @@ Public Class SetupScreensTests
     Public Sub Section_editor_adds_a_table_to_the_section()
         Pos.Query("INSERT INTO sys_company_diagram (company_diagram_id, company_diagram_type_id, company_diagram_en_name, company_diagram_ar_name, branch_master_id) VALUES (21, 6, 'Hall', 'Hall', 1)")
         Pos.Query("INSERT INTO sys_section_component_master (section_component_id, company_diagram_id, section_component_type_id, section_component_en_caption, loc_x, loc_y, size_width, size_height) VALUES (1, 21, 1, 'T1', 10, 10, 80, 80)")
-        Dim f = Open(Of MelriLio.frm_sys_company_diagram)()
+        Dim f = Pos.Open(Of MelriLio.frm_sys_company_diagram)()
         Pick(f.cmb_company_master, 1)
         f.TreeView1.SelectedNode = f.TreeView1.Nodes.Find("21", True).Single()
         WhenOpen(Function(x) TypeOf x Is MelriLio.frm_section_components,
@@ -1027,7 +1018,7 @@ Public Class SetupScreensTests
     Public Sub Section_editor_applies_a_size_and_strict_transfer_to_all_tables()
         Pos.Query("INSERT INTO sys_company_diagram (company_diagram_id, company_diagram_type_id, company_diagram_en_name, company_diagram_ar_name, branch_master_id) VALUES (21, 6, 'Hall', 'Hall', 1)")
         Pos.Query("INSERT INTO sys_section_component_master (section_component_id, company_diagram_id, section_component_type_id, section_component_en_caption, loc_x, loc_y, size_width, size_height, transfere_access) VALUES (1, 21, 1, 'T1', 10, 10, 80, 80, 0), (2, 21, 1, 'T2', 100, 10, 80, 80, 0)")
-        Dim f = Open(Of MelriLio.frm_sys_company_diagram)()
+        Dim f = Pos.Open(Of MelriLio.frm_sys_company_diagram)()
         Pick(f.cmb_company_master, 1)
         f.TreeView1.SelectedNode = f.TreeView1.Nodes.Find("21", True).Single()
         WhenOpen(Function(x) TypeOf x Is MelriLio.frm_section_components,
@@ -1055,7 +1046,7 @@ Public Class SetupScreensTests
     <Fact>
     Public Sub Section_editor_adds_tables_laid_out_in_rows()
         Pos.Query("INSERT INTO sys_company_diagram (company_diagram_id, company_diagram_type_id, company_diagram_en_name, company_diagram_ar_name, branch_master_id) VALUES (21, 6, 'Hall', 'Hall', 1)")
-        Dim f = Open(Of MelriLio.frm_sys_company_diagram)()
+        Dim f = Pos.Open(Of MelriLio.frm_sys_company_diagram)()
         Pick(f.cmb_company_master, 1)
         f.TreeView1.SelectedNode = f.TreeView1.Nodes.Find("21", True).Single()
         WhenOpen(Function(x) TypeOf x Is MelriLio.frm_section_components,

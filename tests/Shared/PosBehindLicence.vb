@@ -101,6 +101,15 @@ Public Class PosBehindLicence
     Wizard.frmcreatefiles.Hide()
   End Sub
 
+  ''' <summary>A back-office page's form, created by its sys_pages.form_name from the POS assembly as frm_backoffice creates it, and shown.</summary>
+  Public Function Open(Of T As Form)() As T
+    Dim name = Query("SELECT form_name FROM sys_pages WHERE form_name = @p0", GetType(T).Name).Rows(0)(0)
+    Dim f = DirectCast(GetType(MelriLio.frmsplash).Assembly.CreateInstance("MelriLio." & CStr(name)), T)
+    f.Show()
+    Application.DoEvents()
+    Return f
+  End Function
+
   ''' <summary>Runs SQL on the POS's database, with the values as parameters @p0, @p1, ...; gives its first result.</summary>
   Public Function Query(text As String, ParamArray values() As Object) As DataTable
     Using cn As New SqlConnection(Sql.ConnectionString(Database))
