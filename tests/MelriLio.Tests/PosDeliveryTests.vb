@@ -51,6 +51,12 @@ Public Class PosDeliveryTests
     <Fact>
     Public Sub Collecting_from_a_driver_totals_the_ticked_orders_and_pays_them()
         Drivers()
+        ' Print All Receipt prints on the cashier printer that the login read (parameter 17), here a
+        ' CUPS queue that Mono knows.
+        Dim cashier As New CupsPrinter
+        For Each name As String In Drawing.Printing.PrinterSettings.InstalledPrinters
+        Next
+        MelriLio.mymodule.cashierprintername = cashier.Name
         Dim total As String = Nothing
         OnTill(100D, Sub(till)
                          ' Two orders out with the driver on the sales day, as Add leaves them.
@@ -72,10 +78,10 @@ Public Class PosDeliveryTests
                                                Sub(c)
                                                    Find(Of CheckBox)(c, "CheckBox1").Checked = True
                                                    total = Find(Of Button)(c, "btn_total").Text
-                                                   ' The total pays the ticked orders in the branch's default payment type, no receipts printed.
+                                                   ' The total pays the ticked orders in the branch's default payment type; Print All Receipt.
                                                    WhenOpen(Function(m) TypeOf m Is MelriLio.frm_multi_payment AndAlso DirectCast(m, MelriLio.frm_multi_payment).Ctn_payment_types1.SelectedItem IsNot Nothing,
                                                             Sub(m)
-                                                                WhenOpen(Function(p) TypeOf p Is MelriLio.frm_deriver_collection_print_selection, Sub(p) Find(Of Button)(p, "Button1").PerformClick())
+                                                                WhenOpen(Function(p) TypeOf p Is MelriLio.frm_deriver_collection_print_selection, Sub(p) Find(Of Button)(p, "Button2").PerformClick())
                                                                 DirectCast(m, MelriLio.frm_multi_payment).Button1.PerformClick()
                                                             End Sub)
                                                    Find(Of Button)(c, "btn_total").PerformClick()
@@ -90,6 +96,10 @@ Public Class PosDeliveryTests
         Assert.Equal("19.750", total)
         Dim paid = Pos.Query("SELECT m.job_order_id, m.paid_status, p.net_amt, p.branch_payment_type_id, p.open_drawer_master_id FROM pos_job_order_master m JOIN pos_job_order_payment p ON p.job_order_id = m.job_order_id ORDER BY m.job_order_id").Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray.Select(Function(v) If(TypeOf v Is Decimal, CDec(v).ToString("0.00", Globalization.CultureInfo.InvariantCulture), v.ToString())))).ToArray()
         Assert.Equal({"1|1|12.50|1|1", "2|1|7.25|1|1"}, paid)
+        ' Each order's receipt on the cashier printer, with its line.
+        Dim receipts = SpoolText(cashier.Name)
+        cashier.Dispose()
+        Assert.Equal(2, Text.RegularExpressions.Regex.Matches(receipts, "Table tran \(1 rows\)").Count)
     End Sub
 
     <Fact>

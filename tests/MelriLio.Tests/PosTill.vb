@@ -40,15 +40,18 @@ Public MustInherit Class PosTill
         ' Printouts go to the report stand-in's spool folder; the till's cashier printer is "Cashier".
         Environment.SetEnvironmentVariable("REPORT_SPOOL", Spool)
         ' The drawer is kicked through c:\escapes.txt (under Mono: escapes.txt in a folder c: of the
-        ' working folder) and "print", here the print stand-in (stubs/DosPrint).
+        ' working folder) and "print", here the print stand-in (stubs/DosPrint); the receipt printer is
+        ' made the default through "rundll32 printui.dll", here the PrintUI stand-in.
         IO.Directory.CreateDirectory("c:")
         IO.Directory.CreateDirectory(Spool)
         Dim root = IO.Path.GetDirectoryName(GetType(PosTill).Assembly.Location)
         Do Until IO.File.Exists(IO.Path.Combine(root, "suite.slnx"))
             root = IO.Path.GetDirectoryName(root)
         Loop
-        Dim dosprint = IO.Path.Combine(root, "stubs", "DosPrint", "bin", "Debug", "net48")
-        If Not Environment.GetEnvironmentVariable("PATH").StartsWith(dosprint) Then Environment.SetEnvironmentVariable("PATH", dosprint & IO.Path.PathSeparator & Environment.GetEnvironmentVariable("PATH"))
+        For Each stub In {"DosPrint", "PrintUI"}
+            Dim dir = IO.Path.Combine(root, "stubs", stub, "bin", "Debug", "net48")
+            If Not Environment.GetEnvironmentVariable("PATH").Contains(dir) Then Environment.SetEnvironmentVariable("PATH", dir & IO.Path.PathSeparator & Environment.GetEnvironmentVariable("PATH"))
+        Next
         Pos.Query("DELETE FROM sys_pos_parameter_value WHERE sys_pos_id = 1 AND sys_parameter_id = 17; INSERT INTO sys_pos_parameter_value (sys_pos_id, branch_master_id, company_master_id, sys_parameter_id, value) VALUES (1, 1, 1, 17, N'Cashier')")
         MelriLio.My.MyProject.Forms.frmsplash.get_sys_pos_parameter_value(1)
     End Sub
