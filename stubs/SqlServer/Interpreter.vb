@@ -486,7 +486,7 @@ Partial Public Class Session
     If trigs.Count = 0 Then Return run()
     Dim ins = Translator.Q("__ins_" & plain), del = Translator.Q("__del_" & plain)
     Dim ver = Srv.Version(Db), had As Integer
-    If Not CaptureVersion.TryGetValue(plain, had) OrElse had <> ver Then
+    If Not CaptureVersion.TryGetValue(plain, had) OrElse had <> ver OrElse CLng(Scalar("SELECT COUNT(*) FROM sqlite_temp_master WHERE name = @n", {New KeyValuePair(Of String, Object)("@n", "__ins_" & plain)})) = 0 Then
       Dim cols = TableCols(tref).Select(Function(c) Translator.Q(c.Name)).ToList()
       Dim q = Translator.Q(plain)
       Exec("DROP TABLE IF EXISTS temp." & ins & "; DROP TABLE IF EXISTS temp." & del & "; " &
