@@ -87,9 +87,8 @@ Public Class frmgetimage
             ' Only ready drives are read, so an empty removable or CD drive gets no child folders.
             If Drive.IsReady Then AddSubDirs(Nu)
         Next
-        ' Selecting a node raises AfterSelect, which fills path1. Nodes(1) requires at least two
-        ' drives.
-        trv.SelectedNode = trv.Nodes(1)
+        ' Selecting a node raises AfterSelect, which fills path1: the second drive, or the only one.
+        trv.SelectedNode = trv.Nodes(Math.Min(1, trv.Nodes.Count - 1))
 
         trv.EndUpdate()
 

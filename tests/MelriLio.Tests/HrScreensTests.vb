@@ -153,8 +153,7 @@ Public Class HrScreensTests
     Public Sub Employee_photo_and_document_picture_are_stored_as_whole_png_files()
         Dim f = Open(Of MelriLio.frmemployee)(400)
         Dim id = SaveEmployee(f, "Lina")
-        ' The picture dialog (frmgetimage) cannot open here: its Load selects the second drive of
-        ' the machine, and Mono lists one ("/"). The card's picture boxes get what it would return.
+        ' The card's picture boxes get what the picture dialog (frmgetimage) would return.
         f.pcempphoto.Image = New Drawing.Bitmap(40, 30)
         f.btn_update_record.PerformClick()
         f.TabControl1.SelectedTab = f.files

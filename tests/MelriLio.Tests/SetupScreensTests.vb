@@ -817,16 +817,18 @@ Public Class SetupScreensTests
         Pos.Query("INSERT INTO sys_section_component_type_master (section_component_type_id, section_component_en_name, section_component_ar_name) VALUES (1, 'Table', 'Table')")
         Dim f = Pos.Open(Of MelriLio.frm_upload_section_photo)()
         Pick(f.cmb_section_component_type, 1)
-        WhenOpen(Function(x) TypeOf x Is MelriLio.frmgetimage,
+        Dim drive As String = Nothing
+        ' The dialog is used once its Load has listed the drives.
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frmgetimage AndAlso DirectCast(x, MelriLio.frmgetimage).trv.Nodes.Count > 0,
                  Sub(x)
                      Dim d = DirectCast(x, MelriLio.frmgetimage)
+                     drive = d.path1.Text
                      d.PictureBox1.BackgroundImage = New Drawing.Bitmap(40, 30)
                      d.ToolStripButton4.PerformClick()
                  End Sub)
-        ' The picture dialog's Load selects the machine's second drive: where the machine has one
-        ' drive, Mono's unhandled-exception box asks whether to go on, and the user goes on.
-        If IO.DriveInfo.GetDrives().Length < 2 Then AnswerMsgBox("Yes")
         f.Button1.PerformClick()
+        ' It opened on a drive of the machine, however many it has.
+        Assert.False(String.IsNullOrEmpty(drive))
         Dim png = DirectCast(Pos.Query("SELECT photo FROM sys_section_photo_master WHERE section_component_type_id = 1").Rows.Cast(Of DataRow).Single()(0), Byte())
         Assert.Equal({&H89, &H50, &H4E, &H47}, png.Take(4).Select(Function(b) CInt(b)).ToArray())
         Assert.Equal(1, f.DataGridView1.Rows.Count)
