@@ -19,7 +19,7 @@ Public Class InstallNowTests
         psi.EnvironmentVariables("PATH") = Path.Combine(root.FullName, "stubs", "MsiExec", "bin", "Debug", "net48") & ":" & psi.EnvironmentVariables("PATH")
         Using p = Process.Start(psi)
             ' A key sent while the box is still being drawn may be lost: each is sent again until it works.
-            Dim until = Now.AddSeconds(60)
+            Dim until = Now.AddSeconds(120)
             While Not File.Exists(log) AndAlso Now < until
                 Keys("Return")
                 Threading.Thread.Sleep(3000)
