@@ -149,13 +149,7 @@ INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar
         WhenOpen(Function(x) TypeOf x Is frm_imports_items,
                  Sub(x)
                      Dim import = DirectCast(x, frm_imports_items)
-                     WhenOpen(Function(d) d.GetType().Name = "DialogForm",
-                              Sub(d)
-                                  Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
-                                  Dim dialog = d.GetType().GetField("owner", flags).GetValue(d)
-                                  DirectCast(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dialog), ComboBox).Text = sheet
-                                  DirectCast(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(dialog), Button).PerformClick()
-                              End Sub)
+                     PickFile(sheet)
                      import.Button10.PerformClick()
                      import.Button1.PerformClick()
                      import.closebutton.PerformClick()

@@ -84,12 +84,7 @@ INSERT INTO inv_specifications_master (specifications_id, specifications_parent_
         Dim f = Open(Of MelriLio.frm_items_master)()
         f.txt_item_name.Text = "Cheese Burger"
         f.cmb_categories.SelectedValue = 2
-        ' Mono's open dialog (CommonDialog.DialogForm): the file name typed in its name box, then Open.
-        WhenOpen(Function(x) x.GetType().Name = "DialogForm",
-                 Sub(x)
-                     x.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-                     x.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open").PerformClick()
-                 End Sub)
+        PickFile(file)
         f.btn_open_foto.PerformClick()
         Assert.Equal(New Drawing.Size(12, 7), f.pic_photo.Image.Size)
         f.btn_update_record.PerformClick()

@@ -143,17 +143,6 @@ INSERT INTO inv_item_price_list (item_master_id, barcode_master_id, barcode, pri
         Assert.Empty(Said.Skip(1))
     End Sub
 
-    ''' <summary>Answers the file dialog (Mono's: its form holds the dialog as owner) that opens next with this file.</summary>
-    Private Shared Sub PickFile(path As String)
-        WhenOpen(Function(x) x.GetType().Name = "DialogForm",
-                 Sub(x)
-                     Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
-                     Dim dialog = x.GetType().GetField("owner", flags).GetValue(x)
-                     DirectCast(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dialog), ComboBox).Text = path
-                     DirectCast(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(dialog), Button).PerformClick()
-                 End Sub)
-    End Sub
-
     <Fact>
     Public Sub Items_are_exported_to_a_sheet_of_one_row_a_price()
         Pos.Query("INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, active, sort) VALUES (1, NULL, N'Food', 1, 1), (2, 1, N'Burgers', 1, 1);

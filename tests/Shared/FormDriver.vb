@@ -20,6 +20,22 @@ Module FormDriver
         tm.Start()
     End Sub
 
+    ''' <summary>Answers the file dialog that opens next (Mono's: its form holds the dialog as owner) with this
+    ''' file's full name, from the home folder, as the user would go to it with Personal: the folder the dialog
+    ''' opens on may be missing (a new machine has no ~/Desktop), and Mono's Open then only says so.</summary>
+    Sub PickFile(path As String)
+        WhenOpen(Function(x) x.GetType().Name = "DialogForm",
+                 Sub(x)
+                     Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance
+                     Dim dialog = x.GetType().GetField("owner", flags).GetValue(x)
+                     Dim view = GetType(FileDialog).GetField("mwfFileView", flags).GetValue(dialog)
+                     view.GetType().GetMethod("ChangeDirectory", flags, Nothing, {GetType(Object), GetType(String), GetType(String)}, Nothing).
+                         Invoke(view, {Nothing, Environment.GetFolderPath(Environment.SpecialFolder.Personal), GetType(FileDialog).GetProperty("CustomFilter", flags).GetValue(dialog)})
+                     DirectCast(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dialog), ComboBox).Text = path
+                     DirectCast(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(dialog), Button).PerformClick()
+                 End Sub)
+    End Sub
+
     ''' <summary>Clicks the button with this text on the next message box.</summary>
     Sub AnswerMsgBox(answer As String)
         WhenOpen(Function(f) f.GetType().Name = "MessageBoxForm",
