@@ -437,8 +437,9 @@ Public Class frm_item_master_recipe
                          IsNull(fnd.selected_record.Cells("unit_master_id").Value, 0), 0, item_master_id,
                          IsNull(cmb_barcode.SelectedValue, 0), fnd.selected_record.Cells("item_master_id").Value, IsNull(fnd.selected_record.Cells("barcode_master_id").Value, 0), fnd.selected_record.Cells("unit_master_id").Value, fnd.selected_record.Cells("factor").Value, "new")
                 ' Save walks every row whatever its RowState, so marking rows unchanged here does
-                ' not keep them out of the save.
-                dst_item.AcceptChanges()
+                ' not keep them out of the save. Only the assembly table is accepted: under Mono the
+                ' DataSet's AcceptChanges also reset cmb_barcode to no size (the next row went under 0).
+                dst_item.Tables("assembly").AcceptChanges()
 
                 load_selected_assembly(cmb_barcode.SelectedValue)
             Else
@@ -467,7 +468,7 @@ Public Class frm_item_master_recipe
                 dg_recipe_list.EndEdit()
                 ' AcceptChanges drops the removed row from the table, so it leaves both the old id
                 ' list and the save loop.
-                dst_item.AcceptChanges()
+                dst_item.Tables("assembly").AcceptChanges()
             End If
         End If
     End Sub
@@ -501,7 +502,7 @@ Public Class frm_item_master_recipe
             rr.Cells("unit_master_ar_name").Value = edt_recipe.cmb_unit_master.SelectedItem.row("unit_master_ar_name")
             rr.Cells("unit_master_en_name").Value = edt_recipe.cmb_unit_master.SelectedItem.row("unit_master_en_name")
             dg_recipe_list.EndEdit()
-            dst_item.AcceptChanges()
+            dst_item.Tables("assembly").AcceptChanges()
         End If
     End Sub
 
@@ -578,7 +579,7 @@ Public Class frm_item_master_recipe
                 Current_row.Cells("unit_master_id").Value = frm.DataGridRow.Cells("unit_master_id").Value
                 Current_row.Cells("unit_master_en_name").Value = frm.DataGridRow.Cells("unit_master_en_name").Value
                 dg_recipe_list.EndEdit()
-                dst_item.AcceptChanges()
+                dst_item.Tables("assembly").AcceptChanges()
             End If
 
         End If
