@@ -945,9 +945,24 @@ Public Class frm_items_master
         dst_data.Tables("printers").AcceptChanges()
 
 
+        ' Under Mono the grid, entering its new row, adds two rows to dt_price_list: a blank one at
+        ' once and the one typed in, left pending (a new DataRowView) and the grid still editing a
+        ' new row. The pending row is ended; when a blank row shows that the new row was entered,
+        ' the edit is cancelled on the grid's new row (which ends that new-row editing, else the
+        ' reload hid the last size); blank rows are dropped. No AcceptChanges here: under Mono it
+        ' clears the grid's rows under its current cell, and the reload then left that removed
+        ' cell (ArgumentOutOfRangeException in OnCellLeave).
         dg_price_list.EndEdit()
+        BindingContext(dt_price_list).EndCurrentEdit()
+        If dt_price_list.Select().Any(Function(dr) dr.ItemArray.All(Function(v) IsNull(v, "").ToString() = "")) Then
+            dg_price_list.CancelEdit()
+            dg_price_list.CurrentCell = dg_price_list.Rows(dg_price_list.NewRowIndex).Cells("barcode")
+            dg_price_list.CancelEdit()
+        End If
+        For Each dr As DataRow In dt_price_list.Select()
+            If dr.ItemArray.All(Function(v) IsNull(v, "").ToString() = "") Then dt_price_list.Rows.Remove(dr)
+        Next
         dg_price_list.RefreshEdit()
-        dt_price_list.AcceptChanges()
         update_item_master()
 
     End Sub
