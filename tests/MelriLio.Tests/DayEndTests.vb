@@ -24,7 +24,7 @@ Public Class DayEndTests
         Boxes.Start()
         ' The branch's open day (shift 1, today) with the admin's drawer 1, closed, in which one
         ' order of 12.500 was paid in cash.
-        Pos.Query("INSERT INTO pos_shift_master (pos_shift_id, pos_shift_date, status, branch_master_id, company_master_id, emp_id, sys_pos_id, open_time) VALUES (1, CONVERT(datetime, @p0), 1, 1, 1, 1, 1, GETDATE());" &
+        Pos.Query("INSERT INTO pos_shift_master (pos_shift_id, pos_shift_date, status, branch_master_id, company_master_id, emp_id, sys_pos_id, pos_shift_time) VALUES (1, CONVERT(datetime, @p0), 1, 1, 1, 1, 1, GETDATE());" &
                   "INSERT INTO pos_open_drawer_master (open_drawer_master_id, pos_shift_id, emp_id, sys_pos_id, status, open_time, close_time, sales_date, branch_master_id, company_master_id) VALUES (1, 1, 1, 1, 0, GETDATE(), GETDATE(), CONVERT(datetime, @p0), 1, 1);" &
                   "INSERT INTO pos_job_order_master (job_order_id, branch_master_id, company_master_id, job_order_ref, pos_shift_id, job_order_mode_id, job_order_amt, emp_id, paid_status, sales_date, open_drawer_master_id, stamp) VALUES (1, 1, 1, N'1-1-1', 1, 1, 12.5, 1, 1, CONVERT(datetime, @p0), 1, GETDATE());" &
                   "INSERT INTO pos_job_order_payment (job_payment_id, job_order_id, net_amt, pos_shift_id, emp_id, branch_payment_type_id, open_drawer_master_id, branch_master_id, company_master_id, drawer_branch_master_id, sys_pos_id, sales_date, stamp_date) VALUES (1, 1, 12.5, 1, 1, 1, 1, 1, 1, 1, 1, CONVERT(datetime, @p0), GETDATE())", Today)
@@ -81,7 +81,7 @@ Public Class DayEndTests
 
         Assert.Contains("Day Closed Successfully", Said)
         Assert.Equal(0, Pos.Query("SELECT status FROM pos_shift_master WHERE pos_shift_id = 1").Rows(0)(0))
-        Assert.False(IsDBNull(Pos.Query("SELECT close_time FROM pos_shift_master WHERE pos_shift_id = 1").Rows(0)(0)))
+        Assert.False(IsDBNull(Pos.Query("SELECT closing_time FROM pos_shift_master WHERE pos_shift_id = 1").Rows(0)(0)))
         Assert.Equal(1, Pos.Query("SELECT doc_code FROM sys_document_type_codes WHERE branch_master_id = 1 AND document_type_id = 11").Rows(0)(0))
         ' The Z report of the day, built from the z_* procedures.
         Dim z = Application.OpenForms.OfType(Of MelriLio.frm_browse_zreport)().Single()

@@ -72,7 +72,7 @@ Public Class PosMailSlipsTests
         Dim drop = IO.Path.Combine(Spool, "mail")
         Environment.SetEnvironmentVariable("MAXMAIL_DROP", drop)
         Dim settings = MaxSecurity.MySecurity.Crypt("pos;x;localhost;25;False;True;;manager@example.com")
-        Pos.Query("INSERT INTO pos_shift_master (pos_shift_id, pos_shift_date, status, branch_master_id, company_master_id, emp_id, sys_pos_id, open_time) VALUES (1, CONVERT(date, GETDATE()), 1, 1, 1, 1, 1, GETDATE());" &
+        Pos.Query("INSERT INTO pos_shift_master (pos_shift_id, pos_shift_date, status, branch_master_id, company_master_id, emp_id, sys_pos_id, pos_shift_time) VALUES (1, CONVERT(date, GETDATE()), 1, 1, 1, 1, 1, GETDATE());" &
                   "INSERT INTO sys_parameter_value (company_master_id, branch_master_id, sys_parameter_id, value) VALUES (1, 1, 38, @p0)", settings)
         Dim f = Pos.Open(Of MelriLio.frm_closing_day)()
         f.btn_ok.PerformClick()

@@ -93,12 +93,19 @@ Public Class SchemaSeedsTests
     <Fact>
     Public Sub Download_sales_with_its_default_tasks_brings_a_branch_s_orders_lines_payments_shifts_and_drawers()
         Dim db = Branch()
-        OnBranch(db, "INSERT INTO pos_shift_master (pos_shift_id, pos_shift_date, status, emp_id, sys_pos_id, branch_master_id, company_master_id, modifiy_date) VALUES (4, '2025-09-09', 1, 1, 1, 2, 1, getdate()); " &
-                     "INSERT INTO pos_open_drawer_master (open_drawer_master_id, pos_shift_id, emp_id, sys_pos_id, status, open_time, close_time, modifiy_date, branch_master_id, company_master_id, short_excess, pinding_orders, pinding_amt, order_count) VALUES (5, 4, 1, 1, 2, getdate(), getdate(), getdate(), 2, 1, -1.5, 0, 0, 1); " &
+        ' The branch's days through its own open and close (day 1 closed, day 2 open), then day 2's
+        ' open drawer with its unpaid order (the drawer's pinding_orders 1 at the branch).
+        OnBranch(db, "EXEC update_pos_shift_master @branch_master_id = 2, @company_master_id = 1, @emp_id = 1, @sys_pos_id = 1, @pos_shift_date = '2025-09-09'; " &
+                     "EXEC close_pos_shift_master @company_master_id = 1, @branch_master_id = 2, @pos_shift_id = 1; " &
+                     "EXEC update_pos_shift_master @branch_master_id = 2, @company_master_id = 1, @emp_id = 1, @sys_pos_id = 1, @pos_shift_date = '2025-09-10'; " &
+                     "INSERT INTO pos_open_drawer_master (open_drawer_master_id, pos_shift_id, emp_id, sys_pos_id, status, open_time, close_time, modifiy_date, branch_master_id, company_master_id, short_excess, pinding_orders, pinding_amt, order_count) VALUES (5, 2, 1, 1, 1, getdate(), getdate(), getdate(), 2, 1, -1.5, 0, 0, 1); " &
                      "INSERT INTO pos_open_drawer_summary_payment_type (open_drawer_master_id, branch_master_id, company_master_id, branch_payment_type_id, payment_type_value, value_type, modifiy_date, branch_payment_type_en_name, branch_payment_type_ar_name) VALUES (5, 2, 1, 1, 9, N'S', getdate(), N'Cash', N'Cash'); " &
-                     "INSERT INTO pos_job_order_master (job_order_id, branch_master_id, company_master_id, job_order_ref, pos_shift_id, job_order_mode_id, job_order_amt, job_order_tran_amt, emp_id, pos_job_order_type_id, drawer_branch_master_id, stamp, modifiy_date) VALUES (7, 2, 1, N'B2-7', 4, 1, 9, 9, 1, 1, 2, getdate(), getdate()); " &
+                     "INSERT INTO pos_job_order_master (job_order_id, branch_master_id, company_master_id, job_order_ref, pos_shift_id, job_order_mode_id, job_order_amt, job_order_tran_amt, emp_id, pos_job_order_type_id, drawer_branch_master_id, stamp, modifiy_date, paid_status, open_drawer_master_id) VALUES (7, 2, 1, N'B2-7', 2, 1, 9, 9, 1, 1, 2, getdate(), getdate(), 0, 5); " &
                      "INSERT INTO pos_job_order_tran (job_order_tran_id, job_order_id, item_master_id, qty, unit_price, net_price, item_master_en_name, branch_master_id, company_master_id, drawer_branch_master_id, job_order_tran_type_id, createdaetime) VALUES (3, 7, 1, 3, 3, 9, N'Tea', 2, 1, 2, 1, getdate()); " &
                      "INSERT INTO pos_job_order_payment (job_payment_id, job_order_id, paid, net_amt, emp_id, branch_payment_type_id, open_drawer_master_id, branch_master_id, company_master_id, drawer_branch_master_id, modifiy_date) VALUES (2, 7, 9, 9, 1, 1, 5, 2, 1, 2, getdate())")
+        ' Each day with the times its open (and day 1's close) wrote.
+        Dim days = OnBranch(db, "SELECT pos_shift_id, status, pos_shift_time, closing_time FROM pos_shift_master WHERE pos_shift_time IS NOT NULL AND (closing_time IS NOT NULL OR status = 1) ORDER BY pos_shift_id")
+        Assert.Equal(2, days.Length)
         Dim f = OpenPage("frm_download_branches")
         ' The tasks as the screen ticks them; the period ends in the next minute.
         Find(Of DateTimePicker)(f, "dtto").Value = Now.AddMinutes(1)
@@ -108,8 +115,8 @@ Public Class SchemaSeedsTests
         Dim log = Find(Of RichTextBox)(f, "RichTextBox1").Text
         Assert.Contains("Last Update On", log)
         Assert.Empty(Messages)
-        Assert.Equal({"4|1"}, Rows(Pos.Query("SELECT pos_shift_id, status FROM pos_shift_master WHERE branch_master_id = 2")))
-        Assert.Equal({"5|4|-1.500|1"}, Rows(Pos.Query("SELECT open_drawer_master_id, pos_shift_id, short_excess, order_count FROM pos_open_drawer_master WHERE branch_master_id = 2")))
+        Assert.Equal(days, Rows(Pos.Query("SELECT pos_shift_id, status, pos_shift_time, closing_time FROM pos_shift_master WHERE branch_master_id = 2 ORDER BY pos_shift_id")))
+        Assert.Equal({"5|2|-1.500|1|1"}, Rows(Pos.Query("SELECT open_drawer_master_id, pos_shift_id, short_excess, order_count, pinding_orders FROM pos_open_drawer_master WHERE branch_master_id = 2")))
         Assert.Equal({"5|Cash|9.000"}, Rows(Pos.Query("SELECT open_drawer_master_id, branch_payment_type_en_name, payment_type_value FROM pos_open_drawer_summary_payment_type WHERE branch_master_id = 2")))
         Assert.Equal({"B2-7|9.000"}, Rows(Pos.Query("SELECT job_order_ref, job_order_amt FROM pos_job_order_master WHERE job_order_id = 7 AND branch_master_id = 2")))
         Assert.Equal({"Tea|3.000"}, Rows(Pos.Query("SELECT item_master_en_name, qty FROM pos_job_order_tran WHERE job_order_id = 7 AND branch_master_id = 2")))
