@@ -258,10 +258,10 @@ Public Class frm_closing_drawer
         ' Counted opening cash is the denomination value times the quantity summed over the
         ' opening rows. For example, 4 × 50 + 10 × 5 gives 250.
         sql += " declare @cash_declared decimal(18,3); "
-        ' SUM has no isnull here. With no opening denomination rows @cash_declared is NULL, and
-        ' adding it makes cash_in NULL.
+        ' With no opening denomination rows (none set up) the sum is 0, not NULL, so cash_in
+        ' stays the opening payment-type amounts.
         sql += " set @cash_declared  =( select " & _
-       "sum(denomination_value*denomination_qty) from pos_open_drawer_details where pos_open_drawer_details.branch_master_id = @branch_master_id " & _
+       "isnull(sum(denomination_value*denomination_qty),0) from pos_open_drawer_details where pos_open_drawer_details.branch_master_id = @branch_master_id " & _
         "and " & _
         "pos_open_drawer_details.company_master_id = @company_master_id" & _
        " and pos_open_drawer_details.open_drawer_master_id = @open_drawer_master_id" & _

@@ -204,7 +204,7 @@ Public Class PosDrawerTests
 
     <Fact>
     Public Sub Closing_fills_in_what_the_drawer_took_by_card_and_counts_cash_sales_against_the_declared_cash()
-        Pos.Query("INSERT INTO sys_currency_denomination (payment_type_id, denomination_en_name, denomination_ar_name, denomination_value) VALUES (1, N'Ten', N'', 10)")
+        ' A new install: no cash denominations, so the opening cash has no counted part.
         LoginAfterClose()
         Dim card_filled As Decimal
         OnTill(100D, Sub(till)
@@ -216,7 +216,7 @@ Public Class PosDrawerTests
                          WhenOpen(Function(f) TypeOf f Is MelriLio.frm_closing_drawer AndAlso Loaded(f),
                                   Sub(f)
                                       card_filled = CDec(PaymentRow(f, "Card").Cells("payment_type_qty").Value)
-                                      PaymentRow(f, "Cash").Cells("payment_type_qty").Value = 112D
+                                      PaymentRow(f, "Cash").Cells("payment_type_qty").Value = 110D
                                       Find(Of Button)(f, "Button2").PerformClick()
                                   End Sub)
                          till.Run_Function(19)
@@ -224,9 +224,10 @@ Public Class PosDrawerTests
 
         Assert.Equal(30D, card_filled)
         Dim summary = Pos.Query("SELECT cash_in, cash_sales, total_sales, declare_cash, short_excess FROM pos_drawer_summary WHERE open_drawer_master_id = 1").Rows(0)
-        Assert.Equal({100D, 12D, 42D, 112D, 0D}, summary.ItemArray.Select(Function(v) CDec(v)).ToArray())
+        ' Expected in the drawer: 100 opening + 12 cash sales = 112; 110 declared is 2 short.
+        Assert.Equal({100D, 12D, 42D, 110D, -2D}, summary.ItemArray.Select(Function(v) CDec(v)).ToArray())
         Dim by_type = Pos.Query("SELECT branch_payment_type_id, value_type, payment_type_value FROM pos_open_drawer_summary_payment_type WHERE value_type <> 'o' ORDER BY branch_payment_type_id, value_type").Rows.Cast(Of DataRow).Select(Function(r) r(0) & r(1) & "=" & CDec(r(2)).ToString("0.###", Globalization.CultureInfo.InvariantCulture)).ToArray()
-        Assert.Equal({"1c=112", "1s=12", "2c=30", "2s=30"}, by_type)
+        Assert.Equal({"1c=110", "1s=12", "2c=30", "2s=30"}, by_type)
     End Sub
 
     <Fact>
