@@ -869,7 +869,11 @@ Public Class frm_pos_customer_master
         End If
     End Sub
 
-    Private Sub cmb_full_address_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_full_address.SelectedValueChanged
+    ' Setting ValueMember raises SelectedValueChanged on .NET but only ValueMemberChanged on Mono,
+    ' hence both. Find_Customer needs the second: for a customer looked up by id, the first (as
+    ' DataSource is set) stops once txt_mobile is written, whose lookup sets address_id on the list
+    ' before it has its ValueMember; that throws, and the list swallows it.
+    Private Sub cmb_full_address_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_full_address.SelectedValueChanged, cmb_full_address.ValueMemberChanged
         Dim dr As DataRowView
 
         dr = cmb_full_address.SelectedItem

@@ -1,5 +1,6 @@
 ' Issue 27, items 7-11: the customer screen's keypad for a missing block number, the Close Day sales
-' mail's company and the Mail Settings page. Each screen is opened as the program opens it: from the
+' mail's company and the Mail Settings page; issue 30, item 2: the customer screen opened again on an
+' order that has a customer. Each screen is opened as the program opens it: from the
 ' till (PosTill) or as frm_backoffice opens a page (by its sys_pages.form_name, from the POS
 ' assembly), behind the licence check.
 Public Class PosMailSlipsTests
@@ -30,6 +31,14 @@ Public Class PosMailSlipsTests
                  End Sub)
     End Sub
 
+    ''' <summary>Presses the order-mode dialog's Delivery button, as a click on it does.</summary>
+    Private Shared Sub Delivery(f As Form)
+        Dim modes = Find(Of MelriLio.pos_function_button)(f, "pos_function_button1")
+        Dim items = CType(modes.GetType().GetProperty("Items").GetValue(modes), IEnumerable).Cast(Of Object)()
+        Dim r As Drawing.Rectangle = items.First(Function(i) i.Item_Data IsNot Nothing AndAlso CStr(i.Item_Data("job_order_mode_en_name")) = "Delivery").Rec
+        GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(modes, {New MouseEventArgs(MouseButtons.Left, 1, r.X + 2, r.Y + 2, 0)})
+    End Sub
+
     <Fact>
     Public Sub Customer_saved_without_a_block_number_asks_the_block_on_the_keypad()
         ' A delivery city, the branch's default (parameter 25), so that the screen can save.
@@ -54,10 +63,7 @@ Public Class PosMailSlipsTests
                          ' The order-mode dialog's Delivery button opens the customer screen.
                          OnShown(Of MelriLio.frm_select_job_order_mode)(
                                   Sub(f)
-                                      Dim modes = Find(Of MelriLio.pos_function_button)(f, "pos_function_button1")
-                                      Dim items = CType(modes.GetType().GetProperty("Items").GetValue(modes), IEnumerable).Cast(Of Object)()
-                                      Dim r As Drawing.Rectangle = items.First(Function(i) i.Item_Data IsNot Nothing AndAlso CStr(i.Item_Data("job_order_mode_en_name")) = "Delivery").Rec
-                                      GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(modes, {New MouseEventArgs(MouseButtons.Left, 1, r.X + 2, r.Y + 2, 0)})
+                                      Delivery(f)
                                       f.Close()
                                   End Sub)
                          till.btn_job_order_mode.PerformClick()
@@ -65,6 +71,36 @@ Public Class PosMailSlipsTests
         Assert.Equal({"can not save information without block no ,please enter block no!"}, Messages)
         Assert.Equal("512", block)
         Assert.NotEqual("512", title)
+    End Sub
+    <Fact>
+    Public Sub Customer_screen_reopened_on_an_order_shows_its_customer_and_Delivery_keeps_them()
+        ' Layla Hassan at her address; a delivery city, the branch's default (25), the delivery mode (22).
+        Pos.Query("INSERT INTO sys_city_master (city_id, city_en_name, city_ar_name, branch_master_id, srv_amount, srv_percentage) VALUES (1, N'Manama', N'Manama', 1, 0, 0); INSERT INTO sys_parameter_value (company_master_id, branch_master_id, sys_parameter_id, value) VALUES (1, 1, 25, N'1'), (1, 1, 22, N'2');" &
+                  "INSERT INTO sl_customer_master (customer_id, customer_name_en, customer_name_ar) VALUES (N'5', N'Layla Hassan', N'Layla Hassan'); INSERT INTO sys_address_master (address_id, objectid, address_type_id, city_id, block, road, mobile, modifiy_date) VALUES (N'A8', N'5', 1, 1, N'221', N'14', N'36005566', GETDATE())")
+        MelriLio.My.MyProject.Forms.frmsplash.get_company_sys_parameter_value(1, 1)
+        MelriLio.My.MyProject.Forms.frmsplash.load_cities_master()
+        Dim shown As String() = Nothing, customer As String = Nothing
+        OnTill(100D, Sub(till)
+                         For Each again In {False, True}
+                             OnShown(Of MelriLio.frm_pos_customer_master)(
+                                      Sub(c)
+                                          If again Then shown = {c.txt_customer_name.Text, c.txt_block.Text, c.txt_road.Text} Else c.txt_mobile.Text = "36005566"
+                                          ' Without a block the save would stop and ask it on the keypad: the screen is left then.
+                                          If c.txt_block.Text = "" Then c.Close() Else c.btn_delivery.PerformClick()
+                                      End Sub)
+                             OnShown(Of MelriLio.frm_select_job_order_mode)(
+                                      Sub(f)
+                                          Delivery(f)
+                                          If f.DialogResult <> DialogResult.OK Then f.Close()
+                                      End Sub)
+                             till.btn_job_order_mode.PerformClick()
+                         Next
+                         customer = till.lbl_customer.Text
+                     End Sub)
+        Assert.Equal({"Layla Hassan", "221", "14"}, shown)
+        Assert.Equal("Layla Hassan", customer)
+        Assert.Equal({"5,Layla Hassan,A8,221,14"}, Pos.Query("SELECT c.customer_id, c.customer_name_en, a.address_id, a.block, a.road FROM sl_customer_master c JOIN sys_address_master a ON a.objectid = c.customer_id").Rows.Cast(Of DataRow).Select(Function(r) String.Join(",", r.ItemArray)).ToArray())
+        Assert.Empty(Messages)
     End Sub
     <Fact>
     Public Sub Close_day_mails_the_sales_report_under_the_company_name()
