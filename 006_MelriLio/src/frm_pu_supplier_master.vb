@@ -243,6 +243,10 @@ Public Class frm_pu_supplier_master
         txt_cr.Text = ""
         chk_active.Checked = True
         cmb_account.SelectedValue = 0
+        ' No account has id 0, so no row is selected; but the bound list's position can't go below
+        ' its first row, and under Mono that row is selected when the position moves there from
+        ' the account shown before. Asked again, with the position already there, no row stays.
+        cmb_account.SelectedIndex = -1
         ' This loads an empty address table, so mydst.Tables("address") exists before any address
         ' is added to a new supplier.
         select_supplier(0)

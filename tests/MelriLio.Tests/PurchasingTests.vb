@@ -96,6 +96,25 @@ Public Class PurchasingTests
     End Sub
 
     <Fact>
+    Public Sub Supplier_saved_after_Clear_takes_no_account_of_the_supplier_shown_before()
+        Pos.Query("INSERT INTO acc_chart_of_account (acc_code, acc_name, acc_ar_name, acc_type_id, acc_kind_master_id, company_master_id, active) VALUES (N'2100', N'Mills payable', N'دائن', 2, 2, 1, 1), (N'2200', N'Bakery payable', N'دائن', 2, 2, 1, 1)")
+        ' Gulf Flour Mills on Mills payable, the second account listed (by name).
+        Dim mills = Supplier("Gulf Flour Mills")
+        Pos.Query("UPDATE pu_supplier_master SET account_id = 1 WHERE supplier_id = @p0", mills)
+        Dim f = OpenPage(Of frm_pu_supplier_master)(300)
+        ' Shown as Find shows the supplier picked.
+        f.select_supplier(mills)
+        f.btn_clear_record.PerformClick()
+        f.txt_supplier_name.Text = "Harbour Bakery"
+        Answer("ok")
+        f.btn_update_record.PerformClick()
+
+        Assert.Equal({"item updated successfully"}, Shown)
+        Assert.Equal("", Pos.Query("SELECT ISNULL(CONVERT(nvarchar(10), account_id), N'') FROM pu_supplier_master WHERE supplier_name_en = N'Harbour Bakery'").Rows(0)(0))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Supplier_with_a_name_another_supplier_has_is_refused()
         Supplier("Gulf Flour Mills")
         Dim f = OpenPage(Of frm_pu_supplier_master)(300)
