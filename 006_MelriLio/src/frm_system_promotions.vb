@@ -359,8 +359,9 @@ Public Class frm_system_promotions
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        ' The bound row's DataRow is deleted: Mono's grid, told to remove the row, drops only its own.
         For Each r As DataGridViewRow In dg_items.SelectedRows
-            dg_items.Rows.Remove(r)
+            r.DataBoundItem.Delete()
         Next
         dg_items.EndEdit()
         ' This drops the removed rows from Tables(1) for good, which the save loop relies on.

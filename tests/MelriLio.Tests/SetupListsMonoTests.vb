@@ -1,6 +1,6 @@
 ' Set-up pages that list a company's branches, and grids whose removed rows must stay removed (issue
-' 25 items 1 and 5): each page opened by its sys_pages.form_name behind the licence check, with the
-' one company the install makes, as a user finds it; no list is picked for it.
+' 25 items 1 and 5, issue 30 item 3): each page opened by its sys_pages.form_name behind the licence
+' check, with the one company the install makes, as a user finds it; no list is picked for it.
 
 Public Class SetupListsMonoTests
     Implements IDisposable
@@ -150,6 +150,22 @@ Public Class SetupListsMonoTests
         f.btn_update_record.PerformClick()
         Assert.Equal("Updated successfully", Said.Last())
         Assert.Equal({1}, Pos.Query("SELECT tax_id FROM sys_tax_group_details WHERE tax_group_id = 1").Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))).ToArray())
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Promotion_item_removed_stays_removed_after_save()
+        Pos.Query("INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name) VALUES (101, N'Falafel wrap', N'Falafel wrap'), (102, N'Mint tea', N'Mint tea')")
+        Pos.Query("INSERT INTO pos_promotion_header (promotion_type, from_date, to_date, from_time, to_time, disc_perc, Saturday, Sunday, Monday, Tuesday, Wednesday, Thursday, Friday) VALUES (0, '2026-01-01', '2026-12-31', 0, 1439, 25, 1, 1, 1, 1, 1, 1, 1)")
+        Pos.Query("INSERT INTO pos_promotion_items (doc_ref, item_master_id) VALUES (1, 101), (1, 102)")
+        Dim f = Pos.Open(Of MelriLio.frm_system_promotions)()
+        f.Load_Promotion("1")
+        SelectRow(f.dg_items, "item_master_en_name", "Mint tea")
+        f.Button2.PerformClick()
+        f.btn_update_record.PerformClick()
+        Assert.Equal("Promotion updated successfully", Said.Last())
+        Assert.Equal({101}, Pos.Query("SELECT item_master_id FROM pos_promotion_items WHERE doc_ref = 1").Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))).ToArray())
+        Assert.Equal({"Falafel wrap"}, Column(f.dg_items, "item_master_en_name"))
         f.Close()
     End Sub
 
