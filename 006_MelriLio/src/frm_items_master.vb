@@ -353,6 +353,12 @@ Public Class frm_items_master
 
 
             dt_price_list.AcceptChanges()
+            ' Under Mono the grid's own new row, bound to this table, loses what is typed in it:
+            ' entering it adds a blank table row, and each table row it adds gets a second grid row
+            ' with none behind it, where what is typed is not kept. So the grid adds no rows; a blank
+            ' table row stands last instead, and a value typed in it adds the next one.
+            dg_price_list.AllowUserToAddRows = False
+            dt_price_list.Rows.Add()
             dg_price_list.DataSource = dt_price_list
             If Selected_Language = "arabic" Then
                 dg_price_list.Columns("barcode").HeaderText = "سعر الصنف او الباركود"
@@ -945,20 +951,13 @@ Public Class frm_items_master
         dst_data.Tables("printers").AcceptChanges()
 
 
-        ' Under Mono the grid, entering its new row, adds two rows to dt_price_list: a blank one at
-        ' once and the one typed in, left pending (a new DataRowView) and the grid still editing a
-        ' new row. The pending row is ended; when a blank row shows that the new row was entered,
-        ' the edit is cancelled on the grid's new row (which ends that new-row editing, else the
-        ' reload hid the last size); blank rows are dropped. No AcceptChanges here: under Mono it
-        ' clears the grid's rows under its current cell, and the reload then left that removed
-        ' cell (ArgumentOutOfRangeException in OnCellLeave).
+        ' The cell being typed in is ended, the grid's current cell let go and blank rows (the last
+        ' one, kept for the next size) dropped: under Mono a row removed under the current cell,
+        ' as AcceptChanges here did, stays the current one, and the reload then stops in
+        ' OnCellLeave (ArgumentOutOfRangeException).
         dg_price_list.EndEdit()
         BindingContext(dt_price_list).EndCurrentEdit()
-        If dt_price_list.Select().Any(Function(dr) dr.ItemArray.All(Function(v) IsNull(v, "").ToString() = "")) Then
-            dg_price_list.CancelEdit()
-            dg_price_list.CurrentCell = dg_price_list.Rows(dg_price_list.NewRowIndex).Cells("barcode")
-            dg_price_list.CancelEdit()
-        End If
+        dg_price_list.CurrentCell = Nothing
         For Each dr As DataRow In dt_price_list.Select()
             If dr.ItemArray.All(Function(v) IsNull(v, "").ToString() = "") Then dt_price_list.Rows.Remove(dr)
         Next
@@ -1148,6 +1147,12 @@ Public Class frm_items_master
             mydst.RejectChanges()
         End If
 
+    End Sub
+
+    Private Sub dg_price_list_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles dg_price_list.CellValueChanged
+        ' A value typed in the table's last (blank) row adds a blank row after it for the next size
+        ' (not one ended in the grid's rows of the table a reload replaces).
+        If dg_price_list.Rows(e.RowIndex).DataBoundItem Is dt_price_list.DefaultView(dt_price_list.DefaultView.Count - 1) Then dt_price_list.Rows.Add()
     End Sub
 
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click

@@ -1,6 +1,7 @@
-' Items screen under Mono (issue 25 item 6): a size and its prices typed into the price grid's new
-' row as a user types them, then Save. The screen opened as frm_backoffice opens a page, by its
-' sys_pages.form_name from the POS assembly, behind the licence check (PosBehindLicence).
+' Items screen under Mono (issue 25 item 6, issue 30 item 4): two sizes and their prices typed into
+' the price grid's last (blank) row as a user types them, then Save. The screen opened as
+' frm_backoffice opens a page, by its sys_pages.form_name from the POS assembly, behind the licence
+' check (PosBehindLicence).
 Public Class ItemsSaveMonoTests
     Implements IDisposable
 
@@ -30,31 +31,35 @@ INSERT INTO inv_price_list_master (price_list_master_id, price_list_type_id, pri
     End Sub
 
     <Fact>
-    Public Sub Size_typed_in_the_price_grid_is_saved_without_a_message_and_shown_after_the_save()
+    Public Sub Two_sizes_typed_in_the_price_grid_are_saved_without_a_message_and_shown_after_the_save()
         Dim name = Pos.Query("SELECT form_name FROM sys_pages WHERE form_name = N'frm_items_master' AND parent_page_id IN (2, 3)").Rows(0)(0)
         Dim f = DirectCast(GetType(MelriLio.frmsplash).Assembly.CreateInstance("MelriLio." & CStr(name)), MelriLio.frm_items_master)
         f.Show()
         Application.DoEvents()
         f.txt_item_name.Text = "Cheese Burger"
         Dim g = f.dg_price_list
-        ' The size typed in the new row, the prices in the row it shows in, then a click on the new
-        ' row below (a price cell), and Save.
-        Click(g, "barcode", g.NewRowIndex)
-        g.EditingControl.Text = "Large"
-        Dim row = g.CurrentCell.RowIndex
-        For Each price In {"Dine In|12.5", "Delivery|14"}
-            Click(g, price.Split("|"c)(0), row)
-            g.EditingControl.Text = price.Split("|"c)(1)
+        ' Each size typed in the grid's last row, its prices in the row it shows in; then a click on
+        ' the last row below (a price cell), and Save.
+        For Each size In {"Large|12.5|14", "Small|9|10.5"}
+            Dim v = size.Split("|"c)
+            Click(g, "barcode", g.Rows.Count - 1)
+            g.EditingControl.Text = v(0)
+            Dim row = g.CurrentCell.RowIndex
+            Click(g, "Dine In", row)
+            g.EditingControl.Text = v(1)
+            Click(g, "Delivery", row)
+            g.EditingControl.Text = v(2)
         Next
-        Click(g, "Dine In", g.NewRowIndex)
+        Click(g, "Dine In", g.Rows.Count - 1)
         f.btn_update_record.PerformClick()
         Application.DoEvents()
 
         Assert.Equal({"item updated successfully"}, Said)
-        Assert.Equal({"Large|1|12.500", "Large|2|14.000"},
-                     Pos.Query("SELECT b.barcode, p.price_list_master_id, p.sales_price FROM inv_item_price_list p LEFT JOIN inv_barcode_master b ON b.barcode_master_id = p.barcode_master_id ORDER BY p.price_list_master_id").Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)).ToArray())
-        Assert.Equal({"Large|12.500|14.000"},
-                     g.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) r.Cells("barcode").Value.ToString() & "|" & r.Cells("Dine In").Value.ToString() & "|" & r.Cells("Delivery").Value.ToString()).ToArray())
+        Assert.Equal({"Large|1|12.500", "Large|2|14.000", "Small|1|9.000", "Small|2|10.500"},
+                     Pos.Query("SELECT b.barcode, p.price_list_master_id, p.sales_price FROM inv_item_price_list p LEFT JOIN inv_barcode_master b ON b.barcode_master_id = p.barcode_master_id ORDER BY b.barcode, p.price_list_master_id").Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)).ToArray())
+        ' Both sizes, and the blank row for the next one.
+        Assert.Equal({"Large|12.500|14.000", "Small|9.000|10.500", "||"},
+                     g.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("barcode").Value.ToString() & "|" & r.Cells("Dine In").Value.ToString() & "|" & r.Cells("Delivery").Value.ToString()).ToArray())
         f.Close()
     End Sub
 
