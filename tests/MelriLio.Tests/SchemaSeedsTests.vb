@@ -153,7 +153,7 @@ Public Class SchemaSeedsTests
 
         Assert.Contains("Last Update On", Find(Of RichTextBox)(f, "RichTextBox1").Text)
         Assert.Empty(Messages)
-        Assert.Equal({"Main"}, OnBranch(db, "SELECT branch_master_en_name FROM sys_branch_master WHERE branch_master_id = 1"))
+        Assert.Equal({"1|Main", "2|Second"}, OnBranch(db, "SELECT branch_master_id, branch_master_en_name FROM sys_branch_master ORDER BY branch_master_id"))
         Assert.Equal({"Bowl"}, OnBranch(db, "SELECT unit_master_en_name FROM inv_unit_master WHERE unit_master_id = 50"))
         Assert.Equal({"Soups"}, OnBranch(db, "SELECT specifications_en_name FROM inv_specifications_master WHERE specifications_id = 20"))
         Assert.Equal({"Delivery|Delivery prices"}, OnBranch(db, "SELECT t.price_list_type_en_name, m.price_list_master_en_name FROM inv_price_list_master m INNER JOIN inv_price_list_types t ON t.price_list_type_id = m.price_list_type_id WHERE m.price_list_master_id = 5"))
