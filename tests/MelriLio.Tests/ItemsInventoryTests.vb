@@ -45,11 +45,11 @@ Public Class ItemsInventoryTests
         Return Pos.Query(text, values).Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray.Select(Function(v) v.ToString()))).ToArray()
     End Function
 
-    ''' <summary>Two price lists of branch 1 (Dine In, Delivery) and a menu group Burgers under Food.</summary>
+    ''' <summary>Two price lists of branch 1 (Dine In, Delivery) and a menu group Burgers under the seeded root (1, Menu).</summary>
     Private Sub PriceListsAndGroups()
         Pos.Query("INSERT INTO inv_price_list_types (price_list_type_id, price_list_type_en_name, active) VALUES (1, N'Sales', 1);
 INSERT INTO inv_price_list_master (price_list_master_id, price_list_type_id, price_list_master_en_name, price_list_master_ar_name, active) VALUES (1, 1, N'Dine In', N'Dine In', 1), (2, 1, N'Delivery', N'Delivery', 1);
-INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, active, sort) VALUES (1, NULL, N'Food', 1, 1), (2, 1, N'Burgers', 1, 1)")
+INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, active, sort) VALUES (2, 1, N'Burgers', 1, 1)")
     End Sub
 
     <Fact>
@@ -208,8 +208,7 @@ INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) V
 
     <Fact>
     Public Sub Menu_group_is_added_under_its_parent_with_its_cost_centre()
-        Pos.Query("INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, active, sort) VALUES (1, NULL, N'Food', 1, 1);
-INSERT INTO sys_cost_center_master (cost_center_master_en_name, active) VALUES (N'Kitchen', 1)")
+        Pos.Query("INSERT INTO sys_cost_center_master (cost_center_master_en_name, active) VALUES (N'Kitchen', 1)")
         Dim f = Open(Of MelriLio.frm_menu_category)()
         f.txt_specific_name.Text = "Pizza"
         f.txt_other_name.Text = "بيتزا"
@@ -392,7 +391,7 @@ EXEC update_inv_transfere_details 0, @id, 10, @ref, 1, 1, N'1001', 1, 1, 0, 8, 1
     <Fact>
     Public Sub Close_store_count_keeps_the_difference_from_the_book_stock_and_is_printed()
         FlourInTheMainStore()
-        Pos.Query("INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, active, sort) VALUES (1, NULL, N'Food', 1, 1), (2, 1, N'Dry Goods', 1, 1);
+        Pos.Query("INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, active, sort) VALUES (2, 1, N'Dry Goods', 1, 1);
 INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) VALUES (1, 2);
 UPDATE inv_item_master SET group_id = 2;
 INSERT INTO inv_item_price_list (price_list_master_id, item_master_id, barcode_master_id, barcode, sales_price) VALUES (1, 1, 1, N'1001', 3)")
@@ -700,7 +699,7 @@ INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) V
     <Fact>
     Public Sub Close_store_keypad_refuses_a_count_that_is_not_a_number_or_is_negative()
         FlourInTheMainStore()
-        Pos.Query("INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, active, sort) VALUES (1, NULL, N'Food', 1, 1), (2, 1, N'Dry Goods', 1, 1);
+        Pos.Query("INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, active, sort) VALUES (2, 1, N'Dry Goods', 1, 1);
 INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) VALUES (1, 2)")
         Dim f = Open(Of MelriLio.frm_close_store)()
         f.cmb_inventory.SelectedValue = 1

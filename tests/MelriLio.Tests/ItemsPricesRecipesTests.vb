@@ -145,7 +145,7 @@ INSERT INTO inv_item_price_list (item_master_id, barcode_master_id, barcode, pri
 
     <Fact>
     Public Sub Items_are_exported_to_a_sheet_of_one_row_a_price()
-        Pos.Query("INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, active, sort) VALUES (1, NULL, N'Food', 1, 1), (2, 1, N'Burgers', 1, 1);
+        Pos.Query("INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, active, sort) VALUES (2, 1, N'Burgers', 1, 1);
 UPDATE inv_item_master SET group_id = 2 WHERE item_master_id = 1")
         Dim sheet = IO.Path.Combine(IO.Path.GetTempPath(), "menu-" & Guid.NewGuid().ToString("N") & ".xls")
         Dim f = Open(Of MelriLio.frm_items_master)()
@@ -161,7 +161,7 @@ UPDATE inv_item_master SET group_id = 2 WHERE item_master_id = 1")
 
     <Fact>
     Public Sub Items_sheet_is_imported_its_items_groups_sizes_and_prices_saved()
-        Pos.Query("INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, active, sort) VALUES (1, NULL, N'Food', 1, 1), (2, 1, N'Burgers', 1, 1);
+        Pos.Query("INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, active, sort) VALUES (2, 1, N'Burgers', 1, 1);
 UPDATE inv_item_master SET group_id = 2 WHERE item_master_id = 1")
         ' The sheet as the export writes it, edited: the burger's price changed, an item of a new group added.
         Dim sheet = IO.Path.Combine(IO.Path.GetTempPath(), "menu-" & Guid.NewGuid().ToString("N") & ".xls")

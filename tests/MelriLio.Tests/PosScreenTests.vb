@@ -37,7 +37,7 @@ Public Class PosScreenTests
             INSERT INTO sys_tax_master (tax_en_name, tax_ar_name, percentage) VALUES (N'VAT', N'VAT', 15);
             INSERT INTO sys_tax_group_master (tax_group_id, tax_group_en_name, tax_group_ar_name) VALUES (1, N'VAT 15', N'VAT 15');
             INSERT INTO sys_tax_group_details (tax_group_id, tax_id) VALUES (1, 1);
-            INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, specifications_ar_name, sort) VALUES (11, 0, N'Sandwiches', N'Sandwiches', 1);
+            INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, specifications_ar_name, sort) VALUES (11, 1, N'Sandwiches', N'Sandwiches', 1);
             INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, tax_group_id, vat_mode) VALUES (101, N'Falafel wrap', N'Falafel wrap', 1, 1, 1), (102, N'Mint tea', N'Mint tea', 1, 0, 0);
             INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) VALUES (101, 11), (102, 11);
             INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, barcode_name, unit_master_id, factor) VALUES (1, 101, N'6001', N'', 1, 1), (2, 102, N'6002', N'', 1, 1);

@@ -82,8 +82,8 @@ Public Class SetupListsMonoTests
 
     <Fact>
     Public Sub Call_centre_branch_menu_opens_on_the_branch_with_its_groups()
-        Pos.Query("INSERT INTO inv_specifications_master (specifications_id, specifications_en_name, specifications_ar_name, active, sort) VALUES (1, 'Burgers', 'Burgers', 1, 1)")
-        Pos.Query("INSERT INTO sys_call_centre_branch_menu (branch_master_id, specifications_id) VALUES (1, 1)")
+        Pos.Query("INSERT INTO inv_specifications_master (specifications_id, specifications_en_name, specifications_ar_name, active, sort) VALUES (2, 'Burgers', 'Burgers', 1, 1)")
+        Pos.Query("INSERT INTO sys_call_centre_branch_menu (branch_master_id, specifications_id) VALUES (1, 2)")
         Dim f = Pos.Open(Of MelriLio.frm_call_centre_branch_menue)()
         Assert.Equal(1, CInt(f.cmb_branches.SelectedValue))
         Assert.Equal({"Burgers"}, Column(f.DataGridView1, "specifications_en_name"))

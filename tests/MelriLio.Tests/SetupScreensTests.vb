@@ -736,14 +736,14 @@ Public Class SetupScreensTests
 
     <Fact>
     Public Sub Call_centre_branch_menu_takes_the_groups_checked_and_drops_one()
-        Pos.Query("INSERT INTO inv_specifications_master (specifications_id, specifications_en_name, specifications_ar_name, active, sort) VALUES (1, 'Burgers', 'Burgers', 1, 1), (2, 'Drinks', 'Drinks', 1, 2)")
+        Pos.Query("INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, specifications_ar_name, active, sort) VALUES (2, 1, 'Burgers', 'Burgers', 1, 1), (3, 1, 'Drinks', 'Drinks', 1, 2)")
         Dim f = Pos.Open(Of MelriLio.frm_call_centre_branch_menue)()
         Pick(f.cmb_company, 1)
         Pick(f.cmb_branches, 1)
         WhenOpen(Function(x) TypeOf x Is MelriLio.frm_load_pos_groups,
                  Sub(x)
                      Dim d = DirectCast(x, MelriLio.frm_load_pos_groups)
-                     For Each n As TreeNode In d.TreeView1.Nodes
+                     For Each n As TreeNode In d.TreeView1.Nodes(0).Nodes
                          n.Checked = True
                      Next
                      d.Button1.PerformClick()
@@ -967,7 +967,7 @@ Public Class SetupScreensTests
 
     <Fact>
     Public Sub Kitchen_printer_prints_the_groups_checked_and_drops_one()
-        Pos.Query("INSERT INTO inv_specifications_master (specifications_id, specifications_en_name, specifications_ar_name, active, sort) VALUES (1, 'Burgers', 'Burgers', 1, 1), (2, 'Drinks', 'Drinks', 1, 2)")
+        Pos.Query("INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, specifications_ar_name, active, sort) VALUES (2, 1, 'Burgers', 'Burgers', 1, 1), (3, 1, 'Drinks', 'Drinks', 1, 2)")
         Pos.Query("INSERT INTO pos_kitchen_printer_master (pos_kitchen_printer_name, pos_kitchen_printer_path, branch_master_id) VALUES ('Grill', 'GrillPrinter', 1)")
         Dim f = Pos.Open(Of MelriLio.frm_pos_kitchen_printer_master)()
         Pick(f.cmb_company, 1)
@@ -976,7 +976,7 @@ Public Class SetupScreensTests
         WhenOpen(Function(x) TypeOf x Is MelriLio.frm_load_pos_groups,
                  Sub(x)
                      Dim d = DirectCast(x, MelriLio.frm_load_pos_groups)
-                     For Each n As TreeNode In d.TreeView1.Nodes
+                     For Each n As TreeNode In d.TreeView1.Nodes(0).Nodes
                          n.Checked = True
                      Next
                      d.Button1.PerformClick()
