@@ -397,12 +397,9 @@ err:
                         balance_clear.txt_total_bill.Text = frm_collection.txt_total_bill.Text
 
                         Dim dst As DataSet = frm_collection.dst_job_order
-                        ' The balance form fades on a background thread, so the submit below goes
-                        ' ahead without waiting for it. Being a background thread, it does not
-                        ' keep the process alive.
-                        Dim th As New Thread(AddressOf balance_clear.FadeOut)
-                        th.IsBackground = True
-                        th.Start()
+                        ' The balance form shows without waiting (Mono serves no message loop on a
+                        ' second thread), so the submit below goes ahead.
+                        balance_clear.FadeOut()
                         Dim connection As SqlConnection = conn.Get_Connection
                         Dim status As Submit_status = submit_job_order(connection, dst, txt_total_bill.Text, IsNull(btn_service_charge.Text, 0), pos_job_order_type_id.Sales_order, open_drawer_master_id, False, Nothing, False, SubmitMode.None)
                         If status.Status = True Then

@@ -1,6 +1,7 @@
 ' Dialogs of the till and the back office that stopped under Mono's WinForms (issue 25): a modal
 ' dialog that ended with Dispose() (its loop never ended: the screen under it stayed disabled), the
-' drawer dialogs' hidden amounts grid, the items screen's Save and the recipe's second ingredient.
+' drawer dialogs' hidden amounts grid, the items screen's Save and the recipe's second ingredient;
+' the balance box after a payment (issue 30), which ran on a second thread's loop, clicked for real.
 ' Behind the licence check (PosBehindLicence), through the till (PosTill) or the back-office page.
 Imports System.Reflection
 
@@ -126,6 +127,66 @@ Public Class DialogsMonoTests
                      End Sub)
         Assert.True(shown)
         Assert.Equal(95D, CDec(Pos.Query("SELECT declare_cash FROM pos_drawer_summary WHERE open_drawer_master_id = 1").Rows(0)(0)))
+        Assert.Empty(Messages)
+    End Sub
+
+    ''' <summary>A real mouse click (xdotool) at this point of the screen.</summary>
+    Private Shared Sub Click(at As Drawing.Point)
+        Process.Start("xdotool", $"mousemove {at.X} {at.Y} click 1").WaitForExit(10000)
+    End Sub
+
+    ''' <summary>Pumps events until done holds (at most 30 s); whether it holds.</summary>
+    Private Shared Function WaitFor(done As Func(Of Boolean)) As Boolean
+        Dim until = Now.AddSeconds(30)
+        Do Until done() OrElse Now > until
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        Loop
+        Return done()
+    End Function
+
+    <Fact>
+    Public Sub The_balance_box_after_a_payment_closes_on_a_click_and_on_its_timer_and_the_till_takes_clicks_again()
+        Pos.Query("INSERT INTO sys_pos_parameter_value (sys_pos_id, branch_master_id, company_master_id, sys_parameter_id, value) VALUES (1, 1, 1, 27, N'1');
+            INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name) VALUES (1, N'Piece', N'Piece');
+            INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, tax_group_id, vat_mode) VALUES (101, N'Falafel wrap', N'Falafel wrap', 1, 0, 0);
+            INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, barcode_name, unit_master_id, factor) VALUES (1, 101, N'6001', N'', 1, 1);
+            INSERT INTO inv_item_price_list (item_master_id, barcode_master_id, price_list_master_id, barcode, unit_master_id, factor, sales_price, net_price) VALUES (101, 1, 1, N'6001', 1, 1, 7.7, 7.7)")
+        Dim shown As New List(Of String), done As New List(Of Boolean), reached As Boolean
+        OnTill(100D, Sub(till)
+                         For Each byTimer In {False, True}
+                             ' A 7.700 bill, paid 10 (Save).
+                             till.txt_barcode.Text = "6001"
+                             till.Button26.PerformClick()
+                             WhenOpen(Function(f) TypeOf f Is MelriLio.frm_pos_job_payment AndAlso CBool(GetType(Form).GetField("shown_raised", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)),
+                                      Sub(f)
+                                          Find(Of TextBox)(f, "txt_collect").Text = "10"
+                                          Find(Of Button)(f, "btn_save").PerformClick()
+                                      End Sub)
+                             till.Run_Function(7)
+                             Dim box = Application.OpenForms.OfType(Of MelriLio.frm_payment_balance)().Single()
+                             shown.Add(box.txt_total_bill.Text & " " & box.txt_paid.Text & " " & box.txt_balance_due.Text)
+                             If byTimer Then
+                                 ' Its 50 s, made short; then a click where the box was goes to the till under it.
+                                 Dim middle = box.PointToScreen(New Drawing.Point(box.ClientSize.Width \ 2, box.ClientSize.Height \ 2))
+                                 box.Timer1.Interval = 500
+                                 done.Add(WaitFor(Function() box.IsDisposed))
+                                 Dim c As Control = till
+                                 Do While c.GetChildAtPoint(c.PointToClient(middle)) IsNot Nothing
+                                     c = c.GetChildAtPoint(c.PointToClient(middle))
+                                 Loop
+                                 AddHandler c.MouseDown, Sub() reached = True
+                                 Click(middle)
+                                 done.Add(WaitFor(Function() reached))
+                             Else
+                                 ' A click on its "Total Bill" label.
+                                 Click(box.Label1.PointToScreen(New Drawing.Point(10, 10)))
+                                 done.Add(WaitFor(Function() box.IsDisposed))
+                             End If
+                         Next
+                     End Sub)
+        Assert.Equal({"7.700 10.000 2.300", "7.700 10.000 2.300"}, shown)
+        Assert.Equal({True, True, True}, done)
         Assert.Empty(Messages)
     End Sub
 End Class
