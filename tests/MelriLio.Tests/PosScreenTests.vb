@@ -72,7 +72,7 @@ Public Class PosScreenTests
                                    Next
                                    For Each f In Application.OpenForms.OfType(Of MelriLio.frm_payment_balance)().Where(Function(x) x.Visible AndAlso x.Tag Is Nothing).ToList()
                                        f.Tag = "clicked"
-                                       ' It runs its own message loop on another thread (FadeOut): the click goes there.
+                                       ' The box FadeOut shows without waiting: a click on it closes it.
                                        f.Invoke(Sub()
                                                     Balance = f.txt_total_bill.Text & " " & f.txt_paid.Text & " " & f.txt_balance_due.Text
                                                     f.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
