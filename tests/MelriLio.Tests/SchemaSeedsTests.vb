@@ -44,22 +44,26 @@ Public Class SchemaSeedsTests
     End Function
 
     ''' <summary>
-    ''' The menu, made after the first login: the root "Menu", named the branch's menu-group root
-    ''' (parameter 14), with the group "Sandwiches" under it. The cashier logs in again (the menu is
-    ''' read at login).
+    ''' The menu as a new install's user makes it: the group "Sandwiches" saved on Menu Groups under
+    ''' the parent it offers, the seeded root that parameter 14 names, and the items of Menu filed
+    ''' under the group. The cashier logs in again.
     ''' </summary>
     Private Sub Menu()
+        Dim f = DirectCast(OpenPage("frm_menu_category"), MelriLio.frm_menu_category)
+        f.txt_specific_name.Text = "Sandwiches"
+        f.ToolStripButton2.PerformClick()
+        f.Close()
+        Assert.Equal({"Successfully inserted record"}, Messages)
+        Messages.Clear()
         Pos.Query("INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name) VALUES (1, N'Piece', N'Piece');
-            INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, specifications_ar_name, sort) VALUES (10, NULL, N'Menu', N'Menu', 1), (11, 10, N'Sandwiches', N'Sandwiches', 1);
-            UPDATE sys_parameter_value SET value = N'10' WHERE branch_master_id = 1 AND sys_parameter_id = 14;
             INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, tax_group_id, vat_mode) VALUES (101, N'Falafel wrap', N'Falafel wrap', 1, 0, 0), (102, N'Mint tea', N'Mint tea', 1, 0, 0);
-            INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) VALUES (101, 11), (102, 11);
+            INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) SELECT item_master_id, (SELECT specifications_id FROM inv_specifications_master WHERE specifications_en_name = N'Sandwiches') FROM inv_item_master;
             INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, barcode_name, unit_master_id, factor) VALUES (1, 101, N'6001', N'', 1, 1), (2, 102, N'6002', N'', 1, 1);
             INSERT INTO inv_item_price_list (item_master_id, barcode_master_id, price_list_master_id, barcode, unit_master_id, factor, sales_price, net_price) VALUES (101, 1, 1, N'6001', 1, 1, 10, 10), (102, 2, 1, N'6002', 1, 1, 4, 4);
             INSERT INTO sys_pos_parameter_value (sys_pos_id, branch_master_id, company_master_id, sys_parameter_id, value) VALUES (1, 1, 1, 27, N'1');")
-        WhenOpen(Function(f) TypeOf f Is MelriLio.frm_login, Sub(f)
-                                                                Find(Of TextBox)(f, "txt_password").Text = PosBehindLicence.Password
-                                                                Find(Of Button)(f, "btn_ok").PerformClick()
+        WhenOpen(Function(l) TypeOf l Is MelriLio.frm_login, Sub(l)
+                                                                Find(Of TextBox)(l, "txt_password").Text = PosBehindLicence.Password
+                                                                Find(Of Button)(l, "btn_ok").PerformClick()
                                                             End Sub)
         MelriLio.My.MyProject.Forms.frmsplash.Login()
     End Sub
@@ -203,34 +207,9 @@ Public Class SchemaSeedsTests
         Assert.Empty(Messages)
     End Sub
 
-    ''' <summary>
-    ''' The menu as a new install's user makes it: the group "Sandwiches" saved on Menu Groups under
-    ''' the parent it offers, the seeded root that parameter 14 names, and the items of Menu filed
-    ''' under the group. The cashier logs in again.
-    ''' </summary>
-    Private Sub MenuUnderTheSeededRoot()
-        Dim f = DirectCast(OpenPage("frm_menu_category"), MelriLio.frm_menu_category)
-        f.txt_specific_name.Text = "Sandwiches"
-        f.ToolStripButton2.PerformClick()
-        f.Close()
-        Assert.Equal({"Successfully inserted record"}, Messages)
-        Messages.Clear()
-        Pos.Query("INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name) VALUES (1, N'Piece', N'Piece');
-            INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, tax_group_id, vat_mode) VALUES (101, N'Falafel wrap', N'Falafel wrap', 1, 0, 0), (102, N'Mint tea', N'Mint tea', 1, 0, 0);
-            INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) SELECT item_master_id, (SELECT specifications_id FROM inv_specifications_master WHERE specifications_en_name = N'Sandwiches') FROM inv_item_master;
-            INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, barcode_name, unit_master_id, factor) VALUES (1, 101, N'6001', N'', 1, 1), (2, 102, N'6002', N'', 1, 1);
-            INSERT INTO inv_item_price_list (item_master_id, barcode_master_id, price_list_master_id, barcode, unit_master_id, factor, sales_price, net_price) VALUES (101, 1, 1, N'6001', 1, 1, 10, 10), (102, 2, 1, N'6002', 1, 1, 4, 4);
-            INSERT INTO sys_pos_parameter_value (sys_pos_id, branch_master_id, company_master_id, sys_parameter_id, value) VALUES (1, 1, 1, 27, N'1');")
-        WhenOpen(Function(l) TypeOf l Is MelriLio.frm_login, Sub(l)
-                                                                Find(Of TextBox)(l, "txt_password").Text = PosBehindLicence.Password
-                                                                Find(Of Button)(l, "btn_ok").PerformClick()
-                                                            End Sub)
-        MelriLio.My.MyProject.Forms.frmsplash.Login()
-    End Sub
-
     <Fact>
     Public Sub The_pos_screen_shows_the_menu_groups_and_their_items_with_the_seeded_menu_type()
-        MenuUnderTheSeededRoot()
+        Menu()
         Dim groups As String() = Nothing, shown As String() = Nothing
         OnPos(Sub(p)
                   groups = Buttons(p.Usr_menu_groups.Pos_menu_button1).Select(Function(r) CStr(r("specifications_en_name"))).ToArray()
