@@ -135,16 +135,6 @@ Public Class DialogsMonoTests
         Process.Start("xdotool", $"mousemove {at.X} {at.Y} click 1").WaitForExit(10000)
     End Sub
 
-    ''' <summary>Pumps events until done holds (at most 30 s); whether it holds.</summary>
-    Private Shared Function WaitFor(done As Func(Of Boolean)) As Boolean
-        Dim until = Now.AddSeconds(30)
-        Do Until done() OrElse Now > until
-            Application.DoEvents()
-            Threading.Thread.Sleep(50)
-        Loop
-        Return done()
-    End Function
-
     <Fact>
     Public Sub The_balance_box_after_a_payment_closes_on_a_click_and_on_its_timer_and_the_till_takes_clicks_again()
         Pos.Query("INSERT INTO sys_pos_parameter_value (sys_pos_id, branch_master_id, company_master_id, sys_parameter_id, value) VALUES (1, 1, 1, 27, N'1');

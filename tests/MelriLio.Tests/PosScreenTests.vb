@@ -834,12 +834,7 @@ Public Class PosScreenTests
     End Sub
 
     Private Sub WaitFor(cond As Func(Of Boolean))
-        Dim until = Now.AddSeconds(30)
-        Do Until cond() OrElse Now > until
-            Application.DoEvents()
-            Threading.Thread.Sleep(50)
-        Loop
-        Assert.True(cond())
+        Assert.True(FormDriver.WaitFor(cond))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

@@ -41,4 +41,14 @@ Module FormDriver
         WhenOpen(Function(f) f.GetType().Name = "MessageBoxForm",
                  Sub(f) f.Controls.Cast(Of Control)().OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = answer).PerformClick())
     End Sub
+
+    ''' <summary>Pumps events until done holds (at most 30 s); whether it holds.</summary>
+    Function WaitFor(done As Func(Of Boolean)) As Boolean
+        Dim until = Now.AddSeconds(30)
+        Do Until done() OrElse Now > until
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        Loop
+        Return done()
+    End Function
 End Module
