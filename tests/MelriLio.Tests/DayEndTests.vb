@@ -14,7 +14,15 @@ Public Class DayEndTests
 
     Public Sub New()
         AddHandler Boxes.Tick, Sub()
-                                   For Each f In Application.OpenForms.OfType(Of MelriLio.frmmessage)().Where(Function(x) x.Visible).ToList()
+                                   ' Close Day's mail thread shows its box from that thread: the forms list may change
+                                   ' while it is read here, and is read again on the next tick.
+                                   Dim shown As List(Of MelriLio.frmmessage)
+                                   Try
+                                       shown = Application.OpenForms.OfType(Of MelriLio.frmmessage)().Where(Function(x) x.Visible).ToList()
+                                   Catch ex As InvalidOperationException
+                                       Return
+                                   End Try
+                                   For Each f In shown
                                        SyncLock Said
                                            Said.Add(f.LinkLabel1.Text)
                                        End SyncLock
