@@ -232,7 +232,11 @@ Public Class frm_sl_customer_master
         txt_other_name.Text = ""
         txt_cr.Text = ""
         chk_active.Checked = True
-        ' The list is bound: no account is no row selected (a bound list takes no Nothing).
+        ' The list is bound: no account is no row selected (a bound list takes no Nothing). No
+        ' account has id 0, but the list's position can't go below its first row, and under Mono
+        ' that row is selected when the position moves there from the account shown before (as -1
+        ' alone moves it). Asked for -1 with the position already there, no row stays.
+        cmb_account.SelectedValue = 0
         cmb_account.SelectedIndex = -1
 
         ' This loads an empty address table so that addresses can be added before the customer is

@@ -405,6 +405,25 @@ Public Class PurchasingTests
     End Sub
 
     <Fact>
+    Public Sub Sales_customer_saved_after_Clear_takes_no_account_of_the_customer_shown_before()
+        Pos.Query("INSERT INTO acc_chart_of_account (acc_code, acc_name, acc_ar_name, acc_type_id, acc_kind_master_id, company_master_id, active) VALUES (N'1200', N'Marina receivable', N'مدين', 2, 3, 1, 1), (N'1300', N'Harbour receivable', N'مدين', 2, 3, 1, 1)")
+        ' Marina Cafe on Marina receivable, the second account listed (by name).
+        Pos.Query("INSERT INTO sl_customer_master (customer_id, customer_name_en, customer_name_ar, active, account_id) VALUES (1, N'Marina Cafe', N'Marina Cafe', 1, 1)")
+        Dim f = OpenPage(Of frm_sl_customer_master)(310)
+        ' Shown as Find shows the customer picked.
+        f.select_customer(1)
+        f.btn_clear_record.PerformClick()
+        Assert.Equal(-1, f.cmb_account.SelectedIndex)
+        f.txt_customer_name.Text = "Harbour Kitchen"
+        Answer("ok")
+        f.btn_update_record.PerformClick()
+
+        Assert.Equal({"item updated successfully"}, Shown)
+        Assert.Equal("", Pos.Query("SELECT ISNULL(CONVERT(nvarchar(10), account_id), N'') FROM sl_customer_master WHERE customer_name_en = N'Harbour Kitchen'").Rows(0)(0))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Invoice_of_a_credit_supplier_paid_in_part_puts_the_rest_on_its_account()
         StockItems()
         Accounts()
