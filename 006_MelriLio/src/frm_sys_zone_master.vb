@@ -191,7 +191,8 @@ Public Class frm_sys_zone_master
             cmb_menu.DisplayMember = "price_list_master_en_name"
 
             cmb_menu.ValueMember = "price_list_master_id"
-            ' Binding the branch list raises SelectedValueChanged, which loads the city grid.
+            ' Binding the branch list loads the city grid: setting its ValueMember raises
+            ' SelectedValueChanged on .NET, ValueMemberChanged on Mono.
             load_sys_branch_master(company_master_id)
 
         End If
@@ -212,7 +213,7 @@ Public Class frm_sys_zone_master
 
     End Sub
 
-    Private Sub cmb_branches_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_branches.SelectedValueChanged
+    Private Sub cmb_branches_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_branches.SelectedValueChanged, cmb_branches.ValueMemberChanged
         ' DataSource is set before ValueMember, so the first events can carry a DataRowView
         ' instead of an id. This check skips those.
         If IsNumeric(cmb_branches.SelectedValue) Then

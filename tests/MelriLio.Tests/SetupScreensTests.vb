@@ -418,15 +418,18 @@ Public Class SetupScreensTests
     Public Sub Delivery_zone_takes_the_picked_cities_with_their_service_charge()
         Pos.Query("INSERT INTO sys_city_master (city_id, city_en_name, city_ar_name) VALUES (1, 'Riffa', 'Riffa'), (2, 'Sitra', 'Sitra')")
         Dim riffa = Pos.Query("SELECT city_id FROM sys_city_master WHERE city_en_name = 'Riffa'").Rows(0)(0)
+        ' One branch: the grid is filled as the page opens, with no branch picked again.
         Dim f = Pos.Open(Of MelriLio.frm_sys_zone_master)()
-        Pick(f.cmb_branches, 1)
         Dim r = f.dg_city.Rows(RowOf(f.dg_city, "city_id", riffa))
         r.Cells("Select").Value = True
         r.Cells("srv_percentage").Value = 10
         f.btn_update_record.PerformClick()
         Assert.Equal({CInt(riffa)}, Pos.Query("SELECT city_id FROM sys_delivery_zone_master WHERE branch_master_id = 1").Rows.Cast(Of DataRow).Select(Function(x) CInt(x(0))).ToArray())
         Assert.Equal(10D, CDec(Pos.Query("SELECT srv_percentage FROM sys_city_master WHERE city_id = @p0", riffa).Rows(0)(0)))
-        Assert.True(CBool(f.dg_city.Rows(RowOf(f.dg_city, "city_id", riffa)).Cells("Select").Value))
+        f.Close()
+        f = Pos.Open(Of MelriLio.frm_sys_zone_master)()
+        r = f.dg_city.Rows(RowOf(f.dg_city, "city_id", riffa))
+        Assert.Equal({"True", "10"}, {CStr(r.Cells("Select").Value), CDec(r.Cells("srv_percentage").Value).ToString("0.##")})
         f.Close()
     End Sub
 
