@@ -881,9 +881,11 @@ Public Class frm_pos_customer_master
 
     End Sub
 
-    Private Sub cmb_full_address_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmb_full_address.SelectedIndexChanged
+    Private Sub cmb_full_address_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmb_full_address.SelectedIndexChanged, cmb_full_address.ValueMemberChanged
         ' When DataSource is set before ValueMember, SelectedValue returns the whole DataRowView.
-        ' That case is skipped so the field only ever holds an address id.
+        ' That case is skipped so the field only ever holds an address id. Hence ValueMemberChanged
+        ' too: else, when Find_Customer's address is the first row, the field keeps the 0 that
+        ' txt_mobile's lookup set, and Load puts the address on the default city.
         If Not TypeOf cmb_full_address.SelectedValue Is DataRowView Then
             If cmb_full_address.SelectedValue IsNot Nothing Then
                 ' Writes the field, not the property, because the property setter would assign

@@ -1,5 +1,5 @@
 ' Issue 27, items 7-11: the customer screen's keypad for a missing block number, the Close Day sales
-' mail's company and the Mail Settings page; issue 30, item 2: the customer screen opened again on an
+' mail's company and the Mail Settings page; issues 30, item 2, and 34, item 4: the customer screen opened again on an
 ' order that has a customer. Each screen is opened as the program opens it: from the
 ' till (PosTill) or as frm_backoffice opens a page (by its sys_pages.form_name, from the POS
 ' assembly), behind the licence check.
@@ -74,9 +74,9 @@ Public Class PosMailSlipsTests
     End Sub
     <Fact>
     Public Sub Customer_screen_reopened_on_an_order_shows_its_customer_and_Delivery_keeps_them()
-        ' Layla Hassan at her address; a delivery city, the branch's default (25), the delivery mode (22).
-        Pos.Query("INSERT INTO sys_city_master (city_id, city_en_name, city_ar_name, branch_master_id, srv_amount, srv_percentage) VALUES (1, N'Manama', N'Manama', 1, 0, 0); INSERT INTO sys_parameter_value (company_master_id, branch_master_id, sys_parameter_id, value) VALUES (1, 1, 25, N'1'), (1, 1, 22, N'2');" &
-                  "INSERT INTO sl_customer_master (customer_id, customer_name_en, customer_name_ar) VALUES (N'5', N'Layla Hassan', N'Layla Hassan'); INSERT INTO sys_address_master (address_id, objectid, address_type_id, city_id, block, road, mobile, modifiy_date) VALUES (N'A8', N'5', 1, 1, N'221', N'14', N'36005566', GETDATE())")
+        ' Layla Hassan at her address in Riffa; the branch's default delivery city (25) is Manama; the delivery mode (22).
+        Pos.Query("INSERT INTO sys_city_master (city_id, city_en_name, city_ar_name, branch_master_id, srv_amount, srv_percentage) VALUES (1, N'Manama', N'Manama', 1, 0, 0), (2, N'Riffa', N'Riffa', 1, 0, 0); INSERT INTO sys_parameter_value (company_master_id, branch_master_id, sys_parameter_id, value) VALUES (1, 1, 25, N'1'), (1, 1, 22, N'2');" &
+                  "INSERT INTO sl_customer_master (customer_id, customer_name_en, customer_name_ar) VALUES (N'5', N'Layla Hassan', N'Layla Hassan'); INSERT INTO sys_address_master (address_id, objectid, address_type_id, city_id, block, road, mobile, modifiy_date) VALUES (N'A8', N'5', 1, 2, N'221', N'14', N'36005566', GETDATE())")
         MelriLio.My.MyProject.Forms.frmsplash.get_company_sys_parameter_value(1, 1)
         MelriLio.My.MyProject.Forms.frmsplash.load_cities_master()
         Dim shown As String() = Nothing, customer As String = Nothing
@@ -84,7 +84,7 @@ Public Class PosMailSlipsTests
                          For Each again In {False, True}
                              OnShown(Of MelriLio.frm_pos_customer_master)(
                                       Sub(c)
-                                          If again Then shown = {c.txt_customer_name.Text, c.txt_block.Text, c.txt_road.Text} Else c.txt_mobile.Text = "36005566"
+                                          If again Then shown = {c.txt_customer_name.Text, c.txt_block.Text, c.txt_road.Text, c.cmb_city.Text} Else c.txt_mobile.Text = "36005566"
                                           ' Without a block the save would stop and ask it on the keypad: the screen is left then.
                                           If c.txt_block.Text = "" Then c.Close() Else c.btn_delivery.PerformClick()
                                       End Sub)
@@ -97,9 +97,9 @@ Public Class PosMailSlipsTests
                          Next
                          customer = till.lbl_customer.Text
                      End Sub)
-        Assert.Equal({"Layla Hassan", "221", "14"}, shown)
+        Assert.Equal({"Layla Hassan", "221", "14", "Riffa"}, shown)
         Assert.Equal("Layla Hassan", customer)
-        Assert.Equal({"5,Layla Hassan,A8,221,14"}, Pos.Query("SELECT c.customer_id, c.customer_name_en, a.address_id, a.block, a.road FROM sl_customer_master c JOIN sys_address_master a ON a.objectid = c.customer_id").Rows.Cast(Of DataRow).Select(Function(r) String.Join(",", r.ItemArray)).ToArray())
+        Assert.Equal({"5,Layla Hassan,A8,2,221,14"}, Pos.Query("SELECT c.customer_id, c.customer_name_en, a.address_id, a.city_id, a.block, a.road FROM sl_customer_master c JOIN sys_address_master a ON a.objectid = c.customer_id").Rows.Cast(Of DataRow).Select(Function(r) String.Join(",", r.ItemArray)).ToArray())
         Assert.Empty(Messages)
     End Sub
     <Fact>
