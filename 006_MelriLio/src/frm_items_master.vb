@@ -1151,8 +1151,8 @@ Public Class frm_items_master
 
     Private Sub dg_price_list_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles dg_price_list.CellValueChanged
         ' A value typed in the table's last (blank) row adds a blank row after it for the next size
-        ' (not one ended in the grid's rows of the table a reload replaces).
-        If dg_price_list.Rows(e.RowIndex).DataBoundItem Is dt_price_list.DefaultView(dt_price_list.DefaultView.Count - 1) Then dt_price_list.Rows.Add()
+        ' (not one ended in the grid's rows of the table a reload replaces, nor a blank one left).
+        If dg_price_list.Rows(e.RowIndex).DataBoundItem Is dt_price_list.DefaultView(dt_price_list.DefaultView.Count - 1) AndAlso (dg_price_list(e.ColumnIndex, e.RowIndex).Value & "") <> "" Then dt_price_list.Rows.Add()
     End Sub
 
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click

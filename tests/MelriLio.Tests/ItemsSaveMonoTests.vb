@@ -69,6 +69,9 @@ INSERT INTO inv_price_list_master (price_list_master_id, price_list_type_id, pri
         f.txt_item_name.Text = "Cheese Burger"
         Dim g = f.dg_price_list
         TypeSizes(g, "Large|12.5|14", "Small|9|10.5")
+        ' Left blank, the last row adds no other.
+        Click(g, "barcode", 0)
+        Assert.Equal(3, g.Rows.Count)
         f.btn_update_record.PerformClick()
         Application.DoEvents()
 
