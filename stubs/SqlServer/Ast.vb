@@ -263,7 +263,8 @@ Public Class SCreateTable : Inherits Stmt
 End Class
 Public Class SAlterTable : Inherits Stmt
   Public Name As List(Of String)
-  Public Action As String      ' ADD, ALTERCOL, DROPCOL, DEFAULT, IGNORE
+  Public Action As String      ' ADD, ALTERCOL, DROPCOL, DEFAULT, PK, IGNORE
+  Public PK As List(Of String) ' ADD PRIMARY KEY (...): the new key's columns
   Public Cols As New List(Of ColDef)
   Public ColName As String
   Public DefaultE As Expr

@@ -499,6 +499,8 @@ Partial Public Class Session
         Dim i = cols.FindIndex(Function(x) x.Name.Equals(s.ColName, StringComparison.OrdinalIgnoreCase))
         If i < 0 Then Throw New SqlError(1752, "Column '" & s.ColName & "' in table '" & name & "' is invalid for creating a default constraint.")
         cols(i).DefaultSql = Nothing : cols(i).DefaultE = s.DefaultE
+      Case "PK"
+        pk = s.PK
     End Select
     Catalog.Rebuild(name, cols, pk, keep)
   End Sub

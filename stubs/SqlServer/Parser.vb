@@ -793,6 +793,7 @@ Public Class Parser
       If owner IsNot Nothing Then
         If pk Then owner.PK = cols Else owner.Uniques.Add(cols)
       End If
+      If alter IsNot Nothing AndAlso pk Then alter.Action = "PK" : alter.PK = cols
     ElseIf AcceptW("FOREIGN") Then
       ExpectW("KEY") : SkipParens()
       ExpectW("REFERENCES") : MultiName()
