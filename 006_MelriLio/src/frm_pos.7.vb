@@ -262,12 +262,13 @@ clean:
     Public Sub Load_Pos_Functions()
         Try
 
-            ' The function grid size comes from sys_pos_master for this pos_id.
-            Dim cmd_txt = "SELECT (select function_column_count from sys_pos_master where sys_pos_id='" & pos_id & "') as columncount,(select function_row_count from sys_pos_master where sys_pos_id='" & pos_id & "') as rowscounr,pos_functions.pos_id, pos_function_master.*  " &
+            ' The function grid size comes from sys_pos_master for this pos_id of this branch.
+            Dim cmd_txt = "SELECT (select function_column_count from sys_pos_master where sys_pos_id='" & pos_id & "' and branch_master_id=@branch_master_id) as columncount,(select function_row_count from sys_pos_master where sys_pos_id='" & pos_id & "' and branch_master_id=@branch_master_id) as rowscounr,pos_functions.pos_id, pos_function_master.*  " &
                 " FROM pos_function_master INNER JOIN" &
                          " pos_functions ON pos_function_master.function_id = pos_functions.function_id where pos_id=" & pos_id & ""
             cmd_txt = cmd_txt + "  order by pos_function_master.sort"
             Dim command As New SqlCommand(cmd_txt, Connect)
+            command.Parameters.Add("@branch_master_id", branch_master_id)
             dst_functions = New DataSet
             Dim dataAdapter As New SqlDataAdapter(command)
             dataAdapter.Fill(dst_functions)

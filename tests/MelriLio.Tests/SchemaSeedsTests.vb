@@ -97,9 +97,11 @@ Public Class SchemaSeedsTests
     <Fact>
     Public Sub Download_sales_with_its_default_tasks_brings_a_branch_s_orders_lines_payments_shifts_and_drawers()
         Dim db = Branch()
-        ' The branch's days through its own open and close (day 1 closed, day 2 open), then day 2's
-        ' open drawer with its unpaid order (the drawer's pinding_orders 1 at the branch).
-        OnBranch(db, "EXEC update_pos_shift_master @branch_master_id = 2, @company_master_id = 1, @emp_id = 1, @sys_pos_id = 1, @pos_shift_date = '2025-09-09'; " &
+        ' The branch's till, number 1 like the head office's, registered on branch 2 (frm_new_pos); its
+        ' days through its own open and close (day 1 closed, day 2 open), then day 2's open drawer
+        ' with its unpaid order (the drawer's pinding_orders 1 at the branch).
+        OnBranch(db, "UPDATE sys_pos_master SET branch_master_id = 2, sys_pos_name = N'Second till'; " &
+                     "EXEC update_pos_shift_master @branch_master_id = 2, @company_master_id = 1, @emp_id = 1, @sys_pos_id = 1, @pos_shift_date = '2025-09-09'; " &
                      "EXEC close_pos_shift_master @company_master_id = 1, @branch_master_id = 2, @pos_shift_id = 1; " &
                      "EXEC update_pos_shift_master @branch_master_id = 2, @company_master_id = 1, @emp_id = 1, @sys_pos_id = 1, @pos_shift_date = '2025-09-10'; " &
                      "INSERT INTO pos_open_drawer_master (open_drawer_master_id, pos_shift_id, emp_id, sys_pos_id, status, open_time, close_time, modifiy_date, branch_master_id, company_master_id, short_excess, pinding_orders, pinding_amt, order_count) VALUES (5, 2, 1, 1, 1, getdate(), getdate(), getdate(), 2, 1, -1.5, 0, 0, 1); " &
@@ -125,6 +127,25 @@ Public Class SchemaSeedsTests
         Assert.Equal({"B2-7|9.000"}, Rows(Pos.Query("SELECT job_order_ref, job_order_amt FROM pos_job_order_master WHERE job_order_id = 7 AND branch_master_id = 2")))
         Assert.Equal({"Tea|3.000"}, Rows(Pos.Query("SELECT item_master_en_name, qty FROM pos_job_order_tran WHERE job_order_id = 7 AND branch_master_id = 2")))
         Assert.Equal({"9.000|5"}, Rows(Pos.Query("SELECT net_amt, open_drawer_master_id FROM pos_job_order_payment WHERE job_order_id = 7 AND branch_master_id = 2")))
+        Assert.Equal({"1|1|Till 1", "1|2|Second till"}, Rows(Pos.Query("SELECT sys_pos_id, branch_master_id, sys_pos_name FROM sys_pos_master ORDER BY branch_master_id")))
+        ' The head office's own till then opens and closes its shift (drawer 1 of branch 1), under its own name.
+        Dim shown As String = Nothing
+        WhenOpen(Function(g) TypeOf g Is MelriLio.frm_privilage_login, Sub(g)
+                                                                           Find(Of TextBox)(g, "txt_pass").Text = PosBehindLicence.Password
+                                                                           Find(Of Button)(g, "btn_ok").PerformClick()
+                                                                       End Sub)
+        OnTill(100D, Sub(till)
+                         WhenOpen(Function(g) TypeOf g Is MelriLio.frm_close_xreport AndAlso Find(Of Label)(g, "lbl_drawer_id").Text = "1", Sub(g) Find(Of Button)(g, "btn_ok").PerformClick())
+                         WhenOpen(Function(g) TypeOf g Is MelriLio.frm_closing_drawer AndAlso Loaded(g), Sub(g)
+                                                                                                          shown = Find(Of TextBox)(g, "txt_pos_name").Text
+                                                                                                          PaymentRow(g, "Cash").Cells("payment_type_qty").Value = 100D
+                                                                                                          Find(Of Button)(g, "Button2").PerformClick()
+                                                                                                      End Sub)
+                         till.Run_Function(19)
+                     End Sub)
+        Assert.Empty(Messages)
+        Assert.Equal("Till 1", shown)
+        Assert.Equal({"1|1|0"}, Rows(Pos.Query("SELECT open_drawer_master_id, pos_shift_id, status FROM pos_open_drawer_master WHERE branch_master_id = 1")))
     End Sub
 
     <Fact>
