@@ -152,8 +152,9 @@ Public Class SchemaSeedsTests
     Public Sub Update_branches_with_its_default_tasks_sends_every_ticked_table()
         Dim db = Branch()
         ' Made at the head office after the branch's copy: rows stamped on insert (createdate) or
-        ' changed (modifiy_date) in the period; parameters and privileges go whole.
-        Pos.Query("UPDATE sys_branch_master SET branch_master_en_name = N'Main', modifiy_date = getdate() WHERE branch_master_id = 1;
+        ' changed (modifiy_date) in the period; parameters and privileges go whole. Branch 1 was
+        ' made before the period and is renamed on Branches below.
+        Pos.Query("UPDATE sys_branch_master SET createdate = '2020-01-01' WHERE branch_master_id = 1;
             INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name, unit_master_descr, active, modifiy_date) VALUES (50, N'Bowl', N'Bowl', N'', 1, getdate());
             INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, specifications_ar_name, specifications_description, active, sort) VALUES (20, NULL, N'Soups', N'Soups', N'', 1, 2);
             INSERT INTO inv_price_list_types (price_list_type_id, price_list_type_en_name, price_list_type_ar_name, active) VALUES (5, N'Delivery', N'Delivery', 1);
@@ -170,6 +171,14 @@ Public Class SchemaSeedsTests
             INSERT INTO hr_employee_pos_discount (emp_id, disc_amt, disc_per, max_amt, modifiy_date) VALUES (9, 1, 5, 10, getdate());
             INSERT INTO sys_parameter_master (sys_parameter_id, parameter_en_name, parameter_ar_name) VALUES (99, N'Head office parameter', N'Head office parameter');
             INSERT INTO sys_privilage_master (sys_privilage_id, sys_privilage_name) VALUES (999, N'Head office privilege');")
+        Dim b = DirectCast(OpenPage("frm_sys_branch_master"), MelriLio.frm_sys_branch_master)
+        b.DataGridView1.CurrentCell = b.DataGridView1.Rows(0).Cells("branch_master_en_name")
+        GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(b.DataGridView1, {EventArgs.Empty})
+        b.txt_branch_name.Text = "Main"
+        b.btn_update_record.PerformClick()
+        b.Close()
+        Assert.Equal({"Successfully updated record"}, Messages)
+        Messages.Clear()
         Dim f = OpenPage("frm_update_branches")
         ' The tasks as the screen ticks them; the period ends in the next minute.
         Find(Of DateTimePicker)(f, "dtto").Value = Now.AddMinutes(1)
