@@ -103,7 +103,7 @@ INSERT INTO inv_item_price_list (item_master_id, barcode_master_id, barcode, pri
         ' Save sends every price of the item again, so both are set today.
         Assert.Contains("Table load_price_list_report (2 rows)", text)
         Assert.Contains("1 | Burger | Burger | Regular | Dine In | Dine In | 10.000 | 10.000 | 0.000 | 01/05/2025", text)
-        Assert.Contains("1 | Burger | Burger |  | Delivery | Delivery | 14.000 | 13.500 | 1.000 |", text)
+        Assert.Contains("1 | Burger | Burger | Regular | Delivery | Delivery | 14.000 | 13.500 | 1.000 |", text)
         h.Close()
     End Sub
 

@@ -162,7 +162,7 @@ Public Class SchemaSeedsTests
             INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, active, item_code) VALUES (200, N'Lentil soup', N'Lentil soup', 50, 1, N'S200');
             INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) VALUES (200, 20);
             INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, barcode_name, unit_master_id, factor, active) VALUES (9, 200, N'7001', N'Bowl', 50, 1, 1);
-            INSERT INTO inv_item_price_list (item_master_id, barcode_master_id, price_list_master_id, sales_price, net_price, max_discount) VALUES (200, 9, 5, 2.5, 2.5, 0);
+            INSERT INTO inv_item_price_list (item_master_id, barcode_master_id, price_list_master_id, barcode, unit_master_id, factor, sales_price, net_price, max_discount) VALUES (200, 9, 5, N'7001', 50, 1, 2.5, 2.5, 0);
             INSERT INTO pos_modifier_header (pos_modifier_name, pos_modifier_alt_name, pos_modifier_descr, modifiy_date) VALUES (N'Toppings', N'+', N'', getdate());
             INSERT INTO pos_modifier_details (pos_modifier_id, item_master_id, unit_master_id, qty, factor, price, min_qty, max_qty, modifiy_date) VALUES (1, 200, 50, 1, 1, 0.5, 1, 1, getdate());
             INSERT INTO pos_modifiers_item (pos_modifier_item_id, item_master_id, pos_modifier_id) VALUES (1, 200, 1);
@@ -197,6 +197,18 @@ Public Class SchemaSeedsTests
         Assert.Equal({"Sami|sami|5.000"}, OnBranch(db, "SELECT e.emp_name, l.login_id, d.disc_per FROM hr_employee_master e INNER JOIN hr_emp_login_data l ON l.emp_id = e.emp_id INNER JOIN hr_employee_pos_discount d ON d.emp_id = e.emp_id WHERE e.emp_id = 9"))
         Assert.Equal({"Head office parameter"}, OnBranch(db, "SELECT parameter_en_name FROM sys_parameter_master WHERE sys_parameter_id = 99"))
         Assert.Equal({"Head office privilege"}, OnBranch(db, "SELECT sys_privilage_name FROM sys_privilage_master WHERE sys_privilage_id = 999"))
+        ' The branch's till (its barcode lookup, on the branch's database) rings the size in list 5.
+        Dim lines As String() = Nothing
+        OnPos(Sub(p)
+                  Using cn As New SqlConnection(Pos.Sql.ConnectionString(db))
+                      cn.Open()
+                      p.Connect = cn
+                      p.Selected_price_list = 5
+                      p.Add_Barcode("7001")
+                  End Using
+                  lines = p.dst_job_order.Tables("tran").Rows.Cast(Of DataRow).Select(Function(r) $"{CStr(r("item_master_en_name")).Trim()} {CStr(r("unit_master_en_name"))} {CDec(r("net_price")):0.000}").ToArray()
+              End Sub)
+        Assert.Equal({"Lentil soup Bowl 2.500"}, lines)
     End Sub
 
     <Fact>
