@@ -138,8 +138,7 @@ INSERT INTO purchase_details (doc_id, doc_ref, item_master_id, qty, buy_price, n
     <Fact>
     Public Sub New_items_of_the_items_sheet_are_saved_each_with_its_own_size_and_price()
         Pos.Query("INSERT INTO inv_price_list_types (price_list_type_id, price_list_type_en_name, active) VALUES (1, N'Sales', 1);
-INSERT INTO inv_price_list_master (price_list_master_id, price_list_type_id, price_list_master_en_name, price_list_master_ar_name, active) VALUES (1, 1, N'Dine In', N'Dine In', 1);
-INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name, active) VALUES (1, N'Piece', N'Piece', 1)")
+INSERT INTO inv_price_list_master (price_list_master_id, price_list_type_id, price_list_master_en_name, price_list_master_ar_name, active) VALUES (1, 1, N'Dine In', N'Dine In', 1)")
         ' Two new items, ItemID 0, as a sheet adds them.
         Dim sheet = IO.Path.Combine(IO.Path.GetTempPath(), "menu-" & Guid.NewGuid().ToString("N") & ".xls")
         IO.File.WriteAllLines(sheet, {String.Join(vbTab, "ItemID", "ItemenName", "ItemarName", "GroupName", "SizeName", "SizePrice", "Status"),

@@ -29,8 +29,7 @@ Public Class DialogsMonoTests
     Private Function FinderAfter(Of T As Form)(button As String, act As Action(Of T)) As Boolean
         Dim usable As Boolean
         OnTill(100D, Sub(till)
-                         Pos.Query("INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name) VALUES (1, N'Piece', N'Piece');
-                             INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id) VALUES (101, N'Mint tea', N'Mint tea', 1);
+                         Pos.Query("INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id) VALUES (101, N'Mint tea', N'Mint tea', 1);
                              INSERT INTO pos_job_order_master (job_order_id, branch_master_id, company_master_id, pos_shift_id, job_order_mode_id, job_order_amt, paid_status, emp_id, open_drawer_master_id, sys_pos_id, pos_job_order_type_id) VALUES (1, 1, 1, 1, 1, 4, 0, 1, 1, 1, 1);
                              INSERT INTO pos_job_order_tran (job_order_tran_id, job_order_id, item_master_id, item_master_en_name, item_master_ar_name, qty, unit_price, net_price, unit_master_id, branch_master_id, company_master_id, drawer_branch_master_id, printed) VALUES (1, 1, 101, N'Mint tea', N'Mint tea', 1, 4, 4, 1, 1, 1, 1, 1)")
                          WhenOpen(Function(f) TypeOf f Is MelriLio.frm_retrive_orders AndAlso CBool(GetType(Form).GetField("shown_raised", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)),
@@ -138,7 +137,6 @@ Public Class DialogsMonoTests
     <Fact>
     Public Sub The_balance_box_after_a_payment_closes_on_a_click_and_on_its_timer_and_the_till_takes_clicks_again()
         Pos.Query("INSERT INTO sys_pos_parameter_value (sys_pos_id, branch_master_id, company_master_id, sys_parameter_id, value) VALUES (1, 1, 1, 27, N'1');
-            INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name) VALUES (1, N'Piece', N'Piece');
             INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, tax_group_id, vat_mode) VALUES (101, N'Falafel wrap', N'Falafel wrap', 1, 0, 0);
             INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, barcode_name, unit_master_id, factor) VALUES (1, 101, N'6001', N'', 1, 1);
             INSERT INTO inv_item_price_list (item_master_id, barcode_master_id, price_list_master_id, barcode, unit_master_id, factor, sales_price, net_price) VALUES (101, 1, 1, N'6001', 1, 1, 7.7, 7.7)")

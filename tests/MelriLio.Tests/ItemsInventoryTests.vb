@@ -149,8 +149,7 @@ INSERT INTO inv_specifications_master (specifications_id, specifications_parent_
 
     <Fact>
     Public Sub Modifier_list_of_a_new_group_is_saved_with_an_item_found_in_the_item_finder()
-        Pos.Query("INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name, active) VALUES (1, N'Slice', N'Slice', 1);
-INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, active) VALUES (1, N'Cheese', N'Cheese', 1, 1);
+        Pos.Query("INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, active) VALUES (1, N'Cheese', N'Cheese', 1, 1);
 INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, barcode_name, unit_master_id, factor, active) VALUES (1, 1, N'7001', N'7001', 1, 1, 1)")
         Dim f = Open(Of MelriLio.frm_pos_modifires_groups)()
         f.txt_en_name.Text = "Toppings"
@@ -308,7 +307,6 @@ INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) V
     Private Sub FlourInTheMainStore()
         Pos.Query("INSERT INTO sys_branch_master (company_master_id, branch_master_en_name, branch_master_ar_name) VALUES (1, N'Harbour', N'Harbour');
 INSERT INTO inventory_master (inventory_master_name, branch_master_id, company_master_id) VALUES (N'Main Store', 1, 1), (N'Harbour Store', 2, 1);
-INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name, active) VALUES (1, N'Kg', N'Kg', 1);
 INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, on_hand_qty, active) VALUES (1, N'Flour', N'Flour', 1, 0, 1);
 INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, barcode_name, unit_master_id, factor, active) VALUES (1, 1, N'1001', N'1001', 1, 1, 1);
 INSERT INTO purchase_header (doc_ref, document_type_id, doc_date, branch_master_id, inventory_master_id, status) VALUES (N'1-5-1', 5, @p0, 1, 1, N'p');
@@ -530,8 +528,7 @@ INSERT INTO inv_item_master_assembly (main_item_master_id, item_master_id, barco
 
     <Fact>
     Public Sub Combo_is_saved_with_an_option_group_and_its_item()
-        Pos.Query("INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name, active) VALUES (1, N'Can', N'Can', 1);
-INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, active) VALUES (1, N'Cola', N'Cola', 1, 1);
+        Pos.Query("INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, active) VALUES (1, N'Cola', N'Cola', 1, 1);
 INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, barcode_name, unit_master_id, factor, active) VALUES (1, 1, N'5001', N'5001', 1, 1, 1)")
         Dim f = Open(Of MelriLio.frm_combo_header)()
         f.txt_en_name.Text = "Burger Meal"

@@ -25,7 +25,6 @@ Public Class ItemsPricesRecipesTests
         ' items 2 Bun and 3 Patty, its ingredients, with their costs.
         Pos.Query("INSERT INTO inv_price_list_types (price_list_type_id, price_list_type_en_name, active) VALUES (1, N'Sales', 1);
 INSERT INTO inv_price_list_master (price_list_master_id, price_list_type_id, price_list_master_en_name, price_list_master_ar_name, active) VALUES (1, 1, N'Dine In', N'Dine In', 1), (2, 1, N'Delivery', N'Delivery', 1);
-INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name, active) VALUES (1, N'Piece', N'Piece', 1);
 INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, cost, active) VALUES (1, N'Burger', N'Burger', 1, 0, 1), (2, N'Bun', N'Bun', 1, 0.2, 1), (3, N'Patty', N'Patty', 1, 1.5, 1);
 INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, barcode_name, unit_master_id, factor, active) VALUES (1, 1, N'Regular', N'Regular', 1, 1, 1), (2, 2, N'2001', N'2001', 1, 1, 1), (3, 3, N'3001', N'3001', 1, 1, 1);
 INSERT INTO inv_item_price_list (item_master_id, barcode_master_id, barcode, price_list_master_id, sales_price, net_price, max_discount, active, createdate) VALUES (1, 1, N'Regular', 1, 10, 10, 0, 1, '2025-01-05')")

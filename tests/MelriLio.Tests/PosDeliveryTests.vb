@@ -63,7 +63,7 @@ Public Class PosDeliveryTests
                          DeliveryOrder(1, 12.5D)
                          DeliveryOrder(2, 7.25D)
                          ' Each order has its line, on the price list it was taken in.
-                         Pos.Query("INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name, active) VALUES (1, N'Each', N'', 1); INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, active) VALUES (1, N'Pizza', N'', 1, 1)")
+                         Pos.Query("INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, active) VALUES (1, N'Pizza', N'', 1, 1)")
                          Pos.Query("INSERT INTO pos_job_order_tran (job_order_tran_id, job_order_id, item_master_id, unit_master_id, qty, unit_price, net_price, item_master_en_name, price_list_master_id, branch_master_id, company_master_id, drawer_branch_master_id, job_order_tran_type_id) SELECT job_order_id, job_order_id, 1, 1, 1, job_order_amt, job_order_amt, N'Pizza', 1, 1, 1, 1, 1 FROM pos_job_order_master")
                          Pos.Query("INSERT INTO pos_delivery_master_orders (deliver_master_id, emp_id, job_order_id, branch_master_id, order_date, pos_shift_id, shift_branch_master_id, create_date) SELECT 0, 2, job_order_id, 1, (SELECT pos_shift_date FROM pos_shift_master WHERE pos_shift_id = 1), 1, 1, getdate() FROM pos_job_order_master")
                          WhenOpen(Function(f) TypeOf f Is MelriLio.frm_driver_managment,

@@ -251,10 +251,9 @@ Public Class PosDrawerTests
 
     <Fact>
     Public Sub Expenses_are_saved_as_a_document_of_the_supplier_with_its_line()
-        ' As the back office keeps them: a warehouse, a unit, an item and its barcode, a supplier. The
-        ' expense is a purchase document of type 13; Save asks open or posted, then to confirm.
+        ' As the back office keeps them: a warehouse, an item (in the seeded unit 1) and its barcode, a
+        ' supplier. The expense is a purchase document of type 13; Save asks open or posted, then to confirm.
         Pos.Query("INSERT INTO inventory_master (inventory_master_name, branch_master_id, company_master_id) VALUES (N'Main store', 1, 1)")
-        Pos.Query("INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name, active) VALUES (1, N'Bag', N'', 1)")
         Pos.Query("INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, on_hand_qty, active) VALUES (7, N'Cleaning', N'', 1, 0, 1)")
         Pos.Query("INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, unit_master_id, factor, active) VALUES (1, 7, N'6281', 1, 1, 1)")
         Pos.Query("INSERT INTO pu_supplier_master (supplier_name_en, supplier_name_ar, active) VALUES (N'Corner Shop', N'', 1)")

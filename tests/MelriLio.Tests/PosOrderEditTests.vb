@@ -19,7 +19,6 @@ Public Class PosOrderEditTests
         ' The branch's menu (parameter 24) is 1, all groups; a new order is take-away (POS parameter 27).
         Pos.Query("DELETE FROM sys_parameter_value WHERE sys_parameter_id = 24; INSERT INTO sys_parameter_value (company_master_id, branch_master_id, sys_parameter_id, value) VALUES (1, 1, 24, N'1');
             INSERT INTO sys_pos_parameter_value (sys_pos_id, branch_master_id, company_master_id, sys_parameter_id, value) VALUES (1, 1, 1, 27, N'1');
-            INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name) VALUES (1, N'Piece', N'Piece');
             INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, specifications_ar_name, sort) VALUES (11, 1, N'Sandwiches', N'Sandwiches', 1);
             INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, tax_group_id, vat_mode, modifire_group_id) VALUES (101, N'Falafel wrap', N'Falafel wrap', 1, 0, 0, N'1'), (102, N'Juice', N'Juice', 1, 0, 0, N'0'), (103, N'Garlic sauce', N'Garlic sauce', 1, 0, 0, N'0'), (104, N'Mint tea', N'Mint tea', 1, 0, 0, N'0');
             INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) VALUES (101, 11), (102, 11), (104, 11);

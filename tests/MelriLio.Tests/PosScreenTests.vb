@@ -33,8 +33,7 @@ Public Class PosScreenTests
         ' so that the queues added for this test are known.
         For Each name As String In Drawing.Printing.PrinterSettings.InstalledPrinters
         Next
-        Pos.Query("INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name) VALUES (1, N'Piece', N'Piece');
-            INSERT INTO sys_tax_master (tax_en_name, tax_ar_name, percentage) VALUES (N'VAT', N'VAT', 15);
+        Pos.Query("INSERT INTO sys_tax_master (tax_en_name, tax_ar_name, percentage) VALUES (N'VAT', N'VAT', 15);
             INSERT INTO sys_tax_group_master (tax_group_id, tax_group_en_name, tax_group_ar_name) VALUES (1, N'VAT 15', N'VAT 15');
             INSERT INTO sys_tax_group_details (tax_group_id, tax_id) VALUES (1, 1);
             INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, specifications_ar_name, sort) VALUES (11, 1, N'Sandwiches', N'Sandwiches', 1);

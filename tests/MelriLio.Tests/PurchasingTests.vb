@@ -57,10 +57,9 @@ Public Class PurchasingTests
                  End Sub)
     End Sub
 
-    ''' <summary>A warehouse of branch 1, one unit and one item (Flour, barcode 6281) to put on documents.</summary>
+    ''' <summary>A warehouse of branch 1 and one item (Flour, barcode 6281, in the seeded unit 1) to put on documents.</summary>
     Private Sub StockItems()
         Pos.Query("INSERT INTO inventory_master (inventory_master_name, branch_master_id, company_master_id) VALUES (N'Main store', 1, 1)")
-        Pos.Query("INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name, active) VALUES (1, N'Bag', N'كيس', 1)")
         Pos.Query("INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, on_hand_qty, active) VALUES (7, N'Flour', N'طحين', 1, 0, 1)")
         Pos.Query("INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, unit_master_id, factor, active) VALUES (1, 7, N'6281', 1, 1, 1)")
     End Sub

@@ -20,8 +20,7 @@ Public Class RecipesMonoTests
                                End Sub
         Boxes.Start()
         ' Item 1 Burger of two sizes, Regular and Large; the Large's recipe holds item 2 Bun.
-        Pos.Query("INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name, active) VALUES (1, N'Piece', N'Piece', 1);
-INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, cost, active) VALUES (1, N'Burger', N'Burger', 1, 0, 1), (2, N'Bun', N'Bun', 1, 0.2, 1), (3, N'Patty', N'Patty', 1, 1.5, 1), (4, N'Cheese', N'Cheese', 1, 0.5, 1);
+        Pos.Query("INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, cost, active) VALUES (1, N'Burger', N'Burger', 1, 0, 1), (2, N'Bun', N'Bun', 1, 0.2, 1), (3, N'Patty', N'Patty', 1, 1.5, 1), (4, N'Cheese', N'Cheese', 1, 0.5, 1);
 INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, barcode_name, unit_master_id, factor, active) VALUES (1, 1, N'Regular', N'Regular', 1, 1, 1), (2, 1, N'Large', N'Large', 1, 1, 1), (3, 2, N'2001', N'2001', 1, 1, 1), (4, 3, N'3001', N'3001', 1, 1, 1), (5, 4, N'4001', N'4001', 1, 1, 1);
 INSERT INTO inv_item_master_assembly (main_item_master_id, main_barcode_master_id, item_master_id, barcode_master_id, qty, unit_master_id, factor) VALUES (1, 2, 2, 3, 1, 1, 1)")
     End Sub

@@ -46,7 +46,7 @@ Public Class SchemaSeedsTests
     ''' <summary>
     ''' The menu as a new install's user makes it: the group "Sandwiches" saved on Menu Groups under
     ''' the parent it offers, the seeded root that parameter 14 names, and the items of Menu filed
-    ''' under the group. The cashier logs in again.
+    ''' under the group, in the seeded unit 1 as the Items page files them. The cashier logs in again.
     ''' </summary>
     Private Sub Menu()
         Dim f = DirectCast(OpenPage("frm_menu_category"), MelriLio.frm_menu_category)
@@ -55,8 +55,7 @@ Public Class SchemaSeedsTests
         f.Close()
         Assert.Equal({"Successfully inserted record"}, Messages)
         Messages.Clear()
-        Pos.Query("INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name) VALUES (1, N'Piece', N'Piece');
-            INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, tax_group_id, vat_mode) VALUES (101, N'Falafel wrap', N'Falafel wrap', 1, 0, 0), (102, N'Mint tea', N'Mint tea', 1, 0, 0);
+        Pos.Query("INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, tax_group_id, vat_mode) VALUES (101, N'Falafel wrap', N'Falafel wrap', 1, 0, 0), (102, N'Mint tea', N'Mint tea', 1, 0, 0);
             INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) SELECT item_master_id, (SELECT specifications_id FROM inv_specifications_master WHERE specifications_en_name = N'Sandwiches') FROM inv_item_master;
             INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, barcode_name, unit_master_id, factor) VALUES (1, 101, N'6001', N'', 1, 1), (2, 102, N'6002', N'', 1, 1);
             INSERT INTO inv_item_price_list (item_master_id, barcode_master_id, price_list_master_id, barcode, unit_master_id, factor, sales_price, net_price) VALUES (101, 1, 1, N'6001', 1, 1, 10, 10), (102, 2, 1, N'6002', 1, 1, 4, 4);

@@ -59,7 +59,6 @@ Public Class ScreensMonoTests
     <Fact>
     Public Sub Transfer_takes_the_lines_of_a_purchase_request_found_for_its_destination_branch()
         Pos.Query("INSERT INTO inventory_master (inventory_master_name, branch_master_id, company_master_id) VALUES (N'Main store', 1, 1)")
-        Pos.Query("INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name, active) VALUES (1, N'Bag', N'كيس', 1)")
         Pos.Query("INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, on_hand_qty, active) VALUES (7, N'Flour', N'طحين', 1, 0, 1)")
         Dim harbour = CInt(Pos.Query("INSERT INTO sys_branch_master (company_master_id, branch_master_en_name, branch_master_ar_name) VALUES (1, N'Harbour', N'الميناء'); SELECT SCOPE_IDENTITY()").Rows(0)(0))
         ' The harbour branch's open request for 6 Flour, dated today.
