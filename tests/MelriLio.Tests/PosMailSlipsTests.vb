@@ -145,4 +145,44 @@ Public Class PosMailSlipsTests
         f.Close()
         Assert.Empty(Messages)
     End Sub
+
+    <Fact>
+    Public Sub Delivery_to_a_city_made_on_the_cities_page_takes_the_customer_with_no_delivery_charge()
+        ' Issue 35 item 2: Bahrain on Countries, Hamad Town on Cities (whose save writes login's city list again).
+        Dim c = Pos.Open(Of MelriLio.frm_sys_country_master)()
+        c.txt_country_name.Text = "Bahrain"
+        c.txt_other_name.Text = "Bahrain"
+        c.btn_update_record.PerformClick()
+        c.Close()
+        Dim t = Pos.Open(Of MelriLio.frm_sys_cities_master)()
+        t.txt_city_name.Text = "Hamad Town"
+        t.txt_other_name.Text = "Hamad Town"
+        t.btn_update_record.PerformClick()
+        t.Close()
+        Assert.Equal({"Successfully inserted record", "Successfully inserted record"}, Messages)
+        Messages.Clear()
+        Dim customer As String = Nothing, charge As Object = Nothing
+        OnTill(100D, Sub(till)
+                         OnShown(Of MelriLio.frm_pos_customer_master)(
+                                  Sub(f)
+                                      f.txt_mobile.Text = "33445566"
+                                      f.txt_customer_name.Text = "Omar Ali"
+                                      f.cmb_city.SelectedIndex = f.cmb_city.FindStringExact("Hamad Town")
+                                      f.txt_block.Text = "1205"
+                                      f.txt_road.Text = "7"
+                                      f.btn_delivery.PerformClick()
+                                  End Sub)
+                         OnShown(Of MelriLio.frm_select_job_order_mode)(
+                                  Sub(f)
+                                      Delivery(f)
+                                      If f.DialogResult <> DialogResult.OK Then f.Close()
+                                  End Sub)
+                         till.btn_job_order_mode.PerformClick()
+                         customer = till.lbl_customer.Text
+                         charge = till.dst_job_order.Tables("delivery").Rows.Cast(Of DataRow).Select(Function(r) r("srv_amount")).FirstOrDefault()
+                     End Sub)
+        Assert.Empty(Messages)
+        Assert.Equal("Omar Ali", customer)
+        Assert.Equal(0D, CDec(charge))
+    End Sub
 End Class
