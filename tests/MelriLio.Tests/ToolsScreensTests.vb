@@ -156,7 +156,8 @@ Public Class ToolsScreensTests
 
         Find(Of Button)(f, "Button4").PerformClick()
 
-        Assert.Contains("Update Unit Master  1", Find(Of RichTextBox)(f, "RichTextBox1").Text)
+        ' Tray and the seeded unit 1, both made in the period.
+        Assert.Contains("Update Unit Master  2", Find(Of RichTextBox)(f, "RichTextBox1").Text)
         Assert.Equal("Tray", OnBranch(db, "SELECT unit_master_en_name FROM inv_unit_master WHERE unit_master_id = 50").Rows(0)(0))
         Assert.Empty(Shown)
     End Sub
