@@ -39,6 +39,17 @@ Public Class PosMailSlipsTests
         GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(modes, {New MouseEventArgs(MouseButtons.Left, 1, r.X + 2, r.Y + 2, 0)})
     End Sub
 
+    ''' <summary>The till's order-mode button, then Delivery on its dialog (the dialog closed where
+    ''' Delivery did not end it).</summary>
+    Private Sub ModeDelivery(till As MelriLio.frm_pos)
+        OnShown(Of MelriLio.frm_select_job_order_mode)(
+                 Sub(f)
+                     Delivery(f)
+                     If f.DialogResult <> DialogResult.OK Then f.Close()
+                 End Sub)
+        till.btn_job_order_mode.PerformClick()
+    End Sub
+
     <Fact>
     Public Sub Customer_saved_without_a_block_number_asks_the_block_on_the_keypad()
         ' A delivery city, the branch's default (parameter 25), so that the screen can save.
@@ -88,12 +99,7 @@ Public Class PosMailSlipsTests
                                           ' Without a block the save would stop and ask it on the keypad: the screen is left then.
                                           If c.txt_block.Text = "" Then c.Close() Else c.btn_delivery.PerformClick()
                                       End Sub)
-                             OnShown(Of MelriLio.frm_select_job_order_mode)(
-                                      Sub(f)
-                                          Delivery(f)
-                                          If f.DialogResult <> DialogResult.OK Then f.Close()
-                                      End Sub)
-                             till.btn_job_order_mode.PerformClick()
+                             ModeDelivery(till)
                          Next
                          customer = till.lbl_customer.Text
                      End Sub)
@@ -172,12 +178,7 @@ Public Class PosMailSlipsTests
                                       f.txt_road.Text = "7"
                                       f.btn_delivery.PerformClick()
                                   End Sub)
-                         OnShown(Of MelriLio.frm_select_job_order_mode)(
-                                  Sub(f)
-                                      Delivery(f)
-                                      If f.DialogResult <> DialogResult.OK Then f.Close()
-                                  End Sub)
-                         till.btn_job_order_mode.PerformClick()
+                         ModeDelivery(till)
                          customer = till.lbl_customer.Text
                          charge = till.dst_job_order.Tables("delivery").Rows.Cast(Of DataRow).Select(Function(r) r("srv_amount")).FirstOrDefault()
                      End Sub)
