@@ -1161,19 +1161,15 @@ Public Class frm_items_master
         ' The bound row's DataRow is deleted, and AcceptChanges drops it for good. Since a save
         ' replaces all price rows, that size's prices are gone after the next save. (Mono's grid,
         ' told to remove the row, dropped only its own and wrote the cell being edited into the
-        ' next row.) The current cell is let go, and the grid edits on enter again only after:
-        ' as the row goes, Mono's grid edits the row at its place, and ending that edit in the
-        ' blank last row added a row (CellValueChanged) while the grid rebuilt its rows. The
-        ' blank last row, where the next size is typed, is not deleted.
+        ' next row; so the current cell is let go first.) The blank last row, where the next size
+        ' is typed, is not deleted.
         Dim price_row As DataRowView = dg_price_list.CurrentRow.DataBoundItem
         If price_row Is dt_price_list.DefaultView(dt_price_list.DefaultView.Count - 1) Then Return
         dg_price_list.CurrentCell = Nothing
-        dg_price_list.EditMode = DataGridViewEditMode.EditOnKeystrokeOrF2
         price_row.Delete()
         dg_price_list.EndEdit()
         dg_price_list.RefreshEdit()
         dt_price_list.AcceptChanges()
-        dg_price_list.EditMode = DataGridViewEditMode.EditOnEnter
     End Sub
 
     Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
