@@ -109,11 +109,7 @@ Public Class DialogsMonoTests
     Public Sub Close_shift_takes_the_declared_cash_typed_in_the_payment_types_grid()
         Dim shown As Boolean
         ' After the close the main screen asks for a login.
-        WhenOpen(Function(f) TypeOf f Is MelriLio.frm_privilage_login,
-                 Sub(f)
-                     Find(Of TextBox)(f, "txt_pass").Text = PosBehindLicence.Password
-                     Find(Of Button)(f, "btn_ok").PerformClick()
-                 End Sub)
+        LoginAfterClose()
         OnTill(100D, Sub(till)
                          WhenOpen(Function(f) TypeOf f Is MelriLio.frm_close_xreport AndAlso Find(Of Label)(f, "lbl_drawer_id").Text = "1",
                                   Sub(f) Find(Of Button)(f, "btn_ok").PerformClick())

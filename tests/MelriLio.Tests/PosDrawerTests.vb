@@ -108,11 +108,7 @@ Public Class PosDrawerTests
         Pos.Query("DELETE FROM sys_parameter_value WHERE sys_parameter_id = 29; INSERT INTO sys_parameter_value (company_master_id, branch_master_id, sys_parameter_id, value) VALUES (1, 1, 29, N'1')")
         MelriLio.My.MyProject.Forms.frmsplash.get_company_sys_parameter_value(1, 1)
         Dim shown As String = Nothing
-        WhenOpen(Function(f) TypeOf f Is MelriLio.frm_privilage_login,
-                 Sub(f)
-                     Find(Of TextBox)(f, "txt_pass").Text = PosBehindLicence.Password
-                     Find(Of Button)(f, "btn_ok").PerformClick()
-                 End Sub)
+        LoginAfterClose()
         OnTill(100D, Sub(till)
                          Pos.Query("INSERT INTO pos_cash_trans (doc_id, sales_date, emp_id, amt, descr, pay_id, pay_type, branch_master_id, company_master_id, open_drawer_master_id, pos_shift_id) VALUES (1, getdate(), 1, 20, N'coins', 1, N'Cash In', 1, 1, 1, 1), (2, getdate(), 1, 7.5, N'milk', 2, N'Cash Out', 1, 1, 1, 1)")
                          WhenOpen(Function(f) TypeOf f Is MelriLio.frm_close_xreport AndAlso Find(Of Label)(f, "lbl_drawer_id").Text = "1",
@@ -169,15 +165,6 @@ Public Class PosDrawerTests
         Assert.Contains("boss@acme.test", mail)
         Assert.Contains("manager@acme.test", mail)
         Assert.Contains("report.html", mail)
-    End Sub
-
-    ''' <summary>Answers the main screen's login after the till has closed the shift.</summary>
-    Private Sub LoginAfterClose()
-        WhenOpen(Function(f) TypeOf f Is MelriLio.frm_privilage_login,
-                 Sub(f)
-                     Find(Of TextBox)(f, "txt_pass").Text = PosBehindLicence.Password
-                     Find(Of Button)(f, "btn_ok").PerformClick()
-                 End Sub)
     End Sub
 
     <Fact>

@@ -75,6 +75,15 @@ Public MustInherit Class PosTill
         Pos.Main.btn_pos.PerformClick()
     End Sub
 
+    ''' <summary>Answers the main screen's login after the till has closed the shift.</summary>
+    Protected Sub LoginAfterClose()
+        WhenOpen(Function(f) TypeOf f Is MelriLio.frm_privilage_login,
+                 Sub(f)
+                     Find(Of TextBox)(f, "txt_pass").Text = PosBehindLicence.Password
+                     Find(Of Button)(f, "btn_ok").PerformClick()
+                 End Sub)
+    End Sub
+
     ''' <summary>A drawer form has loaded once its payment types are listed.</summary>
     Protected Shared Function Loaded(f As Form) As Boolean
         Return Find(Of DataGridView)(f, "dg_payment_types").Rows.Count > 0

@@ -129,10 +129,7 @@ Public Class SchemaSeedsTests
         Assert.Equal({"1|1|Till 1", "1|2|Second till"}, Rows(Pos.Query("SELECT sys_pos_id, branch_master_id, sys_pos_name FROM sys_pos_master ORDER BY branch_master_id")))
         ' The head office's own till then opens and closes its shift (drawer 1 of branch 1), under its own name.
         Dim shown As String = Nothing
-        WhenOpen(Function(g) TypeOf g Is MelriLio.frm_privilage_login, Sub(g)
-                                                                           Find(Of TextBox)(g, "txt_pass").Text = PosBehindLicence.Password
-                                                                           Find(Of Button)(g, "btn_ok").PerformClick()
-                                                                       End Sub)
+        LoginAfterClose()
         OnTill(100D, Sub(till)
                          WhenOpen(Function(g) TypeOf g Is MelriLio.frm_close_xreport AndAlso Find(Of Label)(g, "lbl_drawer_id").Text = "1", Sub(g) Find(Of Button)(g, "btn_ok").PerformClick())
                          WhenOpen(Function(g) TypeOf g Is MelriLio.frm_closing_drawer AndAlso Loaded(g), Sub(g)
