@@ -194,17 +194,52 @@ Public Class SchemaSeedsTests
         Assert.Equal({"Head office parameter"}, OnBranch(db, "SELECT parameter_en_name FROM sys_parameter_master WHERE sys_parameter_id = 99"))
         Assert.Equal({"Head office privilege"}, OnBranch(db, "SELECT sys_privilage_name FROM sys_privilage_master WHERE sys_privilage_id = 999"))
         ' The branch's till (its barcode lookup, on the branch's database) rings the size in list 5.
+        Assert.Equal({"Lentil soup Bowl 2.500"}, RingOnBranch(db, 5, "7001"))
+    End Sub
+
+    ''' <summary>The lines of the branch's till (its barcode lookup on the branch's database) after a barcode rung in a price list.</summary>
+    Private Function RingOnBranch(db As String, list As Integer, barcode As String) As String()
         Dim lines As String() = Nothing
         OnPos(Sub(p)
                   Using cn As New SqlConnection(Pos.Sql.ConnectionString(db))
                       cn.Open()
                       p.Connect = cn
-                      p.Selected_price_list = 5
-                      p.Add_Barcode("7001")
+                      p.Selected_price_list = list
+                      p.Add_Barcode(barcode)
                   End Using
                   lines = p.dst_job_order.Tables("tran").Rows.Cast(Of DataRow).Select(Function(r) $"{CStr(r("item_master_en_name")).Trim()} {CStr(r("unit_master_en_name"))} {CDec(r("net_price")):0.000}").ToArray()
               End Sub)
-        Assert.Equal({"Lentil soup Bowl 2.500"}, lines)
+        Return lines
+    End Function
+
+    ''' <summary>Issue 38: an item the branch holds (its copy) priced anew on the Items page, whose Save
+    ''' writes the prices again under new ids, and Update run twice: the branch added the new price
+    ''' beside the old one (the till's barcode then offered both).</summary>
+    <Fact>
+    Public Sub A_price_changed_on_items_and_updated_twice_is_the_branch_s_one_price()
+        Pos.Query("INSERT INTO inv_price_list_types (price_list_type_id, price_list_type_en_name, active) VALUES (1, N'Sales', 1);
+            INSERT INTO inv_price_list_master (price_list_master_id, price_list_type_id, price_list_master_en_name, price_list_master_ar_name, active) VALUES (1, 1, N'Dine In', N'Dine In', 1);
+            INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, active) VALUES (200, N'Lentil soup', N'Lentil soup', 1, 1);
+            INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, barcode_name, unit_master_id, factor, active) VALUES (9, 200, N'7001', N'7001', 1, 1, 1);
+            INSERT INTO inv_item_price_list (item_master_id, barcode_master_id, price_list_master_id, barcode, unit_master_id, factor, sales_price, net_price) VALUES (200, 9, 1, N'7001', 1, 1, 2.5, 2.5)")
+        Dim db = Branch()
+        Dim items = DirectCast(OpenPage("frm_items_master"), MelriLio.frm_items_master)
+        items.btn_last.PerformClick()
+        items.dg_price_list.CurrentCell = items.dg_price_list.Rows(0).Cells("Dine In")
+        items.dg_price_list.BeginEdit(True)
+        items.dg_price_list.EditingControl.Text = "3.25"
+        items.btn_update_record.PerformClick()
+        items.Close()
+        Dim f = OpenPage("frm_update_branches")
+        Find(Of DateTimePicker)(f, "dtto").Value = Now.AddMinutes(1)
+
+        Find(Of Button)(f, "Button4").PerformClick()
+        Find(Of Button)(f, "Button4").PerformClick()
+
+        Assert.Equal({"item updated successfully"}, Messages)
+        Messages.Clear()
+        Assert.Equal({"7001|3.250"}, OnBranch(db, "SELECT barcode, sales_price FROM inv_item_price_list WHERE item_master_id = 200"))
+        Assert.Equal({"Lentil soup Piece 3.250"}, RingOnBranch(db, 1, "7001"))
     End Sub
 
     <Fact>
