@@ -991,6 +991,15 @@ Public Class frm_sys_pos_master
         End If
     End Sub
 
+    Private Sub dg_functions_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles dg_functions.CellFormatting
+        ' A NULL img is shown as no picture (Mono's missing-picture mark). Mono's picture cell handed
+        ' it to ImageConverter, which threw in the grid's paint and left the grid a red cross.
+        If IsDBNull(e.Value) AndAlso dg_functions.Columns(e.ColumnIndex).Name = "img" Then
+            e.Value = Nothing
+            e.FormattingApplied = True
+        End If
+    End Sub
+
     Private Sub DataGridView2_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dg_functions.CellClick
         If Loaded AndAlso e.RowIndex <> -1 Then
             If e.ColumnIndex = dg_functions.Columns("Visible").Index Then
@@ -1023,6 +1032,8 @@ Public Class frm_sys_pos_master
     End Sub
 
     Private Sub dg_functions_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles dg_functions.CellContentClick
-
+        ' A click on Visible's box: after DataGridView2_CellClick has toggled the cell, Mono's check
+        ' box toggles its own edit value back and commits it when the user moves on. That edit is dropped.
+        If e.ColumnIndex = dg_functions.Columns("Visible").Index Then dg_functions.CancelEdit()
     End Sub
 End Class

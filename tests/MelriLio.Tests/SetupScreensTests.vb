@@ -58,6 +58,16 @@ Public Class SetupScreensTests
         Raise(grid, "OnCellClick", New DataGridViewCellEventArgs(grid.Columns(column).Index, row))
     End Sub
 
+    ''' <summary>A user's click on the middle of a grid cell (a check box's box): Mono raises CellClick on
+    ''' the mouse down and the cell's content click after the mouse up.</summary>
+    Private Shared Sub ClickMiddle(grid As DataGridView, row As Integer, column As String)
+        Dim r = grid.GetCellDisplayRectangle(grid.Columns(column).Index, row, False)
+        Dim e As New MouseEventArgs(MouseButtons.Left, 1, r.X + r.Width \ 2, r.Y + r.Height \ 2, 0)
+        For Each m In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
+            Raise(grid, m, e)
+        Next
+    End Sub
+
     Private Shared Function RowOf(grid As DataGridView, column As String, value As Object) As Integer
         Return grid.Rows.Cast(Of DataGridViewRow).First(Function(r) Equals(CStr(r.Cells(column).Value), CStr(value))).Index
     End Function
@@ -326,6 +336,7 @@ Public Class SetupScreensTests
 
     <Fact>
     Public Sub Terminal_is_renamed_with_its_functions_and_parameters()
+        Pos.Query("INSERT INTO pos_functions (pos_id, function_id) VALUES (1, 5)")
         Dim f = Pos.Open(Of MelriLio.frm_sys_pos_master)()
         Pick(f.cmb_company_master, 1)
         Pick(f.cmb_branch_master, 1)
@@ -336,8 +347,14 @@ Public Class SetupScreensTests
         f.chk_print_to_kitchen.Checked = True
         Pick(f.cmb_order_mode, 1)
         f.nm_columns.Value = 6
-        f.dg_functions.Rows(RowOf(f.dg_functions, "function_id", 1)).Cells("Visible").Value = True
-        f.dg_functions.Rows(RowOf(f.dg_functions, "function_id", 2)).Cells("Visible").Value = True
+        ' The functions' tab, its grid painted (no function has a picture); the Visible boxes of
+        ' two functions ticked and of a third unticked, each click left by the next.
+        f.TabControl1.SelectedTab = f.TabPage2
+        f.dg_functions.DrawToBitmap(New Drawing.Bitmap(f.dg_functions.Width, f.dg_functions.Height), f.dg_functions.ClientRectangle)
+        For Each id In {1, 2, 5}
+            ClickMiddle(f.dg_functions, RowOf(f.dg_functions, "function_id", id), "Visible")
+        Next
+        ClickMiddle(f.dg_functions, 0, "function_en_name")
         f.btn_update_record.PerformClick()
         Assert.Equal("System Updated", Said.Last())
 
