@@ -329,13 +329,14 @@ Public Class frm_sys_pos_master
                 c.Visible = False
             Next
             ' Only id, name and device are shown. The other columns stay bound so CellClick can
-            ' read them.
+            ' read them. Mono shares the width out again as a column's size mode is set, not as columns hide.
             DataGridView1.Columns("sys_pos_id").Visible = True
             DataGridView1.Columns("sys_pos_id").HeaderText = "POS ID"
             DataGridView1.Columns("sys_pos_name").Visible = True
             DataGridView1.Columns("sys_pos_name").HeaderText = "POS Name"
             DataGridView1.Columns("call_centre_device_id").Visible = True
             DataGridView1.Columns("call_centre_device_id").HeaderText = "CC ID"
+            DataGridView1.Columns("sys_pos_name").AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
         End Try

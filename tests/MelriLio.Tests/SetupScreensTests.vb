@@ -335,6 +335,20 @@ Public Class SetupScreensTests
     End Sub
 
     <Fact>
+    Public Sub Terminal_list_shares_its_width_among_the_shown_columns()
+        Pos.Query("INSERT INTO sys_pos_master (sys_pos_id, sys_pos_name, branch_master_id, company_master_id, device_id) VALUES (2, 'Till 2', 1, 1, 'DEV-2')")
+        Dim f = Pos.Open(Of MelriLio.frm_sys_pos_master)()
+        Dim g = f.DataGridView1
+        Assert.Equal({"Till 1", "Till 2"}, g.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("sys_pos_name").Value)).ToArray())
+        Dim shown = g.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).ToList()
+        Assert.Equal({"POS ID", "POS Name", "CC ID"}, shown.Select(Function(c) c.HeaderText).ToArray())
+        ' The three columns fill the list: no name is cut to a few pixels.
+        Assert.InRange(shown.Sum(Function(c) c.Width), g.ClientSize.Width - 10, g.ClientSize.Width)
+        Assert.True(g.Columns("sys_pos_name").Width >= TextRenderer.MeasureText("Till 2", g.Font).Width)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Terminal_is_renamed_with_its_functions_and_parameters()
         Pos.Query("INSERT INTO pos_functions (pos_id, function_id) VALUES (1, 5)")
         Dim f = Pos.Open(Of MelriLio.frm_sys_pos_master)()
