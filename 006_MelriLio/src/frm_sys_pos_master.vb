@@ -51,7 +51,19 @@ Public Class frm_sys_pos_master
 
             dg_functions.DataSource = dst_functions
             dg_functions.DataMember = "pos_function_master"
+            cmd.Dispose()
+            da.Dispose()
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
+        End Try
 
+    End Sub
+    Private Sub dg_functions_DataBindingComplete(sender As Object, e As DataGridViewBindingCompleteEventArgs) Handles dg_functions.DataBindingComplete
+        ' Mono's grid makes its columns again from the data source when its handle is made (the tab's
+        ' first showing), without the settings below; so they are set each time the grid is bound (its
+        ' first binding, to the DataSet before DataMember is set, has none of these columns).
+        Try
+            If dg_functions.DataMember = "" Then Exit Sub
             dg_functions.Columns("function_id").Visible = False
             ' All columns are first hidden and read-only. Only Visible, both names, short_cut_key,
             ' img and sort are shown, and only Visible, the names and sort are editable.
@@ -79,8 +91,6 @@ Public Class frm_sys_pos_master
             dg_functions.Columns("img").Visible = True
             dg_functions.Columns("sort").Visible = True
             dg_functions.Columns("sort").ReadOnly = False
-            cmd.Dispose()
-            da.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
         End Try

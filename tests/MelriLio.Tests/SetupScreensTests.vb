@@ -365,6 +365,11 @@ Public Class SetupScreensTests
         ' two functions ticked and of a third unticked, each click left by the next.
         f.TabControl1.SelectedTab = f.TabPage2
         f.dg_functions.DrawToBitmap(New Drawing.Bitmap(f.dg_functions.Width, f.dg_functions.Height), f.dg_functions.ClientRectangle)
+        ' On the tab's first showing only Visible, the names, short-cut key, picture and sort are shown,
+        ' and only Visible, the names and sort take typing.
+        Dim cols = f.dg_functions.Columns.Cast(Of DataGridViewColumn)().OrderBy(Function(c) c.Name, StringComparer.Ordinal)
+        Assert.Equal({"Visible", "function_ar_name", "function_en_name", "img", "short_cut_key", "sort"}, cols.Where(Function(c) c.Visible).Select(Function(c) c.Name))
+        Assert.Equal({"Visible", "function_ar_name", "function_en_name", "sort"}, cols.Where(Function(c) Not c.ReadOnly).Select(Function(c) c.Name))
         For Each id In {1, 2, 5}
             ClickMiddle(f.dg_functions, RowOf(f.dg_functions, "function_id", id), "Visible")
         Next
