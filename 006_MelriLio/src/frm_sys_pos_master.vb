@@ -634,7 +634,8 @@ Public Class frm_sys_pos_master
         Select Case tp
             Case "System.Windows.Forms.ComboBox"
 
-                CType(c, ComboBox).SelectedValue = vl
+                ' The stored value is text and the combo's values are integer ids; Mono matches by Equals.
+                CType(c, ComboBox).SelectedValue = CInt(vl)
 
             Case "MelriLio.STextBox"
                 CType(c, TextBox).Text = CStr(vl)

@@ -385,6 +385,37 @@ Public Class SetupScreensTests
     End Sub
 
     <Fact>
+    Public Sub Terminals_show_and_keep_their_own_default_order_mode()
+        Pos.Query("INSERT INTO sys_pos_master (sys_pos_id, sys_pos_name, branch_master_id, company_master_id) VALUES (2, N'Till 2', 1, 1)")
+        Dim f = Pos.Open(Of MelriLio.frm_sys_pos_master)()
+        Pick(f.cmb_company_master, 1)
+        Pick(f.cmb_branch_master, 1)
+        ' Till 1 saved with Delivery (2), Till 2 with Take Away (1).
+        For Each t In {1, 2}
+            ClickCell(f.DataGridView1, RowOf(f.DataGridView1, "sys_pos_id", t), "sys_pos_name")
+            Pick(f.cmb_order_mode, 3 - t)
+            f.btn_update_record.PerformClick()
+        Next
+        ' Each picked again, then again on the page opened anew, shows its own, and a Save that leaves the box keeps it.
+        For Each reopened In {False, True}
+            If reopened Then
+                f.Close()
+                f = Pos.Open(Of MelriLio.frm_sys_pos_master)()
+                Pick(f.cmb_company_master, 1)
+                Pick(f.cmb_branch_master, 1)
+            End If
+            For Each t In {1, 2}
+                ClickCell(f.DataGridView1, RowOf(f.DataGridView1, "sys_pos_id", t), "sys_pos_name")
+                Assert.Equal(If(t = 1, "Delivery", "Take Away"), f.cmb_order_mode.Text)
+                f.btn_update_record.PerformClick()
+                Assert.Equal("System Updated", Said.Last())
+            Next
+        Next
+        Assert.Equal({"1:2", "2:1"}, Pos.Query("SELECT sys_pos_id, value FROM sys_pos_parameter_value WHERE sys_parameter_id = 27 ORDER BY sys_pos_id").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString() & ":" & r(1).ToString()).ToArray())
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Terminal_screen_adds_no_terminal()
         Dim f = Pos.Open(Of MelriLio.frm_sys_pos_master)()
         f.btn_clear_record.PerformClick()
