@@ -20,6 +20,16 @@ Public Class SchemaSeedsTests
         Return f
     End Function
 
+    ''' <summary>Update or Download Branches, its tasks as the screen ticks them, over a period that ends in the next minute, started runs times.</summary>
+    Private Function RunOverPeriod(formName As String, runs As Integer) As Form
+        Dim f = OpenPage(formName)
+        Find(Of DateTimePicker)(f, "dtto").Value = Now.AddMinutes(1)
+        For i = 1 To runs
+            Find(Of Button)(f, "Button4").PerformClick()
+        Next
+        Return f
+    End Function
+
     ''' <summary>Branch 2 ("Second"): a copy of the head office's database, known to the head office with its connection string.</summary>
     Private Function Branch() As String
         Dim db = Pos.Database & "_b2"
@@ -111,11 +121,7 @@ Public Class SchemaSeedsTests
         ' Each day with the times its open (and day 1's close) wrote.
         Dim days = OnBranch(db, "SELECT pos_shift_id, status, pos_shift_time, closing_time FROM pos_shift_master WHERE pos_shift_time IS NOT NULL AND (closing_time IS NOT NULL OR status = 1) ORDER BY pos_shift_id")
         Assert.Equal(2, days.Length)
-        Dim f = OpenPage("frm_download_branches")
-        ' The tasks as the screen ticks them; the period ends in the next minute.
-        Find(Of DateTimePicker)(f, "dtto").Value = Now.AddMinutes(1)
-
-        Find(Of Button)(f, "Button4").PerformClick()
+        Dim f = RunOverPeriod("frm_download_branches", 1)
 
         Dim log = Find(Of RichTextBox)(f, "RichTextBox1").Text
         Assert.Contains("Last Update On", log)
@@ -175,11 +181,7 @@ Public Class SchemaSeedsTests
         b.Close()
         Assert.Equal({"Successfully updated record"}, Messages)
         Messages.Clear()
-        Dim f = OpenPage("frm_update_branches")
-        ' The tasks as the screen ticks them; the period ends in the next minute.
-        Find(Of DateTimePicker)(f, "dtto").Value = Now.AddMinutes(1)
-
-        Find(Of Button)(f, "Button4").PerformClick()
+        Dim f = RunOverPeriod("frm_update_branches", 1)
 
         Assert.Contains("Last Update On", Find(Of RichTextBox)(f, "RichTextBox1").Text)
         Assert.Empty(Messages)
@@ -230,11 +232,7 @@ Public Class SchemaSeedsTests
         items.dg_price_list.EditingControl.Text = "3.25"
         items.btn_update_record.PerformClick()
         items.Close()
-        Dim f = OpenPage("frm_update_branches")
-        Find(Of DateTimePicker)(f, "dtto").Value = Now.AddMinutes(1)
-
-        Find(Of Button)(f, "Button4").PerformClick()
-        Find(Of Button)(f, "Button4").PerformClick()
+        Dim f = RunOverPeriod("frm_update_branches", 2)
 
         Assert.Equal({"item updated successfully"}, Messages)
         Messages.Clear()
@@ -273,11 +271,7 @@ Public Class SchemaSeedsTests
                  End Sub)
         g.Button1.PerformClick()
         g.Close()
-        Dim f = OpenPage("frm_update_branches")
-        Find(Of DateTimePicker)(f, "dtto").Value = Now.AddMinutes(1)
-
-        Find(Of Button)(f, "Button4").PerformClick()
-        Find(Of Button)(f, "Button4").PerformClick()
+        Dim f = RunOverPeriod("frm_update_branches", 2)
 
         Assert.Empty(Messages)
         Assert.Contains("Last Update On", Find(Of RichTextBox)(f, "RichTextBox1").Text)
