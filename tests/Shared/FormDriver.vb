@@ -7,11 +7,15 @@ Module FormDriver
         Return DirectCast(parent.Controls.Find(name, True)(0), T)
     End Function
 
-    ''' <summary>Runs act once on the first visible form that fits, from the modal loop that shows it.</summary>
+    ''' <summary>Runs act once on the first visible form that fits, from the modal loop that shows it, once its Load
+    ''' has ended and its window is mapped: Mono lists a form, visible, from its Load, and runs timers in a Load's
+    ''' DoEvents and while it waits for the map, before Shown; a form was acted on before it had filled its lists.</summary>
     Sub WhenOpen(fits As Func(Of Form, Boolean), act As Action(Of Form))
+        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim loaded = GetType(Form).GetField("is_loaded", flags), mapping = GetType(Form).GetField("waiting_showwindow", flags)
         Dim tm As New Timer With {.Interval = 100}
         AddHandler tm.Tick, Sub()
-                                Dim f As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Visible AndAlso fits(x))
+                                Dim f As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Visible AndAlso CBool(loaded.GetValue(x)) AndAlso Not CBool(mapping.GetValue(x)) AndAlso fits(x))
                                 If f IsNot Nothing Then
                                     tm.Stop()
                                     act(f)
