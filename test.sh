@@ -13,7 +13,7 @@ for dll in tests/*/bin/Debug/net48/*.Tests.dll; do
   log="$(mktemp)"
   # Mono now and then fails to open the Xvfb display in a test process (every form of that run then
   # fails), or crashes in native code (libgdiplus) and hangs in its crash reporter, which is then
-  # stopped: such a run is made once more.
+  # stopped: such a run is made again, at most twice.
   run() {
     (cd "$(dirname "$dll")" && exec timeout 3600 mono "$runner" "$(basename "$dll")" -noshadow -parallel none -xml "$xml") > "$log" 2>&1 &
     local pid=$!
@@ -25,7 +25,7 @@ for dll in tests/*/bin/Debug/net48/*.Tests.dll; do
     wait $pid
   }
   run
-  if grep -q "Could not open display\|Native Crash Reporting" "$log"; then run; fi
+  for again in 1 2; do grep -q "Could not open display\|Native Crash Reporting" "$log" && run; done
   rm -f "$log"
   p=$(grep -o '<assembly [^>]*' "$xml" | grep -o ' passed="[0-9]*"' | grep -o '[0-9]*' | awk '{s+=$1} END {print s+0}')
   f=$(grep -o '<assembly [^>]*' "$xml" | grep -oE ' (failed|errors)="[0-9]*"' | grep -o '[0-9]*' | awk '{s+=$1} END {print s+0}')
