@@ -243,39 +243,46 @@ Public Class SchemaSeedsTests
     ''' <summary>Issue 41: a modifier list made on the Modifiers page with two items, saved once, and
     ''' Update run twice: the new list kept no modify date, so Update sent neither it nor its items.</summary>
     <Fact>
-    Public Sub A_modifier_list_saved_once_and_updated_twice_is_the_branch_s_one_list()
+    Public Sub A_modifier_list_saved_once_and_updated_twice_is_the_branch_s_one_list_and_stays_when_the_next_is_sent()
         Pos.Query("INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, active) VALUES (201, N'Cheese', N'Cheese', 1, 1), (202, N'Olives', N'Olives', 1, 1);
             INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, barcode_name, unit_master_id, factor, active) VALUES (11, 201, N'7011', N'7011', 1, 1, 1), (12, 202, N'7012', N'7012', 1, 1, 1)")
         Dim db = Branch()
         Dim g = DirectCast(OpenPage("frm_pos_modifires_groups"), MelriLio.frm_pos_modifires_groups)
         g.txt_en_name.Text = "Toppings"
-        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_pos_modifiers,
-                 Sub(x)
-                     Dim m = DirectCast(x, MelriLio.frm_pos_modifiers)
-                     m.txt_name.Text = "Extras"
-                     For Each item In {"Cheese|0.75", "Olives|0.5"}
-                         WhenOpen(Function(y) TypeOf y Is MelriLio.fnd_item_master,
-                                  Sub(y)
-                                      Dim fnd = DirectCast(y, MelriLio.fnd_item_master)
-                                      fnd.txt_find.Text = item.Split("|"c)(0)
-                                      fnd.btn_ok.PerformClick()
-                                  End Sub)
-                         m.btn_sub_add.PerformClick()
-                         m.dg_details.CurrentCell = m.dg_details.Rows(m.dg_details.Rows.Count - 1).Cells("price")
-                         m.dg_details.BeginEdit(True)
-                         m.dg_details.EditingControl.Text = item.Split("|"c)(1)
-                         m.dg_details.EndEdit()
-                     Next
-                     m.ToolStripButton3.PerformClick()
-                     m.btn_close.PerformClick()
-                 End Sub)
-        g.Button1.PerformClick()
-        g.Close()
+        Dim saveList = Sub(name As String, items As String())
+                           WhenOpen(Function(x) TypeOf x Is MelriLio.frm_pos_modifiers,
+                                    Sub(x)
+                                        Dim m = DirectCast(x, MelriLio.frm_pos_modifiers)
+                                        m.txt_name.Text = name
+                                        For Each item In items
+                                            WhenOpen(Function(y) TypeOf y Is MelriLio.fnd_item_master,
+                                                     Sub(y)
+                                                         Dim fnd = DirectCast(y, MelriLio.fnd_item_master)
+                                                         fnd.txt_find.Text = item.Split("|"c)(0)
+                                                         fnd.btn_ok.PerformClick()
+                                                     End Sub)
+                                            m.btn_sub_add.PerformClick()
+                                            m.dg_details.CurrentCell = m.dg_details.Rows(m.dg_details.Rows.Count - 1).Cells("price")
+                                            m.dg_details.BeginEdit(True)
+                                            m.dg_details.EditingControl.Text = item.Split("|"c)(1)
+                                            m.dg_details.EndEdit()
+                                        Next
+                                        m.ToolStripButton3.PerformClick()
+                                        m.btn_close.PerformClick()
+                                    End Sub)
+                           g.Button1.PerformClick()
+                       End Sub
+        saveList("Extras", {"Cheese|0.75", "Olives|0.5"})
         Dim f = RunOverPeriod("frm_update_branches", 2)
 
         Assert.Empty(Messages)
         Assert.Contains("Last Update On", Find(Of RichTextBox)(f, "RichTextBox1").Text)
-        Assert.Equal({"Extras|201|0.750", "Extras|202|0.500"}, OnBranch(db, "SELECT h.pos_modifier_name, d.item_master_id, d.price FROM pos_modifier_header h INNER JOIN pos_modifier_details d ON d.pos_modifier_id = h.pos_modifier_id ORDER BY d.pos_modifier_item_id"))
+        ' Extras as made two days ago; the next list, Dips, is alone in the last day's Update.
+        Pos.Query("UPDATE pos_modifier_header SET modifiy_date = DATEADD(day, -2, modifiy_date); UPDATE pos_modifier_details SET modifiy_date = DATEADD(day, -2, modifiy_date)")
+        saveList("Dips", {"Cheese|1.25", "Olives|1"})
+        RunOverPeriod("frm_update_branches", 2)
+        Assert.Empty(Messages)
+        Assert.Equal({"Extras|1|201|0.750", "Extras|2|202|0.500", "Dips|3|201|1.250", "Dips|4|202|1.000"}, OnBranch(db, "SELECT h.pos_modifier_name, d.pos_modifier_item_id, d.item_master_id, d.price FROM pos_modifier_header h INNER JOIN pos_modifier_details d ON d.pos_modifier_id = h.pos_modifier_id ORDER BY d.pos_modifier_item_id"))
     End Sub
 
     <Fact>
