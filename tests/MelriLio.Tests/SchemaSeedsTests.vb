@@ -241,7 +241,9 @@ Public Class SchemaSeedsTests
     End Sub
 
     ''' <summary>Issue 41: a modifier list made on the Modifiers page with two items, saved once, and
-    ''' Update run twice: the new list kept no modify date, so Update sent neither it nor its items.</summary>
+    ''' Update run twice: the new list kept no modify date, so Update sent neither it nor its items.
+    ''' Issue 44: a second list then sent alone: the branch had taken its own next ids for the first
+    ''' list's items, and the second list's delete by the head office's ids removed them.</summary>
     <Fact>
     Public Sub A_modifier_list_saved_once_and_updated_twice_is_the_branch_s_one_list_and_stays_when_the_next_is_sent()
         Pos.Query("INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, active) VALUES (201, N'Cheese', N'Cheese', 1, 1), (202, N'Olives', N'Olives', 1, 1);
