@@ -334,9 +334,13 @@ Public Class frm_advanced_item_specific
         If IsNothing(dg_grn_details.CurrentRow) Then
         Else
             If MsgBox("Are you sure you want to remove selected item from Current GRN ?", MsgBoxStyle.YesNo) = DialogResult.Yes Then
-                ' Removing the grid row removes the bound DataRow. Once accepted, a removed "old"
-                ' row's tran_id drops out of the list sent to delete_purchase_details.
-                dg_grn_details.Rows.Remove(dg_grn_details.CurrentRow)
+                ' The bound row's DataRow is deleted (Mono's grid, told to remove the row, drops
+                ' only its own); the current cell is let go first, so the edit Add opened is not
+                ' written into the next line. Once accepted, a removed "old" row's tran_id drops
+                ' out of the list sent to delete_purchase_details.
+                Dim removed_row = dg_grn_details.CurrentRow.DataBoundItem
+                dg_grn_details.CurrentCell = Nothing
+                removed_row.Delete()
                 dst_doc.AcceptChanges()
                 dg_grn_details.Refresh()
                 update_grid()

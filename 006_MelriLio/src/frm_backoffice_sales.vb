@@ -680,10 +680,14 @@ Public Class frm_backoffice_sales
         If IsNothing(dg_grn_details.CurrentRow) Then
         Else
             If MsgBox("Are you sure you want to remove selected item from Current GRN ?", MsgBoxStyle.YesNo, MessageBoxIcon.None) = DialogResult.Yes Then
-                ' Removing a bound grid row marks its DataRow as Deleted. AcceptChanges then drops
-                ' it from Rows. Without that, the loops that read dr("status") would hit a deleted
-                ' row, and its tran_id would still go into the list of kept rows on save.
-                dg_grn_details.Rows.Remove(dg_grn_details.CurrentRow)
+                ' The bound row's DataRow is deleted (Mono's grid, told to remove the row, drops
+                ' only its own); the current cell is let go first, so the edit Add opened is not
+                ' written into the next line. AcceptChanges then drops it from Rows. Without that,
+                ' the loops that read dr("status") would hit a deleted row, and its tran_id would
+                ' still go into the list of kept rows on save.
+                Dim removed_row = dg_grn_details.CurrentRow.DataBoundItem
+                dg_grn_details.CurrentCell = Nothing
+                removed_row.Delete()
                 dst_doc.AcceptChanges()
                 dg_grn_details.Refresh()
                 update_grid()

@@ -481,9 +481,12 @@ Public Class frm_inv_stock_allocation
     Private Sub btn_sub_delete_Click(sender As Object, e As EventArgs) Handles btn_sub_delete.Click
         If Not IsNothing(dg_po_details.CurrentRow) Then
             If MsgBox("Are you sure you want to remove selected item from Current Document ?", MsgBoxStyle.YesNo) = DialogResult.Yes Then
-                ' Removing the row from the bound grid deletes its DataRow, and AcceptChanges then
-                ' drops it from "details".
-                dg_po_details.Rows.Remove(dg_po_details.CurrentRow)
+                ' The bound row's DataRow is deleted (Mono's grid, told to remove the row, drops
+                ' only its own); the current cell is let go first, so the edit Add opened is not
+                ' written into the next line. AcceptChanges then drops it from "details".
+                Dim removed_row = dg_po_details.CurrentRow.DataBoundItem
+                dg_po_details.CurrentCell = Nothing
+                removed_row.Delete()
                 dst_doc.AcceptChanges()
                 dg_po_details.Refresh()
             End If

@@ -573,9 +573,12 @@ Public Class frm_inv_transfer
             Exit Sub
         End If
         If MsgBox("Are you sure you want to remove selected item from Current Transfere Document ?", MsgBoxStyle.YesNo, MessageBoxIcon.None) = Windows.Forms.DialogResult.Yes Then
-            ' The grid is bound to the details table, so removing the grid row removes the data
-            ' row too. Its tran_id is then missing from the list sent on save.
-            dg_grn_details.Rows.Remove(dg_grn_details.CurrentRow)
+            ' The bound row's DataRow is deleted (Mono's grid, told to remove the row, drops only
+            ' its own); the current cell is let go first, so the edit Add opened is not written
+            ' into the next line. Its tran_id is then missing from the list sent on save.
+            Dim removed_row = dg_grn_details.CurrentRow.DataBoundItem
+            dg_grn_details.CurrentCell = Nothing
+            removed_row.Delete()
             dst_doc.AcceptChanges()
             dg_grn_details.Refresh()
             update_grid()

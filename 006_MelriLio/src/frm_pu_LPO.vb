@@ -407,10 +407,13 @@ Public Class frm_pu_LPO
     Private Sub btn_sub_delete_Click(sender As Object, e As EventArgs) Handles btn_sub_delete.Click
         If Not IsNothing(dg_lpo_details.CurrentRow) Then
             If MsgBox("Are you sure you want to remove selected item from LPO ?", MsgBoxStyle.YesNo, MessageBoxIcon.None) = DialogResult.Yes Then
-                dg_lpo_details.Rows.Remove(dg_lpo_details.CurrentRow)
-                ' Removing a bound row only marks a loaded row as Deleted. AcceptChanges drops it
-                ' from the table, so update_grid and the save loops never read a deleted row,
-                ' which would throw.
+                ' The bound row's DataRow is deleted (Mono's grid, told to remove the row, drops
+                ' only its own); the current cell is let go first, so the edit Add opened is not
+                ' written into the next line. AcceptChanges drops it from the table, so update_grid
+                ' and the save loops never read a deleted row, which would throw.
+                Dim removed_row = dg_lpo_details.CurrentRow.DataBoundItem
+                dg_lpo_details.CurrentCell = Nothing
+                removed_row.Delete()
                 dst_doc.AcceptChanges()
                 dg_lpo_details.Refresh()
                 update_grid()

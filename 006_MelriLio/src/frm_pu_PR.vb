@@ -551,7 +551,12 @@ Public Class frm_pu_PR
 
         If Not IsNothing(dg_grn_details.CurrentRow) Then
             If MsgBox("Are you sure you want to remove selected item from Current Transfere Document ?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                dg_grn_details.Rows.Remove(dg_grn_details.CurrentRow)
+                ' The bound row's DataRow is deleted (Mono's grid, told to remove the row, drops
+                ' only its own); the current cell is let go first, so the edit Add opened is not
+                ' written into the next line.
+                Dim removed_row = dg_grn_details.CurrentRow.DataBoundItem
+                dg_grn_details.CurrentCell = Nothing
+                removed_row.Delete()
                 ' Committing the removal takes the row out of the details table. On the next save
                 ' its tran_id is missing from the "old" list, so delete_pr_details removes it from
                 ' the database.

@@ -620,10 +620,13 @@ Public Class frm_pu_grn
 
             If MsgBox("Are you sure you want to remove selected item from Current GRN ?", MsgBoxStyle.YesNo, MessageBoxIcon.None) = Windows.Forms.DialogResult.Yes Then
 
-                dg_grn_details.Rows.Remove(dg_grn_details.CurrentRow)
-                ' The grid is bound to the details table, so removing the grid row deletes its
-                ' DataRow and AcceptChanges drops it. On save, its tran_id is then left out of the
-                ' list sent to delete_purchase_details.
+                ' The bound row's DataRow is deleted (Mono's grid, told to remove the row, drops
+                ' only its own); the current cell is let go first, so the edit Add opened is not
+                ' written into the next line. AcceptChanges drops it. On save, its tran_id is then
+                ' left out of the list sent to delete_purchase_details.
+                Dim removed_row = dg_grn_details.CurrentRow.DataBoundItem
+                dg_grn_details.CurrentCell = Nothing
+                removed_row.Delete()
                 dst_doc.AcceptChanges()
                 dg_grn_details.Refresh()
                 update_grid()

@@ -749,9 +749,13 @@ Public Class frm_pu_inv
     Private Sub btn_sub_delete_Click(sender As System.Object, e As System.EventArgs) Handles btn_sub_delete.Click
         If Not IsNothing(dg_po_details.CurrentRow) Then
             If MsgBox("Are you sure you want to remove selected item from Purchase Invoice ?", MsgBoxStyle.YesNo) = DialogResult.Yes Then
-                ' The removed row is no longer listed as "old", so the next save's delete drops it
-                ' from the database.
-                dg_po_details.Rows.Remove(dg_po_details.CurrentRow)
+                ' The bound row's DataRow is deleted (Mono's grid, told to remove the row, drops
+                ' only its own); the current cell is let go first, so the edit Add opened is not
+                ' written into the next line. The removed row is no longer listed as "old", so the
+                ' next save's delete drops it from the database.
+                Dim removed_row = dg_po_details.CurrentRow.DataBoundItem
+                dg_po_details.CurrentCell = Nothing
+                removed_row.Delete()
                 dst_doc.AcceptChanges()
                 dg_po_details.Refresh()
                 update_grid()
@@ -921,7 +925,9 @@ Public Class frm_pu_inv
 
     Private Sub Button6_Click(sender As System.Object, e As System.EventArgs) Handles Button6.Click
         If Not IsNothing(dg_payment.CurrentRow) Then
-            dg_payment.Rows.Remove(dg_payment.CurrentRow)
+            ' The bound row's DataRow is deleted: Mono's grid, told to remove the row, drops only
+            ' its own.
+            dg_payment.CurrentRow.DataBoundItem.Delete()
             dst_doc.AcceptChanges()
             dg_payment.Refresh()
             update_grid()

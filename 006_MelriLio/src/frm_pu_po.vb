@@ -355,10 +355,14 @@ Public Class frm_pu_po
     Private Sub btn_sub_delete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_sub_delete.Click
         If Not IsNothing(dg_po_details.CurrentRow) Then
             If MsgBox("Are you sure you want to remove selected item from LPO ?", MsgBoxStyle.YesNo, MessageBoxIcon.None) = Windows.Forms.DialogResult.Yes Then
-                dg_po_details.Rows.Remove(dg_po_details.CurrentRow)
-                ' Rows.Remove marks a loaded row as Deleted, and AcceptChanges then drops it from
-                ' the table. Without this, the save loop in update_po would still see the deleted
-                ' row, and reading row("status") on a Deleted row throws.
+                ' The bound row's DataRow is deleted (Mono's grid, told to remove the row, drops
+                ' only its own); the current cell is let go first, so the edit Add opened is not
+                ' written into the next line. AcceptChanges then drops it from the table. Without
+                ' this, the save loop in update_po would still see the deleted row, and reading
+                ' row("status") on a Deleted row throws.
+                Dim removed_row = dg_po_details.CurrentRow.DataBoundItem
+                dg_po_details.CurrentCell = Nothing
+                removed_row.Delete()
                 dst_doc.AcceptChanges()
                 dg_po_details.Refresh()
                 update_grid()

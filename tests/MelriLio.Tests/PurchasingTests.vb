@@ -204,25 +204,37 @@ Public Class PurchasingTests
         Dim f = OpenPage(Of frm_pu_inv)(307)
         f.cmb_supplier.SelectedValue = supplier_id
         f.txt_rate.Text = "1"
+        PickItem("Flour", "3")
+        f.btn_sub_add.PerformClick()
+        EditCell(f.dg_po_details, 0, "buy_price", "10")
         PickItem("Flour", "4")
         f.btn_sub_add.PerformClick()
-        EditCell(f.dg_po_details, 0, "buy_price", "25")
-        WhenOpen(Function(d) TypeOf d Is frm_pu_cash_payment,
-                 Sub(d)
-                     Dim cash = DirectCast(d, frm_pu_cash_payment)
-                     cash.cmb_acc.SelectedValue = 1
-                     cash.txt_rate.Text = "1"
-                     cash.txt_amt.Text = "100"
-                     cash.btn_ok.PerformClick()
-                 End Sub)
+        EditCell(f.dg_po_details, 1, "buy_price", "25")
+        ' the first line (3 at 10) is removed before posting
+        f.dg_po_details.CurrentCell = f.dg_po_details.Rows(0).Cells("buy_price")
+        Answer("yes")
+        f.btn_sub_delete.PerformClick()
         f.TabControl1.SelectedTab = f.TabPage2
         Application.DoEvents()
-        f.Button4.PerformClick()
-        Assert.Equal("0.000", f.txt_balance.Text)
+        ' a payment of 20 and one of 100; the first is removed (Remove Record)
+        For Each amount In {"20", "100"}
+            WhenOpen(Function(d) TypeOf d Is frm_pu_cash_payment,
+                     Sub(d)
+                         Dim cash = DirectCast(d, frm_pu_cash_payment)
+                         cash.cmb_acc.SelectedValue = 1
+                         cash.txt_rate.Text = "1"
+                         cash.txt_amt.Text = amount
+                         cash.btn_ok.PerformClick()
+                     End Sub)
+            f.Button4.PerformClick()
+        Next
+        f.dg_payment.CurrentCell = f.dg_payment.Rows(0).Cells("amount")
+        f.Button6.PerformClick()
+        Assert.Equal({"100.000", "100.000", "0.000"}, {f.txt_total_buy_price.Text, f.txt_total_cash.Text, f.txt_balance.Text})
         Answer("yes", "ok")
         f.btn_post.PerformClick()
 
-        Assert.Equal({"are you sure you want to post current document to account?", "Operation was successfully (Create New Document)"}, Shown)
+        Assert.Equal({"Are you sure you want to remove selected item from Purchase Invoice ?", "are you sure you want to post current document to account?", "Operation was successfully (Create New Document)"}, Shown)
         Dim head = Pos.Query("SELECT doc_id, doc_ref, status FROM purchase_header WHERE document_type_id = 7").Rows.Cast(Of DataRow).Single()
         Assert.Equal({"1-7-1", "p"}, {CStr(head("doc_ref")), CStr(head("status"))})
         Dim paid = Pos.Query("SELECT acc_id, paytype, amount, payment_voucher_no FROM pu_payment_voucher WHERE doc_id = @p0", head("doc_id")).Rows.Cast(Of DataRow).Single()
@@ -231,6 +243,7 @@ Public Class PurchasingTests
         Dim journal = Pos.Query("SELECT d.acc_id, d.acc_name, d.debit_amt, d.credit_amt FROM acc_journal_ledger_header h JOIN acc_journal_ledger_details d ON d.journal_id = h.journal_id WHERE h.document_type_id = 7 AND h.doc_ref = N'1-7-1' ORDER BY d.acc_id").Rows.Cast(Of DataRow).ToList()
         Assert.Equal({"1:Cash box:0:100", "3:Purchases:100:0"}, journal.Select(Function(r) r(0) & ":" & r(1) & ":" & CDec(r(2)).ToString("0") & ":" & CDec(r(3)).ToString("0")).ToArray())
         Assert.Equal(4D, CDec(Pos.Query("SELECT on_hand_qty FROM inv_item_master WHERE item_master_id = 7").Rows(0)(0)))
+        Assert.Equal(4D, CDec(Pos.Query("SELECT qty FROM purchase_details WHERE doc_id = @p0", head("doc_id")).Rows.Cast(Of DataRow).Single()(0)))
     End Sub
 
     <Fact>
