@@ -656,9 +656,13 @@ Public Class frm_pos_expenses
     Private Sub btn_sub_delete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_sub_delete.Click
         If IsNothing(dg_grn_details.CurrentRow) Then Exit Sub
         If MsgBox("Are you sure you want to remove selected item from Current GRN ?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-            ' Removing the grid row deletes the bound DataRow. The stored line disappears on the
-            ' next save, because all lines are rewritten then.
-            dg_grn_details.Rows.Remove(dg_grn_details.CurrentRow)
+            ' The bound row's DataRow is deleted (Mono's grid, told to remove the row, drops only
+            ' its own); the current cell is let go first, so the edit Add opened is not written
+            ' into the next line. The stored line disappears on the next save, because all lines
+            ' are rewritten then.
+            Dim removed_row = dg_grn_details.CurrentRow.DataBoundItem
+            dg_grn_details.CurrentCell = Nothing
+            removed_row.Delete()
             dst_doc.AcceptChanges()
             dg_grn_details.Refresh()
             update_grid()

@@ -244,6 +244,8 @@ Public Class PosDrawerTests
         Pos.Query("INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, on_hand_qty, active) VALUES (7, N'Cleaning', N'', 1, 0, 1)")
         Pos.Query("INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, unit_master_id, factor, active) VALUES (1, 7, N'6281', 1, 1, 1)")
         Pos.Query("INSERT INTO pu_supplier_master (supplier_name_en, supplier_name_ar, active) VALUES (N'Corner Shop', N'', 1)")
+        ' Yes to removing a line (the first, 5 for 3, taken off before Save), then to saving
+        Answers.Enqueue("yes")
         Answers.Enqueue("yes")
         OnTill(100D, Sub(till)
                          WhenOpen(Function(f) TypeOf f Is MelriLio.frm_pos_expenses AndAlso Find(Of ComboBox)(f, "cmb_warehouse").Items.Count > 0,
@@ -251,17 +253,21 @@ Public Class PosDrawerTests
                                       Dim e = DirectCast(f, MelriLio.frm_pos_expenses)
                                       e.cmb_supplier.SelectedIndex = 0
                                       e.txt_description.Text = "floor cleaner"
-                                      WhenOpen(Function(p) TypeOf p Is MelriLio.frm_select_item_modifier,
-                                               Sub(p)
-                                                   Find(Of TextBox)(p, "txt_find").Text = "Cleaning"
-                                                   Find(Of TextBox)(p, "txt_qty").Text = "2"
-                                                   Find(Of Button)(p, "btn_select").PerformClick()
-                                               End Sub)
-                                      e.btn_sub_add.PerformClick()
+                                      For Each qp In {({"5", "3"}), ({"2", "4.5"})}
+                                          WhenOpen(Function(p) TypeOf p Is MelriLio.frm_select_item_modifier,
+                                                   Sub(p)
+                                                       Find(Of TextBox)(p, "txt_find").Text = "Cleaning"
+                                                       Find(Of TextBox)(p, "txt_qty").Text = qp(0)
+                                                       Find(Of Button)(p, "btn_select").PerformClick()
+                                                   End Sub)
+                                          e.btn_sub_add.PerformClick()
+                                          e.dg_grn_details.CurrentCell = e.dg_grn_details.Rows(e.dg_grn_details.RowCount - 1).Cells("net_price")
+                                          e.dg_grn_details.BeginEdit(True)
+                                          e.dg_grn_details.EditingControl.Text = qp(1)
+                                          e.dg_grn_details.EndEdit()
+                                      Next
                                       e.dg_grn_details.CurrentCell = e.dg_grn_details.Rows(0).Cells("net_price")
-                                      e.dg_grn_details.BeginEdit(True)
-                                      e.dg_grn_details.EditingControl.Text = "4.5"
-                                      e.dg_grn_details.EndEdit()
+                                      e.btn_sub_delete.PerformClick()
                                       WhenOpen(Function(d) TypeOf d Is MelriLio.frm_docstatus, Sub(d) DirectCast(d, MelriLio.frm_docstatus).btn_open.PerformClick())
                                       e.btn_update_record.PerformClick()
                                       f.Close()
@@ -269,7 +275,7 @@ Public Class PosDrawerTests
                          till.Run_Function(17)
                      End Sub)
 
-        Assert.Equal({"Are you sure you want to save ?", "Successfully Create New Goods Reeceipt Note"}, Messages)
+        Assert.Equal({"Are you sure you want to remove selected item from Current GRN ?", "Are you sure you want to save ?", "Successfully Create New Goods Reeceipt Note"}, Messages)
         Dim head = Pos.Query("SELECT doc_ref, document_type_id, status, doc_description, total_buy_price FROM purchase_header").Rows.Cast(Of DataRow).Single()
         Assert.Equal({"1-13-1", "13", "o", "floor cleaner"}, head.ItemArray.Take(4).Select(Function(v) v.ToString()).ToArray())
         Assert.Equal(4.5D, CDec(head("total_buy_price")))
