@@ -58,16 +58,6 @@ Public Class SetupScreensTests
         Raise(grid, "OnCellClick", New DataGridViewCellEventArgs(grid.Columns(column).Index, row))
     End Sub
 
-    ''' <summary>A user's click on the middle of a grid cell (a check box's box): Mono raises CellClick on
-    ''' the mouse down and the cell's content click after the mouse up.</summary>
-    Private Shared Sub ClickMiddle(grid As DataGridView, row As Integer, column As String)
-        Dim r = grid.GetCellDisplayRectangle(grid.Columns(column).Index, row, False)
-        Dim e As New MouseEventArgs(MouseButtons.Left, 1, r.X + r.Width \ 2, r.Y + r.Height \ 2, 0)
-        For Each m In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
-            Raise(grid, m, e)
-        Next
-    End Sub
-
     Private Shared Function RowOf(grid As DataGridView, column As String, value As Object) As Integer
         Return grid.Rows.Cast(Of DataGridViewRow).First(Function(r) Equals(CStr(r.Cells(column).Value), CStr(value))).Index
     End Function

@@ -46,6 +46,16 @@ Module FormDriver
                  Sub(f) f.Controls.Cast(Of Control)().OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = answer).PerformClick())
     End Sub
 
+    ''' <summary>A user's click on the middle of a grid cell (a check box's box): Mono raises CellClick on
+    ''' the mouse down and the cell's content click after the mouse up.</summary>
+    Sub ClickMiddle(grid As DataGridView, row As Integer, column As String)
+        Dim r = grid.GetCellDisplayRectangle(grid.Columns(column).Index, row, False)
+        Dim e As New MouseEventArgs(MouseButtons.Left, 1, r.X + r.Width \ 2, r.Y + r.Height \ 2, 0)
+        For Each m In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
+            GetType(DataGridView).GetMethod(m, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {e})
+        Next
+    End Sub
+
     ''' <summary>Pumps events until done holds (at most 30 s); whether it holds.</summary>
     Function WaitFor(done As Func(Of Boolean)) As Boolean
         Dim until = Now.AddSeconds(30)
