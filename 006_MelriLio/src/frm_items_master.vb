@@ -176,6 +176,12 @@ Public Class frm_items_master
 
     End Sub
 
+    Private Sub dg_printers_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles dg_printers.CellContentClick
+        ' A click on a Select box: after dg_printers_CellClick has toggled the cell, Mono's check box
+        ' toggles its own edit value back and commits it when the user moves on. That edit is dropped.
+        If e.ColumnIndex = dg_printers.Columns("Select").Index Then dg_printers.CancelEdit()
+    End Sub
+
     Private Sub dg_printers_CellPainting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellPaintingEventArgs) Handles dg_printers.CellPainting
         Dim myRec As Rectangle
         If (e.RowIndex <> -1) Then

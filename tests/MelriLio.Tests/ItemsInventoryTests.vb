@@ -55,6 +55,7 @@ INSERT INTO inv_specifications_master (specifications_id, specifications_parent_
     <Fact>
     Public Sub Item_is_saved_with_its_group_and_a_size_priced_in_each_price_list()
         PriceListsAndGroups()
+        Pos.Query("INSERT INTO pos_kitchen_printer_master (pos_kitchen_printer_name, pos_kitchen_printer_path, branch_master_id) VALUES (N'Grill', N'G', 1), (N'Bar', N'B', 1)")
         Dim f = Open(Of MelriLio.frm_items_master)()
         f.txt_item_name.Text = "Cheese Burger"
         f.txt_other_name.Text = "برجر"
@@ -63,7 +64,17 @@ INSERT INTO inv_specifications_master (specifications_id, specifications_parent_
         size("barcode") = "Regular"
         size("Dine In") = "12.5"
         size("Delivery") = "14"
+        ' Both kitchen printers ticked by their boxes, each click left by the next, then a name cell.
+        ClickMiddle(f.dg_printers, 0, "Select")
+        ClickMiddle(f.dg_printers, 1, "Select")
+        ClickMiddle(f.dg_printers, 0, "pos_kitchen_printer_name")
         f.btn_update_record.PerformClick()
+        Assert.Equal({"1", "2"}, Rows("SELECT pos_kitchen_printer_id FROM pos_kitchen_printer_items WHERE item_master_id = 1 ORDER BY 1"))
+        ' Bar unticked by its box: saved without it.
+        ClickMiddle(f.dg_printers, 1, "Select")
+        ClickMiddle(f.dg_printers, 0, "pos_kitchen_printer_name")
+        f.btn_update_record.PerformClick()
+        Assert.Equal({"1"}, Rows("SELECT pos_kitchen_printer_id FROM pos_kitchen_printer_items WHERE item_master_id = 1"))
 
         Assert.Contains("item updated successfully", Said)
         Assert.Equal({"1|Cheese Burger|برجر|2"}, Rows("SELECT item_master_id, item_master_en_name, item_master_ar_name, group_id FROM inv_item_master"))
