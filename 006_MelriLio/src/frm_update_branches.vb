@@ -995,6 +995,12 @@ Public Class frm_update_branches
         End If
     End Sub
 
+    Private Sub DataGridView2_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView2.CellContentClick
+        ' A click on a task's box: after DataGridView2_CellClick has toggled the cell, Mono's check box
+        ' toggles its own edit value back and commits it when the user moves on. That edit is dropped.
+        If e.ColumnIndex = DataGridView2.Columns("checked").Index Then DataGridView2.CancelEdit()
+    End Sub
+
     Private Sub chk_branches_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chk_branches.CheckedChanged
         ' The designer sets Checked to True inside InitializeComponent. That raises this event
         ' before load_branches has created dst_branches, hence the Nothing check.

@@ -152,12 +152,17 @@ Public Class ToolsScreensTests
         Dim db = Branch()
         Pos.Query("INSERT INTO inv_unit_master (unit_master_id, unit_master_en_name, unit_master_ar_name, unit_master_descr, active, modifiy_date) VALUES (50, N'Tray', N'Tray', N'', 1, getdate())")
         Dim f = OpenPage(702)
-        Tasks(f, "CheckBox2", 2)
+        Tasks(f, "CheckBox2", 2, 4)
+        ' Price List Master unticked by its box, then a task's name clicked: it is not run.
+        Dim grid = Find(Of DataGridView)(f, "DataGridView2")
+        ClickMiddle(grid, 4, "checked")
+        ClickMiddle(grid, 0, "task")
 
         Find(Of Button)(f, "Button4").PerformClick()
 
         ' Tray and the seeded unit 1, both made in the period.
         Assert.Contains("Update Unit Master  2", Find(Of RichTextBox)(f, "RichTextBox1").Text)
+        Assert.DoesNotContain("Price List Master", Find(Of RichTextBox)(f, "RichTextBox1").Text)
         Assert.Equal("Tray", OnBranch(db, "SELECT unit_master_en_name FROM inv_unit_master WHERE unit_master_id = 50").Rows(0)(0))
         Assert.Empty(Shown)
     End Sub
