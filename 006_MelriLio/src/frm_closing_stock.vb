@@ -614,9 +614,12 @@ Public Class frm_closing_stock
     Private Sub btn_sub_delete_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btn_sub_delete.Click
         If Not IsNothing(dg_grn_details.CurrentRow) Then
             If MsgBox("Are you sure you want to remove selected item from Current GRN ?", MsgBoxStyle.YesNo, MessageBoxIcon.None) = DialogResult.Yes Then
-                dg_grn_details.Rows.Remove(dg_grn_details.CurrentRow)
-                ' The removed row is gone from the table. On the next save its tran_id is missing
-                ' from the "old" list, so the stored row is deleted.
+                ' The line's DataRow is deleted (Mono's grid, told to remove the row, drops only its
+                ' own), the current cell let go first (Add leaves an edit open on the line). On the
+                ' next save its tran_id is missing from the "old" list, so the stored row is deleted.
+                Dim line = dg_grn_details.CurrentRow.DataBoundItem
+                dg_grn_details.CurrentCell = Nothing
+                line.Delete()
                 dst_doc.AcceptChanges()
                 dg_grn_details.Refresh()
                 update_grid()

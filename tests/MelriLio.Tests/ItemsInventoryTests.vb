@@ -379,15 +379,19 @@ EXEC update_inv_transfere_details 0, @id, 10, @ref, 1, 1, N'1001', 1, 1, 0, 8, 1
         Dim f = Open(Of MelriLio.frm_closing_stock)()
         Pick(f.cmb_branch_master, 1)
         f.cmb_warehouse.SelectedValue = 1
-        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_select_item_modifier,
-                 Sub(x)
-                     Dim pick = DirectCast(x, MelriLio.frm_select_item_modifier)
-                     pick.txt_find.Text = "Flour"
-                     pick.txt_qty.Text = "17"
-                     pick.btn_select.PerformClick()
-                 End Sub)
-        f.btn_sub_add.PerformClick()
+        For Each qty In {"5", "17"}
+            WhenOpen(Function(x) TypeOf x Is MelriLio.frm_select_item_modifier,
+                     Sub(x)
+                         Dim pick = DirectCast(x, MelriLio.frm_select_item_modifier)
+                         pick.txt_find.Text = "Flour"
+                         pick.txt_qty.Text = qty
+                         pick.btn_select.PerformClick()
+                     End Sub)
+            f.btn_sub_add.PerformClick()
+        Next
         Answer = "yes"
+        ' The line of 5 removed: the grid's current line (Add left it so, an edit begun on it).
+        f.btn_sub_delete.PerformClick()
         f.btn_post.PerformClick()
 
         Assert.Contains("Successfully Create New Close Store Document", Said)
