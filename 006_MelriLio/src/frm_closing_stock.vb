@@ -700,7 +700,7 @@ Public Class frm_closing_stock
 
             If IsNothing(dst_doc) Then Exit Sub
             If MsgBox("Are you sure you want to remove selected specific?", MsgBoxStyle.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
-                dg_specific.Rows.Remove(dg_specific.CurrentRow)
+                dg_specific.CurrentRow.DataBoundItem.Delete()
                 dst_doc.AcceptChanges()
             End If
 
@@ -730,6 +730,8 @@ Public Class frm_closing_stock
         Dim source = New BindingSource(dst_doc, "itemphoto")
         source.Filter = " tran_id=" & tran_id
         dg_photo.DataSource = source
+        ' Mono's grid makes no column for a byte[] field: the photo column by name.
+        If Not dg_photo.Columns.Contains("photo") Then dg_photo.Columns.Add(New DataGridViewImageColumn With {.Name = "photo", .DataPropertyName = "photo"})
         For Each column As DataGridViewColumn In dg_photo.Columns
             column.Visible = False
         Next
@@ -820,7 +822,7 @@ Public Class frm_closing_stock
 
             If IsNothing(dst_doc) Then Exit Sub
             If MsgBox("Are you sure you want to remove selected photo?", MsgBoxStyle.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
-                dg_photo.Rows.Remove(dg_photo.CurrentRow)
+                dg_photo.CurrentRow.DataBoundItem.Delete()
                 dst_doc.AcceptChanges()
             End If
 
