@@ -377,10 +377,11 @@ Partial Public Class frm_pos
 
         Dim job_order_tran_id As Integer = row.Cells("job_order_tran_id").Value
 
-        ' Type 1 rows are modifiers and are removed from the "tran" table. Other rows are removed
-        ' from the grid and their prices zeroed through Update_Row_Prices.
+        ' Type 1 rows are items: the item and its modifiers are removed from the "tran" table. Other
+        ' rows are modifiers: the bound DataRow is deleted (Mono's grid, told to remove the row,
+        ' drops only its own) and the item is priced again through Update_Row_Prices.
         Select Case row.Cells("job_order_tran_type_id").Value
-            Case 1 'modifier
+            Case 1 'item
                 Do
                     For Each row2 As DataRow In dst_job_order.Tables("tran").Rows
                         If row2("job_order_tran_id") = job_order_tran_id Then
@@ -397,7 +398,7 @@ Partial Public Class frm_pos
 
                 dst_job_order.AcceptChanges()
             Case Else
-                dg_order_details.Rows.Remove(row)
+                row.DataBoundItem.Delete()
                 dst_job_order.AcceptChanges()
                 Update_Row_Prices(job_order_tran_id, 0, 0)
         End Select

@@ -128,7 +128,9 @@ Public Class frm_pos_job_payment
 
     Private Sub btn_delete_payment_Click(sender As Object, e As EventArgs) Handles btn_delete_payment.Click
         If dg_payment.SelectedRows.Count > 0 AndAlso Not dg_payment.SelectedRows(0).IsNewRow Then
-            dg_payment.Rows.Remove(dg_payment.SelectedRows(0))
+            ' The bound DataRow is deleted (Mono's grid, told to remove the row, drops only its own);
+            ' a row added here is Added, so Delete takes it out of the table.
+            dg_payment.SelectedRows(0).DataBoundItem.Delete()
             update_totals()
         End If
     End Sub

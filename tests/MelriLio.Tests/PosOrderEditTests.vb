@@ -88,12 +88,18 @@ Public Class PosOrderEditTests
 
     <Fact>
     Public Sub Modifier_picked_from_the_panel_goes_on_the_line_and_the_order()
+        Pos.Query("INSERT INTO pos_modifier_details (pos_modifier_id, item_master_id, barcode_master_id, unit_master_id, caption_name, qty, factor, price, min_qty, max_qty) VALUES (1, 103, 0, 1, N'Chili', 1, 1, 0.5, 1, 1)")
         Dim shown As Boolean, total As String = Nothing
         OnPos(Sub(p)
                   Item(p, "Falafel wrap")
                   p.Run_Function(3)
                   shown = p.Usr_selected_item_modifier1.Visible
                   Press(p.Usr_selected_item_modifier1.usr_items.pos_function_button1, Function(r) CStr(r("caption_name")) = "Garlic")
+                  Press(p.Usr_selected_item_modifier1.usr_items.pos_function_button1, Function(r) CStr(r("caption_name")) = "Chili")
+                  ' The chili line (0.500) clicked and removed: the line and the order keep the garlic only.
+                  Dim chili = p.dg_order_details.GetCellDisplayRectangle(p.dg_order_details.Columns("qty").Index, p.dg_order_details.Rows.Cast(Of DataGridViewRow).First(Function(r) CDec(r.Cells("unit_price").Value) = 0.5D).Index, False)
+                  GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(p.dg_order_details, {New MouseEventArgs(MouseButtons.Left, 1, chili.X + 2, chili.Y + 2, 0)})
+                  p.btn_delete_item.PerformClick()
                   total = p.txt_total_bill.Text
                   p.Run_Function(1)
               End Sub)

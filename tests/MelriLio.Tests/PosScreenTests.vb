@@ -145,10 +145,11 @@ Public Class PosScreenTests
         End Try
     End Sub
 
-    ''' <summary>The payment dialog, answered with this amount tendered and Save and Print.</summary>
-    Private Shared Sub PayWhenAsked(amount As String, Optional seen As Action(Of MelriLio.frm_pos_job_payment) = Nothing)
+    ''' <summary>The payment dialog, answered with this amount tendered and Save and Print (after first).</summary>
+    Private Shared Sub PayWhenAsked(amount As String, Optional seen As Action(Of MelriLio.frm_pos_job_payment) = Nothing, Optional first As Action(Of MelriLio.frm_pos_job_payment) = Nothing)
         WhenShown(Function(f) TypeOf f Is MelriLio.frm_pos_job_payment, Sub(f)
                                                                           Dim pay = CType(f, MelriLio.frm_pos_job_payment)
+                                                                          If first IsNot Nothing Then first(pay)
                                                                           pay.txt_collect.Text = amount
                                                                           pay.btn_save_print.PerformClick()
                                                                           If seen IsNot Nothing Then seen(pay)
@@ -188,7 +189,15 @@ Public Class PosScreenTests
         OnPos(Sub(p)
                   Item(p, "Sandwiches", "Falafel wrap")
                   Item(p, "Sandwiches", "Mint tea")
-                  PayWhenAsked("20", Sub(dlg) change = dlg.txt_total_balance.Text)
+                  ' Cash 5 added, its row clicked and deleted: it is not paid.
+                  PayWhenAsked("20", Sub(dlg) change = dlg.txt_total_balance.Text,
+                               Sub(dlg)
+                                   dlg.txt_collect.Text = "5"
+                                   dlg.btn_sub_add.PerformClick()
+                                   Dim r = dlg.dg_payment.GetCellDisplayRectangle(dlg.dg_payment.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.Visible).Index, 0, False)
+                                   MouseDown(dlg.dg_payment, r.X + 2, r.Y + 2)
+                                   dlg.btn_delete_payment.PerformClick()
+                               End Sub)
                   Fn(p, 7)
                   WaitBalance()
                   WaitKitchen()
