@@ -581,6 +581,8 @@ where pos_job_order_master.job_order_id=@job_order_id and drawer_branch_master_i
                     dg.Columns("line_discount").DefaultCellStyle.Format = "0.000"
                     ' Places the discount column just before the price column.
                     dg.Columns("line_discount").DisplayIndex = dg.Columns("net_price").Index - 1
+                    ' Mono shares the width out again as a column's size mode is set, not as columns hide.
+                    dg.Columns("net_price").AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
                 End If
             End If
 

@@ -231,6 +231,8 @@ Public Class PosScreenTests
                   Fn(p, 2)
                   Assert.Equal("11.500", p.txt_total_bill.Text)
                   Item(p, "Sandwiches", "Mint tea")
+                  ' The order brought back after Done shows its names: the Name column is as wide as Price (Mono left it 6 px).
+                  Assert.InRange(p.dg_order_details.Columns("item_master_en_name").Width, p.dg_order_details.Columns("net_price").Width, p.dg_order_details.ClientSize.Width)
                   Fn(p, 1)
                   WaitKitchen()
               End Sub)
