@@ -308,7 +308,8 @@ Public Class frm_combo_header
         Dim rws As DataRow() = dst_combo.Tables(2).Select("group_id=" & dg_groups.CurrentRow.Cells("group_id").Value)
 
 
-        dg_groups.Rows.Remove(dg_groups.CurrentRow)
+        ' The bound row's DataRow is deleted: Mono's grid, told to remove the row, drops only its own.
+        dg_groups.CurrentRow.DataBoundItem.Delete()
         For Each rw As DataRow In rws
             dst_combo.Tables(2).Rows.Remove(rw)
         Next
@@ -319,7 +320,9 @@ Public Class frm_combo_header
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
         If IsNothing(dg_items.CurrentRow) Then Exit Sub
-        dg_items.Rows.Remove(dg_items.CurrentRow)
+        ' The bound row is deleted (Mono's grid, told to remove it, drops only its own); Save's
+        ' Select skips deleted rows.
+        dg_items.CurrentRow.DataBoundItem.Delete()
         dg_items.Refresh()
     End Sub
 End Class

@@ -543,30 +543,40 @@ INSERT INTO inv_item_master_assembly (main_item_master_id, item_master_id, barco
 
     <Fact>
     Public Sub Combo_is_saved_with_an_option_group_and_its_item()
-        Pos.Query("INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, active) VALUES (1, N'Cola', N'Cola', 1, 1);
-INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, barcode_name, unit_master_id, factor, active) VALUES (1, 1, N'5001', N'5001', 1, 1, 1)")
+        Pos.Query("INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, active) VALUES (1, N'Cola', N'Cola', 1, 1), (2, N'Fries', N'Fries', 1, 1);
+INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, barcode_name, unit_master_id, factor, active) VALUES (1, 1, N'5001', N'5001', 1, 1, 1), (2, 2, N'5002', N'5002', 1, 1, 1)")
         Dim f = Open(Of MelriLio.frm_combo_header)()
         f.txt_en_name.Text = "Burger Meal"
         f.txt_ar_name.Text = "وجبة برجر"
-        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_combo_groups,
-                 Sub(x)
-                     Dim g = DirectCast(x, MelriLio.frm_combo_groups)
-                     g.txt_group_en_name.Text = "Drinks"
-                     g.txt_group_ar_name.Text = "مشروبات"
-                     g.nm_max_choice.Value = 2
-                     g.nm_must_choose.Value = 1
-                     g.btn_ok.PerformClick()
-                 End Sub)
-        f.Button1.PerformClick()
+        ' A second group, Sides, and a second item, Fries, are added and removed before Save.
+        For Each name In {"Drinks", "Sides"}
+            WhenOpen(Function(x) TypeOf x Is MelriLio.frm_combo_groups,
+                     Sub(x)
+                         Dim g = DirectCast(x, MelriLio.frm_combo_groups)
+                         g.txt_group_en_name.Text = name
+                         g.txt_group_ar_name.Text = If(name = "Drinks", "مشروبات", name)
+                         g.nm_max_choice.Value = 2
+                         g.nm_must_choose.Value = 1
+                         g.btn_ok.PerformClick()
+                     End Sub)
+            f.Button1.PerformClick()
+        Next
         f.dg_groups.CurrentCell = f.dg_groups.Rows(0).Cells("group_en_name")
-        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_select_item_modifier,
-                 Sub(x)
-                     Dim pick = DirectCast(x, MelriLio.frm_select_item_modifier)
-                     pick.txt_find.Text = "Cola"
-                     pick.txt_qty.Text = "1"
-                     pick.btn_select.PerformClick()
-                 End Sub)
-        f.Button2.PerformClick()
+        For Each item In {"Cola", "Fries"}
+            WhenOpen(Function(x) TypeOf x Is MelriLio.frm_select_item_modifier,
+                     Sub(x)
+                         Dim pick = DirectCast(x, MelriLio.frm_select_item_modifier)
+                         pick.txt_find.Text = item
+                         pick.txt_qty.Text = "1"
+                         pick.btn_select.PerformClick()
+                     End Sub)
+            f.Button2.PerformClick()
+        Next
+        f.dg_items.CurrentCell = f.dg_items.Rows(1).Cells("item_master_en_name")
+        f.Button5.PerformClick()
+        f.dg_groups.CurrentCell = f.dg_groups.Rows(1).Cells("group_en_name")
+        f.Button4.PerformClick()
+        Assert.Equal({"Drinks"}, f.dg_groups.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells("group_en_name").Value.ToString()).ToArray())
         f.ToolStripButton2.PerformClick()
 
         Assert.Contains("updated successfully", Said)
