@@ -104,9 +104,10 @@ Public Class fnd_multi_item_master
                 ' DataGridView2 is bound to the "selected" table, so the row just added is its
                 ' last row; the unbound Remove button needs its text set here.
                 DataGridView2.Rows(DataGridView2.Rows.Count - 1).Cells("Remove").Value = "Remove"
-                ' Dropping the result row stops the same item being added twice from this search;
-                ' a new search can list it again.
-                DataGridView1.Rows.Remove(DataGridView1.Rows(e.RowIndex))
+                ' Deleting the result row stops the same item being added twice from this search;
+                ' a new search can list it again. The bound row is deleted: Mono's grid, told to
+                ' remove the row, drops only its own.
+                DataGridView1.Rows(e.RowIndex).DataBoundItem.Delete()
             End If
         End If
     End Sub
@@ -183,8 +184,9 @@ Public Class fnd_multi_item_master
     Private Sub DataGridView2_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView2.CellClick
         If e.RowIndex >= 0 Then
             If DataGridView2.Columns(e.ColumnIndex).Name = "Remove" Then
-                ' The grid is bound, so this also takes the row out of the "selected" table.
-                DataGridView2.Rows.Remove(DataGridView2.Rows(e.RowIndex))
+                ' The bound row is deleted (Mono's grid, told to remove the row, drops only its
+                ' own); a row added and not accepted leaves the "selected" table at once.
+                DataGridView2.Rows(e.RowIndex).DataBoundItem.Delete()
             End If
         End If
     End Sub

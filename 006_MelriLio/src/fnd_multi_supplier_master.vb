@@ -83,8 +83,9 @@ Public Class fnd_multi_supplier_master
                 ' last in DataGridView2 and gets its button text set by hand here.
                 DataGridView2.Rows(DataGridView2.Rows.Count - 1).Cells("Remove").Value = "Remove"
                 ' The chosen supplier leaves the results so it cannot be added twice from this
-                ' list; a new search lists it again.
-                DataGridView1.Rows.Remove(DataGridView1.Rows(e.RowIndex))
+                ' list; a new search lists it again. The bound row is deleted: Mono's grid, told to
+                ' remove the row, drops only its own.
+                DataGridView1.Rows(e.RowIndex).DataBoundItem.Delete()
             End If
         End If
     End Sub
@@ -161,8 +162,9 @@ Public Class fnd_multi_supplier_master
         If e.RowIndex >= 0 Then
             If DataGridView2.Columns(e.ColumnIndex).Name = "Remove" Then
 
-                ' Removing a row from the bound grid deletes it from "selected" as well.
-                DataGridView2.Rows.Remove(DataGridView2.Rows(e.RowIndex))
+                ' The bound row is deleted (Mono's grid, told to remove the row, drops only its
+                ' own); a row added and not accepted leaves "selected" at once.
+                DataGridView2.Rows(e.RowIndex).DataBoundItem.Delete()
             End If
         End If
     End Sub

@@ -275,14 +275,29 @@ UPDATE inv_item_master SET group_id = 2 WHERE item_master_id = 1")
     <Fact>
     Public Sub Price_history_asks_before_a_second_pick_and_No_replaces_the_items_picked()
         Dim h = Open(Of MelriLio.frm_item_price_history)()
-        For Each item In {"Burger", "Patty"}
-            PickItems(item)
-            Answer = "no"
-            h.Button1.PerformClick()
-        Next
+        PickItems("Burger")
+        h.Button1.PerformClick()
+        ' The second pick: the first two items found by "Bu" (Burger, then Bun) and Patty added, then
+        ' Burger removed.
+        Dim listed As String() = Nothing
+        WhenOpen(Function(x) TypeOf x Is MelriLio.fnd_multi_item_master,
+                 Sub(x)
+                     Dim fnd = DirectCast(x, MelriLio.fnd_multi_item_master)
+                     Dim click = GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                     For Each search In {"Bu", "Bu", "Patty"}
+                         fnd.txt_find.Text = search
+                         click.Invoke(fnd.DataGridView1, {New DataGridViewCellEventArgs(fnd.DataGridView1.Columns("Select").Index, 0)})
+                     Next
+                     click.Invoke(fnd.DataGridView2, {New DataGridViewCellEventArgs(fnd.DataGridView2.Columns("Remove").Index, 0)})
+                     listed = fnd.DataGridView2.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells("item_master_name").Value.ToString()).ToArray()
+                     fnd.btn_select.PerformClick()
+                 End Sub)
+        Answer = "no"
+        h.Button1.PerformClick()
 
         Assert.Equal({"You already select some item ,are you want to append selected item list with currenct  item list?"}, Said)
-        Assert.Equal("3,", h.TextBox1.Text)
+        Assert.Equal({"Bun", "Patty"}, listed)
+        Assert.Equal("2,3,", h.TextBox1.Text)
         h.Close()
     End Sub
 
