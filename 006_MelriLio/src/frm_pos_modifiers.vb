@@ -299,10 +299,10 @@ Public Class frm_pos_modifiers
             End If
 
             cmd.Dispose()
-            ' Removing a bound grid row marks its DataRow Deleted; the AcceptChanges that follows
-            ' drops it from the table.
+            ' Each row's bound DataRow is deleted (Mono's grid, told to remove the row, drops only
+            ' its own); the AcceptChanges that follows drops it from the table.
             For Each dr As DataGridViewRow In rows_del
-                dg_details.Rows.Remove(dr)
+                dr.DataBoundItem.Delete()
             Next
             mydst.AcceptChanges()
             dg_details.Refresh()

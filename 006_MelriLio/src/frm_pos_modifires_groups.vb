@@ -161,8 +161,9 @@ Public Class frm_pos_modifires_groups
                 Dim cmd_delete As New SqlCommand(qua_delete, Connect)
                 cmd_delete.Parameters.Add("@pos_modifier_id", dg_header.CurrentRow.Cells("pos_modifier_id").Value)
                 cmd_delete.ExecuteNonQuery()
-                ' Removes the row locally instead of requerying the list.
-                dg_header.Rows.Remove(dg_header.CurrentRow)
+                ' Deletes the bound row locally instead of requerying the list (Mono's grid, told to
+                ' remove the row, drops only its own).
+                dg_header.CurrentRow.DataBoundItem.Delete()
                 dg_header.Refresh()
             End If
         Catch ex As Exception
