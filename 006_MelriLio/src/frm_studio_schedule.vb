@@ -98,9 +98,11 @@ Public Class frm_studio_schedule
         Try
 
             If DataGridView1.SelectedRows.Count Then
+                ' Either way the bound row's DataRow is deleted: Mono's grid, told to remove the row,
+                ' drops only its own.
                 ' Rows marked "new" exist only in the DataSet, so no database delete is needed.
                 If DataGridView1.SelectedRows(0).Cells("status").Value = "new" Then
-                    DataGridView1.Rows.Remove(DataGridView1.SelectedRows(0))
+                    DataGridView1.SelectedRows(0).DataBoundItem.Delete()
                     DataGridView1.EndEdit()
                     ' AcceptChanges also commits every earlier pending change in the DataSet, such
                     ' as added times, so Cancel no longer undoes them.
@@ -116,7 +118,7 @@ Public Class frm_studio_schedule
                     cmd2.ExecuteNonQuery()
                     cmd2.Dispose()
 
-                    DataGridView1.Rows.Remove(DataGridView1.SelectedRows(0))
+                    DataGridView1.SelectedRows(0).DataBoundItem.Delete()
                     DataGridView1.EndEdit()
                     dst_data.AcceptChanges()
                 End If
