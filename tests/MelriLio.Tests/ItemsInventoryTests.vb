@@ -45,6 +45,18 @@ Public Class ItemsInventoryTests
         Return Pos.Query(text, values).Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray.Select(Function(v) v.ToString()))).ToArray()
     End Function
 
+    ''' <summary>Add clicked and answered in the item picker: the item found by name and its quantity picked.</summary>
+    Private Sub AddPicked(add As Button, item As String, qty As String)
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_select_item_modifier,
+                 Sub(x)
+                     Dim pick = DirectCast(x, MelriLio.frm_select_item_modifier)
+                     pick.txt_find.Text = item
+                     pick.txt_qty.Text = qty
+                     pick.btn_select.PerformClick()
+                 End Sub)
+        add.PerformClick()
+    End Sub
+
     ''' <summary>Two price lists of branch 1 (Dine In, Delivery) and a menu group Burgers under the seeded root (1, Menu).</summary>
     Private Sub PriceListsAndGroups()
         Pos.Query("INSERT INTO inv_price_list_types (price_list_type_id, price_list_type_en_name, active) VALUES (1, N'Sales', 1);
@@ -335,14 +347,7 @@ EXEC update_inv_item_master_cost 1, 1, 1", Today.AddDays(-7))
         Pick(f.cmb_to_branch, 2)
         f.cmb_to_warehouse.SelectedValue = 2
         f.txt_description.Text = "to the harbour"
-        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_select_item_modifier,
-                 Sub(x)
-                     Dim pick = DirectCast(x, MelriLio.frm_select_item_modifier)
-                     pick.txt_find.Text = "Flour"
-                     pick.txt_qty.Text = "5"
-                     pick.btn_select.PerformClick()
-                 End Sub)
-        f.btn_sub_add.PerformClick()
+        AddPicked(f.btn_sub_add, "Flour", "5")
         Answer = "yes"
         f.btn_update_record.PerformClick()
 
@@ -380,14 +385,7 @@ EXEC update_inv_transfere_details 0, @id, 10, @ref, 1, 1, N'1001', 1, 1, 0, 8, 1
         Pick(f.cmb_branch_master, 1)
         f.cmb_warehouse.SelectedValue = 1
         For Each qty In {"5", "17"}
-            WhenOpen(Function(x) TypeOf x Is MelriLio.frm_select_item_modifier,
-                     Sub(x)
-                         Dim pick = DirectCast(x, MelriLio.frm_select_item_modifier)
-                         pick.txt_find.Text = "Flour"
-                         pick.txt_qty.Text = qty
-                         pick.btn_select.PerformClick()
-                     End Sub)
-            f.btn_sub_add.PerformClick()
+            AddPicked(f.btn_sub_add, "Flour", qty)
         Next
         Answer = "yes"
         ' The line of 5 removed: the grid's current line (Add left it so, an edit begun on it).
@@ -441,14 +439,7 @@ INSERT INTO inv_item_price_list (price_list_master_id, item_master_id, barcode_m
         FlourInTheMainStore()
         Dim f = Open(Of MelriLio.frm_inv_stock_allocation)()
         f.txt_description.Text = "kitchen use"
-        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_select_item_modifier,
-                 Sub(x)
-                     Dim pick = DirectCast(x, MelriLio.frm_select_item_modifier)
-                     pick.txt_find.Text = "Flour"
-                     pick.txt_qty.Text = "4"
-                     pick.btn_select.PerformClick()
-                 End Sub)
-        f.btn_sub_add.PerformClick()
+        AddPicked(f.btn_sub_add, "Flour", "4")
         Answer = "yes"
         f.btn_post.PerformClick()
 
@@ -463,14 +454,7 @@ INSERT INTO inv_item_price_list (price_list_master_id, item_master_id, barcode_m
     Public Sub Stock_allocation_saved_open_is_found_again_and_posted()
         FlourInTheMainStore()
         Dim f = Open(Of MelriLio.frm_inv_stock_allocation)()
-        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_select_item_modifier,
-                 Sub(x)
-                     Dim pick = DirectCast(x, MelriLio.frm_select_item_modifier)
-                     pick.txt_find.Text = "Flour"
-                     pick.txt_qty.Text = "6"
-                     pick.btn_select.PerformClick()
-                 End Sub)
-        f.btn_sub_add.PerformClick()
+        AddPicked(f.btn_sub_add, "Flour", "6")
         Answer = "yes"
         f.btn_update_record.PerformClick()
         Assert.Equal({"1-10-1|o|20.000"}, Rows("SELECT h.doc_ref, h.status, i.on_hand_qty FROM inv_stock_allocation_header h CROSS JOIN inv_item_master i"))
@@ -563,14 +547,7 @@ INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, barc
         Next
         f.dg_groups.CurrentCell = f.dg_groups.Rows(0).Cells("group_en_name")
         For Each item In {"Cola", "Fries"}
-            WhenOpen(Function(x) TypeOf x Is MelriLio.frm_select_item_modifier,
-                     Sub(x)
-                         Dim pick = DirectCast(x, MelriLio.frm_select_item_modifier)
-                         pick.txt_find.Text = item
-                         pick.txt_qty.Text = "1"
-                         pick.btn_select.PerformClick()
-                     End Sub)
-            f.Button2.PerformClick()
+            AddPicked(f.Button2, item, "1")
         Next
         f.dg_items.CurrentCell = f.dg_items.Rows(1).Cells("item_master_en_name")
         f.Button5.PerformClick()
@@ -687,14 +664,7 @@ INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) V
         Dim f = Open(Of MelriLio.frm_closing_stock)()
         Pick(f.cmb_branch_master, 1)
         f.cmb_warehouse.SelectedValue = 1
-        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_select_item_modifier,
-                 Sub(x)
-                     Dim pick = DirectCast(x, MelriLio.frm_select_item_modifier)
-                     pick.txt_find.Text = "Flour"
-                     pick.txt_qty.Text = "17"
-                     pick.btn_select.PerformClick()
-                 End Sub)
-        f.btn_sub_add.PerformClick()
+        AddPicked(f.btn_sub_add, "Flour", "17")
         Answer = "yes"
         f.btn_update_record.PerformClick()
         Assert.Contains("Successfully Create New Close Store Document", Said)
