@@ -997,8 +997,13 @@ Public Class frm_update_branches
 
     Private Sub DataGridView2_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView2.CellContentClick
         ' A click on a task's box: after DataGridView2_CellClick has toggled the cell, Mono's check box
-        ' toggles its own edit value back and commits it when the user moves on. That edit is dropped.
-        If e.ColumnIndex = DataGridView2.Columns("checked").Index Then DataGridView2.CancelEdit()
+        ' toggles its own edit value back and commits it when the user moves on. That edit is dropped;
+        ' Mono's CancelEdit leaves it marked changed, and the box painted it until the mark is cleared.
+        If e.RowIndex >= 0 AndAlso e.ColumnIndex = DataGridView2.Columns("checked").Index Then
+            DataGridView2.CancelEdit()
+            DirectCast(DataGridView2.Rows(e.RowIndex).Cells(e.ColumnIndex), DataGridViewCheckBoxCell).EditingCellValueChanged = False
+            DataGridView2.InvalidateCell(e.ColumnIndex, e.RowIndex)
+        End If
     End Sub
 
     Private Sub chk_branches_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chk_branches.CheckedChanged

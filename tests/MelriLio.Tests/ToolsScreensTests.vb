@@ -157,6 +157,9 @@ Public Class ToolsScreensTests
         Dim grid = Find(Of DataGridView)(f, "DataGridView2")
         ClickMiddle(grid, 4, "checked")
         ClickMiddle(grid, 0, "task")
+        ' Mono's box paints its edit value while EditingCellValueChanged is set: it shows what it holds.
+        Dim box = DirectCast(grid.Rows(4).Cells("checked"), DataGridViewCheckBoxCell)
+        Assert.Equal(box.Value, If(box.EditingCellValueChanged, box.EditingCellFormattedValue, box.Value))
 
         Find(Of Button)(f, "Button4").PerformClick()
 
