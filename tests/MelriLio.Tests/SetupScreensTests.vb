@@ -987,23 +987,28 @@ Public Class SetupScreensTests
         Dim f = Pos.Open(Of MelriLio.frm_sys_company_diagram)()
         Pick(f.cmb_company_master, 1)
         Pick(f.cmb_branch_master, 1)
-        f.TreeView1.SelectedNode = f.TreeView1.Nodes.Find("30", True).Single()
-        Assert.Equal("Edit Schedule", f.btn_edit_components.Text)
-        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_studio_schedule,
-                 Sub(x)
-                     Dim d = DirectCast(x, MelriLio.frm_studio_schedule)
-                     WhenOpen(Function(y) TypeOf y Is MelriLio.frm_schedule,
-                              Sub(y)
-                                  DirectCast(y, MelriLio.frm_schedule).DateTimePicker1.Value = #2027-01-01 18:30#
-                                  DirectCast(y, MelriLio.frm_schedule).btn_ok.PerformClick()
-                              End Sub)
-                     d.Button1.PerformClick()
-                     d.txt_studio_name.Text = "Studio A"
-                     d.Button2.PerformClick()
-                 End Sub)
-        f.btn_edit_components.PerformClick()
-        f.btn_update_record.PerformClick()
-        Assert.Equal({"Studio A:18:30"}, Pos.Query("SELECT section_component_en_caption, from_time FROM sys_studio_schedule_master WHERE company_diagram_id = 30").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString() & ":" & r(1).ToString()).ToArray())
+        ' Three times saved together, then a fourth: each new time is stored under its own id.
+        For Each hours In {({10, 12, 14}), ({16})}
+            f.TreeView1.SelectedNode = f.TreeView1.Nodes.Find("30", True).Single()
+            Assert.Equal("Edit Schedule", f.btn_edit_components.Text)
+            WhenOpen(Function(x) TypeOf x Is MelriLio.frm_studio_schedule,
+                     Sub(x)
+                         Dim d = DirectCast(x, MelriLio.frm_studio_schedule)
+                         For Each h In hours
+                             WhenOpen(Function(y) TypeOf y Is MelriLio.frm_schedule,
+                                      Sub(y)
+                                          DirectCast(y, MelriLio.frm_schedule).DateTimePicker1.Value = #2027-01-01#.AddHours(h)
+                                          DirectCast(y, MelriLio.frm_schedule).btn_ok.PerformClick()
+                                      End Sub)
+                             d.Button1.PerformClick()
+                         Next
+                         d.txt_studio_name.Text = "Studio A"
+                         d.Button2.PerformClick()
+                     End Sub)
+            f.btn_edit_components.PerformClick()
+            f.btn_update_record.PerformClick()
+        Next
+        Assert.Equal({"1 Studio A 10:00", "2 Studio A 12:00", "3 Studio A 14:00", "4 Studio A 16:00"}, Pos.Query("SELECT section_component_id, section_component_en_caption, from_time FROM sys_studio_schedule_master WHERE company_diagram_id = 30 ORDER BY from_time").Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray)).ToArray())
         f.Close()
     End Sub
 
