@@ -661,25 +661,47 @@ INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) V
     <Fact>
     Public Sub Closing_count_saved_open_is_printed_and_leaves_the_stock_until_it_is_posted_and_an_allocation_without_lines_is_not_saved()
         FlourInTheMainStore()
+        Pos.Query("INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, active, sort) VALUES (2, 1, N'Colour', 1, 1)")
         Dim f = Open(Of MelriLio.frm_closing_stock)()
         Pick(f.cmb_branch_master, 1)
         f.cmb_warehouse.SelectedValue = 1
         AddPicked(f.btn_sub_add, "Flour", "17")
+        ' Issue 52: the line's specification and photo are stored under the line's new tran_id, and a
+        ' photo added to the count reopened after the save is stored beside the first.
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_select_specification,
+                 Sub(x)
+                     Find(Of TreeView)(x, "TreeView1").Nodes.Find("2", True)(0).Checked = True
+                     Find(Of Button)(x, "Button1").PerformClick()
+                 End Sub)
+        f.Button5.PerformClick()
+        Dim addPhoto = Sub()
+                           WhenOpen(Function(x) TypeOf x Is MelriLio.frmgetimage AndAlso DirectCast(x, MelriLio.frmgetimage).trv.Nodes.Count > 0,
+                                    Sub(x)
+                                        DirectCast(x, MelriLio.frmgetimage).PictureBox1.BackgroundImage = New Drawing.Bitmap(20, 20)
+                                        DirectCast(x, MelriLio.frmgetimage).ToolStripButton4.PerformClick()
+                                    End Sub)
+                           f.btn_add_photo.PerformClick()
+                       End Sub
+        addPhoto()
         Answer = "yes"
         f.btn_update_record.PerformClick()
         Assert.Contains("Successfully Create New Close Store Document", Said)
         Assert.Equal("1-9-1", f.txt_doc_ref.Text)
         Assert.Equal({"o|20.000"}, Rows("SELECT h.status, i.on_hand_qty FROM purchase_header h CROSS JOIN inv_item_master i WHERE h.document_type_id = 9"))
+        Dim onTheLine = "SELECT (SELECT COUNT(*) FROM purchase_item_specifications s WHERE s.tran_id = d.tran_id), (SELECT COUNT(*) FROM purchase_item_photo p WHERE p.tran_id = d.tran_id) FROM purchase_details d WHERE d.doc_ref = N'1-9-1'"
+        Assert.Equal({"1|1"}, Rows(onTheLine))
+        Assert.Equal({1, 1}, {f.dg_specific.Rows.Count, f.dg_photo.Rows.Count})
         Dim before = Application.OpenForms.Cast(Of Form)().ToList()
         f.btn_print.PerformClick()
         Dim viewer = Application.OpenForms.OfType(Of MelriLio.frm_rpt_view)().Last(Function(x) Not before.Contains(x))
         Assert.Matches("1-9-1.*Main Store.*Flour.*\b17(\.0+)?\b", Find(Of Control)(viewer, "CrystalReportViewer1").Controls(0).Text)
         viewer.Close()
 
+        addPhoto()
         f.btn_post.PerformClick()
         Assert.Contains("Successfully Update Current Close Store Document", Said)
         Assert.Equal({"p|17.000"}, Rows("SELECT h.status, i.on_hand_qty FROM purchase_header h CROSS JOIN inv_item_master i WHERE h.document_type_id = 9"))
-        Assert.Equal({"1"}, Rows("SELECT COUNT(*) FROM purchase_details WHERE doc_ref = N'1-9-1'"))
+        Assert.Equal({"1|2"}, Rows(onTheLine))
         f.Close()
 
         Dim a = Open(Of MelriLio.frm_inv_stock_allocation)()
