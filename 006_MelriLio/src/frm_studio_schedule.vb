@@ -48,6 +48,8 @@ Public Class frm_studio_schedule
                 item.Visible = False
             Next
             DataGridView1.Columns("from_time").Visible = True
+            ' Mono shares the width out again as a column's size mode is set, not as columns hide.
+            DataGridView1.Columns("from_time").AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
             DataGridView1.Columns("from_time").DefaultCellStyle.Format = "HH:mm"
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
@@ -64,8 +66,8 @@ Public Class frm_studio_schedule
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As System.EventArgs) Handles Button2.Click
-        ' Name and hours go to every row in the table, not only those matching company_diagram_id.
-        For Each row As DataRow In dst_data.Tables("schedule").Rows
+        ' Name and hours go to this studio's rows alone; the table holds the branch's every studio.
+        For Each row As DataRow In dst_data.Tables("schedule").Select("company_diagram_id= " & company_diagram_id)
             row("section_component_en_caption") = txt_studio_name.Text
             row("open_time") = Format(dt_open_time.Value, "HH:mm")
             row("close_time") = Format(dt_close_time.Value, "HH:mm")
