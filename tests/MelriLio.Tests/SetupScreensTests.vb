@@ -983,18 +983,19 @@ Public Class SetupScreensTests
 
     <Fact>
     Public Sub Studio_schedule_takes_a_time_slot()
-        Pos.Query("INSERT INTO sys_company_diagram (company_diagram_id, company_diagram_type_id, company_diagram_en_name, company_diagram_ar_name, branch_master_id) VALUES (30, 10, 'Studio A', 'Studio A', 1)")
+        Pos.Query("INSERT INTO sys_company_diagram (company_diagram_id, company_diagram_type_id, company_diagram_en_name, company_diagram_ar_name, branch_master_id) VALUES (30, 10, 'Studio A', 'Studio A', 1), (31, 10, 'Studio B', 'Studio B', 1)")
         Dim f = Pos.Open(Of MelriLio.frm_sys_company_diagram)()
         Pick(f.cmb_company_master, 1)
         Pick(f.cmb_branch_master, 1)
-        ' Three times saved together, then a fourth: each new time is stored under its own id.
-        For Each hours In {({10, 12, 14}), ({16})}
-            f.TreeView1.SelectedNode = f.TreeView1.Nodes.Find("30", True).Single()
+        ' Three times saved together, then a fourth: each new time is stored under its own id. Then Studio B's
+        ' Ok sets its own name and hours, not Studio A's (it set them on the branch's every studio).
+        For Each s In {(30, "Studio A", 9, {10, 12, 14}), (30, "Studio A", 9, {16}), (31, "Studio B", 11, {13})}
+            f.TreeView1.SelectedNode = f.TreeView1.Nodes.Find(s.Item1.ToString(), True).Single()
             Assert.Equal("Edit Schedule", f.btn_edit_components.Text)
             WhenOpen(Function(x) TypeOf x Is MelriLio.frm_studio_schedule,
                      Sub(x)
                          Dim d = DirectCast(x, MelriLio.frm_studio_schedule)
-                         For Each h In hours
+                         For Each h In s.Item4
                              WhenOpen(Function(y) TypeOf y Is MelriLio.frm_schedule,
                                       Sub(y)
                                           DirectCast(y, MelriLio.frm_schedule).DateTimePicker1.Value = #2027-01-01#.AddHours(h)
@@ -1002,13 +1003,15 @@ Public Class SetupScreensTests
                                       End Sub)
                              d.Button1.PerformClick()
                          Next
-                         d.txt_studio_name.Text = "Studio A"
+                         d.txt_studio_name.Text = s.Item2
+                         d.dt_open_time.Value = #2027-01-01#.AddHours(s.Item3)
+                         d.dt_close_time.Value = #2027-01-01#.AddHours(s.Item3 + 11)
                          d.Button2.PerformClick()
                      End Sub)
             f.btn_edit_components.PerformClick()
             f.btn_update_record.PerformClick()
         Next
-        Assert.Equal({"1 Studio A 10:00", "2 Studio A 12:00", "3 Studio A 14:00", "4 Studio A 16:00"}, Pos.Query("SELECT section_component_id, section_component_en_caption, from_time FROM sys_studio_schedule_master WHERE company_diagram_id = 30 ORDER BY from_time").Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray)).ToArray())
+        Assert.Equal({"30 1 Studio A 09:00 20:00 10:00", "30 2 Studio A 09:00 20:00 12:00", "30 3 Studio A 09:00 20:00 14:00", "30 4 Studio A 09:00 20:00 16:00", "31 5 Studio B 11:00 22:00 13:00"}, Pos.Query("SELECT company_diagram_id, section_component_id, section_component_en_caption, open_time, close_time, from_time FROM sys_studio_schedule_master ORDER BY company_diagram_id, from_time").Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray)).ToArray())
         f.Close()
     End Sub
 
