@@ -144,9 +144,14 @@ Public Class frm_closing_stock
             ' grid rows are written again.
             delete_purchase_details(cmd, doc_ref)
             ' Details must be written before specifications and photos. update_purchase_details
-            ' moves their tran_id from the local number to the one returned by the database.
+            ' moves their tran_id from the local number to the negative of the one returned by the
+            ' database, so a later line whose local number is that id does not take them; the
+            ' negatives are turned back once every line is written.
             For Each dr As DataRow In dst_doc.Tables("details").Rows
                 update_purchase_details(cmd, dr, doc_id, doc_ref)
+            Next
+            For Each dr As DataRow In dst_doc.Tables("itemspecific").Select("tran_id<0").Concat(dst_doc.Tables("itemphoto").Select("tran_id<0"))
+                dr("tran_id") = -dr("tran_id")
             Next
 
 
@@ -262,18 +267,18 @@ Public Class frm_closing_stock
             Dim tran_id As Integer = cmd.Parameters("@tran_id").Value
 
             ' For example, local tran_id 3 saved as 1057 moves every specification and photo row
-            ' with tran_id 3 to 1057. Select returns an empty array when nothing matches.
+            ' with tran_id 3 to -1057. Select returns an empty array when nothing matches.
             Dim results() As DataRow = dst_doc.Tables("itemspecific").Select("tran_id=" & tran_id_bckup)
             If Not IsNothing(results) Then
                 For Each dr_itemsp As DataRow In results
-                    dr_itemsp("tran_id") = tran_id
+                    dr_itemsp("tran_id") = -tran_id
                 Next
             End If
 
             Dim results_photo() As DataRow = dst_doc.Tables("itemphoto").Select("tran_id=" & tran_id_bckup)
             If Not IsNothing(results_photo) Then
                 For Each dr_itemph As DataRow In results_photo
-                    dr_itemph("tran_id") = tran_id
+                    dr_itemph("tran_id") = -tran_id
                 Next
             End If
 
