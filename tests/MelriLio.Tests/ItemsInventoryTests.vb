@@ -665,7 +665,7 @@ INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) V
         Dim f = Open(Of MelriLio.frm_closing_stock)()
         Pick(f.cmb_branch_master, 1)
         f.cmb_warehouse.SelectedValue = 1
-        AddPicked(f.btn_sub_add, "Flour", "17")
+        AddPicked(f.btn_sub_add, "Flour", "10")
         ' Issue 52: the line's specification and photo are stored under the line's new tran_id, and a
         ' photo added to the count reopened after the save is stored beside the first.
         WhenOpen(Function(x) TypeOf x Is MelriLio.frm_select_specification,
@@ -683,25 +683,30 @@ INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) V
                            f.btn_add_photo.PerformClick()
                        End Sub
         addPhoto()
+        ' Issue 58: the database gives the first line id 2 (the GRN's line has 1), the second line's
+        ' local number; the second line's photo stays its own and the first line's rows stay on it.
+        AddPicked(f.btn_sub_add, "Flour", "7")
+        f.dg_grn_details.CurrentCell = f.dg_grn_details.Rows(1).Cells("qty")
+        addPhoto()
         Answer = "yes"
         f.btn_update_record.PerformClick()
         Assert.Contains("Successfully Create New Close Store Document", Said)
         Assert.Equal("1-9-1", f.txt_doc_ref.Text)
         Assert.Equal({"o|20.000"}, Rows("SELECT h.status, i.on_hand_qty FROM purchase_header h CROSS JOIN inv_item_master i WHERE h.document_type_id = 9"))
-        Dim onTheLine = "SELECT (SELECT COUNT(*) FROM purchase_item_specifications s WHERE s.tran_id = d.tran_id), (SELECT COUNT(*) FROM purchase_item_photo p WHERE p.tran_id = d.tran_id) FROM purchase_details d WHERE d.doc_ref = N'1-9-1'"
-        Assert.Equal({"1|1"}, Rows(onTheLine))
+        Dim onTheLine = "SELECT (SELECT COUNT(*) FROM purchase_item_specifications s WHERE s.tran_id = d.tran_id), (SELECT COUNT(*) FROM purchase_item_photo p WHERE p.tran_id = d.tran_id) FROM purchase_details d WHERE d.doc_ref = N'1-9-1' ORDER BY d.tran_id"
+        Assert.Equal({"1|1", "0|1"}, Rows(onTheLine))
         Assert.Equal({1, 1}, {f.dg_specific.Rows.Count, f.dg_photo.Rows.Count})
         Dim before = Application.OpenForms.Cast(Of Form)().ToList()
         f.btn_print.PerformClick()
         Dim viewer = Application.OpenForms.OfType(Of MelriLio.frm_rpt_view)().Last(Function(x) Not before.Contains(x))
-        Assert.Matches("1-9-1.*Main Store.*Flour.*\b17(\.0+)?\b", Find(Of Control)(viewer, "CrystalReportViewer1").Controls(0).Text)
+        Assert.Matches("1-9-1.*Main Store.*Flour.*\b10(\.0+)?\b", Find(Of Control)(viewer, "CrystalReportViewer1").Controls(0).Text)
         viewer.Close()
 
         addPhoto()
         f.btn_post.PerformClick()
         Assert.Contains("Successfully Update Current Close Store Document", Said)
         Assert.Equal({"p|17.000"}, Rows("SELECT h.status, i.on_hand_qty FROM purchase_header h CROSS JOIN inv_item_master i WHERE h.document_type_id = 9"))
-        Assert.Equal({"1|2"}, Rows(onTheLine))
+        Assert.Equal({"1|2", "0|1"}, Rows(onTheLine))
         f.Close()
 
         Dim a = Open(Of MelriLio.frm_inv_stock_allocation)()
