@@ -127,7 +127,7 @@ Public Class ToolsScreensTests
         ' The head office's own goods received (doc 1, line 1): the branch's document and line of the same ids are others.
         Pos.Query("INSERT INTO purchase_header (doc_ref, document_type_id, branch_master_id) VALUES (N'1-5-1', 5, 1); INSERT INTO purchase_details (doc_id, doc_ref, item_master_id, qty) VALUES (1, N'1-5-1', 1, 7)")
         OnBranch(db, "INSERT INTO inv_transfere_header (doc_ref, document_type_id, doc_date, status, branch_master_id, to_branch_master_id, post_date, modifiy_date) VALUES (N'2-10-1', 10, '2025-09-09', N'p', 2, 1, '2025-09-09 10:00', getdate()); " &
-                     "INSERT INTO inv_transfere_details (doc_id, doc_ref, document_type_id, item_master_id, qty, factor, buy_price, cost, branch_master_id, modifiy_date) VALUES (1, N'2-10-1', 10, 1, 4, 1, 3, 3, 2, getdate()); " &
+                     "INSERT INTO inv_transfere_details (doc_id, doc_ref, document_type_id, item_master_id, qty, factor, buy_price, cost, branch_master_id, modifiy_date) VALUES (1, N'2-10-1', 10, 1, 4, 1, 3, 3, 2, getdate()), (1, N'2-10-1', 10, 1, 6, 1, 3, 3, 2, getdate()); " &
                      "INSERT INTO purchase_header (doc_ref, document_type_id, doc_date, status, branch_master_id, supplier_id, total_buy_price, total_line_discount, post_date, modifiy_date) VALUES (N'2-5-1', 5, '2025-09-09', N'p', 2, 1, 20, 1, '2025-09-09 11:00', getdate()); " &
                      "INSERT INTO purchase_details (doc_id, doc_ref, document_type_id, item_master_id, qty, factor, buy_price, net_price, line_discount, branch_master_id, modifiy_date) VALUES (1, N'2-5-1', 5, 1, 5, 1, 4, 20, 1, 2, getdate())")
         Dim f = OpenPage(701)
@@ -138,8 +138,8 @@ Public Class ToolsScreensTests
         Dim log = Find(Of RichTextBox)(f, "RichTextBox1").Text
         Assert.Contains("Finished Update Second", log)
         Assert.Contains("Last Update On", log)
-        Dim moved = Pos.Query("SELECT d.qty FROM inv_transfere_header h INNER JOIN inv_transfere_details d ON d.doc_id = h.doc_id WHERE h.doc_ref = N'2-10-1' AND h.post_date = '2025-09-09 10:00'")
-        Assert.Equal(4D, CDec(Assert.Single(moved.Rows.Cast(Of DataRow)())(0)))
+        Dim moved = Pos.Query("SELECT d.qty FROM inv_transfere_header h INNER JOIN inv_transfere_details d ON d.doc_id = h.doc_id WHERE h.doc_ref = N'2-10-1' AND h.post_date = '2025-09-09 10:00' ORDER BY d.qty")
+        Assert.Equal({4D, 6D}, moved.Rows.Cast(Of DataRow)().Select(Function(r) CDec(r(0))).ToArray())
         Dim grn = Assert.Single(Pos.Query("SELECT h.total_buy_price, h.post_date, d.qty FROM purchase_header h INNER JOIN purchase_details d ON d.doc_id = h.doc_id WHERE h.doc_ref = N'2-5-1'").Rows.Cast(Of DataRow)())
         Assert.Equal({20D, 5D}, {CDec(grn("total_buy_price")), CDec(grn("qty"))})
         Assert.Equal(#9/9/2025 11:00#, grn("post_date"))
