@@ -653,6 +653,7 @@ Partial Public Class Session
       Dim p = m.Params(i)
       Dim a = args.FirstOrDefault(Function(x) p.Name.Equals(x.Name, StringComparison.OrdinalIgnoreCase))
       If a Is Nothing AndAlso i < args.Count AndAlso args(i).Name Is Nothing Then a = args(i)
+      If a IsNot Nothing AndAlso a.Output AndAlso Not m.Outputs.Contains(p.Name) Then Throw New SqlError(8162, "The formal parameter """ & p.Name & """ was not declared as an OUTPUT parameter, but the actual parameter passed in requested output.")
       Dim v As Object
       If a IsNot Nothing AndAlso Not a.IsDefault Then
         v = a.Value
