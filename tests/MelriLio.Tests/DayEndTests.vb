@@ -14,20 +14,23 @@ Public Class DayEndTests
 
     Public Sub New()
         AddHandler Boxes.Tick, Sub()
-                                   ' Close Day's mail thread shows its box from that thread: the forms list may change
-                                   ' while it is read here, and is read again on the next tick.
-                                   Dim shown As List(Of MelriLio.frmmessage)
+                                   ' A box shows its Yes or Ok button in its Load: a click before that is lost. A box still
+                                   ' open a second after its answer is answered again; its text is noted once. Close Day's
+                                   ' mail thread shows its box from that thread: the click goes there (from here it can hang
+                                   ' the run), and the forms list, which may change while it is read, is read on the next tick.
                                    Try
-                                       shown = Application.OpenForms.OfType(Of MelriLio.frmmessage)().Where(Function(x) x.Visible).ToList()
+                                       For Each f In Application.OpenForms.OfType(Of MelriLio.frmmessage)().Where(Function(x) x.Visible AndAlso (x.yes.Visible OrElse x.ok.Visible) AndAlso (x.Tag Is Nothing OrElse Now > CDate(x.Tag))).ToList()
+                                           Dim first = f.Tag Is Nothing
+                                           f.Tag = Now.AddSeconds(1)
+                                           f.BeginInvoke(Sub()
+                                                             SyncLock Said
+                                                                 If first Then Said.Add(f.LinkLabel1.Text)
+                                                             End SyncLock
+                                                             If f.yes.Visible Then f.yes.PerformClick() Else f.ok.PerformClick()
+                                                         End Sub)
+                                       Next
                                    Catch ex As InvalidOperationException
-                                       Return
                                    End Try
-                                   For Each f In shown
-                                       SyncLock Said
-                                           Said.Add(f.LinkLabel1.Text)
-                                       End SyncLock
-                                       If f.yes.Visible Then f.yes.PerformClick() Else f.ok.PerformClick()
-                                   Next
                                End Sub
         Boxes.Start()
         ' The branch's open day (shift 1, today) with the admin's drawer 1, closed, in which one
