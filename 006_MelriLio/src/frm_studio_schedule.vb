@@ -85,9 +85,11 @@ Public Class frm_studio_schedule
         If DataGridView1.SelectedRows.Count Then
             Dim val = DataGridView1.SelectedRows(0).Cells("from_time").Value
             Dim frm As New frm_schedule
-            frm.DateTimePicker1.Value = CDate(val)
+            ' The cell holds "HH:mm" text; CDate of it falls on year 1, below the picker's MinDate,
+            ' so the picker gets that time of day on today's date.
+            frm.DateTimePicker1.Value = Today.Add(CDate(val).TimeOfDay)
             If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                DataGridView1.SelectedRows(0).Cells("from_time").Value = frm.DateTimePicker1.Value
+                DataGridView1.SelectedRows(0).Cells("from_time").Value = Format(frm.DateTimePicker1.Value, "HH:mm")
                 DataGridView1.EndEdit()
                 ' Accepting here keeps the edited time through a later Cancel.
                 dst_data.AcceptChanges()

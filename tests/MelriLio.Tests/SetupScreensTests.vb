@@ -1011,7 +1011,27 @@ Public Class SetupScreensTests
             f.btn_edit_components.PerformClick()
             f.btn_update_record.PerformClick()
         Next
-        Assert.Equal({"30 1 Studio A 09:00 20:00 10:00", "30 2 Studio A 09:00 20:00 12:00", "30 3 Studio A 09:00 20:00 14:00", "30 4 Studio A 09:00 20:00 16:00", "31 5 Studio B 11:00 22:00 13:00"}, Pos.Query("SELECT company_diagram_id, section_component_id, section_component_en_caption, open_time, close_time, from_time FROM sys_studio_schedule_master ORDER BY company_diagram_id, from_time").Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray)).ToArray())
+        ' Studio A's saved 12:00, selected and edited through Edit Schedule to 12:30: stored under its own id.
+        f.TreeView1.SelectedNode = f.TreeView1.Nodes.Find("30", True).Single()
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_studio_schedule,
+                 Sub(x)
+                     Dim d = DirectCast(x, MelriLio.frm_studio_schedule)
+                     d.DataGridView1.CurrentCell = d.DataGridView1.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("from_time").Value) = "12:00").Cells("from_time")
+                     WhenOpen(Function(y) TypeOf y Is MelriLio.frm_schedule,
+                              Sub(y)
+                                  Dim t = DirectCast(y, MelriLio.frm_schedule)
+                                  t.DateTimePicker1.Value = t.DateTimePicker1.Value.AddMinutes(30)
+                                  t.btn_ok.PerformClick()
+                              End Sub)
+                     Try
+                         d.Button4.PerformClick()
+                     Finally
+                         d.Button2.PerformClick()
+                     End Try
+                 End Sub)
+        f.btn_edit_components.PerformClick()
+        f.btn_update_record.PerformClick()
+        Assert.Equal({"30 1 Studio A 09:00 20:00 10:00", "30 2 Studio A 09:00 20:00 12:30", "30 3 Studio A 09:00 20:00 14:00", "30 4 Studio A 09:00 20:00 16:00", "31 5 Studio B 11:00 22:00 13:00"}, Pos.Query("SELECT company_diagram_id, section_component_id, section_component_en_caption, open_time, close_time, from_time FROM sys_studio_schedule_master ORDER BY company_diagram_id, from_time").Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray)).ToArray())
         f.Close()
     End Sub
 
