@@ -622,8 +622,13 @@ Public Class frm_closing_stock
                 ' The line's DataRow is deleted (Mono's grid, told to remove the row, drops only its
                 ' own), the current cell let go first (Add leaves an edit open on the line). On the
                 ' next save its tran_id is missing from the "old" list, so the stored row is deleted.
+                ' Its specification and photo rows go with it: Save would write them again under its
+                ' tran_id, and the next new line, given that number again, would take them.
                 Dim line = dg_grn_details.CurrentRow.DataBoundItem
                 dg_grn_details.CurrentCell = Nothing
+                For Each dr As DataRow In dst_doc.Tables("itemspecific").Select("tran_id=" & line("tran_id")).Concat(dst_doc.Tables("itemphoto").Select("tran_id=" & line("tran_id")))
+                    dr.Delete()
+                Next
                 line.Delete()
                 dst_doc.AcceptChanges()
                 dg_grn_details.Refresh()
