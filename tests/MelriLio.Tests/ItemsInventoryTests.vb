@@ -668,12 +668,15 @@ INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) V
         AddPicked(f.btn_sub_add, "Flour", "10")
         ' Issue 52: the line's specification and photo are stored under the line's new tran_id, and a
         ' photo added to the count reopened after the save is stored beside the first.
-        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_select_specification,
-                 Sub(x)
-                     Find(Of TreeView)(x, "TreeView1").Nodes.Find("2", True)(0).Checked = True
-                     Find(Of Button)(x, "Button1").PerformClick()
-                 End Sub)
-        f.Button5.PerformClick()
+        Dim addSpec = Sub()
+                          WhenOpen(Function(x) TypeOf x Is MelriLio.frm_select_specification,
+                                   Sub(x)
+                                       Find(Of TreeView)(x, "TreeView1").Nodes.Find("2", True)(0).Checked = True
+                                       Find(Of Button)(x, "Button1").PerformClick()
+                                   End Sub)
+                          f.Button5.PerformClick()
+                      End Sub
+        addSpec()
         Dim addPhoto = Sub()
                            WhenOpen(Function(x) TypeOf x Is MelriLio.frmgetimage AndAlso DirectCast(x, MelriLio.frmgetimage).trv.Nodes.Count > 0,
                                     Sub(x)
@@ -688,13 +691,24 @@ INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) V
         AddPicked(f.btn_sub_add, "Flour", "7")
         f.dg_grn_details.CurrentCell = f.dg_grn_details.Rows(1).Cells("qty")
         addPhoto()
+        ' Issue 62: a third line given a specification and a photo, then removed, leaves neither; the
+        ' next new line takes its local number 3, shows empty boxes and stores nothing.
         Answer = "yes"
+        AddPicked(f.btn_sub_add, "Flour", "5")
+        f.dg_grn_details.CurrentCell = f.dg_grn_details.Rows(2).Cells("qty")
+        addSpec()
+        addPhoto()
+        f.btn_sub_delete.PerformClick()
+        AddPicked(f.btn_sub_add, "Flour", "2")
+        f.dg_grn_details.CurrentCell = f.dg_grn_details.Rows(2).Cells("qty")
+        Assert.Equal({0, 0}, {f.dg_specific.Rows.Count, f.dg_photo.Rows.Count})
         f.btn_update_record.PerformClick()
         Assert.Contains("Successfully Create New Close Store Document", Said)
         Assert.Equal("1-9-1", f.txt_doc_ref.Text)
         Assert.Equal({"o|20.000"}, Rows("SELECT h.status, i.on_hand_qty FROM purchase_header h CROSS JOIN inv_item_master i WHERE h.document_type_id = 9"))
         Dim onTheLine = "SELECT (SELECT COUNT(*) FROM purchase_item_specifications s WHERE s.tran_id = d.tran_id), (SELECT COUNT(*) FROM purchase_item_photo p WHERE p.tran_id = d.tran_id) FROM purchase_details d WHERE d.doc_ref = N'1-9-1' ORDER BY d.tran_id"
-        Assert.Equal({"1|1", "0|1"}, Rows(onTheLine))
+        Assert.Equal({"1|1", "0|1", "0|0"}, Rows(onTheLine))
+        Assert.Equal({"1|2"}, Rows("SELECT (SELECT COUNT(*) FROM purchase_item_specifications), (SELECT COUNT(*) FROM purchase_item_photo)"))
         Assert.Equal({1, 1}, {f.dg_specific.Rows.Count, f.dg_photo.Rows.Count})
         Dim before = Application.OpenForms.Cast(Of Form)().ToList()
         f.btn_print.PerformClick()
@@ -705,8 +719,8 @@ INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) V
         addPhoto()
         f.btn_post.PerformClick()
         Assert.Contains("Successfully Update Current Close Store Document", Said)
-        Assert.Equal({"p|17.000"}, Rows("SELECT h.status, i.on_hand_qty FROM purchase_header h CROSS JOIN inv_item_master i WHERE h.document_type_id = 9"))
-        Assert.Equal({"1|2", "0|1"}, Rows(onTheLine))
+        Assert.Equal({"p|19.000"}, Rows("SELECT h.status, i.on_hand_qty FROM purchase_header h CROSS JOIN inv_item_master i WHERE h.document_type_id = 9"))
+        Assert.Equal({"1|2", "0|1", "0|0"}, Rows(onTheLine))
         f.Close()
 
         Dim a = Open(Of MelriLio.frm_inv_stock_allocation)()
