@@ -52,5 +52,15 @@ Partial Class Service1
 
     End Sub
 
+    Protected Overrides Sub OnPause()
+        Me.Timer2.Stop()
+        MyBase.OnPause()
+    End Sub
+
+    Protected Overrides Sub OnContinue()
+        MyBase.OnContinue()
+        Me.Timer2.Start()
+    End Sub
+
     Friend WithEvents Timer2 As Timers.Timer
 End Class
