@@ -61,9 +61,10 @@ Public Class Service1
             Dim now_d As String = Format(Now, "HH:mm")
             Dim DL As List(Of DeviceInfo.Max_BackUp_Device_Info) = code.dst_details.FindAll(Function(x) x.Timeing.Contains(now_d))
             If DL.Count > 0 Then
-                ' An exception from any job leaves this loop, so later jobs for the same minute do
-                ' not run.
+                ' An exception from one job is logged and later jobs for the same minute still
+                ' run.
                 For Each db In DL
+                    Try
 
                     Dim BK As New Backup_Device(db.System_Type_ID, db.Device_Name, db.Server, db.DataBase,
                         db.Login_User, db.Login_Password, db.BackUp_Path, now_d, db.Compnay_Name, db.Max_File_Count)
@@ -71,6 +72,9 @@ Public Class Service1
 
                     BK.Run_BackUp()
 
+                    Catch ex As Exception
+                        msgbox("Run Devices:" & ex.Message, EventLogEntryType.Error)
+                    End Try
                 Next
             End If
         Catch ex As Exception
