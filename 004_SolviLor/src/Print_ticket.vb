@@ -30,10 +30,12 @@ Public Class Print_ticket : Implements IDisposable
     End Sub
 
     Public Sub Print_Sticker(ByVal cn As SqlConnection, ByVal sticker_printer As String)
+        Dim report As ReportDocument = Nothing
+        Dim old_printer As String = Nothing
         Try
-            Dim report As ReportDocument = New ReportDocument
+            report = New ReportDocument
             Dim printerSetting = New System.Drawing.Printing.PrinterSettings
-            Dim old_printer As String = printerSetting.PrinterName
+            old_printer = printerSetting.PrinterName
             ' The PrintToPrinter overload used below takes no printer name, so the Windows default
             ' printer is switched to sticker_printer first.
             SetDefaultPrinter(sticker_printer)
@@ -87,7 +89,7 @@ Public Class Print_ticket : Implements IDisposable
                     report.SetParameterValue("curr_dec", currency_decimal)
                     report.SetParameterValue("header", header)
                     report.SetParameterValue("qr", QR_str)
-                    report.SetParameterValue("logo", log.GetStartupPath & "\logo.jpg")
+                    report.SetParameterValue("logo", logo)
                     ' Prints one sticker per unit. A qty of zero or less prints nothing but still
                     ' marks the line stickered.
                     For i As Integer = 1 To qty
@@ -112,7 +114,19 @@ Public Class Print_ticket : Implements IDisposable
             Finalize()
         Catch ex As Exception
             MsgBox(ex, EventLogEntryType.Error)
+            If IsNothing(cn) = False Then
+                cn.Close()
+                cn.Dispose()
+            End If
+            If IsNothing(report) = False Then
+                report.Dispose()
+            End If
+            dst_order.Dispose()
             Finalize()
+        Finally
+            If IsNothing(old_printer) = False Then
+                SetDefaultPrinter(old_printer)
+            End If
         End Try
     End Sub
 
@@ -170,11 +184,11 @@ Public Class Print_ticket : Implements IDisposable
                         QR_str = GetQR_File(job_order_id, company_name, stamp, job_order_amt, vat_amt, vat_trn)
                     End If
 
-                    ' The qr parameter is set only when the QR step raises no error.
-                    report.SetParameterValue("qr", QR_str)
                 Catch ex As Exception
 
                 End Try
+                ' The qr parameter is always set; a failed QR step leaves QR_str empty.
+                report.SetParameterValue("qr", QR_str)
 
                 ' This overload names the printer directly, so printing here does not depend on
                 ' the default printer switched above.
@@ -186,6 +200,7 @@ Public Class Print_ticket : Implements IDisposable
                     report.PrintToPrinter(print_setting, New System.Drawing.Printing.PageSettings(), False)
                 Next
                 print_setting = Nothing
+                SetDefaultPrinter(old_printer)
 
                 report.Dispose()
             End If
