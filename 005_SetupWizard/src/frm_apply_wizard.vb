@@ -25,6 +25,9 @@ Public Class frm_apply_wizard
         ' Doubling "]" keeps a name containing "]" inside the bracketed identifier.
         Dim CMD As New SqlCommand("drop database [" & frmserver.Selected_Database.Replace("]", "]]") & "]", CN)
         CMD.ExecuteNonQuery()
+        CMD.Dispose()
+        CN.Close()
+        CN.Dispose()
     End Sub
     ''' <summary>
     ''' Replace removes each token wherever it occurs, not only as a prefix or suffix. For example,
@@ -79,10 +82,12 @@ Public Class frm_apply_wizard
             ProgressBar1.Value = 0
 
             RichTextBox1.AppendText(vbNewLine & "Generating DataBase")
+            Dim db_created As Boolean = False
             Try
                 Using CN As SqlClient.SqlConnection = frmserver.connect(True)
                     Using CMD As New SqlCommand("CREATE DATABASE [" & frmserver.Selected_Database.Replace("]", "]]") & "]", CN)
                         CMD.ExecuteNonQuery()
+                        db_created = True
                     End Using
                     ' This drops pooled connections from before the database existed. Later
                     ' connect calls then open fresh connections.
@@ -95,7 +100,7 @@ Public Class frm_apply_wizard
                 End If
             Catch ex As Exception
                 MsgBox("Error creating database: " & ex.Message)
-                cancel_setup(Nothing)
+                If db_created Then cancel_setup(Nothing) Else Dispose()
                 Exit Sub
             End Try
             Application.DoEvents()
@@ -309,12 +314,12 @@ Public Class frm_apply_wizard
     Public Sub cancel_setup(cn As SqlClient.SqlConnection)
         RichTextBox1.AppendText(vbNewLine & "Process Canceled Created  ...")
         If Not IsNothing(cn) Then
-            ' SQL Server refuses DROP DATABASE while connections to it are open, so idle pooled
-            ' connections are cleared before the drop.
-            SqlClient.SqlConnection.ClearAllPools()
             cn.Close()
             cn.Dispose()
         End If
+        ' SQL Server refuses DROP DATABASE while connections to it are open, so idle pooled
+        ' connections are cleared before the drop.
+        SqlClient.SqlConnection.ClearAllPools()
         drop_database()
         GC.Collect()
         Dispose()
@@ -326,8 +331,8 @@ Public Class frm_apply_wizard
     ''' "GO" becomes "CREATE TABLE t (a int)" &amp; vbCrLf.
     ''' </summary>
     Public Function Filter_Query(i As String) As String
-        i = i.Replace("USE [ait2]", "USE [" & frmserver.Selected_Database & "]" & vbCrLf)
-        i = i.Replace("USE [ait_erp]", "USE [" & frmserver.Selected_Database & "]" & vbCrLf)
+        i = i.Replace("USE [ait2]", "USE [" & frmserver.Selected_Database.Replace("]", "]]") & "]" & vbCrLf)
+        i = i.Replace("USE [ait_erp]", "USE [" & frmserver.Selected_Database.Replace("]", "]]") & "]" & vbCrLf)
         i = i.Replace(vbLf & "GO", vbCrLf)
         i = i.Replace(vbLf & " GO", vbCrLf)
         i = i.Replace("SET ANSI_NULLS ON", "")
