@@ -148,6 +148,7 @@ Public Class frm_install_requerment
             ConfigureSqlPortAndFirewall(code.instance_name, 1433)
         Catch ex As Exception
             MessageBox.Show("Error: " & ex.Message, "Installation Failed", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         End Try
     End Sub
 
@@ -167,8 +168,8 @@ Public Class frm_install_requerment
             End While
 
             ' Step 2: Set port in registry
-            Dim regPath As String = $"SOFTWARE\Microsoft\Microsoft SQL Server\MSSQL.{instanceName}.MSSQLSERVER\SuperSocketNetLib\Tcp\IPAll"
-            Using regKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(regPath, True)
+            Dim regPath As String = $"SOFTWARE\Microsoft\Microsoft SQL Server\MSSQL12.{instanceName}\MSSQLServer\SuperSocketNetLib\Tcp\IPAll"
+            Using baseKey = RegistryKey.OpenBaseKey(RegistryHive.LocalMachine, RegistryView.Registry64), regKey = baseKey.OpenSubKey(regPath, True)
                 ' If the key is missing, no port is written, but the service is still restarted
                 ' and the firewall is still opened for the chosen port.
                 If regKey IsNot Nothing Then
@@ -262,6 +263,7 @@ Public Class frm_install_requerment
             reportProgress.Invoke(100)
         Catch ex As Exception
             MsgBox(ex.Message)
+            Throw
         End Try
 
     End Function
@@ -292,7 +294,7 @@ Public Class frm_install_requerment
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         ProgressBar1.Value = ProgressBar1.Maximum ' Ensure full progress
-        Me.DialogResult = Windows.Forms.DialogResult.OK
+        Me.DialogResult = If(e.Error Is Nothing, Windows.Forms.DialogResult.OK, Windows.Forms.DialogResult.Cancel)
     End Sub
 
 
