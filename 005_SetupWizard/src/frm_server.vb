@@ -117,7 +117,7 @@ Public Class frm_server
                 End If
             End If
 
-            If cmbServer.Items.Count = 0 Then list.Add(My.Computer.Name)
+            If list.Count = 0 Then list.Add(My.Computer.Name)
         Catch ex As Exception
 
             Me.Cursor = Cursors.Default
@@ -137,12 +137,12 @@ Public Class frm_server
     ''' </summary>
     Public Sub load_Database()
         Try
-            Dim connectionstring As String = "Data Source=" & cmbServer.Text & ";Initial Catalog=master;Password=" & txt_password.Text & ";User Id=" & txt_user_id.Text & ";"
+            Dim connectionstring As String = Build_Connection_String(cmbServer.Text, "master")
 
 
 
 
-            Dim cn As New SqlClient.SqlConnection
+            Using cn As New SqlClient.SqlConnection
             cn.ConnectionString = connectionstring
             If cn.State <> ConnectionState.Open And cn.State <> ConnectionState.Connecting Then
 
@@ -162,6 +162,7 @@ Public Class frm_server
                 ComboBox2.ValueMember = "database_id"
 
             End If
+            End Using
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -225,6 +226,18 @@ Public Class frm_server
     Public Property Selected_Connection_String As String
     Public Selected_Database As String
     Public selected_master_connection_string As String
+    Private Function Build_Connection_String(server As String, database As String) As String
+        Dim csb As New SqlConnectionStringBuilder
+        csb.DataSource = server
+        csb.InitialCatalog = database
+        If CheckBox1.Checked Then
+            csb.IntegratedSecurity = True
+        Else
+            csb.UserID = txt_user_id.Text
+            csb.Password = txt_password.Text
+        End If
+        Return csb.ConnectionString
+    End Function
     ''' <summary>
     ''' For a new database the returned string targets master, because the chosen database does not
     ''' exist yet. Selected_Connection_String still names the chosen database for later steps.
@@ -255,6 +268,7 @@ Public Class frm_server
                 MyFileDialog.Filter = "MDF Files|*.mdf"
                 If MyFileDialog.ShowDialog() = DialogResult.OK Then
                     file_addresse = MyFileDialog.FileName
+                    cmbServer.Text = server_ & "@" & file_addresse
 
 
                 Else
@@ -272,16 +286,16 @@ Public Class frm_server
         Else
 
             'we change it to master
-            Get_Connection_String = "Data Source=" & cmbServer.Text & ";Initial Catalog=" & my_db & ";Password=" & txt_password.Text & ";User Id=" & txt_user_id.Text & ";"
-            Selected_Connection_String = "Data Source=" & cmbServer.Text & ";Initial Catalog=" & Selected_Database & ";Password=" & txt_password.Text & ";User Id=" & txt_user_id.Text & ";"
+            Get_Connection_String = Build_Connection_String(cmbServer.Text, my_db)
+            Selected_Connection_String = Build_Connection_String(cmbServer.Text, Selected_Database)
 
-            selected_master_connection_string = "Data Source=" & cmbServer.Text & ";Initial Catalog=" & "master" & ";Password=" & txt_password.Text & ";User Id=" & txt_user_id.Text & ";"
+            selected_master_connection_string = Build_Connection_String(cmbServer.Text, "master")
 
         End If
 
         ' Set on every path, including the MDF branch, so connect(True) always has a master string
         ' after this call.
-        selected_master_connection_string = "Data Source=" & cmbServer.Text & ";Initial Catalog=" & "master" & ";Password=" & txt_password.Text & ";User Id=" & txt_user_id.Text & ";"
+        selected_master_connection_string = Build_Connection_String(cmbServer.Text.Split("@"c)(0), "master")
     End Function
     ''' <summary>
     ''' True only when Open succeeds. A cancelled file prompt leaves no connection string, so Open
@@ -415,7 +429,7 @@ Public Class frm_server
             ' matches sys.master_files by logical file name or by owning database.
             Dim sql_databasename_logicalfilename As String = "select name as DatabaseName ,name as LogicalFileName from [sys].[databases] where name in (@dbname)" & ";SELECT DB_NAME(database_id) AS DatabaseName, name AS LogicalFileName, physical_name AS PhysicalFileName FROM sys.master_files AS mf where  name =@dbname or DB_NAME(database_id)=@dbname"
 
-            Dim conn As SqlConnection = Me.connect(1)
+            Using conn As SqlConnection = Me.connect(1)
 
 
             Dim sqlcommand As New SqlCommand(sql_databasename_logicalfilename, conn)
@@ -469,6 +483,7 @@ Public Class frm_server
                 Return True
 
             End If
+            End Using
         Catch ex As Exception
             ' Any failure, including connect returning Nothing, ends here, and the function
             ' returns the Boolean default False.
@@ -542,12 +557,13 @@ Public Class frm_server
         Dim f As New frmloadservers
         If f.ShowDialog() = DialogResult.OK Then
             dst_servers = f.dst_servers
-            If mycon.IsNull(instance_name, "") <> "" Then
-                cmbServer.Text = instance_name
-            End If
+            Dim saved_instance As String = instance_name
             cmbServer.DataSource = dst_servers
             cmbServer.DisplayMember = "InstanceName"
             cmbServer.ValueMember = "InstanceName"
+            If mycon.IsNull(saved_instance, "") <> "" Then
+                cmbServer.Text = saved_instance
+            End If
         End If
 
     End Sub
