@@ -53,6 +53,7 @@ Public Class frm_upgrade_wizard
                 For Each fileType In {"Tables", "Query", "View", "StoredProcedure", "Function", "TRIGGER"}
                     ProcessFileTypeWithProgress(fileType, dst_query, cn)
                 Next
+                If stop_install Then Return
 
                 ' The statement switches the connection to master, so anything run after it on
                 ' this connection no longer runs in the target database. Snapshot settings are
@@ -65,9 +66,11 @@ Public Class frm_upgrade_wizard
             btn_cancel.Enabled = True
 
         Catch ex As Exception
+            If Not stop_install Then RichTextBox1.AppendText(Environment.NewLine & "Database update failed: " & ex.Message)
+            stop_install = True
             Return
         Finally
-            btn_next.Enabled = True
+            If Not stop_install Then btn_next.Enabled = True
         End Try
     End Sub
 
@@ -170,7 +173,7 @@ Public Class frm_upgrade_wizard
             delCmd.ExecuteNonQuery()
         End Using
 
-        Using cmd As New SqlCommand(row("file_data").ToString(), cn)
+        Using cmd As New SqlCommand(RunLeadingUse(cn, row("file_data").ToString()), cn)
             cmd.ExecuteNonQuery()
         End Using
     End Sub
@@ -182,7 +185,7 @@ Public Class frm_upgrade_wizard
             delCmd.ExecuteNonQuery()
         End Using
 
-        Using cmd As New SqlCommand(row("file_data").ToString(), cn)
+        Using cmd As New SqlCommand(RunLeadingUse(cn, row("file_data").ToString()), cn)
             cmd.ExecuteNonQuery()
         End Using
     End Sub
@@ -194,7 +197,7 @@ Public Class frm_upgrade_wizard
             delCmd.ExecuteNonQuery()
         End Using
 
-        Using cmd As New SqlCommand(row("file_data").ToString(), cn)
+        Using cmd As New SqlCommand(RunLeadingUse(cn, row("file_data").ToString()), cn)
             cmd.ExecuteNonQuery()
         End Using
     End Sub
@@ -206,10 +209,21 @@ Public Class frm_upgrade_wizard
             delCmd.ExecuteNonQuery()
         End Using
 
-        Using cmd As New SqlCommand(row("file_data").ToString(), cn)
+        Using cmd As New SqlCommand(RunLeadingUse(cn, row("file_data").ToString()), cn)
             cmd.ExecuteNonQuery()
         End Using
     End Sub
+
+    Private Function RunLeadingUse(cn As SqlConnection, sql As String) As String
+        ' A leading USE statement runs as its own batch, so the CREATE that follows starts the next one.
+        Dim body As String = sql.TrimStart()
+        Dim eol As Integer = body.IndexOf(vbLf)
+        If Not body.StartsWith("USE ", StringComparison.OrdinalIgnoreCase) OrElse eol < 0 Then Return sql
+        Using useCmd As New SqlCommand(body.Substring(0, eol), cn)
+            useCmd.ExecuteNonQuery()
+        End Using
+        Return body.Substring(eol + 1)
+    End Function
 
     Private Sub UpdateDatabaseSettings(cn As SqlConnection)
         ' A closing bracket is doubled so the name stays one quoted identifier, e.g. "a]b" becomes
@@ -253,8 +267,8 @@ Public Class frm_upgrade_wizard
     Public Function Filter_Query(ByVal i As String) As String
 
         ' Scripts that name ait2 or ait_erp are redirected to the database chosen in frmserver.
-        i = i.Replace("USE [ait2]", "USE [" & frmserver.Selected_Database & "]" & vbNewLine)
-        i = i.Replace("USE [ait_erp]", "USE [" & frmserver.Selected_Database & "]" & vbNewLine)
+        i = i.Replace("USE [ait2]", "USE [" & Replace(frmserver.Selected_Database, "]", "]]") & "]" & vbNewLine)
+        i = i.Replace("USE [ait_erp]", "USE [" & Replace(frmserver.Selected_Database, "]", "]]") & "]" & vbNewLine)
         ' SqlCommand does not accept GO, so GO at a line start, or after one space, is replaced by
         ' a newline.
         i = i.Replace(vbLf & "GO", vbNewLine)
