@@ -66,10 +66,10 @@ Public Class cls_new_day_end
         My.Computer.Registry.SetValue(bs, "header", "")
         My.Computer.Registry.SetValue(bs, "footer", "")
 
-        My.Computer.Registry.SetValue(bs, "margin_bottom", code.Receipt_Settings.Global_Bottom_Margin)
-        My.Computer.Registry.SetValue(bs, "margin_left", code.Receipt_Settings.Global_Left_Margin)
-        My.Computer.Registry.SetValue(bs, "margin_right", code.Receipt_Settings.Global_Right_Margin)
-        My.Computer.Registry.SetValue(bs, "margin_top", code.Receipt_Settings.Global_Top_Margin)
+        My.Computer.Registry.SetValue(bs, "margin_bottom", (code.Receipt_Settings.Global_Bottom_Margin / 25.4).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        My.Computer.Registry.SetValue(bs, "margin_left", (code.Receipt_Settings.Global_Left_Margin / 25.4).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        My.Computer.Registry.SetValue(bs, "margin_right", (code.Receipt_Settings.Global_Right_Margin / 25.4).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        My.Computer.Registry.SetValue(bs, "margin_top", (code.Receipt_Settings.Global_Top_Margin / 25.4).ToString(System.Globalization.CultureInfo.InvariantCulture))
 
 
     End Sub
@@ -88,7 +88,7 @@ Public Class cls_new_day_end
             Dim myds As New DataSet
             PR.Value = 0
             ' Each procedure that runs advances the bar by one.
-            PR.Maximum = 8
+            PR.Maximum = 7
             ' Reads the main form label, so this has to run on the UI thread with that form
             ' created.
             CompanyName = frm_new_main.lbl_company_name.Text
@@ -104,14 +104,14 @@ Public Class cls_new_day_end
                             {"z_Day_Cash_Transactions_Summary", "cash_tran"}
                         }
 
-                ' The item procedure feeds both the item and the category sections, so it loads
-                ' when either flag is on.
+                ' The item procedure feeds the item, category and cost centre sections, so it loads
+                ' when any of those flags is on. The cash report procedure also feeds the sales summary.
                 Dim procedureSectionMapping As New Dictionary(Of String, Boolean) From {
-                        {"z_Day_Cash_Report", _Print_Settings.Display_Day_Cash_Report},
+                        {"z_Day_Cash_Report", _Print_Settings.Display_Day_Cash_Report OrElse _Print_Settings.Display_Day_Sales_Summary},
                         {"z_Day_Payment_Mode_Summary", _Print_Settings.Display_Day_Payment_Mode_Summary},
                         {"z_Day_Order_Mode_Summary", _Print_Settings.Display_Day_Order_Mode_Summary},
                         {"z_Day_Vat_Summary", _Print_Settings.Display_Day_Vat_Summary},
-                        {"z_Day_Items_Summary", _Print_Settings.Display_Day_Items_Summary OrElse _Print_Settings.Display_Day_Category_Summary},
+                        {"z_Day_Items_Summary", _Print_Settings.Display_Day_Items_Summary OrElse _Print_Settings.Display_Day_Category_Summary OrElse _Print_Settings.Display_Day_Cost_Center_Summary},
                         {"z_Day_Cash_Transactions_Summary", _Print_Settings.Display_Day_Cash_Transactions_Summary}
                     }
 
@@ -185,13 +185,14 @@ Public Class cls_new_day_end
     Public Property PrintedHTML As String
     ''' <summary>
     ''' The WebBrowser path prints to the Windows default printer rather than to a named one. The
-    ''' DocumentCompleted handler prints again and disposes the control once loading ends.
+    ''' DocumentCompleted handler prints and disposes the control once loading ends.
     ''' </summary>
     Public Sub PrintDay_Report(ByVal printer_name As String)
         Try
 
             Dim myds As DataSet = GetDataSet()
             Dim report_data As String = GetData(myds)
+            If report_data Is Nothing Then Exit Sub
             ' Create an instance of WebBrowser control
             myweb = New WebBrowser
             ' Set properties of the WebBrowser control as needed
@@ -203,7 +204,6 @@ Public Class cls_new_day_end
 
             ' Print the HTML content
             AddHandler myweb.DocumentCompleted, AddressOf PrintDocument
-            myweb.Print()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
         End Try
@@ -248,9 +248,9 @@ Public Class cls_new_day_end
                                                 yPos += 20
 
                                                 ' Date range information
-                                                graphics.DrawString(String.Format("For Period: {0:dd/MM/yyyy}", DateTime.Now), regularFont, brush, New PointF(10, yPos))
+                                                graphics.DrawString(String.Format("For Period: {0:dd/MM/yyyy}", CDate(FromDate)), regularFont, brush, New PointF(10, yPos))
                                                 yPos += 20
-                                                graphics.DrawString(String.Format("To Period: {0:dd/MM/yyyy}", DateTime.Now), regularFont, brush, New PointF(10, yPos))
+                                                graphics.DrawString(String.Format("To Period: {0:dd/MM/yyyy}", CDate(TODate)), regularFont, brush, New PointF(10, yPos))
                                                 yPos += 20
 
                                                 ' Line separator
@@ -307,9 +307,9 @@ Public Class cls_new_day_end
                                                 yPos += 20
 
                                                 ' Check if order summary data exists
-                                                If e.Tables.Contains("order_summary") AndAlso e.Tables("order_summary") IsNot Nothing Then
-                                                    For Each row As DataRow In e.Tables("order_summary").Rows
-                                                        graphics.DrawString($"{row("order_mode")}: Count {row("count")}, Amount {row("amt"):F3}", regularFont, brush, New PointF(10, yPos))
+                                                If e.Tables.Contains("order_mode") AndAlso e.Tables("order_mode") IsNot Nothing Then
+                                                    For Each row As DataRow In e.Tables("order_mode").Rows
+                                                        graphics.DrawString($"{row("job_order_mode_en_name")}: Count {row("count")}, Amount {row("amt"):F3}", regularFont, brush, New PointF(10, yPos))
                                                         yPos += 15
                                                     Next
                                                 Else
@@ -353,6 +353,7 @@ Public Class cls_new_day_end
                                                     Catch ex As Exception
                                                         MessageBox.Show($"Error printing: {ex.Message}")
                                                     End Try
+                                                    myweb.Dispose()
                                                 End Sub
 
         Catch ex As Exception
@@ -385,6 +386,7 @@ Public Class cls_new_day_end
                                                 Else
                                                     myweb.Print()
                                                 End If
+                                                myweb.Dispose()
                                             End Sub
     End Sub
 
@@ -418,6 +420,7 @@ Public Class cls_new_day_end
                                                 If Not printDoc.PrinterSettings.IsValid Then
                                                     MessageBox.Show($"Printer '{printerName}' is not available.")
                                                     ' Leaves only the handler, and nothing is printed.
+                                                    bitmap.Dispose()
                                                     Exit Sub
                                                 End If
 
@@ -465,6 +468,7 @@ Public Class cls_new_day_end
 
                                                 ' Draw the image on the page
                                                 e.Graphics.DrawImage(printImage, x, y, scaledWidth, scaledHeight)
+                                                printImage.Dispose()
                                             End Sub
 
         ' Set the printer name
@@ -864,7 +868,7 @@ h3,h4 {
 
 
                 report &= " <tr Class='vat_summary_row' style=' font-size:  small'>"
-                report &= " <td Class='vat_summary_head'>" & Get_Trans("Vat Summary") & "</td><td Class='vat_summary_value'>" & IsNull_Curr(vat_mode_net, True) & "</td><td Class='vat_summary_value'> " & IsNull_Curr(vat_mode_amt, True) & "</td> "
+                report &= " <td Class='vat_summary_head'>" & Get_Trans("VAT Summary") & "</td><td Class='vat_summary_value'>" & IsNull_Curr(vat_mode_net, True) & "</td><td Class='vat_summary_value'> " & IsNull_Curr(vat_mode_amt, True) & "</td> "
                 report &= " </tr> "
 
                 report &= "  </table>"
