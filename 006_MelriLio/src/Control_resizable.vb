@@ -20,6 +20,7 @@ Public Class Control_resizable
     End Property
     Public Event Control_Picked(ByVal c As Control)
     Public Sub update_region()
+        If Not IsNothing(g_border) Then g_border.Dispose()
         g_border = New System.Drawing.Drawing2D.GraphicsPath
         g_border.AddRectangle(New Rectangle(0, 0, Me.Width, Me.Height))
         ' The inner rectangle cancels the outer one, leaving a 6-pixel frame clickable; the centre
@@ -28,7 +29,9 @@ Public Class Control_resizable
         g_border.AddRectangle(New Rectangle(6, 6, Me.Width - 12, Me.Height - 12))
         g_border.AddRectangle(New Rectangle((Me.Width / 2) - 4, (Me.Height / 2) - 4, 10, 10))
         g_border.ClearMarkers()
+        Dim old_region As Region = Me.Region
         Me.Region = New Region(g_border)
+        If Not IsNothing(old_region) Then old_region.Dispose()
         Me.BackColor = Color.Transparent
         Me.Refresh()
     End Sub
