@@ -24,6 +24,8 @@ Namespace My
         Protected Overrides Sub OnCreateSplashScreen()
             If Global.MelriLio.frmsplash.ShowDialog() = Global.System.Windows.Forms.DialogResult.OK Then
                 Me.MainForm = Global.MelriLio.frm_new_main
+            Else
+                Global.System.Environment.Exit(0)
             End If
         End Sub
     End Class
