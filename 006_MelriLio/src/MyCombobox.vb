@@ -4,6 +4,7 @@ Public Class MyCombobox
     Private str As New System.Drawing.StringFormat
     Protected Overrides Sub OnDrawItem(ByVal e As System.Windows.Forms.DrawItemEventArgs)
         On Error Resume Next
+        pth.Dispose()
         pth = New Drawing2D.GraphicsPath
         pth.AddString(e.Index.ToString, Font.FontFamily, Font.Style, Font.Size, e.Bounds, str)
         e.Graphics.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
