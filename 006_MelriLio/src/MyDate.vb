@@ -4,7 +4,7 @@ Public Class MyDate
 
         TextBox1.Text = DateTimePicker1.Text
 
-        RaiseEvent Selected_Date(Format(DateTimePicker1.Text, date_frmt))
+        RaiseEvent Selected_Date(Format(DateTimePicker1.Value, date_frmt))
 
     End Sub
 
