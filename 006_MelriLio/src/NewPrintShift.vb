@@ -11,6 +11,7 @@ Public Class NewPrintShift
 
     Private ReceiptWidth As Single = 80 ' Width of the receipt in mm for 80mm printer
     Private isArabic As Boolean = False
+    Private NextSectionY As Single
 
     Public Sub New(printerName As String)
         ' A language id of 1 selects Arabic headings and, in the summaries, the *_ar_name columns.
@@ -97,6 +98,8 @@ Public Class NewPrintShift
                     Return "تقرير  حركة النقدية(داخله وخارجه)"
                 Case "Total Cash Trans"
                     Return "اجمالى حركة النقدية"
+                Case Else
+                    Return vl
             End Select
         Else
             Return vl
@@ -130,6 +133,14 @@ Public Class NewPrintShift
 
         ' Use the DrawShiftEndHeader function
         currentY = DrawShiftEndHeader(graphics, e, leftMargin, topMargin)
+        DrawCashReport(graphics, e, leftMargin, currentY + GlobalFont.GetHeight(graphics) * 2)
+        DrawSalesSummary(graphics, e, leftMargin, NextSectionY)
+        DrawPaymentModeSummary(graphics, e, leftMargin, NextSectionY, isArabic)
+        DrawVATSummary(graphics, e, leftMargin, NextSectionY)
+        DrawItemSummary(graphics, e, leftMargin, NextSectionY, isArabic)
+        DrawCategorySummary(graphics, e, leftMargin, NextSectionY, isArabic)
+        DrawItemCostCenterSummary(graphics, e, leftMargin, NextSectionY)
+        DrawCashTransactionsSummary(graphics, e, leftMargin, NextSectionY)
     End Sub
 
     ''' <summary>
@@ -152,7 +163,7 @@ Public Class NewPrintShift
             Dim s As String = ""
             s = Get_Trans("Shift Info")
             size = g.MeasureString(s, font, CInt(ReceiptWidth))
-            g.DrawString(s, GlobalFont, brush, startX, currentY)
+            g.DrawString(s, font, brush, startX, currentY)
             currentY += size.Height
             g.DrawString(Get_Trans("Cashier: ") & IsNull(header("emp_name"), ""), GlobalFont, brush, startX, currentY)
             currentY += height
@@ -195,6 +206,7 @@ Public Class NewPrintShift
             graphics.DrawString(Get_Trans("= Short Or Excess: ") & IsNullCurr(shiftDetails("short_excess"), True), GlobalFont, brush, startX, currentY)
 
         End If
+        NextSectionY = If(currentY > startY, currentY + height * 2, startY)
 
 
     End Sub
@@ -233,6 +245,7 @@ Public Class NewPrintShift
             graphics.DrawString(Get_Trans("Total Orders Amount: ") & IsNullCurr(shiftDetails("order_amt"), True), font, brush, startX, currentY)
             currentY += height
         End If
+        NextSectionY = If(currentY > startY, currentY + height * 2, startY)
     End Sub
 
     Private Sub DrawPaymentModeSummary(graphics As Graphics, e As DataSet, startX As Single, startY As Single, isArabic As Boolean)
@@ -246,7 +259,7 @@ Public Class NewPrintShift
 
         ' Draw Payment Mode Summary
         If e.Tables.Contains("payment_mode") AndAlso e.Tables("payment_mode").Rows.Count > 0 Then
-            graphics.DrawString("Payment Mode Summary", fontB, brush, startX, currentY)
+            graphics.DrawString(Get_Trans("Payment Mode Summary"), fontB, brush, startX, currentY)
             currentY += height * 1.5
             For Each row As DataRow In e.Tables("payment_mode").Rows
                 ' Each row's amount is added as stored. A null amount counts as 0 and prints as
@@ -260,6 +273,7 @@ Public Class NewPrintShift
             Next
             graphics.DrawString(Get_Trans("Total Payment Mode: ") & IsNullCurr(totalPaymentMode, True), fontB, brush, startX, currentY)
         End If
+        NextSectionY = If(currentY > startY, currentY + height * 2, startY)
 
     End Sub
 
@@ -326,6 +340,7 @@ Public Class NewPrintShift
             Next
             graphics.DrawString(Get_Trans("Total VAT Summary: Net Price: ") & IsNullCurr(totalNetPrice, True) & ", VAT Amount: " & IsNullCurr(totalVatAmount, True), fontB, brush, startX, currentY)
         End If
+        NextSectionY = If(currentY > startY, currentY + height * 2, startY)
 
 
     End Sub
@@ -383,6 +398,7 @@ Public Class NewPrintShift
             ' Draw Grand Totals
             graphics.DrawString($"Total Sold Items - Qty: {totalQty}, Net Amt: {IsNullCurr(totalNet, True)}", fontB, brush, startX, currentY)
         End If
+        NextSectionY = If(currentY > startY, currentY + height * 2, startY)
 
 
     End Sub
@@ -428,6 +444,7 @@ Public Class NewPrintShift
             ' Draw Grand Totals
             graphics.DrawString($"Total Category Wise - Qty: {totalQty}, Net Amt: {IsNullCurr(totalNet, True)}", fontB, brush, startX, currentY)
         End If
+        NextSectionY = If(currentY > startY, currentY + height * 2, startY)
 
     End Sub
 
@@ -452,13 +469,13 @@ Public Class NewPrintShift
             costCenterTable.Columns.Add("net_price", GetType(Decimal))
 
             For Each row As DataRow In costCenterTable.Rows
-                ' A null name is shown as "Unknown". The filter below then only matches rows whose
-                ' name really is "Unknown", so those rows fall into that bucket.
+                ' A null name is shown as "Unknown". The filter below then matches the rows whose
+                ' name is null, so those rows fall into that bucket.
                 Dim costCenterName As String = IsNull(row("cost_center_name"), "Unknown")
 
                 ' Apostrophes are doubled so the name stays a valid filter literal: a center named
                 ' Chef's becomes cost_center_name='Chef''s'.
-                Dim groupNetPrice As Double = IsNull(e.Tables("item_summary").Compute("sum(net_price)", $"cost_center_name='{costCenterName.Replace("'", "''")}'"), 0)
+                Dim groupNetPrice As Double = IsNull(e.Tables("item_summary").Compute("sum(net_price)", If(row("cost_center_name") Is DBNull.Value, "cost_center_name IS NULL", $"cost_center_name='{costCenterName.Replace("'", "''")}'")), 0)
 
                 row("net_price") = groupNetPrice
 
@@ -476,6 +493,7 @@ Public Class NewPrintShift
             ' Draw Total
             graphics.DrawString($"Total Cost Center: {IsNullCurr(totalNet, True)}", fontB, brush, startX, currentY)
         End If
+        NextSectionY = If(currentY > startY, currentY + height * 2, startY)
     End Sub
 
     ''' <summary>
@@ -516,6 +534,7 @@ Public Class NewPrintShift
             Next
             graphics.DrawString($"Total Cash Transactions: {IsNullCurr(totalTran, True)}", fontB, brush, startX, currentY)
         End If
+        NextSectionY = If(currentY > startY, currentY + height * 2, startY)
 
     End Sub
     Private Function IsNullCurr(value As Object, Optional formatCurrency As Boolean = False) As String
@@ -525,8 +544,8 @@ Public Class NewPrintShift
         Else
             ' With formatCurrency False the raw value is printed with ToString.
             If formatCurrency Then
-                ' CInt throws OverflowException for values outside the Int32 range.
-                Return currency_format(CInt(value))
+                ' CDec throws OverflowException for values outside the Decimal range.
+                Return Format(CDec(value), currency_format)
             Else
                 Return value.ToString()
             End If
