@@ -38,6 +38,7 @@ Class Print_ticket
             Dim reportPath As String = Application.StartupPath & "\reports\rpt_bill_sticker.rpt"
             ' A report file on disk overrides the embedded rpt_bill_sticker layout.
             If Not File.Exists(reportPath) Then
+                rpt_doc.Dispose()
                 rpt_doc = New rpt_bill_sticker
             Else
                 rpt_doc.Load(reportPath, OpenReportMethod.OpenReportByTempCopy)
@@ -121,11 +122,13 @@ Class Print_ticket
             dst_order.Dispose()
             Me.Finalize()
         Catch ex As Exception
+            If Not IsNothing(rpt_doc) Then rpt_doc.Dispose()
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
             Me.Finalize()
         End Try
     End Sub
     Sub print_receipt(ByVal copyof_receipt As Integer)
+        Dim rpt_doc As ReportDocument = Nothing
 
         Try
             ' With zero or fewer copies nothing prints, but the DataSet is still disposed.
@@ -137,7 +140,7 @@ Class Print_ticket
                 ' so that it is in place even after an error.
                 SetDefaultPrinter(cashierprintername)
 
-                Dim rpt_doc As New ReportDocument
+                rpt_doc = New ReportDocument
 
                 If receipt_printer_design_id = 1 Then
                     Dim rpt_path As String = EventLog.GetStartupPath() & "\reports\receipt_ar.rpt"
@@ -145,6 +148,7 @@ Class Print_ticket
                     If File.Exists(rpt_path) Then
                         rpt_doc.Load(rpt_path, OpenReportMethod.OpenReportByDefault)
                     Else
+                        rpt_doc.Dispose()
                         rpt_doc = New receipt_ar
                     End If
                 Else
@@ -154,6 +158,7 @@ Class Print_ticket
                     If File.Exists(rpt_path) Then
                         rpt_doc.Load(rpt_path, OpenReportMethod.OpenReportByDefault)
                     Else
+                        rpt_doc.Dispose()
                         rpt_doc = New receipt
                     End If
                 End If
@@ -218,6 +223,7 @@ Class Print_ticket
             Me.Finalize()
 
         Catch ex As Exception
+            If Not IsNothing(rpt_doc) Then rpt_doc.Dispose()
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
             Me.Finalize()
         End Try
@@ -229,10 +235,11 @@ Class Print_ticket
     ''' Closes and disposes the connection it is given, so the caller cannot reuse it.
     ''' </summary>
     Sub update_kitchen_status(ByVal cn As System.Data.SqlClient.SqlConnection, job_order_id As Integer, branch_master_id As Integer)
+        Dim sqlcmd As System.Data.SqlClient.SqlCommand = Nothing
         Try
             Dim sql As String = "update_pos_job_order_kitchen"
 
-            Dim sqlcmd As New System.Data.SqlClient.SqlCommand(sql, cn)
+            sqlcmd = New System.Data.SqlClient.SqlCommand(sql, cn)
             sqlcmd.CommandType = CommandType.StoredProcedure
             sqlcmd.Parameters.Add("@job_order_id", job_order_id)
             sqlcmd.Parameters.Add("@branch_master_id", branch_master_id)
@@ -249,6 +256,11 @@ Class Print_ticket
             sqlcmd.Dispose()
 
         Catch ex As Exception
+            If Not IsNothing(sqlcmd) Then sqlcmd.Dispose()
+            If Not IsNothing(cn) Then
+                cn.Close()
+                cn.Dispose()
+            End If
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
             Me.Finalize()
         End Try
