@@ -10,6 +10,7 @@ Imports System.Data
 ''' </summary>
 Public Class Print_to_kitchen
     Private dst_order As DataSet
+    Private kitchen_status_saved As Boolean
     Sub New(ByVal dst As DataSet)
         dst_order = dst
     End Sub
@@ -68,6 +69,7 @@ Public Class Print_to_kitchen
                         If File.Exists(rpt_path) Then
                             rpt_kitchen.Load(rpt_path, OpenReportMethod.OpenReportByDefault)
                         Else
+                            rpt_kitchen.Dispose()
                             rpt_kitchen = New rpt_kitchen_ar
                         End If
                     Else
@@ -75,6 +77,7 @@ Public Class Print_to_kitchen
                         If File.Exists(rpt_path) Then
                             rpt_kitchen.Load(rpt_path, OpenReportMethod.OpenReportByDefault)
                         Else
+                            rpt_kitchen.Dispose()
                             rpt_kitchen = New rpt_kitchen
                         End If
                     End If
@@ -104,9 +107,11 @@ Public Class Print_to_kitchen
                     ' printer name.
                     curPrinter.PrinterName = printer.Item("pos_kitchen_printer_path").ToString
                     curPrinter.Collate = False
-                    rpt_kitchen.PrintToPrinter(curPrinter, New PageSettings, False)
-
-                    rpt_kitchen.Dispose()
+                    Try
+                        rpt_kitchen.PrintToPrinter(curPrinter, New PageSettings, False)
+                    Finally
+                        rpt_kitchen.Dispose()
+                    End Try
                     curPrinter = Nothing
                 End If
             Next
@@ -115,7 +120,7 @@ Public Class Print_to_kitchen
             ' returns False.
             update_kitchen_status(Get_Connection, dst_print.Tables("order").Rows(0).Item("job_order_id"), dst_print.Tables("order").Rows(0).Item("branch_master_id"))
 
-            result = True
+            result = kitchen_status_saved
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
             GC.Collect()
@@ -125,6 +130,7 @@ Public Class Print_to_kitchen
     End Function
     Sub update_kitchen_status(ByVal cn As System.Data.SqlClient.SqlConnection, job_order_id As Integer, branch_master_id As Integer)
         Try
+            kitchen_status_saved = False
             Dim sql As String = "update_pos_job_order_kitchen"
 
             Dim sqlcmd As New System.Data.SqlClient.SqlCommand(sql, cn)
@@ -133,15 +139,19 @@ Public Class Print_to_kitchen
             sqlcmd.Parameters.Add("@branch_master_id", branch_master_id)
 
 
-            sqlcmd.ExecuteNonQuery()
-            'close connection
+            Try
+                sqlcmd.ExecuteNonQuery()
+                kitchen_status_saved = True
+            Finally
+                'close connection
 
-            If Not IsNothing(cn) Then
-                cn.Close()
-                SqlConnection.ClearAllPools()
-            End If
-            cn.Dispose()
-            sqlcmd.Dispose()
+                If Not IsNothing(cn) Then
+                    cn.Close()
+                    SqlConnection.ClearAllPools()
+                End If
+                cn.Dispose()
+                sqlcmd.Dispose()
+            End Try
 
         Catch ex As Exception
             GC.Collect()
