@@ -115,6 +115,7 @@ Public Class call_centre
 
             Case CallState.Cancelled
 
+                WireDownCallEvents()
                 phoneCall = Nothing
                 If Not IsNothing(i) Then i.Stop()
 
@@ -217,9 +218,9 @@ Public Class call_centre
     End Sub
 
     Public Sub InvokeGUIThread(ByVal action As Action)
-        ' Invoke blocks until the action has run on the UI thread; any error it raises is
-        ' swallowed here and never reaches the caller's Try.
-        On Error Resume Next
+        ' Invoke blocks until the action has run on the UI thread; any error it raises
+        ' reaches the caller's Try.
+        On Error GoTo 0
 
         Me.Invoke(action)
     End Sub
