@@ -225,6 +225,6 @@ Public Class cl_menu_design
         GroupFontName = "tahoma"
         GroupFontSize = 10
         ItemFontName = "tahoma"
-        ItemFontSize = "12"
+        ItemFontSize = 10
     End Sub
 End Class
