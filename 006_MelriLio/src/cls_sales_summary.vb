@@ -32,10 +32,10 @@ Public Class cls_sales_summary
         My.Computer.Registry.SetValue(cstKey, "orientation", "2")
         My.Computer.Registry.SetValue(cstKey, "header", "")
         My.Computer.Registry.SetValue(cstKey, "footer", "")
-        My.Computer.Registry.SetValue(cstKey, "margin_bottom", Receipt_Settings.Global_Bottom_Margin)
-        My.Computer.Registry.SetValue(cstKey, "margin_left", Receipt_Settings.Global_Left_Margin)
-        My.Computer.Registry.SetValue(cstKey, "margin_right", Receipt_Settings.Global_Right_Margin)
-        My.Computer.Registry.SetValue(cstKey, "margin_top", Receipt_Settings.Global_Top_Margin)
+        My.Computer.Registry.SetValue(cstKey, "margin_bottom", (Receipt_Settings.Global_Bottom_Margin / 25.4).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        My.Computer.Registry.SetValue(cstKey, "margin_left", (Receipt_Settings.Global_Left_Margin / 25.4).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        My.Computer.Registry.SetValue(cstKey, "margin_right", (Receipt_Settings.Global_Right_Margin / 25.4).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        My.Computer.Registry.SetValue(cstKey, "margin_top", (Receipt_Settings.Global_Top_Margin / 25.4).ToString(System.Globalization.CultureInfo.InvariantCulture))
     End Sub
     Function GetDataSet(branch_master_id As Integer, open_drawer_master_id As Integer, sale_date As String, sysposid As Integer) As DataSet
 
@@ -50,7 +50,7 @@ Public Class cls_sales_summary
             Dim command As SqlClient.SqlCommand
             Dim adabter As SqlClient.SqlDataAdapter
             ' Each query has its own Try, so one failing query does not stop the others. The table
-            ' it would have filled is then absent from the DataSet.
+            ' it would have filled is then added empty to the DataSet.
             Try
 
                 sql_statment = "SELECT COUNT(pos_job_order_master.job_order_id) AS order_count, SUM(pos_job_order_master.job_order_amt) AS amt, pos_job_order_mode_list.job_order_mode_en_name," &
@@ -81,7 +81,8 @@ Public Class cls_sales_summary
                 adabter.Fill(dt, "pinding")
 
             Catch ex As Exception
-
+                MsgBox(ex.Message)
+                If Not dt.Tables.Contains("pinding") Then dt.Tables.Add("pinding")
             End Try
 
             Try
@@ -114,7 +115,8 @@ FROM     pos_job_order_payment INNER JOIN
                 adabter = New SqlClient.SqlDataAdapter(command)
                 adabter.Fill(dt, "collect")
             Catch ex As Exception
-
+                MsgBox(ex.Message)
+                If Not dt.Tables.Contains("collect") Then dt.Tables.Add("collect")
             End Try
 
             Try
@@ -141,7 +143,8 @@ FROM     pos_job_order_mode_list INNER JOIN
                 adabter = New SqlClient.SqlDataAdapter(command)
                 adabter.Fill(dt, "order_mode")
             Catch ex As Exception
-
+                MsgBox(ex.Message)
+                If Not dt.Tables.Contains("order_mode") Then dt.Tables.Add("order_mode")
             End Try
 
             Try
@@ -152,7 +155,8 @@ FROM     pos_job_order_mode_list INNER JOIN
                 adabter = New SqlClient.SqlDataAdapter(command)
                 adabter.Fill(dt, "report_info")
             Catch ex As Exception
-
+                MsgBox(ex.Message)
+                If Not dt.Tables.Contains("report_info") Then dt.Tables.Add("report_info")
             End Try
 
             conn.Close()
@@ -214,8 +218,6 @@ FROM     pos_job_order_mode_list INNER JOIN
             PrintedHTML = html_content
             ' The handler prints once the page has finished loading, then disposes the browser.
             AddHandler myweb.DocumentCompleted, New WebBrowserDocumentCompletedEventHandler(AddressOf PrintDocument)
-
-            myweb.Print()
 
         Catch ex As Exception
             MsgBox(ex.Message)
