@@ -28,12 +28,14 @@ Module conn
     ''' runs the insert. Errors are shown, not thrown.
     ''' </summary>
     Public Sub insert_log(ByVal description As String, ByVal emp_id As String)
+        Dim cn As SqlConnection = Nothing
+        Dim cmd As SqlCommand = Nothing
         Try
 
 
-            Dim cn As SqlConnection = Get_Connection()
+            cn = Get_Connection()
             Dim sql As String = "insert into sys_emp_log (doc_ref, emp_id, description, version) values (@doc_ref, @emp_id, @description, @version)"
-            Dim cmd As SqlCommand = New SqlCommand(sql, cn)
+            cmd = New SqlCommand(sql, cn)
             cmd.CommandType = CommandType.Text
             cmd.Parameters.Add("@doc_ref", "")
             cmd.Parameters.Add("@emp_id", emp_id)
@@ -50,6 +52,9 @@ Module conn
             cmd.Dispose()
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
+        Finally
+            If cmd IsNot Nothing Then cmd.Dispose()
+            If cn IsNot Nothing Then cn.Dispose()
         End Try
     End Sub
 
@@ -128,7 +133,9 @@ Module conn
         Try
             Dim tcpClient As System.Net.Sockets.TcpClient
             tcpClient = New System.Net.Sockets.TcpClient(server, port)
-            Return tcpClient.Connected
+            Dim connected As Boolean = tcpClient.Connected
+            tcpClient.Close()
+            Return connected
         Catch ex As Exception
             Return False
         End Try
