@@ -96,7 +96,7 @@ Public Class fnd_multi_item_master
     End Sub
 
     Private Sub DataGridView1_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellClick
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
             If DataGridView1.Columns(e.ColumnIndex).Name = "Select" Then
                 ' The id and English name are copied whatever the display language, so the
                 ' selected list always holds English names.
@@ -182,7 +182,7 @@ Public Class fnd_multi_item_master
 
 
     Private Sub DataGridView2_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView2.CellClick
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
             If DataGridView2.Columns(e.ColumnIndex).Name = "Remove" Then
                 ' The bound row is deleted (Mono's grid, told to remove the row, drops only its
                 ' own); a row added and not accepted leaves the "selected" table at once.
