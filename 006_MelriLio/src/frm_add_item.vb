@@ -18,7 +18,7 @@ Public Class frm_add_item
             ds = New Data.DataSet
             da.Fill(ds, "inv_unit_master")
             cmb_unit_master.DataSource = ds.Tables("inv_unit_master")
-            If Selected_Language <> "other" Then
+            If Selected_Language <> "arabic" Then
                 cmb_unit_master.DisplayMember = "unit_master_en_name"
             Else
                 cmb_unit_master.DisplayMember = "unit_master_ar_name"
@@ -190,6 +190,7 @@ Public Class frm_add_item
                 Me.DialogResult = DialogResult.Cancel
             Case Keys.Enter
                 btn_select_Click(sender, New System.EventArgs())
+                e.Handled = True
             Case Keys.Down
                 DataGridView1.Focus()
                 Exit Select
@@ -254,14 +255,14 @@ Public Class frm_add_item
         If IsNothing(DataGridView1.CurrentRow) = False Then
             Dim row As DataGridViewRow = DataGridView1.CurrentRow
             If IsNothing(row.Cells("unit_master_id").Value) = False Then
-                cmb_unit_master.SelectedValue = row.Cells("basic_unit_id").Value
-            Else
                 cmb_unit_master.SelectedValue = row.Cells("unit_master_id").Value
+            Else
+                cmb_unit_master.SelectedValue = row.Cells("basic_unit_id").Value
             End If
             txt_factor.Text = IsNull(row.Cells("factor").Value, 1)
             lblbasic_unit.Tag = row.Cells("basic_unit_id").Value
             txt_on_hand.Text = IsNull(row.Cells("on_hand_qty").Value, 0)
-            If Selected_Language <> "other" Then
+            If Selected_Language <> "arabic" Then
                 lblbasic_unit.Text = IsNull(row.Cells("basic_unit_en_name").Value, "")
             Else
                 lblbasic_unit.Text = IsNull(row.Cells("basic_unit_ar_name").Value, "")
