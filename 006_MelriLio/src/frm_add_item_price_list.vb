@@ -66,9 +66,9 @@ Public Class frm_add_item_price_list
             da.Fill(ds, "inv_unit_master")
             cmb_unit.DataSource = ds.Tables("inv_unit_master")
             If Selected_Language <> "other" Then
-                cmb_unit.DisplayMember = "unit_master_ar_name"
-            Else
                 cmb_unit.DisplayMember = "unit_master_en_name"
+            Else
+                cmb_unit.DisplayMember = "unit_master_ar_name"
             End If
             cmb_unit.ValueMember = "unit_master_id"
             If ds.Tables(0).Rows.Count > 0 Then
