@@ -67,6 +67,7 @@ Public Class frm_add_new_customer
             Console.WriteLine("Neither record was written to database.")
         Finally
             myTrans.Dispose()
+            cn.Dispose()
         End Try
     End Function
     Public Function update_addresses(ByVal cmd As SqlCommand, ByVal customer_id As String) As Boolean
