@@ -68,7 +68,10 @@ Public Class frm_add_new_item_code_master
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Dim frm As New frm_item_code_type_master
         frm.ShowDialog()
+        frm.Dispose()
         ' Reload after the type dialog closes so types added there appear in the list.
+        Dim selected_type As Object = cmb_type.SelectedValue
         load_item_code_types()
+        If selected_type IsNot Nothing Then cmb_type.SelectedValue = selected_type
     End Sub
 End Class
