@@ -135,6 +135,7 @@ Public Class frm_backoffice
                             Dim newform As Form = System.Reflection.Assembly.GetEntryAssembly.CreateInstance(formfile)
 
                             newform.ShowDialog()
+                            newform.Dispose()
                         Else
                             ' A page without a form only drills down when its counter is above
                             ' zero; otherwise the click does nothing.
