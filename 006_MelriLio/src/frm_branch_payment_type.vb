@@ -96,7 +96,9 @@ Public Class frm_branch_payment_type
                 If (OpenFileDialog3.FileName) <> "" Then
 
                     ' Image.FromFile keeps the file open while the image is in use.
+                    Dim old_image As Image = PictureBox1.Image
                     PictureBox1.Image = Image.FromFile(OpenFileDialog3.FileName)
+                    If old_image IsNot Nothing Then old_image.Dispose()
                 End If
             End If
         Catch ex As Exception
@@ -105,7 +107,9 @@ Public Class frm_branch_payment_type
     End Sub
 
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
+        Dim old_image As Image = PictureBox1.Image
         PictureBox1.Image = Nothing
+        If old_image IsNot Nothing Then old_image.Dispose()
     End Sub
 
     Private Sub frm_branch_payment_type_Load(sender As Object, e As EventArgs) Handles MyBase.Load
