@@ -151,10 +151,14 @@ Public Class frm_browse_xreport
             ' The target day comes from the lookup's first selected row and must convert to
             ' Integer. Otherwise CInt throws before anything is written.
             Dim new_pos_shift_id = CInt(s.DataGridView1.SelectedRows(0).Cells("pos_shift_id").Value)
+            If s.DataGridView1.SelectedRows(0).Cells("branch_master_id").Value.ToString() <> DataGridView1.CurrentRow.Cells("branch_master_id").Value.ToString() Then
+                MsgBox("The selected day belongs to another branch.")
+                Exit Sub
+            End If
             ' The first statement moves the drawer only while it still sits on the day shown in
-            ' the grid. The second moves that drawer's payments by drawer id and drawer branch
-            ' whatever day they are on. Both run as one batch on one call.
-            Dim Str As String = "update pos_open_drawer_master set pos_shift_id =@new_pos_shift_id where open_drawer_master_id=@open_drawer_master_id and pos_shift_id=@pos_shift_id and branch_master_id = @branch_master_id;update pos_job_order_payment set pos_shift_id=@new_pos_shift_id where drawer_branch_master_id=@branch_master_id and open_drawer_master_id=@open_drawer_master_id;"
+            ' the grid. The second, run only when the drawer moved, moves that drawer's payments
+            ' by drawer id and drawer branch whatever day they are on. Both run as one batch on one call.
+            Dim Str As String = "update pos_open_drawer_master set pos_shift_id =@new_pos_shift_id where open_drawer_master_id=@open_drawer_master_id and pos_shift_id=@pos_shift_id and branch_master_id = @branch_master_id;if @@ROWCOUNT > 0 update pos_job_order_payment set pos_shift_id=@new_pos_shift_id where drawer_branch_master_id=@branch_master_id and open_drawer_master_id=@open_drawer_master_id;"
 
             Dim cmd As New SqlCommand(Str, Connect)
             cmd.CommandType = CommandType.Text
@@ -243,16 +247,15 @@ Public Class frm_browse_xreport
     Private Sub ToolStripButton1_Click_1(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
         Try
             Dim c As New cls_new_shift_report
-            Dim Printer_Name As String = IsNull(get_sys_pos_parameter(BranchParameters.Cashier_Printer_Name, False)(0)("value"), "")
             WebBrowser1.AllowNavigation = True
             ' The report HTML is rebuilt from the selected drawer each time, then opened in the
             ' browser's print preview. Any exception, including no selected row, is caught here
-            ' with no message.
+            ' and shown in a message box.
             WebBrowser1.DocumentText = c.GetHTML(DataGridView1.SelectedRows(0).Cells("open_drawer_master_id").Value, DataGridView1.SelectedRows(0).Cells("branch_master_id").Value, DataGridView1.SelectedRows(0).Cells("branch_master_en_name").Value)
             WebBrowser1.ShowPrintPreviewDialog()
 
         Catch ex As Exception
-
+            MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
         End Try
 
     End Sub
