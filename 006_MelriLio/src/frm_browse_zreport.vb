@@ -4,6 +4,7 @@ Public Class frm_browse_zreport
     Public branch_master_id As Integer
     Dim cr As New rpt_closing_day
     Dim rpt As New LocalReport
+    Private preview_pending As Boolean
     Public Property fromdate As String
     Public Property todate As String
     Public Sub print_z_report(ByVal from_date As String, ByVal to_date As String) ' Print Z
@@ -46,12 +47,16 @@ Public Class frm_browse_zreport
     Public Property ClosedReport() As cls_new_day_end
     Private Sub ToolStripButton2_Click(sender As Object, e As EventArgs) Handles ToolStripButton2.Click
         Dim posprinter As String
-        posprinter = IsNull(mymodule.get_sys_pos_parameter(mymodule.BranchParameters.Cashier_Printer_Name, False)(0).Item("value"), "")
+        Try
+            posprinter = IsNull(mymodule.get_sys_pos_parameter(mymodule.BranchParameters.Cashier_Printer_Name, False)(0).Item("value"), "")
 
-        ' Rebuilds the report from fromdate and todate, which only print_z_report sets. Nothing
-        ' here is caught, so a failure leaves the click handler unhandled.
-        ClosedReport = New cls_new_day_end(Me.branch_master_id, Format(CDate(Me.fromdate), mymodule.date_frmt), Format(CDate(Me.todate), mymodule.date_frmt), Me.pr_status)
-        ClosedReport.PrintDay_Report(posprinter)
+            ' Rebuilds the report from fromdate and todate, which only print_z_report sets. A
+            ' failure is reported by the catch below.
+            ClosedReport = New cls_new_day_end(Me.branch_master_id, Format(CDate(Me.fromdate), mymodule.date_frmt), Format(CDate(Me.todate), mymodule.date_frmt), Me.pr_status)
+            ClosedReport.PrintDay_Report(posprinter)
+        Catch ex As Exception
+            mymodule.MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
+        End Try
 
     End Sub
 
@@ -65,11 +70,18 @@ Public Class frm_browse_zreport
 
             ClosedReport = New cls_new_day_end(Me.branch_master_id, Format(CDate(Me.fromdate), mymodule.date_frmt), Format(CDate(Me.todate), mymodule.date_frmt), Me.pr_status)
             Me.WebBrowser1.DocumentText = ClosedReport.GetHTML
-            Me.WebBrowser1.ShowPrintPreviewDialog()
+            preview_pending = True
 
         Catch ex As Exception
 
         End Try
+    End Sub
+
+    Private Sub WebBrowser1_DocumentCompleted(sender As Object, e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles WebBrowser1.DocumentCompleted
+        If preview_pending Then
+            preview_pending = False
+            Me.WebBrowser1.ShowPrintPreviewDialog()
+        End If
     End Sub
 
 
