@@ -79,6 +79,7 @@ Public Class frm_call_centre_branch_menue
 
 
     Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        If dst_groups Is Nothing Then Exit Sub
         Dim frm As New frm_load_pos_groups
         frm.company_master_id = cmb_company.SelectedValue
         frm.branch_master_id = 0
@@ -100,6 +101,7 @@ Public Class frm_call_centre_branch_menue
 
                 End If
             Next
+            load_sys_call_centre_branch_menu(cmb_branches.SelectedValue)
 
             frmsplash.load_sys_call_centre_branch_menu()
 
