@@ -47,16 +47,16 @@ Public Class frm_call_centre_information
         Try
             Dim frm = New frm_call_centre_devices
             If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Dim t_conn As SqlClient.SqlConnection = conn.Get_Connection
+                Using t_conn As SqlClient.SqlConnection = conn.Get_Connection
 
                 ' With no row selected this throws and the catch below shows the error.
                 Dim t_id As String = frm.DataGridView1.SelectedRows(0).Cells("call_centre_device_id").Value
                 Dim t_sql As String = "update sys_pos_master set call_centre_device_id=@call_centre_device_id where sys_pos_id=@sys_pos_id"
-                Dim cmd As New SqlClient.SqlCommand(t_sql, t_conn)
+                Using cmd As New SqlClient.SqlCommand(t_sql, t_conn)
                 cmd.CommandType = CommandType.Text
                 cmd.Parameters.AddWithValue("@call_centre_device_id", t_id)
                 cmd.Parameters.AddWithValue("@sys_pos_id", CStr(pos_id))
-                Dim sdp As New SqlClient.SqlDataAdapter(cmd)
+                Using sdp As New SqlClient.SqlDataAdapter(cmd)
                 cmd.ExecuteNonQuery()
                 If Not IsNothing(t_conn) Then
                     If t_conn.State = ConnectionState.Open Then
@@ -69,6 +69,9 @@ Public Class frm_call_centre_information
                 End If
                 cmd.Dispose()
                 sdp.Dispose()
+                End Using
+                End Using
+                End Using
                 ' pos_call_centre is not updated here, so this form keeps showing the old device
                 ' until restart.
                 MsgBox("Please,restart application to update new extention", MsgBoxStyle.OkOnly, MessageBoxIcon.None)
