@@ -41,7 +41,9 @@ Public Class frm_cash
             frmt.FormatFlags = StringFormatFlags.FitBlackBox
             ' The painted text always comes from pay_en_name, whatever DisplayMember
             ' Load_Cash_Type chose.
-            e.Graphics.DrawString(ListBox1.Items.Item(e.Index)("pay_en_name"), ListBox1.Font, New SolidBrush(ListBox1.ForeColor), New RectangleF(e.Bounds.Left, e.Bounds.Top, e.Bounds.Width, e.Bounds.Height), frmt)
+            Using textBrush As New SolidBrush(ListBox1.ForeColor)
+                e.Graphics.DrawString(ListBox1.Items.Item(e.Index)("pay_en_name"), ListBox1.Font, textBrush, New RectangleF(e.Bounds.Left, e.Bounds.Top, e.Bounds.Width, e.Bounds.Height), frmt)
+            End Using
             Select Case e.State
                 Case DrawItemState.None, DrawItemState.NoFocusRect
                     e.Graphics.DrawImage(My.Resources.Resources.toolstrip_background, New RectangleF(e.Bounds.Left, e.Bounds.Top, e.Bounds.Width, e.Bounds.Height))
@@ -83,6 +85,8 @@ Public Class frm_cash
         Me.txt_doc_id.Text = 0
         Me.txt_amt.Text = "0"
         Me.txt_descr.Text = ""
+        Me.txt_assign_to.Text = ""
+        Me.txt_assign_to.Tag = 0
         Me.btn_update_record.Enabled = True
         ' This reloads the type list only when the index actually changes. If "Cash Out" is
         ' already selected, the list is left as it is.
@@ -152,7 +156,8 @@ Public Class frm_cash
                     Dim strSQL As String = "declare @new_doc_id int  ; " & _
                                             "set @new_doc_id = (select isnull(max(doc_id),0)+1 from  pos_cash_trans) ; " & _
                                             "insert into pos_cash_trans (sales_date,emp_id,assign_ref,assign_to,doc_id, amt, descr, pay_id, pay_type, branch_master_id, company_master_id,open_drawer_master_id,pos_shift_id)" &
-                                            " values (@sales_date,@emp_id,@assign_ref,@assign_to,@new_doc_id, @amt, @descr, @pay_id, @pay_type, @branch_master_id, @company_master_id,@open_drawer_master_id,@pos_shift_id);"
+                                            " values (@sales_date,@emp_id,@assign_ref,@assign_to,@new_doc_id, @amt, @descr, @pay_id, @pay_type, @branch_master_id, @company_master_id,@open_drawer_master_id,@pos_shift_id);" & _
+                                            " select @new_doc_id;"
 
                     Dim CMD_INSERT_HEAD As New SqlCommand(strSQL, Connect)
                     CMD_INSERT_HEAD.CommandType = CommandType.Text
@@ -175,14 +180,15 @@ Public Class frm_cash
 
                     CMD_INSERT_HEAD.Parameters.Add("@sales_date", Sales_Date)
 
-                    CMD_INSERT_HEAD.ExecuteNonQuery()
+                    Dim new_doc_id As Integer = CMD_INSERT_HEAD.ExecuteScalar()
                     CMD_INSERT_HEAD.Parameters.Clear()
 
 
                     CMD_INSERT_HEAD.CommandType = CommandType.Text
-                    ' This reads back the highest doc_id in the whole table at this moment. It is
+                    ' This reads back the doc_id assigned by the insert above. It is
                     ' shown as the number of the entry just saved.
-                    CMD_INSERT_HEAD.CommandText = "(select max(doc_id) from pos_cash_trans )"
+                    CMD_INSERT_HEAD.CommandText = "(select @new_doc_id)"
+                    CMD_INSERT_HEAD.Parameters.Add("@new_doc_id", new_doc_id)
                     Dim rd_max_id As SqlDataReader = CMD_INSERT_HEAD.ExecuteReader
                     Dim doc_id As Integer
                     If rd_max_id.HasRows Then
