@@ -151,7 +151,9 @@ Public Class frm_cash_transaction_report
     End Sub
 
     Private Sub frm_cash_transaction_report_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
-        Me.ComboBox1.SelectedIndex = 0
+        If Me.ComboBox1.SelectedIndex = -1 Then
+            Me.ComboBox1.SelectedIndex = 0
+        End If
     End Sub
 
     Private Sub ComboBox1_SelectedValueChanged(sender As Object, e As EventArgs) Handles ComboBox1.SelectedValueChanged
