@@ -89,7 +89,7 @@ WHERE        ((CONVERT(varchar(50), inv_item_master.item_master_id) + '-' + CONV
             ' The second set holds counts already saved for this date, warehouse and category.
             sql += " SELECT    distinct  inventory_close_document.id,  inventory_close_document.item_master_id, inventory_close_document.barcode_master_id, inventory_close_document.qty, inventory_close_document.unit_cost, inventory_close_document.total_cost, 
                          inv_item_price_list.barcode, inv_item_master.item_master_en_name, inv_item_master.item_master_ar_name
-FROM            inventory_close_document INNER JOIN
+FROM            inventory_close_document LEFT OUTER JOIN
                          inv_item_price_list ON inventory_close_document.item_master_id = inv_item_price_list.item_master_id AND 
                          inventory_close_document.barcode_master_id = inv_item_price_list.barcode_master_id INNER JOIN
                          inv_item_master ON inventory_close_document.item_master_id = inv_item_master.item_master_id   
@@ -158,13 +158,12 @@ FROM            inventory_close_document INNER JOIN
             sql += " declare @old_qty decimal(18,2) ;"
             sql += " declare @variant_qty decimal(18,2) ;"
             sql += " declare @closed_qty decimal(18,2) ;"
-            ' This sums the period's CS postings for the item in this warehouse, including this
-            ' document's earlier posting that the delete below removes.
-            sql += " set @closed_qty = isnull((select sum(qty) from sc_tran where item_master_id=@item_master_id and inv_master_id=@inventory_master_id and prd=@prd and year=@year and doc_type='CS'),0) "
-            ' Book stock with the period's CS postings taken out, so saving the same row again
-            ' compares against the same base. With no sc_qty row the select yields NULL, and
-            ' old_qty and variant_qty stay NULL.
-            sql += " set @old_qty =  (select isnull(qty,0) from sc_qty where item_master_id=@item_master_id and inv_master_id=@inventory_master_id)- @closed_qty "
+            ' This sums this document's CS posting for the item in this warehouse, the one that
+            ' the delete below removes.
+            sql += " set @closed_qty = isnull((select sum(qty) from sc_tran where item_master_id=@item_master_id and inv_master_id=@inventory_master_id and prd=@prd and year=@year and doc_type='CS' and doc_ref=@doc_id),0) "
+            ' Book stock with this document's CS posting taken out, so saving the same row again
+            ' compares against the same base. With no sc_qty row book stock counts as 0.
+            sql += " set @old_qty =  isnull((select qty from sc_qty where item_master_id=@item_master_id and inv_master_id=@inventory_master_id),0)- @closed_qty "
             ' Variance is counted minus book. With sc_qty 50 and CS postings of -5, old_qty is 55,
             ' and a count of 52 gives -3.
             sql += " set @variant_qty = (@old_qty *-1) + @qty;"
@@ -180,8 +179,11 @@ FROM            inventory_close_document INNER JOIN
 
             ' Removing this item's posting for the day first makes update_sc_tran replace it
             ' instead of adding a second one.
+            ' The posting carries the variance of all the item's rows in this document.
+            sql += " declare @item_variant_qty decimal(18,2) ;"
+            sql += " set @item_variant_qty = isnull((select sum(qty) from inventory_close_document where item_master_id=@item_master_id and doc_id=@doc_id and inventory_master_id=@inventory_master_id),0) - @old_qty ;"
             sql += " delete from sc_tran where item_master_id=@item_master_id and doc_ref=@doc_id and doc_type=@doc_type and inv_master_id=@inventory_master_id ;"
-            sql += " exec   update_sc_tran @doc_id,@doc_date,@doc_type,@year, @prd,@item_master_id,@inventory_master_id,@branch_master_id,@variant_qty,0,@unit_cost ;"
+            sql += " exec   update_sc_tran @doc_id,@doc_date,@doc_type,@year, @prd,@item_master_id,@inventory_master_id,@branch_master_id,@item_variant_qty,0,@unit_cost ;"
             Dim cmd = New SqlClient.SqlCommand(sql, Connect)
             ' InputOutput so the new identity returns to the row.
             cmd.Parameters.Add("@id", SqlDbType.Int).Direction = ParameterDirection.InputOutput
@@ -246,6 +248,7 @@ FROM            inventory_close_document INNER JOIN
 
     Private Sub DataGridView1_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellClick
         If e.ColumnIndex < 0 Then Exit Sub
+        If e.RowIndex < 0 Then Exit Sub
         Select Case DataGridView1.Columns(e.ColumnIndex).Name
             Case "qty", "unit_cost"
                 Dim frm As New frm_daily_stock_qty
@@ -313,13 +316,13 @@ FROM            inventory_close_document INNER JOIN
     Private Sub btn_print_Click(sender As Object, e As EventArgs) Handles btn_print.Click
         Try
 
-            ' The report covers every category for the date and warehouse. The inner joins drop
-            ' counts with no matching price-list barcode or no group in inv_specifications_master.
+            ' The report covers every category for the date and warehouse. The inner join drops
+            ' counts with no group in inv_specifications_master.
             Dim sql As String = "SELECT DISTINCT 
                          inventory_close_document.id, inventory_close_document.item_master_id, inventory_close_document.barcode_master_id, inventory_close_document.qty, inventory_close_document.unit_cost, 
                          inventory_close_document.total_cost, inv_item_price_list.barcode, inv_item_master.item_master_en_name, inv_item_master.item_master_ar_name, inv_item_master.group_id, 
                          inv_specifications_master.specifications_en_name, inv_specifications_master.specifications_ar_name
-FROM            inventory_close_document INNER JOIN
+FROM            inventory_close_document LEFT OUTER JOIN
                          inv_item_price_list ON inventory_close_document.item_master_id = inv_item_price_list.item_master_id AND 
                          inventory_close_document.barcode_master_id = inv_item_price_list.barcode_master_id INNER JOIN
                          inv_item_master ON inventory_close_document.item_master_id = inv_item_master.item_master_id INNER JOIN
@@ -346,6 +349,7 @@ FROM            inventory_close_document INNER JOIN
                 If IO.File.Exists(fname) Then
                     rpt.Load(fname, CrystalDecisions.Shared.OpenReportMethod.OpenReportByDefault)
                 Else
+                    rpt.Dispose()
                     rpt = New rpt_close_store_ar
                 End If
 
@@ -355,6 +359,7 @@ FROM            inventory_close_document INNER JOIN
                     rpt.Load(fname, CrystalDecisions.Shared.OpenReportMethod.OpenReportByDefault)
                 Else
 
+                    rpt.Dispose()
                     rpt = New rpt_close_store_en
                 End If
 
@@ -364,6 +369,8 @@ FROM            inventory_close_document INNER JOIN
             frm.CrystalReportViewer1.ReportSource = rpt
 
             frm.ShowDialog()
+            rpt.Close()
+            rpt.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
         End Try
