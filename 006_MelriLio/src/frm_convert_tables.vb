@@ -35,7 +35,7 @@ Public Class frm_convert_tables
             dst_columns = New DataSet
             ' Non-character columns have a null character_maximum_length, which get_column_type
             ' does not print.
-            Dim columns_command = "select (select count (column_name) from INFORMATION_SCHEMA.KEY_COLUMN_USAGE  where INFORMATION_SCHEMA.KEY_COLUMN_USAGE.column_name=INFORMATION_SCHEMA.COLUMNS.column_name  and INFORMATION_SCHEMA.KEY_COLUMN_USAGE.table_name=INFORMATION_SCHEMA.COLUMNS.table_name ) as Primary_key,table_name,column_name ,data_type,character_maximum_length as lenght from INFORMATION_SCHEMA.COLUMNS where table_name=@table_name"
+            Dim columns_command = "select (select count (column_name) from INFORMATION_SCHEMA.KEY_COLUMN_USAGE  where INFORMATION_SCHEMA.KEY_COLUMN_USAGE.column_name=INFORMATION_SCHEMA.COLUMNS.column_name  and INFORMATION_SCHEMA.KEY_COLUMN_USAGE.table_name=INFORMATION_SCHEMA.COLUMNS.table_name and exists (select 1 from INFORMATION_SCHEMA.TABLE_CONSTRAINTS tc where tc.CONSTRAINT_NAME=INFORMATION_SCHEMA.KEY_COLUMN_USAGE.CONSTRAINT_NAME and tc.CONSTRAINT_SCHEMA=INFORMATION_SCHEMA.KEY_COLUMN_USAGE.CONSTRAINT_SCHEMA and tc.CONSTRAINT_TYPE='PRIMARY KEY') ) as Primary_key,table_name,column_name ,data_type,character_maximum_length as lenght from INFORMATION_SCHEMA.COLUMNS where table_name=@table_name"
             Dim sendcom As New SqlClient.SqlCommand(columns_command, Connect)
             ' Columns are looked up by the displayed table name, not by object_id.
             sendcom.Parameters.AddWithValue("@table_name", cmbtables.Text)
@@ -45,9 +45,10 @@ Public Class frm_convert_tables
             If dst_columns.Tables(0).Rows.Count > 0 Then
                 ' Primary_key is the number of key constraint entries that list this column for
                 ' this table. Only a count of exactly 1 matches here, and the first such row
-                ' becomes primary_column. When the table has no columns, primary_column keeps the
-                ' previous table's value.
-                primary_column = dst_columns.Tables(0).Select(" Primary_key =1")(0)("column_name").ToString
+                ' becomes primary_column, or Nothing when no row matches. When the table has no
+                ' columns, primary_column keeps the previous table's value.
+                Dim key_rows = dst_columns.Tables(0).Select(" Primary_key =1")
+                If key_rows.Length > 0 Then primary_column = key_rows(0)("column_name").ToString Else primary_column = Nothing
             End If
 
         Catch ex As Exception
@@ -92,6 +93,7 @@ Public Class frm_convert_tables
 
                     Return data_type
                 Case "varchar"
+                    If lenght = -1 Then Return data_type & "(max)"
                     Return data_type & "(" & lenght.ToString & ")"
                 Case "nvarchar"
                     If lenght = -1 Then
