@@ -13,12 +13,13 @@ Public Class frm_credit_customer
     Dim myTrans As SqlTransaction
     Dim defaulte_currency As String
     Public Sub find_customer_balance(customer_id)
+        Dim cn As SqlConnection = Nothing
         Try
             ' Reset first so a failed lookup does not leave the previous customer's balance
             ' showing.
             txt_credit_balance.Text = 0
             Dim cmd As SqlClient.SqlCommand
-            Dim cn As SqlConnection = Get_Connection()
+            cn = Get_Connection()
             Dim dst As New DataSet
             Dim sql As String = "select sum(net_amt) as net_amt from pos_job_order_payment_customer where customer_id = @customer_id"
             cmd = New SqlClient.SqlCommand(sql, cn)
@@ -45,6 +46,10 @@ Public Class frm_credit_customer
             dst.Dispose()
         Catch ex As Exception
             MsgBox(ex)
+        Finally
+            If Not IsNothing(cn) Then
+                cn.Dispose()
+            End If
         End Try
     End Sub
 
@@ -210,6 +215,9 @@ Public Class frm_credit_customer
             Console.WriteLine("Neither record was written to database.")
         Finally
             myTrans.Dispose()
+            If Not IsNothing(cn) Then
+                cn.Dispose()
+            End If
             GC.Collect()
         End Try
     End Function
