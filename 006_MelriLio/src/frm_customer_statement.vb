@@ -86,7 +86,9 @@ Public Class frm_customer_statement
            "                       sys_company_master ON pos_job_order_payment_customer.company_master_id = sys_company_master.company_master_id  "
         ' Both dates arrive as text and are converted on the server, so date_frmt must produce a
         ' string SQL Server can parse. BETWEEN includes both end values.
-        Dim sWhr As String = " where pos_job_order_payment.sales_date between convert(datetime,@fromdate) and convert(datetime,@todate) "
+        Dim sWhr As String = " where pos_job_order_payment.sales_date between convert(datetime,@fromdate) and convert(datetime,@todate) " &
+           " and pos_job_order_payment_customer.company_master_id = @company_master_id " &
+           " and (@branch_master_id = 0 or pos_job_order_payment_customer.branch_master_id = @branch_master_id) "
 
         Return sSql & sWhr
     End Function
@@ -103,6 +105,8 @@ Public Class frm_customer_statement
             SqlCd.CommandType = CommandType.Text
             SqlCd.Parameters.Add("@fromdate", Format(dt_from.Value, date_frmt))
             SqlCd.Parameters.Add("@todate", Format(dt_to.Value, date_frmt))
+            SqlCd.Parameters.AddWithValue("@company_master_id", CInt(cmb_company_master.SelectedValue))
+            SqlCd.Parameters.AddWithValue("@branch_master_id", CInt(cmb_branch_master.SelectedValue))
             Dim SqlDa As New SqlClient.SqlDataAdapter(SqlCd)
             SqlDa.Fill(FinalTable, "customer_statement")
 
