@@ -166,13 +166,13 @@ WHERE        ((CONVERT(varchar(50), inv_item_master.item_master_id) + '-' + CONV
             ' Carries day D into day D+1: first creates the missing D+1 rows with close_qty as
             ' open_qty and all movements at zero. Rows already on D+1 are not duplicated.
             str &= "insert into inv_daily_market (doc_date, item_master_id, barcode_master_id, inventory_master_id, open_qty, buy_qty, sale_qty, phisical_sale, damage_qty, close_qty) "
-            str &= " select @new_doc_date, item_master_id, barcode_master_id, inventory_master_id, close_qty, 0, 0, 0, 0, 0 from inv_daily_market where doc_date = @closed_doc_date and inventory_master_id = @inventory_master_id and (convert(varchar(50),item_master_id)+convert(varchar(50),barcode_master_id) not in (select convert(varchar(50),item_master_id)+convert(varchar(50),barcode_master_id) from inv_daily_market where doc_date = @new_doc_date and inventory_master_id = @inventory_master_id))"
+            str &= " select @new_doc_date, item_master_id, barcode_master_id, inventory_master_id, close_qty, 0, 0, 0, 0, 0 from inv_daily_market where doc_date = @closed_doc_date and inventory_master_id = @inventory_master_id and not exists (select 1 from inv_daily_market inv_daily_market_n where inv_daily_market_n.doc_date = @new_doc_date and inv_daily_market_n.inventory_master_id = @inventory_master_id and inv_daily_market_n.item_master_id = inv_daily_market.item_master_id and (inv_daily_market_n.barcode_master_id = inv_daily_market.barcode_master_id or (inv_daily_market_n.barcode_master_id is null and inv_daily_market.barcode_master_id is null))) ;"
 
             ' Runs after the insert and overwrites open_qty on every D+1 row of this store, so
             ' closing D again refreshes opening stock. A D+1 row with no D match gets a null
             ' open_qty. More than one D row for the same item and barcode makes this statement
             ' fail.
-            str &= "update inv_daily_market set  open_qty = (select close_qty from inv_daily_market inv_daily_market_2 where inv_daily_market_2.doc_date=@closed_doc_date and inv_daily_market_2.inventory_master_id = @inventory_master_id and inv_daily_market_2.item_master_id=inv_daily_market.item_master_id and inv_daily_market_2.barcode_master_id=inv_daily_market.barcode_master_id) where doc_date=@new_doc_date and inventory_master_id=@inventory_master_id;"
+            str &= "update inv_daily_market set  open_qty = (select close_qty from inv_daily_market inv_daily_market_2 where inv_daily_market_2.doc_date=@closed_doc_date and inv_daily_market_2.inventory_master_id = @inventory_master_id and inv_daily_market_2.item_master_id=inv_daily_market.item_master_id and (inv_daily_market_2.barcode_master_id=inv_daily_market.barcode_master_id or (inv_daily_market_2.barcode_master_id is null and inv_daily_market.barcode_master_id is null))) where doc_date=@new_doc_date and inventory_master_id=@inventory_master_id;"
             Dim cmd As New SqlCommand(str, Connect)
             cmd.Parameters.Add("@closed_doc_date", Format(DateTimePicker1.Value, date_frmt))
             ' The next day is taken from the picker, so close the store with the picker on the day
@@ -249,7 +249,7 @@ WHERE        ((CONVERT(varchar(50), inv_item_master.item_master_id) + '-' + CONV
                         ' Null quantities count as zero. phisical_sale is saved but does not enter
                         ' close_qty. close_qty is set before the save so the stored row carries
                         ' the new value.
-                        dr.Cells("close_qty").Value = IsNull(dr.Cells("open_qty").Value, 0) + IsNull(dr.Cells("buy_qty").Value, 0) - IsNull(dr.Cells("sale_qty").Value, 0) + IsNull(dr.Cells("damage_qty").Value, 0)
+                        dr.Cells("close_qty").Value = IsNull(dr.Cells("open_qty").Value, 0) + IsNull(dr.Cells("buy_qty").Value, 0) - IsNull(dr.Cells("sale_qty").Value, 0) - IsNull(dr.Cells("damage_qty").Value, 0)
                         Update_Record(dr)
                 End Select
             End If
