@@ -174,7 +174,7 @@ Public Class frm_delivery_customer_history
                 i = dg_orders.SelectedRows(0).Index
             Else
                 dg_orders.Rows(0).Selected = True
-                i = 1
+                i = -1
             End If
             ' On the last row the target index is past the end. That error is skipped, so the
             ' selection stays where it is.
