@@ -88,6 +88,7 @@ Public Class frm_download_branches
         End Try
     End Sub
     Sub load_data(str As String, employee_only As Boolean)
+        Dim conn_src As SqlClient.SqlConnection = Nothing
         Try
             ' All DataSets are replaced before the connection checks. When load_data exits early
             ' they are empty and have no tables, so update_head_quartr_data writes nothing for the
@@ -116,7 +117,7 @@ Public Class frm_download_branches
             ' Both bounds go into the SQL text using get_date_format, which has minute precision.
             ' Example: a from time of 08:15:42 is sent as 08:15, so the range starts at 08:15:00.
             Dim condition As String = " where modifiy_date between  convert(datetime,'" & Format(dtfrom.Value, get_date_format()) + "') and convert(datetime,'" & Format(dtto.Value, get_date_format()) + "')"
-            Dim conn_src As SqlClient.SqlConnection = conn.Get_str_Connection(str)
+            conn_src = conn.Get_str_Connection(str)
             ' A connection that is missing or not open ends the branch here, and the DataSets stay
             ' empty.
             If IsNothing(conn_src) Then
@@ -149,7 +150,7 @@ Public Class frm_download_branches
             If is_selected(Task_list.Day_sales) Then
                 ' A shift is taken when either its modify date or its shift date falls in the
                 ' range.
-                strSql = "select * from pos_shift_master " & condition & " or pos_shift_date between  convert(datetime,'" & Format(dtfrom.Value, get_date_format()) + "') and convert(datetime,'" & dtto.Value.ToString + "')"
+                strSql = "select * from pos_shift_master " & condition & " or pos_shift_date between  convert(datetime,'" & Format(dtfrom.Value, get_date_format()) + "') and convert(datetime,'" & Format(dtto.Value, get_date_format()) + "')"
                 cmd = New SqlClient.SqlCommand(strSql, conn_src)
                 cmd.CommandType = CommandType.Text
                 adp = New SqlClient.SqlDataAdapter(cmd)
@@ -162,7 +163,7 @@ Public Class frm_download_branches
             If is_selected(Task_list.Cashier_drawers_master) Then
                 ' A drawer is taken when either its modify date or its open time falls in the
                 ' range.
-                strSql = "select * from pos_open_drawer_master " & condition & " or open_time between  convert(datetime,'" & Format(dtfrom.Value, get_date_format()) + "') and convert(datetime,'" & dtto.Value.ToString + "')"
+                strSql = "select * from pos_open_drawer_master " & condition & " or open_time between  convert(datetime,'" & Format(dtfrom.Value, get_date_format()) + "') and convert(datetime,'" & Format(dtto.Value, get_date_format()) + "')"
                 cmd = New SqlClient.SqlCommand(strSql, conn_src)
                 cmd.CommandType = CommandType.Text
                 adp = New SqlClient.SqlDataAdapter(cmd)
@@ -185,7 +186,7 @@ Public Class frm_download_branches
             If is_selected(Task_list.order_master) Then
 
                 ' An order is taken when either its modify date or its stamp falls in the range.
-                strSql = "select * from pos_job_order_master  where (modifiy_date between  convert(datetime,'" & Format(dtfrom.Value, get_date_format()) + "') and convert(datetime,'" & dtto.Value.ToString + "'))  or (stamp between  convert(datetime,'" & Format(dtfrom.Value, get_date_format()) + "') and convert(datetime,'" & dtto.Value.ToString + "'))"
+                strSql = "select * from pos_job_order_master  where (modifiy_date between  convert(datetime,'" & Format(dtfrom.Value, get_date_format()) + "') and convert(datetime,'" & Format(dtto.Value, get_date_format()) + "'))  or (stamp between  convert(datetime,'" & Format(dtfrom.Value, get_date_format()) + "') and convert(datetime,'" & Format(dtto.Value, get_date_format()) + "'))"
                 cmd = New SqlClient.SqlCommand(strSql, conn_src)
                 cmd.CommandType = CommandType.Text
                 adp = New SqlClient.SqlDataAdapter(cmd)
@@ -214,7 +215,7 @@ Public Class frm_download_branches
                                    " dbo.sl_customer_master INNER JOIN " & _
                     " dbo.pos_job_order_payment_customer ON dbo.sl_customer_master.customer_id = dbo.pos_job_order_payment_customer.customer_id ON " & _
                     " dbo.pos_job_order_payment.job_payment_id = dbo.pos_job_order_payment_customer.job_payment_id " & _
-                   " where (pos_job_order_payment.modifiy_date between  convert(datetime,'" & Format(dtfrom.Value, get_date_format()) + "') and convert(datetime,'" & dtto.Value.ToString + "'))  or (pos_job_order_payment.stamp_date between  convert(datetime,'" & Format(dtfrom.Value, get_date_format()) + "') and convert(datetime,'" & dtto.Value.ToString + "'))"
+                   " where (pos_job_order_payment.modifiy_date between  convert(datetime,'" & Format(dtfrom.Value, get_date_format()) + "') and convert(datetime,'" & Format(dtto.Value, get_date_format()) + "'))  or (pos_job_order_payment.stamp_date between  convert(datetime,'" & Format(dtfrom.Value, get_date_format()) + "') and convert(datetime,'" & Format(dtto.Value, get_date_format()) + "'))"
 
                 cmd = New SqlClient.SqlCommand(strSql, conn_src)
                 cmd.CommandType = CommandType.Text
@@ -228,7 +229,7 @@ Public Class frm_download_branches
             If is_selected(Task_list.order_transactions) Then
 
                 strSql = "SELECT  * FROM      dbo.pos_job_order_tran  " & _
-                 " where (modifiy_date between  convert(datetime,'" & Format(dtfrom.Value, get_date_format()) + "') and convert(datetime,'" & dtto.Value.ToString + "'))  or (createdaetime between  convert(datetime,'" & Format(dtfrom.Value, get_date_format()) + "') and convert(datetime,'" & dtto.Value.ToString + "'))"
+                 " where (modifiy_date between  convert(datetime,'" & Format(dtfrom.Value, get_date_format()) + "') and convert(datetime,'" & Format(dtto.Value, get_date_format()) + "'))  or (createdaetime between  convert(datetime,'" & Format(dtfrom.Value, get_date_format()) + "') and convert(datetime,'" & Format(dtto.Value, get_date_format()) + "'))"
                 cmd = New SqlClient.SqlCommand(strSql, conn_src)
                 cmd.CommandType = CommandType.Text
                 adp = New SqlClient.SqlDataAdapter(cmd)
@@ -243,7 +244,7 @@ Public Class frm_download_branches
                 strSql = "SELECT     dbo.pos_job_order_modifiers.* FROM  dbo.pos_job_order_master INNER JOIN " & _
              "  dbo.pos_job_order_tran ON dbo.pos_job_order_master.branch_master_id = dbo.pos_job_order_tran.branch_master_id AND   dbo.pos_job_order_master.company_master_id = dbo.pos_job_order_tran.company_master_id AND dbo.pos_job_order_master.job_order_id = dbo.pos_job_order_tran.job_order_id INNER JOIN  " & _
              " dbo.pos_job_order_modifiers ON dbo.pos_job_order_tran.branch_master_id = dbo.pos_job_order_modifiers.branch_master_id AND    dbo.pos_job_order_tran.company_master_id = dbo.pos_job_order_modifiers.company_master_id AND dbo.pos_job_order_tran.job_order_tran_id = dbo.pos_job_order_modifiers.job_order_tran_id " & _
-             " where (pos_job_order_master.modifiy_date between  convert(datetime,'" & Format(dtfrom.Value, get_date_format()) + "') and convert(datetime,'" & dtto.Value.ToString + "'))  or (pos_job_order_master.stamp between  convert(datetime,'" & Format(dtfrom.Value, get_date_format()) + "') and convert(datetime,'" & dtto.Value.ToString + "'))"
+             " where (pos_job_order_master.modifiy_date between  convert(datetime,'" & Format(dtfrom.Value, get_date_format()) + "') and convert(datetime,'" & Format(dtto.Value, get_date_format()) + "'))  or (pos_job_order_master.stamp between  convert(datetime,'" & Format(dtfrom.Value, get_date_format()) + "') and convert(datetime,'" & Format(dtto.Value, get_date_format()) + "'))"
                 cmd = New SqlClient.SqlCommand(strSql, conn_src)
                 cmd.CommandType = CommandType.Text
                 adp = New SqlClient.SqlDataAdapter(cmd)
@@ -257,7 +258,7 @@ Public Class frm_download_branches
                 ' Deliveries are filtered by create date only, so an edited delivery outside that
                 ' range is not picked up.
                 strSql = "select * from pos_delivery_master_orders " & _
-                " where (create_date between  convert(datetime,'" & Format(dtfrom.Value, get_date_format()) + "') and convert(datetime,'" & dtto.Value.ToString + "'))"
+                " where (create_date between  convert(datetime,'" & Format(dtfrom.Value, get_date_format()) + "') and convert(datetime,'" & Format(dtto.Value, get_date_format()) + "'))"
                 cmd = New SqlClient.SqlCommand(strSql, conn_src)
                 cmd.CommandType = CommandType.Text
                 adp = New SqlClient.SqlDataAdapter(cmd)
@@ -269,7 +270,7 @@ Public Class frm_download_branches
 
                 ' Customer, employee and voucher rows are each taken by modify date or stamp date.
                 strSql = "select * from pos_job_order_payment_customer " & _
-                " where (modifiy_date between  convert(datetime,'" & Format(dtfrom.Value, get_date_format()) + "') and convert(datetime,'" & dtto.Value.ToString + "'))  or (stamp_date between  convert(datetime,'" & Format(dtfrom.Value, get_date_format()) + "') and convert(datetime,'" & dtto.Value.ToString + "'))"
+                " where (modifiy_date between  convert(datetime,'" & Format(dtfrom.Value, get_date_format()) + "') and convert(datetime,'" & Format(dtto.Value, get_date_format()) + "'))  or (stamp_date between  convert(datetime,'" & Format(dtfrom.Value, get_date_format()) + "') and convert(datetime,'" & Format(dtto.Value, get_date_format()) + "'))"
                 cmd = New SqlClient.SqlCommand(strSql, conn_src)
                 cmd.CommandType = CommandType.Text
                 adp = New SqlClient.SqlDataAdapter(cmd)
@@ -281,7 +282,7 @@ Public Class frm_download_branches
             If is_selected(Task_list.collection_credit_employee) Then
 
                 strSql = "select * from pos_job_order_payment_employee " & _
-                " where (modifiy_date between  convert(datetime,'" & Format(dtfrom.Value, get_date_format()) + "') and convert(datetime,'" & dtto.Value.ToString + "'))  or (stamp_date between  convert(datetime,'" & Format(dtfrom.Value, get_date_format()) + "') and convert(datetime,'" & dtto.Value.ToString + "'))"
+                " where (modifiy_date between  convert(datetime,'" & Format(dtfrom.Value, get_date_format()) + "') and convert(datetime,'" & Format(dtto.Value, get_date_format()) + "'))  or (stamp_date between  convert(datetime,'" & Format(dtfrom.Value, get_date_format()) + "') and convert(datetime,'" & Format(dtto.Value, get_date_format()) + "'))"
                 cmd = New SqlClient.SqlCommand(strSql, conn_src)
                 cmd.CommandType = CommandType.Text
                 adp = New SqlClient.SqlDataAdapter(cmd)
@@ -294,7 +295,7 @@ Public Class frm_download_branches
             If is_selected(Task_list.collection_voucher) Then
 
                 strSql = "select * from pos_job_order_payment_voucher " & _
-                " where (modifiy_date between  convert(datetime,'" & Format(dtfrom.Value, get_date_format()) + "') and convert(datetime,'" & dtto.Value.ToString + "'))  or (stamp_date between  convert(datetime,'" & Format(dtfrom.Value, get_date_format()) + "') and convert(datetime,'" & dtto.Value.ToString + "'))"
+                " where (modifiy_date between  convert(datetime,'" & Format(dtfrom.Value, get_date_format()) + "') and convert(datetime,'" & Format(dtto.Value, get_date_format()) + "'))  or (stamp_date between  convert(datetime,'" & Format(dtfrom.Value, get_date_format()) + "') and convert(datetime,'" & Format(dtto.Value, get_date_format()) + "'))"
                 cmd = New SqlClient.SqlCommand(strSql, conn_src)
                 cmd.CommandType = CommandType.Text
                 adp = New SqlClient.SqlDataAdapter(cmd)
@@ -313,6 +314,10 @@ Public Class frm_download_branches
         Catch ex As Exception
             RichTextBox1.AppendText("" + vbCrLf + ex.Message)
             Exit Sub
+        Finally
+            If Not IsNothing(conn_src) Then
+                conn_src.Dispose()
+            End If
         End Try
 
     End Sub
@@ -738,12 +743,9 @@ Public Class frm_download_branches
         Dim adp As New SqlClient.SqlDataAdapter(cmd)
         adp.Fill(ds_find, "sys_address_master")
         If ds_find.Tables.Count > 0 AndAlso ds_find.Tables(0).Rows.Count > 0 Then
-            If check_head_quarter_address.status = True Then
-                check_head_quarter_address.address_id = dr.Item("address_id")
-                check_head_quarter_address.status = True
-                dst_orders.AcceptChanges()
-
-            End If
+            check_head_quarter_address.address_id = dr.Item("address_id")
+            check_head_quarter_address.status = True
+            dst_orders.AcceptChanges()
 
         End If
 
@@ -1142,21 +1144,26 @@ Public Class frm_download_branches
     ''' </summary>
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
         If dst_branches.Tables.Count > 0 Then
-            RichTextBox1.Text = ""
-            For Each dr As DataRow In dst_branches.Tables(0).Rows
-                ' A branch is downloaded only when it is ticked, connected to HQ and has a
-                ' connection string.
-                If dr.Item("select") AndAlso dr.Item("connect_hq") AndAlso Not IsNothing(dr.Item("con_string")) Then
+            Button4.Enabled = False
+            Try
+                RichTextBox1.Text = ""
+                For Each dr As DataRow In dst_branches.Tables(0).Rows
+                    ' A branch is downloaded only when it is ticked, connected to HQ and has a
+                    ' connection string.
+                    If dr.Item("select") AndAlso dr.Item("connect_hq") AndAlso Not IsNothing(dr.Item("con_string")) AndAlso Not IsDBNull(dr.Item("con_string")) Then
 
-                    RichTextBox1.AppendText("" + vbCrLf + "Start To Download From " & dr.Item("branch_master_en_name"))
-                    load_data(dr.Item("con_string"), False)
+                        RichTextBox1.AppendText("" + vbCrLf + "Start To Download From " & dr.Item("branch_master_en_name"))
+                        load_data(dr.Item("con_string"), False)
 
-                    update_head_quartr_data()
-                    GC.Collect()
+                        update_head_quartr_data()
+                        GC.Collect()
 
-                    RichTextBox1.AppendText("" + vbCrLf + "Finished Update " & dr.Item("branch_master_en_name"))
-                End If
-            Next
+                        RichTextBox1.AppendText("" + vbCrLf + "Finished Update " & dr.Item("branch_master_en_name"))
+                    End If
+                Next
+            Finally
+                Button4.Enabled = True
+            End Try
         End If
 
     End Sub
