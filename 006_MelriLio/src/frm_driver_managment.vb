@@ -390,6 +390,10 @@ Public Class frm_driver_managment
             conn = Get_Connection()
             Dim dst As DataSet
             dst = load_pos_job_order(order_no, Nothing, New DataSet, job_order_branch_id, conn, False)
+            If (Not IsNothing(conn)) Then
+                conn.Close()
+                conn.Dispose()
+            End If
             Dim code As New Print_ticket(dst, "Delivery Copy")
             code.print_receipt(1)
         End If
