@@ -137,9 +137,11 @@ Public Class frm_drivers_report
 
 
             ' Zero is the id of the "All Branches" row added by load_sys_company_branches_list, so
-            ' the branch filter is dropped for it.
+            ' the filter then covers every branch listed for the selected company.
             If cmb_branch_master.SelectedValue <> 0 Then
                 sql_stmt = sql_stmt & " and  pos_delivery_master_orders.shift_branch_master_id = @branch_master_id"
+            Else
+                sql_stmt = sql_stmt & " and  pos_delivery_master_orders.shift_branch_master_id in (select branch_master_id from sys_branch_master where company_master_id = @company_master_id)"
             End If
 
 
@@ -160,6 +162,8 @@ Public Class frm_drivers_report
             ' refers to a parameter that was never declared.
             If cmb_branch_master.SelectedValue <> 0 Then
                 sql_cmd.Parameters.AddWithValue("@branch_master_id", cmb_branch_master.SelectedValue)
+            Else
+                sql_cmd.Parameters.AddWithValue("@company_master_id", cmb_company_master.SelectedValue)
             End If
             If cmb_driver.SelectedValue <> 0 Then
                 sql_cmd.Parameters.AddWithValue("@emp_id", cmb_driver.SelectedValue)
