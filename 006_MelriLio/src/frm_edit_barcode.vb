@@ -106,6 +106,7 @@ loop1:
 cmb_units_master.SelectedValue
         Dim frm = New frm_units_master
         frm.ShowDialog()
+        frm.Dispose()
         load_units_master()
         cmb_units_master.SelectedValue = last_sel
     End Sub
@@ -129,14 +130,20 @@ MissingSchemaAction.Add)
         Me.DialogResult = DialogResult.Cancel
     End Sub
     ''' <summary>
-    ''' Scans only the grid, which holds this barcode's specifications, so the id is one above the
-    ''' highest of those.
+    ''' Scans the grid, which holds this barcode's specifications, and the caller's table, which holds
+    ''' those of every barcode of the item, so the id is one above the highest of those.
     ''' </summary>
     Function get_new_specific_id() As Integer
         Dim Max = 0
         For Each row As DataGridViewRow In DataGridView1.Rows
             If row.Cells("barcode_specifications_id").Value > Max Then
                 Max = row.Cells("barcode_specifications_id").Value
+            End If
+        Next
+        For Each dr As DataRow In dst_barcode.Tables("barcodespecific").Rows
+            Dim ver = If(dr.RowState = DataRowState.Deleted, DataRowVersion.Original, DataRowVersion.Current)
+            If dr("barcode_specifications_id", ver) > Max Then
+                Max = dr("barcode_specifications_id", ver)
             End If
         Next
         Return Max + 1
@@ -160,6 +167,7 @@ MissingSchemaAction.Add)
             Next
             dst_barcode_specific.AcceptChanges()
         End If
+        frm.Dispose()
     End Sub
 
     Private Sub btn_sub_delete_Click(sender As Object, e As EventArgs) Handles btn_sub_delete.Click
