@@ -93,6 +93,9 @@ Public Class frm_edit_item_price
 
     Private Sub btn_ok_Click(sender As Object, e As EventArgs) Handles btn_ok.Click
         If item_price_list_id = 0 Then
+            If cmb_price_list.SelectedItem Is Nothing Then
+                Exit Sub
+            End If
             item_price_list_id = get_new_id()
             ' Values are positional and must follow the column order of the itemprice table; the
             ' last one marks the row as "new".
