@@ -2,14 +2,17 @@ Imports System.Data.SqlClient
 
 Public Class frm_employee_language
     Sub Load_language()
+        Dim cn As SqlConnection = Nothing
+        Dim cmd As SqlCommand = Nothing
+        Dim da As SqlDataAdapter = Nothing
         Try
 
-            Dim cn As SqlConnection = Get_Connection()
+            cn = Get_Connection()
             Dim qr As String = "select language_master_id,language_en_name, language_ar_name from hr_language_master"
-            Dim cmd As New SqlCommand(qr, cn)
+            cmd = New SqlCommand(qr, cn)
             cmd.CommandType = CommandType.Text
             Dim ds As New DataSet
-            Dim da As New SqlDataAdapter(cmd)
+            da = New SqlDataAdapter(cmd)
             da.Fill(ds, "hr_language_master")
 
             If Not IsNothing(cn) Then
@@ -36,6 +39,10 @@ Public Class frm_employee_language
 
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
+        Finally
+            If da IsNot Nothing Then da.Dispose()
+            If cmd IsNot Nothing Then cmd.Dispose()
+            If cn IsNot Nothing Then cn.Dispose()
         End Try
     End Sub
 
