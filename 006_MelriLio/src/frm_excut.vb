@@ -2,8 +2,8 @@ Imports System.Data.SqlClient
 Public Class frm_excut
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Try
-            Dim cn As SqlConnection = conn.Get_Connection
-            Dim cmd As New SqlCommand(RichTextBox1.Text, cn)
+            Using cn As SqlConnection = conn.Get_Connection
+            Using cmd As New SqlCommand(RichTextBox1.Text, cn)
             ' rd_query is checked by default and runs the text as a command, leaving the grid
             ' unchanged.
             If rd_query.Checked = True Then
@@ -19,6 +19,8 @@ Public Class frm_excut
             cn.Close()
             cn.Dispose()
             cmd.Dispose()
+            End Using
+            End Using
         Catch ex As Exception
             mymodule.MsgBox(ex.Message, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
 
