@@ -155,6 +155,8 @@ Public Class frm_find_purchase_request
         ' reads CurrentRow without checking.
         If IsNothing(DataGridView1.CurrentRow) = False Then
             select_transfere_document()
+        Else
+            dg_grn_details.DataSource = Nothing
         End If
     End Sub
 
