@@ -137,7 +137,7 @@ Public Class frm_hr_blood_master
 
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
-
+            Return True
         End Try
 
 
@@ -170,7 +170,7 @@ Public Class frm_hr_blood_master
 
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
-
+            Return True
         End Try
 
 
@@ -216,7 +216,7 @@ Public Class frm_hr_blood_master
         End If
         If MsgBox("are you sure you want to delete selected type?", MsgBoxStyle.YesNo, MessageBoxIcon.None) = DialogResult.Yes Then
             If check_used_type() Then
-                If MsgBox("This blood is already used you can not delete it !", MsgBoxStyle.YesNo, MessageBoxIcon.None) = DialogResult.Yes Then
+                If MsgBox("This blood is already used you can not delete it !", MsgBoxStyle.OkOnly, MessageBoxIcon.None) = DialogResult.Yes Then
                     btn_update_record_Click(sender, New System.EventArgs)
                     load_blood_master()
                 End If
