@@ -1,6 +1,7 @@
 Public Class frm_hr_contact_type_master
 
     Dim id As Integer
+    Dim type_deleted As Boolean
     Dim mydst As DataSet
     ''' <summary>
     ''' 0 means no row is selected, so Save is treated as an insert; otherwise it holds the id of
@@ -86,8 +87,8 @@ Public Class frm_hr_contact_type_master
 
     ''' <summary>
     ''' Returns True when either name already exists, after focusing the offending box. The main
-    ''' name is checked first, so at most one message shows. On an exception there is no Return, so
-    ''' the result is False.
+    ''' name is checked first, so at most one message shows. An exception also gives True, so nothing
+    ''' is saved.
     ''' </summary>
     Function check_doublicate_name() As Boolean
         Try
@@ -118,6 +119,7 @@ Public Class frm_hr_contact_type_master
             Return False
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
+            Return True
         End Try
     End Function
 
@@ -142,6 +144,7 @@ Public Class frm_hr_contact_type_master
             Return False
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
+            Return True
         End Try
     End Function
 
@@ -160,12 +163,14 @@ Public Class frm_hr_contact_type_master
     ''' This parameter shadows the contact_type_id field; only the value passed in is deleted.
     ''' </summary>
     Sub delete_inv_price_list_types(ByVal contact_type_id As Integer)
+        type_deleted = False
         Try
             Dim str As String = "delete_hr_contact_type_master"
             Dim cmd As New SqlClient.SqlCommand(str, Connect)
             cmd.CommandType = CommandType.StoredProcedure
             cmd.Parameters.Add("@contact_type_id", contact_type_id)
             cmd.ExecuteNonQuery()
+            type_deleted = True
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
         End Try
@@ -175,15 +180,17 @@ Public Class frm_hr_contact_type_master
         If contact_type_id <> 0 Then
             If MsgBox("are you sure you want to delete selected type?", MsgBoxStyle.YesNo) = DialogResult.Yes Then
                 If check_used_type() Then
-                    If MsgBox("This contact type is already used you can not delete it !", MsgBoxStyle.YesNo) = DialogResult.Yes Then
+                    If MsgBox("This contact type is already used you can not delete it !", MsgBoxStyle.OkOnly) = DialogResult.Yes Then
                         btn_update_record_Click(sender, New System.EventArgs)
                         load_contact_type_master()
                         Exit Sub
                     End If
                 Else
                     delete_inv_price_list_types(contact_type_id)
-                    load_contact_type_master()
-                    MsgBox("successfully deleted")
+                    If type_deleted Then
+                        load_contact_type_master()
+                        MsgBox("successfully deleted")
+                    End If
                 End If
             End If
         End If
