@@ -130,6 +130,7 @@ Public Class frm_hr_language_master
             Return False
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
+            Return True
         End Try
 
     End Function
