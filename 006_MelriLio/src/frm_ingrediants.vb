@@ -101,7 +101,7 @@ Public Class frm_ingrediants
                 If res = Windows.Forms.DialogResult.OK Then
 
                     If dg_item_recipe.CurrentRow.IsNewRow Then
-                        dg_item_recipe.Rows.Add()
+                        dst_recipe.Tables("load_item_master_ingrediants").Rows.Add()
                     End If
                     dg_item_recipe.EndEdit()
                     ' AcceptChanges marks every row unchanged, so edited quantities no longer show
