@@ -116,25 +116,29 @@ Public Class frm_initializing_data
     ''' </summary>
     Public Sub BackupDatabase(connectionString As String, databaseName As String, backupFilePath As String)
         Try
-            ' Open the connection
-            Using conn As New SqlConnection(connectionString)
-                conn.Open()
-
-                ' Create the SQL command for backup
-                Dim commandText As String = "BACKUP DATABASE @DatabaseName TO DISK = @BackupFilePath WITH FORMAT, INIT, NAME = 'Database Full Backup';"
-
-                ' Execute the backup command
-                Using cmd As New SqlCommand(commandText, conn)
-                    cmd.Parameters.AddWithValue("@DatabaseName", databaseName)
-                    cmd.Parameters.AddWithValue("@BackupFilePath", backupFilePath)
-                    cmd.ExecuteNonQuery()
-                End Using
-
-            End Using
+            RunBackup(connectionString, databaseName, backupFilePath)
         Catch ex As Exception
             ' Handle any errors that occur during backup
             MessageBox.Show($"An error occurred during backup: {ex.Message}", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
+    End Sub
+
+    Private Sub RunBackup(connectionString As String, databaseName As String, backupFilePath As String)
+        ' Open the connection
+        Using conn As New SqlConnection(connectionString)
+            conn.Open()
+
+            ' Create the SQL command for backup
+            Dim commandText As String = "BACKUP DATABASE @DatabaseName TO DISK = @BackupFilePath WITH FORMAT, INIT, NAME = 'Database Full Backup';"
+
+            ' Execute the backup command
+            Using cmd As New SqlCommand(commandText, conn)
+                cmd.Parameters.AddWithValue("@DatabaseName", databaseName)
+                cmd.Parameters.AddWithValue("@BackupFilePath", backupFilePath)
+                cmd.ExecuteNonQuery()
+            End Using
+
+        End Using
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
@@ -169,10 +173,14 @@ Public Class frm_initializing_data
     ''' </summary>
     Private Function GenerateQueries(paymentMethods As List(Of String)) As List(Of String)
         ' Dates go out as date-only text. Columns wrapped in CAST(... AS DATE) match the whole
-        ' last day. sales_date and pos_shift_date are compared as datetime, so they match only up
-        ' to midnight at the start of toDate.
+        ' last day. sales_date and pos_shift_date are cast the same way, so they also match
+        ' the whole last day.
         Dim fromDate As String = DateTimePickerFrom.Value.ToString("yyyy-MM-dd")
         Dim toDate As String = DateTimePickerTo.Value.ToString("yyyy-MM-dd")
+        Dim paymentFilter As String = ""
+        If paymentMethods.Count > 0 Then
+            paymentFilter = " AND branch_payment_type_id IN (" & String.Join(",", paymentMethods.Select(Function(m, i) $"@PaymentMethod{i}")) & ")"
+        End If
         Dim queries As New List(Of String)
 
         If menuSystem.Checked Then
@@ -186,13 +194,13 @@ Public Class frm_initializing_data
             queries.Add("delete From inv_item_master_assembly;")
         End If
 
-        ' Payments are deleted first by date. Order master and tran rows are then removed whenever
+        ' Payments are deleted first by date and by any ticked payment methods. Order master and tran rows are then removed whenever
         ' no payment row with the same job_order_id and branch_master_id remains, whatever their
         ' own date.
         If systemSales.Checked Then
             ' Append systemSales-related queries
             queries.AddRange(New String() {
-            $"DELETE FROM pos_job_order_payment WHERE sales_date BETWEEN CONVERT(datetime, '{fromDate}') AND CONVERT(datetime, '{toDate}');",
+            $"DELETE FROM pos_job_order_payment WHERE CAST(sales_date AS DATE) BETWEEN CONVERT(datetime, '{fromDate}') AND CONVERT(datetime, '{toDate}'){paymentFilter};",
             "DELETE FROM pos_job_order_master WHERE (job_order_id + '-' + branch_master_id) NOT IN (SELECT job_order_id + '-' + branch_master_id FROM pos_job_order_payment)",
              "DELETE FROM pos_job_order_tran WHERE (job_order_id + '-' + branch_master_id) NOT IN (SELECT job_order_id + '-' + branch_master_id FROM pos_job_order_payment)",
             "DELETE FROM pos_job_order_modifiers WHERE (job_order_tran_id + '-' + job_order_id + '-' + job_order_tran_id) NOT IN (SELECT (job_order_tran_id + '-' + job_order_id + '-' + job_order_tran_id) FROM pos_job_order_tran)",
@@ -202,7 +210,7 @@ Public Class frm_initializing_data
             $"DELETE FROM pos_job_order_book WHERE CAST(create_Date AS DATE) BETWEEN CONVERT(datetime, '{fromDate}') AND CONVERT(datetime, '{toDate}')",
             $"DELETE FROM pos_job_order_car_no_list WHERE CAST(stamp_date AS DATE) BETWEEN CONVERT(datetime, '{fromDate}') AND CONVERT(datetime, '{toDate}')",
             $"DELETE FROM sys_call_centre_order_status_details WHERE CAST(status_time AS DATE) BETWEEN CONVERT(datetime, '{fromDate}') AND CONVERT(datetime, '{toDate}')",
-            $"DELETE FROM pos_shift_master WHERE pos_shift_date BETWEEN CONVERT(datetime, '{fromDate}') AND CONVERT(datetime, '{toDate}')",
+            $"DELETE FROM pos_shift_master WHERE CAST(pos_shift_date AS DATE) BETWEEN CONVERT(datetime, '{fromDate}') AND CONVERT(datetime, '{toDate}')",
             "DELETE FROM pos_open_drawer_details WHERE (open_drawer_master_id + '-' + branch_master_id) NOT IN (SELECT open_drawer_master_id + '-' + branch_master_id FROM pos_open_drawer_master)",
             "DELETE FROM pos_job_order_tran_ingrediants WHERE (job_order_id + '-' + job_order_tran_id) NOT IN (SELECT job_order_id + '-' + job_order_tran_id FROM pos_job_order_tran)",
             "DELETE FROM pos_open_drawer_details_payment_type WHERE (open_drawer_master_id + '-' + branch_master_id) NOT IN (SELECT open_drawer_master_id + '-' + branch_master_id FROM pos_open_drawer_master)",
@@ -210,7 +218,7 @@ Public Class frm_initializing_data
             $"DELETE FROM sys_call_history_master WHERE CAST(create_date AS DATE) BETWEEN CONVERT(datetime, '{fromDate}') AND CONVERT(datetime, '{toDate}')",
             $"DELETE FROM pos_book_master WHERE CAST(modifiy_date AS DATE) BETWEEN CONVERT(datetime, '{fromDate}') AND CONVERT(datetime, '{toDate}')",
             "DELETE FROM pos_drawer_summary WHERE (branch_master_id + '-' + pos_shift_id) NOT IN (SELECT branch_master_id + '-' + pos_shift_id FROM pos_shift_master)",
-            $"DELETE FROM pos_cash_trans WHERE sales_date BETWEEN CONVERT(datetime, '{fromDate}') AND CONVERT(datetime, '{toDate}')",
+            $"DELETE FROM pos_cash_trans WHERE CAST(sales_date AS DATE) BETWEEN CONVERT(datetime, '{fromDate}') AND CONVERT(datetime, '{toDate}')",
             "DELETE FROM pos_delivery_master_orders WHERE (pos_shift_id + '-' + shift_branch_master_id) NOT IN (SELECT pos_shift_id + '-' + branch_master_id FROM pos_shift_master)",
             $"DELETE FROM pos_kds_tran_status WHERE CAST(modifiy_date AS DATE) BETWEEN CONVERT(datetime, '{fromDate}') AND CONVERT(datetime, '{toDate}')"
             }
@@ -363,7 +371,7 @@ Public Class frm_initializing_data
         AppendToRichTextBox("Starting database backup process...")
 
         Try
-            Await Task.Run(Sub() BackupDatabase(connectionString, databaseName, backupFilePath))
+            Await Task.Run(Sub() RunBackup(connectionString, databaseName, backupFilePath))
             AppendToRichTextBox($"Backup completed successfully at {backupFilePath}.")
             MessageBox.Show($"Backup completed successfully. in to path {backupFilePath}", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch ex As Exception
@@ -413,6 +421,9 @@ Public Class frm_initializing_data
                     ' Execute each query sequentially
                     For Each commandText As String In queries
                         Using cmd As New SqlCommand(commandText, conn)
+                            For i As Integer = 0 To selectedPaymentMethodIds.Count - 1
+                                cmd.Parameters.AddWithValue($"@PaymentMethod{i}", selectedPaymentMethodIds(i))
+                            Next
                             cmd.ExecuteNonQuery()
                             Invoke(Sub() AppendToRichTextBox($"Executed query: {commandText}"))
                         End Using
