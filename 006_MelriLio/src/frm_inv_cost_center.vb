@@ -63,6 +63,7 @@ Public Class frm_inv_cost_center
     Private Sub DataGridView1_DoubleClick(sender As Object, e As EventArgs) Handles DataGridView1.DoubleClick
         Call Clear()
         ' Clear runs first, so no value from an earlier row is left behind.
+        If DataGridView1.CurrentRow Is Nothing OrElse IsDBNull(DataGridView1.CurrentRow.Cells("cost_center_master_id").Value) Then Exit Sub
         cost_center_master_id = DataGridView1.CurrentRow.Cells("cost_center_master_id").Value
         txt_en_name.Text = IsNull(DataGridView1.CurrentRow.Cells("cost_center_master_en_name").Value, "")
         txt_ar_name.Text = IsNull(DataGridView1.CurrentRow.Cells("cost_center_master_ar_name").Value, "")
@@ -119,9 +120,10 @@ Public Class frm_inv_cost_center
             MsgBox("successfully deleted")
         Catch ex As SqlException
             Select Case ex.ErrorCode
-                ' SqlExceptions with this ErrorCode end silently, and the grid is not reloaded.
+                ' Every SqlException carries this ErrorCode, so its message is shown here.
                 ' All other SqlExceptions are shown.
                 Case -2146232060
+                    MsgBox(ex)
                 Case Else
                     MsgBox(ex)
             End Select
