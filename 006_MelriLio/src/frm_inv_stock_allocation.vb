@@ -118,8 +118,8 @@ Public Class frm_inv_stock_allocation
     ''' </summary>
     Sub update_inv_stock_allocation_header(doc_status As String, allocation_id As Integer)
 
-        ' True only when doc_id was 0 on entry, meaning a new document is created. It only selects
-        ' the success message.
+        ' True only when doc_id was 0 on entry, meaning a new document is created. It selects the
+        ' success message, and a failed save sets doc_id back to 0 only for a new document.
         Dim the_same_doc_id As Boolean = True
 
         Try
@@ -195,7 +195,7 @@ Public Class frm_inv_stock_allocation
                 MsgBox("Operation was successfully (Update Current Document)")
             End If
 
-            If doc_status <> "P" Then
+            If doc_status <> "p" Then
                 select_Pinv(doc_ref, doc_id)
             Else
                 clear_document()
@@ -205,18 +205,18 @@ Public Class frm_inv_stock_allocation
         Catch ex As Exception
             Try
 2:
-                doc_id = 0
+                If the_same_doc_id Then doc_id = 0
                 doc_ref = ""
-                myTrans.Dispose()
+                If Not IsNothing(myTrans) Then myTrans.Dispose()
                 MsgBox(ex.Message)
 
             Catch ex2 As SqlException
-                doc_id = 0
+                If the_same_doc_id Then doc_id = 0
                 doc_ref = ""
                 MsgBox(ex.Message)
             End Try
         Finally
-            myTrans.Dispose()
+            If Not IsNothing(myTrans) Then myTrans.Dispose()
         End Try
     End Sub
     ''' <summary>
@@ -233,6 +233,7 @@ Public Class frm_inv_stock_allocation
             cmd.ExecuteNonQuery()
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
+            Throw
         End Try
     End Sub
     ''' <summary>
