@@ -63,7 +63,6 @@ Public Class frm_item_code_master
             dst_codes.AcceptChanges()
         Else
             f.dst_codes.RejectChanges()
-            dst_codes.RejectChanges()
 
         End If
 
@@ -78,18 +77,18 @@ Public Class frm_item_code_master
 
             Dim row_id As Integer = CInt(DataGridView1.CurrentRow.Cells("item_code_id").Value)
             Dim f As New frm_add_new_item_code_master
-            ' Edit passes the same DataSet, not a copy, so changes made in the dialog land in
-            ' dst_codes directly and Cancel has to roll them back with RejectChanges.
-            f.dst_codes = Me.dst_codes
+            ' Edit works on a copy, so Cancel leaves dst_codes as it was and OK takes the copy over.
+            f.dst_codes = Me.dst_codes.Copy
             f.item_code_id = row_id
             If f.ShowDialog = Windows.Forms.DialogResult.OK Then
                 f.dst_codes.AcceptChanges()
                 dst_codes = f.dst_codes
                 dst_codes.AcceptChanges()
+                DataGridView1.DataSource = dst_codes
+                DataGridView1.DataMember = "itemcodes"
             Else
 
                 f.dst_codes.RejectChanges()
-                dst_codes.RejectChanges()
             End If
         Else
             If DataGridView1.Rows.Count > 0 Then
