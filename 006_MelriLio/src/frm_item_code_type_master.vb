@@ -110,6 +110,7 @@ Public Class frm_item_code_type_master
             Return False
         Catch ex As Exception
             MsgBox(ex, , MessageBoxIcon.Error)
+            Return True
         End Try
     End Function
     Public Function check_used_type() As Boolean
@@ -133,6 +134,7 @@ Public Class frm_item_code_type_master
             Return False
         Catch ex As Exception
             MsgBox(ex, , MessageBoxIcon.Error)
+            Return True
         End Try
     End Function
     Private Sub btn_update_record_Click(sender As Object, e As EventArgs) Handles btn_update_record.Click
@@ -145,7 +147,9 @@ Public Class frm_item_code_type_master
             update_item_code_type()
         End If
     End Sub
+    Private delete_failed As Boolean
     Sub delete_item_code_master_type_id(item_code_master_type_id As Integer)
+        delete_failed = False
         Try
             Dim query As String = "delete_inv_item_code_master_types"
             Dim cmd As New SqlCommand(query, Connect)
@@ -153,6 +157,7 @@ Public Class frm_item_code_type_master
             cmd.Parameters.Add("@item_code_master_type_id", SqlDbType.Int).Value = item_code_master_type_id
             cmd.ExecuteNonQuery()
         Catch ex As Exception
+            delete_failed = True
             MsgBox(ex, , MessageBoxIcon.Error)
         End Try
     End Sub
@@ -178,6 +183,9 @@ Public Class frm_item_code_type_master
                 End If
             End If
             delete_item_code_master_type_id(item_code_type_id)
+            If delete_failed Then
+                Exit Sub
+            End If
             load_item_code_types()
             MsgBox("successfully deleted")
         End If
