@@ -367,7 +367,9 @@ Public Class frm_item_master_recipe
             myTrans.Commit()
             ' The reload is needed after commit. Until then, inserted rows still carry assembly_id
             ' 0 and status "new", so a second save would insert them again.
-            load_inv_item_master_assembly(item_master_id, cmb_barcode.SelectedValue)
+            Dim selected_barcode As Integer = cmb_barcode.SelectedValue
+            load_inv_item_master_assembly(item_master_id, 0)
+            If selected_barcode <> 0 Then cmb_barcode.SelectedValue = selected_barcode
             MsgBox("item updated successfully")
 
         Catch ex As Exception
