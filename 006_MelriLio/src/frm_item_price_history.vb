@@ -32,6 +32,7 @@ Public Class frm_item_price_history
             End If
 
         End If
+        multi_item.Dispose()
     End Sub
 
     Private Sub btn_preview_report_Click(sender As Object, e As EventArgs) Handles btn_preview_report.Click
