@@ -209,6 +209,7 @@ Public Class frm_item_price_list
         Catch ex As Exception
             myTrans.Rollback()
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
+            Throw
         End Try
     End Sub
 
@@ -232,6 +233,7 @@ Public Class frm_item_price_list
         Catch ex As Exception
             myTrans.Rollback()
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
+            Throw
         End Try
     End Sub
     ''' <summary>
