@@ -294,7 +294,7 @@ Public Class frm_items_master
             pic_photo.Image = Nothing
             If mydst.Tables("photo").Rows.Count > 0 Then
                 Dim dr_photo As DataRow = mydst.Tables("photo").Rows(0)
-                If Not IsNothing(dr_photo.Item("photo")) Then
+                If Not IsNothing(dr_photo.Item("photo")) AndAlso Not IsDBNull(dr_photo.Item("photo")) Then
                     Dim imagebt() As Byte = dr_photo("photo")
                     If imagebt.Length > 0 Then
                         ' GDI+ needs the stream to stay open for the life of the bitmap, so it is
@@ -652,7 +652,7 @@ Public Class frm_items_master
                     ' RawFormat keeps the encoding the image was loaded in. The photo is stored at
                     ' item level with barcode 0.
                     pic_photo.Image.Save(_ImageStream, pic_photo.Image.RawFormat)
-                    cmd.Parameters.Add("@photo", _ImageStream.GetBuffer())
+                    cmd.Parameters.Add("@photo", _ImageStream.ToArray())
                     cmd.ExecuteNonQuery()
                 End If
 
@@ -747,11 +747,11 @@ Public Class frm_items_master
 
             Dim ct As Integer = 1
             Dim strsql As String = ""
-            strsql += " select @barcode  = (select max(convert(int,barcode)) from inv_barcode_master where (ISNUMERIC(barcode)=1) ) ;"
+            strsql += " select @barcode  = (select max(convert(bigint,barcode)) from inv_barcode_master where (ISNUMERIC(barcode)=1) ) ;"
 
             Dim cmd As New SqlClient.SqlCommand(strsql, Connect)
             cmd.CommandType = CommandType.Text
-            cmd.Parameters.Add("@barcode", SqlDbType.Int).Direction = ParameterDirection.InputOutput
+            cmd.Parameters.Add("@barcode", SqlDbType.BigInt).Direction = ParameterDirection.InputOutput
             cmd.Parameters("@barcode").Value = 0
 
 
@@ -766,8 +766,8 @@ Public Class frm_items_master
             ' yet saved are not reused. With "00000000050" in the grid it becomes "00000000051".
             ' It only grows, so the result exceeds every grid barcode whatever the row order.
             For Each dr As DataRow In dt_price_list.Rows
-                If IsNumeric(dr("barcode")) AndAlso CInt(dr("barcode")) >= CInt(barcode) Then
-                    barcode = Format(CInt(dr("barcode")) + 1, factor)
+                If IsNumeric(dr("barcode")) AndAlso CLng(dr("barcode")) >= CLng(barcode) Then
+                    barcode = Format(CLng(dr("barcode")) + 1, factor)
                 End If
             Next
 
@@ -1256,7 +1256,7 @@ Public Class frm_items_master
 
             Dim cnn As SqlClient.SqlConnection = Get_Connection()
             Dim ds As New DataSet
-            Dim strsql As String = "select top(1) item_master_id from inv_item_master where item_master_id > @current "
+            Dim strsql As String = "select top(1) item_master_id from inv_item_master where item_master_id > @current order by item_master_id "
 
 
             Dim cmd As New SqlClient.SqlCommand(strsql, cnn)
@@ -1383,7 +1383,9 @@ Public Class frm_items_master
             OpenFileDialog3.FilterIndex = 0
             If OpenFileDialog3.ShowDialog = System.Windows.Forms.DialogResult.OK AndAlso OpenFileDialog3.FileName <> "" Then
                 ' Image.FromFile keeps the file locked while the image is alive.
+                Dim old_image As Image = pic_photo.Image
                 pic_photo.Image = Image.FromFile(OpenFileDialog3.FileName)
+                If old_image IsNot Nothing Then old_image.Dispose()
 
             End If
         Catch ex As Exception
@@ -1392,7 +1394,9 @@ Public Class frm_items_master
     End Sub
 
     Private Sub Button5_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_clear.Click
+        Dim old_image As Image = pic_photo.Image
         pic_photo.Image = Nothing
+        If old_image IsNot Nothing Then old_image.Dispose()
     End Sub
 
 
@@ -1413,7 +1417,7 @@ Public Class frm_items_master
                 cmd.CommandType = CommandType.Text
                 pic_photo.Image.Save(_ImageStream, pic_photo.Image.RawFormat)
 
-                cmd.Parameters.Add("@logo", _ImageStream.GetBuffer())
+                cmd.Parameters.Add("@logo", _ImageStream.ToArray())
                 cmd.Parameters.Add("@company_code", "")
                 cmd.ExecuteNonQuery()
                 _ImageStream.Close()
