@@ -166,7 +166,11 @@ Public Class frm_list_of_store
             MsgBox("Please,enter store name!")
             Exit Sub
         End If
-        update_sys_branch_store_master()
+        Try
+            update_sys_branch_store_master()
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
     End Sub
 
     Function check_doublicate_name() As Boolean
@@ -208,15 +212,18 @@ Public Class frm_list_of_store
         cmd.Parameters.Add("@branch_master_id", cmb_branches.SelectedValue)
         cmd.Parameters.Add("@store_en_name", CObj(txt_depart_en_name.Text))
         cmd.Parameters.Add("@store_ar_name", CObj(txt_depart_ar_name.Text))
-        cmd.ExecuteNonQuery()
-        If Not (IsNothing(conn)) Then
-            If conn.State = ConnectionState.Open Then
-                SqlConnection.ClearAllPools()
-                conn.Close()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            If Not (IsNothing(conn)) Then
+                If conn.State = ConnectionState.Open Then
+                    SqlConnection.ClearAllPools()
+                    conn.Close()
+                End If
+                conn.Dispose()
             End If
-            conn.Dispose()
-        End If
-        cmd.Dispose()
+            cmd.Dispose()
+        End Try
 
         ' The grid is reloaded so a newly assigned store number appears.
         load_sys_branch_store_master(cmb_branches.SelectedValue, cmb_company.SelectedValue)
@@ -243,15 +250,18 @@ Public Class frm_list_of_store
                 cmd.Parameters.Add("@sys_store_id", CObj(txt_depart_id.Text))
                 cmd.Parameters.Add("@company_master_id", cmb_company.SelectedValue)
                 cmd.Parameters.Add("@branch_master_id", cmb_branches.SelectedValue)
-                cmd.ExecuteNonQuery()
-                If Not (IsNothing(conn)) Then
-                    If conn.State = ConnectionState.Open Then
-                        SqlConnection.ClearAllPools()
-                        conn.Close()
+                Try
+                    cmd.ExecuteNonQuery()
+                Finally
+                    If Not (IsNothing(conn)) Then
+                        If conn.State = ConnectionState.Open Then
+                            SqlConnection.ClearAllPools()
+                            conn.Close()
+                        End If
+                        conn.Dispose()
                     End If
-                    conn.Dispose()
-                End If
-                cmd.Dispose()
+                    cmd.Dispose()
+                End Try
                 load_sys_branch_store_master(cmb_branches.SelectedValue, cmb_company.SelectedValue)
             End If
         Catch ex As Exception
