@@ -3,12 +3,13 @@ Imports System.Data.SqlClient
 Public Class frm_login
     Dim demo As Boolean
     Private Sub btn_ok_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_ok.Click
+        Dim cn As SqlConnection = Nothing
         Try
             If txt_password.Text.Length <= 0 Then
                 Exit Sub
             End If
 
-            Dim cn As SqlConnection = Get_Connection()
+            cn = Get_Connection()
             Dim cmd As New SqlCommand("select (select default_language_master_id from hr_employee_master where emp_id =hr_emp_login_data.emp_id) as default_language_master_id,*,(select emp_name from hr_employee_master where emp_id =hr_emp_login_data.emp_id) as name,(select sys_privilage_type_name from sys_privilage_type_master where sys_privilage_type_master.sys_privilage_type_id=hr_emp_login_data.sys_privilage_type_id) as sys_privilage_type_name from hr_emp_login_data where hr_emp_login_data.password=@password", cn)
             cmd.CommandType = CommandType.Text
             cmd.Parameters.Add("@password", mymodule.get_numeric_value(CStr(IsNull(txt_password.Text.ToString, 0))))
@@ -40,6 +41,8 @@ Public Class frm_login
             End If
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
+        Finally
+            If cn IsNot Nothing Then cn.Dispose()
         End Try
     End Sub
     Private Sub TextBox2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txt_password.KeyDown
@@ -85,9 +88,10 @@ Public Class frm_login
         End Try
     End Function
     Public Sub Save_Registeration(ByVal Reg As String, ByVal rdate As String)
+        Dim cn As SqlConnection = Nothing
         Try
 
-            Dim cn As SqlConnection = Get_Connection()
+            cn = Get_Connection()
 
 
             Dim frm As New frm_new_pos
@@ -95,6 +99,7 @@ Public Class frm_login
             If frm.ShowDialog = System.Windows.Forms.DialogResult.OK Then
 
                 Dim pos_id As Integer = get_new_pos_id()
+                If pos_id = 0 Then Exit Sub
 
                 Dim sql As String = "Insert sys_pos_master (sys_pos_id,sys_pos_name,Register,rdate,branch_master_id,company_master_id) Values (@sys_pos_id,@sys_pos_name,@Register,(getdate()),@branch_master_id,@company_master_id) "
 
@@ -137,6 +142,8 @@ Public Class frm_login
             End If
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
+        Finally
+            If cn IsNot Nothing Then cn.Dispose()
         End Try
 
     End Sub
