@@ -113,7 +113,7 @@ Public Class frm_loyalty_card_generator
         End If
     End Sub
     ''' <summary>
-    ''' True only when a different customer already holds this ref. The selected customer's own ref
+    ''' True when a different customer already holds this ref, or when the check fails. The selected customer's own ref
     ''' passes, so editing an existing card still works.
     ''' </summary>
     Function Check_Doublicate_Ref() As Boolean
@@ -139,6 +139,7 @@ Public Class frm_loyalty_card_generator
         Catch ex As Exception
             cmd.Dispose()
             MsgBox(ex.Message)
+            Return True
         End Try
     End Function
     Private Sub btn_update_record_Click(sender As System.Object, e As System.EventArgs) Handles btn_update_record.Click
