@@ -64,9 +64,10 @@ Public Class frm_member_master
                 ' ref, as left by Clear, matches no row and so inserts.
                 sqlstr = sqlstr & "select @counter = (select count(*) from sys_member_master where member_ref=@member_ref);"
                 sqlstr = sqlstr & "if @counter = 0 begin "
-                sqlstr = sqlstr & "declare @all int ; set @all = (select count(*) from sys_member_master);"
-                ' A new ref is 'ML' plus the current row count plus one, so with 5 rows the new
-                ' member becomes ML6; the typed ref is replaced.
+                sqlstr = sqlstr & "declare @all int ; set @all = (select count(*) from sys_member_master with (updlock, holdlock));"
+                sqlstr = sqlstr & "while exists (select 1 from sys_member_master with (updlock, holdlock) where member_ref = 'ML' + convert(varchar(50),@all+1)) set @all = @all + 1 ;"
+                ' A new ref is 'ML' plus the current row count plus one, moved up past any ref already
+                ' in use, so with 5 rows the new member usually becomes ML6; the typed ref is replaced.
                 sqlstr = sqlstr & "set @member_ref = 'ML' + convert(varchar(50),@all+1) ;"
                 sqlstr = sqlstr & "insert into sys_member_master (member_ref, member_en_name, member_ar_name, credit_limit, discount_perc, point_system, reservation_delay_time) values (@member_ref, @member_en_name, @member_ar_name, @credit_limit, @discount_perc, @point_system, @reservation_delay_time) ; "
                 sqlstr = sqlstr & " end "
