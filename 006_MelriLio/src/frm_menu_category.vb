@@ -193,7 +193,7 @@ FROM     inv_specifications_master INNER JOIN
         Catch ex As SqlException
             Select Case ex.ErrorCode
                 Case -2146232060
-                    Exit Sub
+                    MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
                 Case Else
                     MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
             End Select
@@ -214,7 +214,7 @@ FROM     inv_specifications_master INNER JOIN
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        Dim frm As New frm_items_vat_mode
+        Using frm As New frm_items_vat_mode
         Dim vvatmode As Integer
         ' If no option is checked, the mode stays 0.
         If frm.ShowDialog() = DialogResult.OK Then
@@ -237,6 +237,7 @@ FROM     inv_specifications_master INNER JOIN
             cmd.Dispose()
             MsgBox("All items updated", MsgBoxStyle.OkOnly, MessageBoxIcon.None)
         End If
+        End Using
     End Sub
 
 
@@ -283,6 +284,7 @@ FROM     inv_specifications_master INNER JOIN
         ' Clear resets the id and design first, so a failed lookup below leaves new-record state
         ' rather than stale values.
         Clear()
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         specifications_id = DataGridView1.CurrentRow.Cells("specifications_id").Value
         txt_specific_name.Text = IsNull(DataGridView1.CurrentRow.Cells("specifications_en_name").Value, "")
         txt_other_name.Text = IsNull(DataGridView1.CurrentRow.Cells("specifications_ar_name").Value, "")
