@@ -88,9 +88,11 @@ Public Class frm_multi_item_discount
 
         Usr_bill1.dst_bill.AcceptChanges()
         Usr_bill1.load_order_mode_list()
-        ' Needs a selected row in Usr_bill2's grid, otherwise SelectedRows(0) throws.
-        Dim job_order_tran_id = CInt(Usr_bill2.dg_bill.SelectedRows(0).Cells("job_order_tran_id").Value)
-        Dim qty = CInt(Usr_bill2.dg_bill.SelectedRows(0).Cells("qty").Value)
+        ' Read only when Usr_bill2's grid has a selected row.
+        If Usr_bill2.dg_bill.SelectedRows.Count > 0 Then
+            Dim job_order_tran_id = CInt(Usr_bill2.dg_bill.SelectedRows(0).Cells("job_order_tran_id").Value)
+            Dim qty = CInt(Usr_bill2.dg_bill.SelectedRows(0).Cells("qty").Value)
+        End If
 
         For Each drx In Usr_bill2.dst_bill.Tables("tran").Select("job_order_tran_type_id=1")
             ' Adjusts only when earlier returns were loaded and at least one was found.
