@@ -6,7 +6,7 @@ Public Class frm_multi_payment
     Function load_sys_branch_payment_type_master(branch_master_id As Integer)
         Try
             Dim typet As DataTable = dst_sys_branch_payment_type_master.Tables(0).Copy
-            If dst_sys_branch_payment_type_master.Tables.Count > 0 Then
+            If dst_sys_branch_payment_type_master.Tables.Count > 1 AndAlso dst_sys_branch_payment_type_master.Tables(1).Rows.Count > 0 Then
                 defaulte_currency = dst_sys_branch_payment_type_master.Tables(1).Rows(0)
             End If
 
@@ -76,6 +76,7 @@ Public Class frm_multi_payment
             Dim print_details_source_result = New frm_deriver_collection_print_selection
             ' Only OK turns on receipt printing; any other result still settles the orders.
             Dim dr = print_details_source_result.ShowDialog()
+            print_details_source_result.Dispose()
             Dim print_receipt As Boolean
             If dr = DialogResult.OK Then
                 print_receipt = True
