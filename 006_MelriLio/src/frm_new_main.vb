@@ -9,6 +9,7 @@ Public Class frm_new_main
         ' while the till is open.
         frmpos = frm.Handle
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
     Public Sub Load_system_language()
     End Sub
