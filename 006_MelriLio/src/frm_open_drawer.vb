@@ -9,6 +9,7 @@ Public Class frm_open_drawer
     Public pos_shift_id As Integer
     Public open_drawer_master_id As Integer
     Dim dst_shift_details As DataSet
+    Dim save_failed As Boolean
     Public emp_id As Integer
     Public pos_message As Boolean
 
@@ -116,6 +117,7 @@ Public Class frm_open_drawer
 
 
     Public Sub update_pos_open_drawer_master()
+        save_failed = False
 
         Try
             Dim sql As String
@@ -128,11 +130,13 @@ Public Class frm_open_drawer
                     ' The new id is max+1 within the branch and company, computed in the same
                     ' batch as the insert. For example, existing ids 1 to 7 give 8.
                     sql = "
-set @open_drawer_master_id = (select isnull(max(open_drawer_master_id),0)+1 from pos_open_drawer_master where  branch_master_id=@branch_master_id and company_master_id=@company_master_id);
+begin tran;
+set @open_drawer_master_id = (select isnull(max(open_drawer_master_id),0)+1 from pos_open_drawer_master with (updlock, holdlock) where  branch_master_id=@branch_master_id and company_master_id=@company_master_id);
 
 
 insert into pos_open_drawer_master (open_drawer_master_id,pos_shift_id,emp_id,sys_pos_id,status," & _
                 "open_time,branch_master_id,company_master_id,sales_date) values (@open_drawer_master_id,@pos_shift_id,@emp_id,@sys_pos_id,1,(getdate()),@branch_master_id,@company_master_id,@sales_date);
+commit tran;
 
 "
 
@@ -187,6 +191,7 @@ insert into pos_open_drawer_master (open_drawer_master_id,pos_shift_id,emp_id,sy
 
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
+            save_failed = True
         End Try
 
     End Sub
@@ -244,6 +249,7 @@ insert into pos_open_drawer_master (open_drawer_master_id,pos_shift_id,emp_id,sy
     ''' </summary>
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         update_pos_open_drawer_master()
+        If save_failed Then Exit Sub
         load_shift_details()
         update_total_denom()
         update_total_payments()
@@ -259,6 +265,7 @@ insert into pos_open_drawer_master (open_drawer_master_id,pos_shift_id,emp_id,sy
     ''' </summary>
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Button3_Click(sender, New System.EventArgs)
+        If save_failed Then Exit Sub
         Dim cr As ReportDocument = New rpt_open_drawer
         cr.Database.Tables("header").SetDataSource(dst_shift_details.Tables("header"))
         cr.Database.Tables("companyaddress").SetDataSource(dst_company_details)
