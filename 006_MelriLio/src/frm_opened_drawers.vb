@@ -38,6 +38,7 @@ Public Class frm_opened_drawers
             End If
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
+            Me.DialogResult = Windows.Forms.DialogResult.Cancel
         End Try
     End Sub
     Private Sub frm_opened_drawers_Load(sender As Object, e As EventArgs) Handles Me.Load
