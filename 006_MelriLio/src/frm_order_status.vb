@@ -19,7 +19,9 @@ Public Class frm_order_status
             sql_cmd.Parameters.Add("@branch_master_id", branch_master_id)
             Dim sql_da As New SqlDataAdapter(sql_cmd)
             Dim dts As New DataSet
-            sql_da.Fill(dts, "order_status")
+            Try
+                sql_da.Fill(dts, "order_status")
+            Finally
             If IsNothing(con) = False Then
                 If con.State = ConnectionState.Open Then
                     SqlConnection.ClearAllPools()
@@ -31,6 +33,7 @@ Public Class frm_order_status
             End If
             sql_cmd.Dispose()
             sql_da.Dispose()
+            End Try
             ' Folds the second result set (order creation) into the first table so both appear in
             ' one date-sorted grid.
             dts.Tables(0).Merge(dts.Tables(1), True)
@@ -46,7 +49,9 @@ Public Class frm_order_status
             Dim dgr As DataGridViewRow
             For Each dgr In Me.DataGridView1.Rows
                 Application.DoEvents()
-                Me.txt_driver_name.Text = mymodule.IsNull(dgr.Cells("driver").Value, "")
+                If mymodule.IsNull(dgr.Cells("driver").Value, "").ToString <> "" Then
+                    Me.txt_driver_name.Text = mymodule.IsNull(dgr.Cells("driver").Value, "")
+                End If
                 If dgr.Index = 0 Then
                     ' The earliest step has no predecessor, so it shows zero elapsed time.
                     dgr.Cells("Process").Value = "00:00:00"
