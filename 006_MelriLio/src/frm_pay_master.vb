@@ -10,7 +10,14 @@ Public Class frm_pay_master
 
             CMD.CommandType = CommandType.Text
             Dim sqladap As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(CMD)
-            sqladap.Fill(DS, "sys_assign_to_master")
+            Try
+                sqladap.Fill(DS, "sys_assign_to_master")
+            Finally
+                CMD.Connection.Close()
+                CMD.Connection.Dispose()
+                CMD.Dispose()
+                sqladap.Dispose()
+            End Try
             ' A "None" entry with assign_to "0" is appended after the fill, so it shows last
             ' rather than in the query's sort order.
             Dim r As DataRow = DS.Tables(0).Rows.Add()
@@ -38,15 +45,18 @@ Public Class frm_pay_master
             Dim CMD As New SqlClient.SqlCommand("select * from pos_cash_master", con)
             Dim sqladap As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter(CMD)
             Dim DS As New DataSet
-            sqladap.Fill(DS, "pos_cash_master")
-            DataGridView1.DataSource = DS
-            DataGridView1.DataMember = "pos_cash_master"
-            DataGridView1.Columns("pay_id").Visible = False
-            SqlClient.SqlConnection.ClearAllPools()
-            con.Close()
-            con.Dispose()
-            CMD.Dispose()
-            sqladap.Dispose()
+            Try
+                sqladap.Fill(DS, "pos_cash_master")
+                DataGridView1.DataSource = DS
+                DataGridView1.DataMember = "pos_cash_master"
+                DataGridView1.Columns("pay_id").Visible = False
+            Finally
+                SqlClient.SqlConnection.ClearAllPools()
+                con.Close()
+                con.Dispose()
+                CMD.Dispose()
+                sqladap.Dispose()
+            End Try
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
 
@@ -111,16 +121,19 @@ Public Class frm_pay_master
             cmd.Parameters.Add("@descr", txt_descr.Text)
             cmd.Parameters.Add("@pay_type", cmb_paytype.Text)
             cmd.Parameters.Add("@assign_to", cmb_assign.SelectedValue)
-            cmd.ExecuteNonQuery()
-            SqlClient.SqlConnection.ClearAllPools()
-            con.Close()
-            con.Dispose()
-            cmd.Dispose()
+            Try
+                cmd.ExecuteNonQuery()
+            Finally
+                SqlClient.SqlConnection.ClearAllPools()
+                con.Close()
+                con.Dispose()
+                cmd.Dispose()
+            End Try
             MsgBox("Successfully Update Record", MsgBoxStyle.OkOnly, MessageBoxIcon.None)
             clearall()
             load_pos_cash_master()
 
-        Catch ex As SqlException
+        Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
         End Try
     End Sub
@@ -133,11 +146,17 @@ Public Class frm_pay_master
             Dim cmd As New SqlCommand(SqlStr, con)
             ' The record to delete comes from the code box, not from the grid's current selection.
             cmd.Parameters.Add("@pay_id", (txt_code.Text))
-            cmd.ExecuteNonQuery()
-            SqlClient.SqlConnection.ClearAllPools()
-            con.Close()
-            con.Dispose()
-            cmd.Dispose()
+            Try
+                cmd.ExecuteNonQuery()
+            Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
+                Exit Sub
+            Finally
+                SqlClient.SqlConnection.ClearAllPools()
+                con.Close()
+                con.Dispose()
+                cmd.Dispose()
+            End Try
             clearall()
             load_pos_cash_master()
 
