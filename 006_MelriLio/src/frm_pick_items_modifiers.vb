@@ -12,10 +12,11 @@ Public Class frm_pick_items_modifiers
     ''' once per match.
     ''' </summary>
     Public Function load_inv_item_master_for_modifiers(ByVal sp As String)
+        Dim conn As SqlConnection = Nothing
         Try
             ' Each load builds a new DataSet, so ticks from the previous Find are lost.
             dst_group = New DataSet
-            Dim conn As SqlConnection = Get_Connection()
+            conn = Get_Connection()
             Dim str As String
             ' Select starts as a bit 0, so every row shows unticked.
             str = "SELECT   inv_item_master. item_master_id, dbo.inv_item_master.item_master_en_name,convert(bit,0) as [Select]"
@@ -40,6 +41,8 @@ Public Class frm_pick_items_modifiers
 
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
+        Finally
+            If conn IsNot Nothing Then conn.Dispose()
         End Try
     End Function
     Function load_modifiers()
@@ -125,6 +128,7 @@ Public Class frm_pick_items_modifiers
         Dim pos_modifier_item_id As String = get_pos_modifier_item_id()
         Dim conn As SqlConnection = Get_Connection()
         Dim cmd As SqlCommand
+        Try
         ' Links are deleted before inserting, so an item listed twice ends with one set of links,
         ' and ticking no modifier leaves ticked items with none.
         For Each row As DataRow In dst_group.Tables(0).Rows
@@ -154,6 +158,7 @@ Public Class frm_pick_items_modifiers
             End If
         Next
 
+        Finally
         If Not IsNothing(conn) Then
             If conn.State = ConnectionState.Open Then
                 SqlConnection.ClearAllPools()
@@ -162,6 +167,7 @@ Public Class frm_pick_items_modifiers
             conn.Dispose()
         End If
         If Not IsNothing(cmd) Then cmd.Dispose()
+        End Try
         MsgBox("successfully updated", MsgBoxStyle.OkOnly, MessageBoxIcon.None)
     End Sub
 End Class
