@@ -141,6 +141,7 @@ Partial Public Class frm_pos
                 If b.Length > 0 Then
                     Dim bb As New IO.MemoryStream(b, True)
                     bb.Write(b, 0, b.Length)
+                    bb.Position = 0
                     Return New System.Drawing.Bitmap(New System.Drawing.Bitmap(bb))
                 Else
                     Return Nothing
@@ -306,7 +307,7 @@ Partial Public Class frm_pos
             Case 1 'mode cal = ((net - post) * vat )/100 
                 For Each ddt As DataRow In drg
                     _VAT_AMT = _VAT_AMT + (_AFTER_DISCOUNT * (ddt("percentage") / 100))
-                    _AFTER_DISCOUNT = _VAT_AMT + _AFTER_DISCOUNT
+                    _AFTER_DISCOUNT = _AFTER_DISCOUNT + (_AFTER_DISCOUNT * (ddt("percentage") / 100))
                 Next
                 dr("net_price") = dr("net_price") + _VAT_AMT
 
@@ -317,7 +318,7 @@ Partial Public Class frm_pos
                 For Each ddt As DataRow In drg
                     _divide = 1 + (ddt("percentage") / 100)
                     _VAT_AMT = _VAT_AMT + (_AFTER_DISCOUNT - (_AFTER_DISCOUNT / _divide))
-                    _AFTER_DISCOUNT = _AFTER_DISCOUNT - _VAT_AMT
+                    _AFTER_DISCOUNT = _AFTER_DISCOUNT / _divide
                 Next
             Case Else
                 dr("vat_amt") = 0
