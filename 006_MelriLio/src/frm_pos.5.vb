@@ -124,20 +124,27 @@ Partial Public Class frm_pos
 
                     ' With no open shift, one is created and the load is repeated. The repeat then
                     ' goes on to the drawer check.
-                    create_new_shift()
-                    load_pos_shift_details()
-                    Return True
+                    Return create_shift_and_reload()
                 End If
             Else
-                create_new_shift()
-                load_pos_shift_details()
-                Return True
+                Return create_shift_and_reload()
             End If
 
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
             Return False
         End Try
+    End Function
+
+    Private shift_creation_pending As Boolean
+
+    Private Function create_shift_and_reload() As Boolean
+        If shift_creation_pending Then Return False
+        shift_creation_pending = True
+        create_new_shift()
+        Dim loaded As Boolean = load_pos_shift_details()
+        shift_creation_pending = False
+        Return loaded
     End Function
 
     Public Sub create_new_shift()
@@ -240,6 +247,7 @@ Partial Public Class frm_pos
                                 frm.Dispose()
                             End If
                         Else
+                            frm.Dispose()
                             Return False
 
                         End If
@@ -353,20 +361,19 @@ Partial Public Class frm_pos
         Timer1.Stop()
 
         ' OrElse stops at the first true test, so the warning is shown only when promotions exist
-        ' and the order has lines. Timer1 is restarted only in this branch, so answering No leaves
-        ' it stopped.
+        ' and the order has lines. Timer1 is restarted afterwards whichever answer is given.
         If IsNothing(dst_promotions) OrElse dst_promotions.Tables.Count <= 0 OrElse dst_promotions.Tables(2).Rows.Count <= 0 OrElse dg_order_details.Rows.Count <= 0 OrElse _
                   MsgBox("there is promotion already in the system,are you want to continue changing current order mode ?", MsgBoxStyle.YesNo, MessageBoxIcon.None) = DialogResult.Yes Then
             Select_job_order_mode()
-            Timer1.Start()
         End If
+        Timer1.Start()
 
 
     End Sub
 
     Private Sub btn_delete_item_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_delete_item.Click
-        ' Any error in this handler is ignored and execution continues with the next statement.
-        On Error Resume Next
+        ' Any error in this handler is shown and the rest of the handler is skipped.
+        Try
         If dg_order_details.SelectedRows.Count <= 0 Then Exit Sub
         Dim row As DataGridViewRow = dg_order_details.SelectedRows(0)
 
@@ -403,6 +410,9 @@ Partial Public Class frm_pos
                 Update_Row_Prices(job_order_tran_id, 0, 0)
         End Select
         update_job_total()
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
+        End Try
     End Sub
 
 
@@ -427,6 +437,7 @@ Partial Public Class frm_pos
             dst_job_order.AcceptChanges()
             lbl_comment.Text = frm.txt_comment.Text
         End If
+        frm.Dispose()
     End Sub
 
     ''' <summary>
@@ -570,6 +581,8 @@ Partial Public Class frm_pos
             Dim frm_privilage_login As New frm_privilage_login
             frm_privilage_login.Privilage_parameters = Privilage_parameters.Order_Module_Delete_Item
             If frm_privilage_login.ShowDialog <> Windows.Forms.DialogResult.OK Then
+                frm_privilage_login.Dispose()
+                frm.Dispose()
                 Exit Sub
             End If
             frm.emp_id = frm_privilage_login.selectd_emp_id
