@@ -112,8 +112,10 @@ Public Class frm_pos_deposit_amount
     End Sub
 
     Private Sub cmb_branches_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmb_branches.SelectedIndexChanged
-        ' Clear the amount first so a figure from the previous branch never stays on screen when
-        ' this branch has no deposit row for the shift.
+        ' A shift belongs to one branch, so clear the picked shift and the amount; a figure or
+        ' shift from the previous branch never stays on screen.
+        txt_to_shift_id.Text = ""
+        txt_to_shift_date.Text = ""
         TextBox1.Text = 0
         get_deposit()
     End Sub
