@@ -264,6 +264,9 @@ Public Class frm_pos_kitchen_printer_master
         End Try
     End Sub
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        If IsNothing(Me.DataGridView1.CurrentRow) OrElse IsNothing(dst_groups) Then
+            Exit Sub
+        End If
         Dim frm As New frm_load_pos_groups
         frm.company_master_id = Me.cmb_company.SelectedValue
         frm.branch_master_id = Me.cmb_branches.SelectedValue
@@ -334,9 +337,9 @@ Public Class frm_pos_kitchen_printer_master
             ' Install_Service runs only after setup has finished.
             p1.WaitForExit()
         End If
-        ' The value does not come from msiexec's exit code. If setup fails, the lookup that
-        ' follows simply finds no service to start.
-        Return True
+        ' The value comes from msiexec's exit code: 0 is success, and 3010 is success with a
+        ' restart still pending.
+        Return setup_process.ExitCode = 0 OrElse setup_process.ExitCode = 3010
     End Function
     Private Sub Install_Service()
         Try
@@ -419,6 +422,7 @@ Public Class frm_pos_kitchen_printer_master
                 If (sc.ServiceName = service_name) Then
 
                     sc.Stop()
+                    sc.WaitForStatus(ServiceProcess.ServiceControllerStatus.Stopped, TimeSpan.FromSeconds(30))
                 End If
             Next
         Catch ex As Exception
@@ -514,8 +518,8 @@ Public Class frm_pos_kitchen_printer_master
             Kitchen_Print_config.Database_Name = conn.con.databasename
             Kitchen_Print_config.User_id = conn.con.userid
             Kitchen_Print_config.Password = conn.con.password
-            ' Stop returns without waiting. StartService then restarts the service only if it has
-            ' already reached Stopped or Paused.
+            ' Stop_Service waits, at most 30 seconds, until the service has stopped, so StartService
+            ' then finds it Stopped and restarts it.
             Stop_Service()
             Kitchen_Print_config.Save_config(Kitchen_Print_config)
             StartService()
