@@ -179,15 +179,13 @@ Public Class frm_pos_modifiers
             Catch ex2 As SqlException
                 If myTrans.Connection IsNot Nothing Then
                     Console.WriteLine("An exception of type " & ex2.GetType().ToString & " was encountered while attempting to roll back the transaction.")
-                    pos_modifier_id = 0
                 End If
             End Try
 
             Console.WriteLine("An exception of type " & ex.GetType().ToString & "was encountered while inserting the data.")
             Console.WriteLine("Neither record was written to database.")
-            ' After any failure the id becomes 0, so the next save takes the insert branch and
-            ' creates a new header rather than updating this one.
-            pos_modifier_id = 0
+            ' After any failure the id keeps its value, so the next save takes the same branch
+            ' again and does not create a second header.
         Finally
             myTrans.Dispose()
         End Try
@@ -281,24 +279,27 @@ Public Class frm_pos_modifiers
             End If
             Dim str As String = "delete from pos_modifier_details where pos_modifier_id=@pos_modifier_id and item_master_id in (" & items_id & ")"
             Dim cmd As New SqlCommand(str, conn)
-            cmd.Parameters.Clear()
-            cmd.CommandType = CommandType.Text
-            cmd.Parameters.Add("@pos_modifier_id", pos_modifier_id)
-            For i As Integer = 0 To item_values.Count - 1
-                cmd.Parameters.AddWithValue("@item_master_id" & i, If(item_values(i), DBNull.Value))
-            Next
-            cmd.ExecuteNonQuery()
-            If Not IsNothing(conn) Then
-                If conn.State = ConnectionState.Open Then
-                    ' ClearAllPools empties every connection pool in the process, not only this
-                    ' connection's.
-                    SqlConnection.ClearAllPools()
-                    conn.Close()
+            Try
+                cmd.Parameters.Clear()
+                cmd.CommandType = CommandType.Text
+                cmd.Parameters.Add("@pos_modifier_id", pos_modifier_id)
+                For i As Integer = 0 To item_values.Count - 1
+                    cmd.Parameters.AddWithValue("@item_master_id" & i, If(item_values(i), DBNull.Value))
+                Next
+                cmd.ExecuteNonQuery()
+            Finally
+                If Not IsNothing(conn) Then
+                    If conn.State = ConnectionState.Open Then
+                        ' ClearAllPools empties every connection pool in the process, not only this
+                        ' connection's.
+                        SqlConnection.ClearAllPools()
+                        conn.Close()
+                    End If
+                    conn.Dispose()
                 End If
-                conn.Dispose()
-            End If
 
-            cmd.Dispose()
+                cmd.Dispose()
+            End Try
             ' Each row's bound DataRow is deleted (Mono's grid, told to remove the row, drops only
             ' its own); the AcceptChanges that follows drops it from the table.
             For Each dr As DataGridViewRow In rows_del
@@ -388,8 +389,9 @@ Public Class frm_pos_modifiers
     ''' the function returns Nothing.
     ''' </summary>
     Public Function get_list(pos_modifier_id As Integer) As DataSet
+        Dim conn As SqlConnection = Nothing
         Try
-            Dim conn As SqlConnection = Get_Connection()
+            conn = Get_Connection()
             Dim strSQl As String = "SELECT        dbo.pos_modifier_details.pos_modifier_item_id, dbo.pos_modifier_details.pos_modifier_id, dbo.pos_modifier_details.item_master_id, " & _
                                    "dbo.pos_modifier_details.qty, dbo.pos_modifier_details.unit_master_id,                           " & _
                                    "dbo.pos_modifier_details.factor, dbo.pos_modifier_details.min_qty, dbo.pos_modifier_details.max_qty, dbo.pos_modifier_details.price, dbo.pos_modifier_details.modifiy_date,                           " & _
@@ -407,6 +409,10 @@ Public Class frm_pos_modifiers
             cmd.Dispose()
             Return dst
         Catch ex As Exception
+            If Not IsNothing(conn) Then
+                conn.Close()
+                conn.Dispose()
+            End If
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
 
         End Try
@@ -420,6 +426,9 @@ Public Class frm_pos_modifiers
             ' Appends rows from the chosen list without checking for items already present; price
             ' is reset to 0 and qty to 1.
             Dim items = get_list(frm.DataGridRow.Cells.Item("pos_modifier_id").Value)
+            If IsNothing(items) Then
+                Exit Sub
+            End If
             For Each dr1 As DataRow In items.Tables(0).Rows
                 Dim new_row As DataRow = mydst.Tables("details").Rows.Add()
                 new_row("pos_modifier_id") = IsNull(txt_pos_modifier_id.Text, 0)
@@ -433,7 +442,7 @@ Public Class frm_pos_modifiers
                 new_row("price") = 0
                 new_row("item_master_en_name") = dr1("item_master_en_name")
                 new_row("caption_name") = dr1("caption_name")
-                new_row("unit_master_en_name") = IsNull(dr1("unit_master_id"), 1)
+                new_row("unit_master_en_name") = dr1("unit_master_en_name")
                 new_row("status") = "new"
                 new_row("qty") = 1
                 mydst.AcceptChanges()
@@ -500,8 +509,8 @@ Public Class frm_pos_modifiers
             Exit Sub
         End If
         If MsgBox("Are you sure want to delete selected modifiers ?", MsgBoxStyle.YesNo) = Windows.Forms.DialogResult.Yes Then
-            ' Both deletes run in one batch on Connect, without a transaction.
-            Dim sqlstr As String = "delete from pos_modifier_header where pos_modifier_id=@pos_modifier_id;delete from pos_modifiers_item where pos_modifier_id=@pos_modifier_id;"
+            ' The three deletes run in one batch on Connect, without a transaction.
+            Dim sqlstr As String = "delete from pos_modifier_details where pos_modifier_id=@pos_modifier_id;delete from pos_modifier_header where pos_modifier_id=@pos_modifier_id;delete from pos_modifiers_item where pos_modifier_id=@pos_modifier_id;"
             Dim cmd As New SqlCommand(sqlstr, Connect)
             cmd.Parameters.Add("@pos_modifier_id", pos_modifier_id)
             cmd.ExecuteNonQuery()
@@ -520,18 +529,21 @@ Public Class frm_pos_modifiers
             Dim row = dg_details.CurrentRow
             Dim str As String = "delete from pos_modifier_details where pos_modifier_id=@pos_modifier_id "
             Dim cmd As New SqlCommand(str, conn)
-            cmd.Parameters.Clear()
-            cmd.CommandType = CommandType.Text
-            cmd.Parameters.Add("@pos_modifier_id", pos_modifier_id)
-            cmd.ExecuteNonQuery()
-            If Not IsNothing(conn) Then
-                If conn.State = ConnectionState.Open Then
-                    SqlConnection.ClearAllPools()
-                    conn.Close()
+            Try
+                cmd.Parameters.Clear()
+                cmd.CommandType = CommandType.Text
+                cmd.Parameters.Add("@pos_modifier_id", pos_modifier_id)
+                cmd.ExecuteNonQuery()
+            Finally
+                If Not IsNothing(conn) Then
+                    If conn.State = ConnectionState.Open Then
+                        SqlConnection.ClearAllPools()
+                        conn.Close()
+                    End If
+                    conn.Dispose()
                 End If
-                conn.Dispose()
-            End If
-            cmd.Dispose()
+                cmd.Dispose()
+            End Try
             mydst.Tables("details").Rows.Clear()
             dg_details.DataSource = mydst
             dg_details.DataMember = "details"
