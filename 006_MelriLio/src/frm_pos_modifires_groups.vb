@@ -60,6 +60,7 @@ Public Class frm_pos_modifires_groups
     Sub Clear()
         lbl_id.Text = 0
         txt_en_name.Text = ""
+        chk_auto_popup.Checked = False
 
 
     End Sub
@@ -142,9 +143,9 @@ Public Class frm_pos_modifires_groups
 
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        If IsNothing(dg_header.CurrentRow) Then Return
         ' Saves pending name and popup changes before opening the selected modifier.
         btn_update_record_Click(sender, New System.EventArgs)
-        If IsNothing(dg_header.CurrentRow) Then Return
         Dim frm As New frm_pos_modifiers()
         frm.pos_modifier_id = dg_header.CurrentRow.Cells("pos_modifier_id").Value
         frm.load_pos_modifier_header(dg_header.CurrentRow.Cells("pos_modifier_id").Value)
@@ -157,7 +158,7 @@ Public Class frm_pos_modifires_groups
         Try
             If Not IsNothing(dg_header.CurrentRow) Then
                 ' The header and its items go in one batch, keyed by the same id.
-                Dim qua_delete As String = "delete from pos_modifier_header where pos_modifier_id=@pos_modifier_id;delete from pos_modifiers_item where pos_modifier_id=@pos_modifier_id;"
+                Dim qua_delete As String = "delete from pos_modifier_details where pos_modifier_id=@pos_modifier_id;delete from pos_modifier_header where pos_modifier_id=@pos_modifier_id;delete from pos_modifiers_item where pos_modifier_id=@pos_modifier_id;"
                 Dim cmd_delete As New SqlCommand(qua_delete, Connect)
                 cmd_delete.Parameters.Add("@pos_modifier_id", dg_header.CurrentRow.Cells("pos_modifier_id").Value)
                 cmd_delete.ExecuteNonQuery()
@@ -176,9 +177,9 @@ Public Class frm_pos_modifires_groups
         If lbl_id.Text = "0" Then Return
         If MsgBox("Are you sure want to delete selected groups of modifiers?", MsgBoxStyle.YesNo) =
                                 Windows.Forms.DialogResult.Yes Then
-            ' Deletes items first, because they are found through the headers. Deleting headers
-            ' earlier would leave those items unmatched.
-            Dim qua_delete As String = "delete from pos_modifiers_item where pos_modifier_id  in (select pos_modifier_id from pos_modifier_header where modifire_group_id=@modifire_group_id);delete from pos_modifier_header where modifire_group_id=@modifire_group_id;delete from pos_modifier_groups where modifire_group_id=@modifire_group_id;"
+            ' Deletes details and items first, because they are found through the headers. Deleting
+            ' headers earlier would leave those rows unmatched.
+            Dim qua_delete As String = "delete from pos_modifier_details where pos_modifier_id in (select pos_modifier_id from pos_modifier_header where modifire_group_id=@modifire_group_id);delete from pos_modifiers_item where pos_modifier_id  in (select pos_modifier_id from pos_modifier_header where modifire_group_id=@modifire_group_id);delete from pos_modifier_header where modifire_group_id=@modifire_group_id;delete from pos_modifier_groups where modifire_group_id=@modifire_group_id;"
             Dim cmd_delete As New SqlCommand(qua_delete, Connect)
             cmd_delete.Parameters.Add("@modifire_group_id", lbl_id.Text)
             cmd_delete.ExecuteNonQuery()
