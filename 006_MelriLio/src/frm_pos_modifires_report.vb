@@ -93,7 +93,7 @@ Public Class frm_pos_modifires_report
             ' be a format CONVERT can read.
             sqlcomm_get_data_report.Parameters.Add("@fromdate", Format(dt_from.Value, date_frmt))
             sqlcomm_get_data_report.Parameters.Add("@todate", Format(dt_to.Value, date_frmt))
-            sqlcomm_get_data_report.Parameters.Add("@branch_master_id", cmb_branch_master.SelectedValue)
+            sqlcomm_get_data_report.Parameters.Add("@branch_master_id", If(CInt(cmb_branch_master.SelectedValue) = 0, DBNull.Value, cmb_branch_master.SelectedValue))
             sqlcomm_get_data_report.Parameters.Add("@company_master_id", cmb_company_master.SelectedValue)
             Dim da_get_data_report As New SqlDataAdapter(sqlcomm_get_data_report)
             ' This table name must match the dataset name in the RDLC and in the ReportDataSource
