@@ -4,6 +4,7 @@ Public Class frm_price_list_names
     Dim mydst As DataSet
     Public price_list_master_id As Integer
     Dim myTrans As SqlTransaction
+    Dim delete_failed As Boolean
 #Region "Functions"
     ''' <summary>
     ''' Fills the type combo. The shown text is the English type name and the value is
@@ -81,6 +82,8 @@ Public Class frm_price_list_names
             DataGridView2.Columns("branch_master_en_name").Visible = True
             DataGridView2.Columns("Select").Visible = True
             DataGridView2.Columns("Select").ReadOnly = False
+            DataGridView1.CurrentCell = Nothing
+            DataGridView1.ClearSelection()
             Clear_form()
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
@@ -89,6 +92,7 @@ Public Class frm_price_list_names
     'update new record 
     Sub update_price_list_master()
         Dim cmd As SqlCommand = Connect.CreateCommand
+        Dim original_id As Integer = price_list_master_id
         cmd.CommandType = CommandType.StoredProcedure
         myTrans = Connect.BeginTransaction()
         cmd.Connection = Connect
@@ -150,9 +154,9 @@ Public Class frm_price_list_names
 
 
             Try
-                ' After a failure the form no longer holds the edited id, so a later save sends 0
-                ' as the id.
-                price_list_master_id = 0
+                ' After a failure the form gets back the id it held before the save, so a later
+                ' save sends the same id.
+                price_list_master_id = original_id
                 myTrans.Dispose()
                 MsgBox(ex.Message, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
 
@@ -289,6 +293,7 @@ Public Class frm_price_list_names
 
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
+            Return True
         End Try
     End Function
     'save  the data to insert into posting in update function
@@ -310,6 +315,7 @@ Public Class frm_price_list_names
         Dim sql As String
         Dim cmd As SqlCommand
 
+        delete_failed = False
         Try
             sql = "delete_inv_price_list_master"
             cmd = New SqlCommand(sql, Connect)
@@ -319,6 +325,7 @@ Public Class frm_price_list_names
 
 
         Catch ex As Exception
+            delete_failed = True
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
         End Try
     End Sub
@@ -344,6 +351,9 @@ Public Class frm_price_list_names
                 End If
             End If
             delete_inv_price_master(price_list_master_id)
+            If delete_failed Then
+                Exit Sub
+            End If
             load_price_list_master()
             MsgBox("successfully deleted", MsgBoxStyle.OkOnly, MessageBoxIcon.None)
         Else
