@@ -3,6 +3,7 @@ Imports System.Data.SqlClient
 Public Class frm_price_list_type
     Dim id As Integer
     Dim mydst As DataSet
+    Dim delete_failed As Boolean
     Public price_list_type_id As Integer
 
     Sub load_price_list_type()
@@ -128,11 +129,12 @@ Public Class frm_price_list_type
                 End If
 
             End If
-            ' If the check throws, the error is shown and the function falls through to False, so
-            ' Save still goes ahead.
+            ' If the check throws, the error is shown and the function returns True, so
+            ' Save does not go ahead.
             Return False
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
+            Return True
         End Try
     End Function
 
@@ -156,11 +158,12 @@ Public Class frm_price_list_type
                 End If
 
             End If
-            ' If the check throws, the error is shown and the function returns False, so the
-            ' caller treats the type as unused.
+            ' If the check throws, the error is shown and the function returns True, so the
+            ' caller does not treat the type as unused.
             Return False
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
+            Return True
         End Try
     End Function
     Private Sub btn_update_record_Click(sender As Object, e As EventArgs) Handles btn_update_record.Click
@@ -179,6 +182,7 @@ Public Class frm_price_list_type
     ''' This parameter hides the form field of the same name.
     ''' </summary>
     Sub delete_inv_price_list_types(price_list_type_id As Integer)
+        delete_failed = False
         Try
             Dim sql As String = "delete_inv_price_list_types"
             Dim cmd As SqlCommand = New SqlCommand(sql, Connect)
@@ -188,6 +192,7 @@ Public Class frm_price_list_type
             cmd.ExecuteNonQuery()
 
         Catch ex As Exception
+            delete_failed = True
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
         End Try
 
@@ -210,6 +215,7 @@ Public Class frm_price_list_type
 
             Else
                 delete_inv_price_list_types(price_list_type_id)
+                If delete_failed Then Exit Sub
                 load_price_list_type()
                 MsgBox("successfully deleted", MsgBoxStyle.OkOnly, MessageBoxIcon.None)
 
