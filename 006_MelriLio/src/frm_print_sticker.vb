@@ -206,10 +206,10 @@ Public Class frm_print_sticker
         Dim ts As TimeSpan
 
         For Each r As DataGridViewRow In dg_orders.Rows
-            ' Whole minutes since the order stamp; 135 minutes shows as "2:15", 65 as "1:5"
-            ' without padding, and 1500 minutes as "1:0" because Hours drops whole days.
+            ' Whole minutes since the order stamp; 135 minutes shows as "2:15", 65 as "1:05",
+            ' and 1500 minutes as "25:00" because whole days count into the hours.
             ts = TimeSpan.FromMinutes(CInt(DateDiff(DateInterval.Minute, r.Cells("stamp").Value, Now)))
-            r.Cells("Time").Value = ts.Hours & ":" & ts.Minutes
+            r.Cells("Time").Value = CLng(Fix(ts.TotalHours)) & ":" & ts.Minutes.ToString("00")
         Next
     End Sub
     Private Sub frm_print_sticker_Load(sender As Object, e As EventArgs) Handles MyBase.Load
