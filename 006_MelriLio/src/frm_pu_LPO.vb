@@ -149,7 +149,7 @@ Public Class frm_pu_LPO
 
         Catch ex As Exception
             myTrans.Rollback()
-            MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
+            Throw
         End Try
     End Sub
     Public Function get_purchase_details_tran_id_array() As String
@@ -195,7 +195,7 @@ Public Class frm_pu_LPO
 
         Catch ex As Exception
             myTrans.Rollback()
-            MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
+            Throw
         End Try
 
     End Sub
