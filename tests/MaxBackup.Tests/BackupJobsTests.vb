@@ -101,6 +101,22 @@ Public Class BackupJobsTests
     End Sub
 
     <Fact>
+    Public Sub A_job_that_fails_does_not_stop_the_later_jobs_of_the_same_minute()
+        Dim times As New List(Of String) From {Format(Now, "HH:mm"), Format(Now.AddMinutes(1), "HH:mm")}
+        Dim gone As New DeviceInfo.Max_BackUp_Device_Info With {.Device_Name = "gone", .Server = Sql.Server, .DataBase = Db & "_gone",
+            .Login_User = "sa", .Login_Password = "pw", .BackUp_Path = Folder, .Compnay_Name = "Gone", .Max_File_Count = 2, .Timeing = times}
+        Dim reachable As New DeviceInfo.Max_BackUp_Device_Info With {.Device_Name = Db, .Server = Sql.Server, .DataBase = Db,
+            .Login_User = "sa", .Login_Password = "pw", .BackUp_Path = Folder, .Compnay_Name = "Acme", .Max_File_Count = 2, .Timeing = times}
+        Max_Backup_Service.code.dst_details = New List(Of DeviceInfo.Max_BackUp_Device_Info) From {gone, reachable}
+
+        ' Late bound: ServiceBase's assembly is not referenced here (the service-manager stand-in is).
+        Dim service As Object = Activator.CreateInstance(GetType(Max_Backup_Service.code).Assembly.GetType("Max_Backup_Service.Service1"))
+        service.Run_Devices()
+
+        Assert.Single(Directory.GetFiles(Folder, "Acme " & Db & " *.BAK"))
+    End Sub
+
+    <Fact>
     Public Sub Jobs_added_edited_and_removed_in_the_manager_are_the_jobs_the_service_loads()
         Dim main = OpenManager()
         WhenOpen(Function(f) f.Name = "frm_add_database",
