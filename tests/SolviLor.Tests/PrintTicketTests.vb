@@ -78,6 +78,8 @@ Public Class PrintTicketTests
         pt.receipt_printer_design_id = 2
 
         Assert.True(pt.print_receipt(2))
+        ' The default printer switched to the cashier printer is put back.
+        Assert.Equal(New Printing.PrinterSettings().PrinterName, File.ReadAllText(Path.Combine(Spool, ".default-printer")))
 
         Dim copies = Printed(Cashier)
         Assert.Equal(2, copies.Length)
@@ -106,6 +108,7 @@ Public Class PrintTicketTests
             Dim pt As New Print_ticket(Order(), "Sticker", Company(False), Branch(), 3, Cashier)
 
             pt.Print_Sticker(db, "Sticker Printer")
+            Assert.Equal(New Printing.PrinterSettings().PrinterName, File.ReadAllText(Path.Combine(Spool, ".default-printer")))
 
             Dim stickers = Printed("Sticker Printer")
             Assert.Equal(3, stickers.Length)
