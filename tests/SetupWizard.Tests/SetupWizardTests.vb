@@ -101,6 +101,20 @@ Public Class SetupWizardTests
     End Sub
 
     <Fact>
+    Public Sub A_failed_create_leaves_an_existing_database_of_that_name()
+        Query("master", "CREATE DATABASE [" & Db & "]")
+        ServerPage(False)
+        code.frmserver.Get_Connection_String()
+
+        Dim page As New frm_apply_wizard
+        page.Show()
+        Application.DoEvents()
+
+        Assert.Single(Messages, Function(m) m.StartsWith("Error creating database"))
+        Assert.Equal(1, Query("master", "SELECT COUNT(*) FROM sys.databases WHERE name = @p", Db))
+    End Sub
+
+    <Fact>
     Public Sub Upgrade_of_the_saved_installation_reapplies_the_scripts()
         Install("btn_next")
         Query(Db, "DROP TABLE sys_pos_master")
