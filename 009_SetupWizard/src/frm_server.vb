@@ -119,9 +119,8 @@ Public Class frm_server
 
             End If
 
-            ' Falls back to the computer name so the list is never left empty when the combo had
-            ' nothing.
-            If cmbServer.Items.Count = 0 Then
+            ' Falls back to the computer name so the list is never left empty.
+            If computerList.Count = 0 Then
                 computerList.Add(My.Computer.Name)
             End If
 
@@ -142,8 +141,8 @@ Public Class frm_server
     Public Sub load_Database()
         Try
 
-            Dim con As String = "Data Source=" & cmbServer.Text & ";Initial Catalog=master;Password=" & txt_password.Text & ";User Id=" & txt_user_id.Text & ";"
-            Dim sqlconnectionSQL As New SqlClient.SqlConnection
+            Dim con As String = Build_Connection_String(cmbServer.Text, "master")
+            Using sqlconnectionSQL As New SqlClient.SqlConnection
             sqlconnectionSQL.ConnectionString = con
 
             If (sqlconnectionSQL.State <> ConnectionState.Open And sqlconnectionSQL.State <> ConnectionState.Connecting) Then
@@ -161,6 +160,7 @@ Public Class frm_server
                 ' ComboBox2.Text.
                 ComboBox2.ValueMember = "database_id"
             End If
+            End Using
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -220,6 +220,18 @@ Public Class frm_server
     Public Selected_Connection_String As String
     Public Selected_Database As String
     Public selected_master_connection_string As String
+    Private Function Build_Connection_String(server As String, database As String) As String
+        Dim csb As New SqlConnectionStringBuilder
+        csb.DataSource = server
+        csb.InitialCatalog = database
+        If CheckBox1.Checked Then
+            csb.IntegratedSecurity = True
+        Else
+            csb.UserID = txt_user_id.Text
+            csb.Password = txt_password.Text
+        End If
+        Return csb.ConnectionString
+    End Function
     Public Function Get_Connection_String() As String
         Dim con As String = Nothing
         Selected_Database = ComboBox2.Text
@@ -232,18 +244,9 @@ Public Class frm_server
             database_for_con = ComboBox2.Text
         End If
 
-        Select Case CheckBox1.Checked 'use trusted connection
-
-            Case True
-                con = "Data Source=" & cmbServer.Text & ";Initial Catalog=" & database_for_con & " ;Password=" & txt_password.Text & ";User Id=" & txt_user_id.Text & ";"
-                Selected_Connection_String = "Data Source=" & cmbServer.Text & ";Initial Catalog=" & Selected_Database & " ;Password=" & txt_password.Text & ";User Id=" & txt_user_id.Text & ";"
-                selected_master_connection_string = "Data Source=" & cmbServer.Text & ";Initial Catalog=master;Password=" & txt_password.Text & ";User Id=" & txt_user_id.Text & ";"
-            Case Else
-                con = "Data Source=" & cmbServer.Text & ";Initial Catalog=" & database_for_con & ";Password=" & txt_password.Text & ";User Id=" & txt_user_id.Text & ";"
-                Selected_Connection_String = "Data Source=" & cmbServer.Text & ";Initial Catalog=" & Selected_Database & ";Password=" & txt_password.Text & ";User Id=" & txt_user_id.Text & ";"
-                selected_master_connection_string = "Data Source=" & cmbServer.Text & ";Initial Catalog=master;Password=" & txt_password.Text & ";User Id=" & txt_user_id.Text & ";"
-
-        End Select
+        con = Build_Connection_String(cmbServer.Text, database_for_con)
+        Selected_Connection_String = Build_Connection_String(cmbServer.Text, Selected_Database)
+        selected_master_connection_string = Build_Connection_String(cmbServer.Text, "master")
 
         Return con
     End Function
@@ -347,8 +350,7 @@ Public Class frm_server
             ' connect(True) reads on the next line.
             Get_Connection_String()
             Dim get_Database As String
-            Dim sqlconnectionSQL As SqlClient.SqlConnection
-            sqlconnectionSQL = connect(True)
+            Using sqlconnectionSQL As SqlClient.SqlConnection = connect(True)
 
             ' Two result sets. The first holds databases with this name. The second holds files
             ' whose logical name, or whose database's name, matches. So a new name is refused even
@@ -398,6 +400,7 @@ Public Class frm_server
             Else
                 Return True
             End If
+            End Using
 
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -462,14 +465,15 @@ Public Class frm_server
         Dim frm As New frmloadservers
         If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
             dst_servers = frm.dst_servers
-            If IsNull(instance_name, "") <> "" Then
-                cmbServer.Text = instance_name
-            End If
+            Dim saved_instance As String = instance_name
 
 
             cmbServer.DataSource = dst_servers
             cmbServer.DisplayMember = "InstanceName"
             cmbServer.SelectedValue = "InstanceName"
+            If IsNull(saved_instance, "") <> "" Then
+                cmbServer.Text = saved_instance
+            End If
         End If
     End Sub
 
