@@ -28,6 +28,9 @@ Public Class frm_apply_wizard
         Dim cn As SqlConnection = frmserver.connect(True)
         Dim cmd As New SqlCommand("drop database [" & Replace(frmserver.Selected_Database, "]", "]]") & "]", cn)
         cmd.ExecuteNonQuery()
+        cmd.Dispose()
+        cn.Close()
+        cn.Dispose()
 
 
     End Sub
@@ -336,7 +339,8 @@ Public Class frm_apply_wizard
             cn.Dispose()
 
         End If
-
+        ' Idle pooled connections hold the database, so they are cleared before the drop.
+        SqlConnection.ClearAllPools()
         drop_database()
         GC.Collect()
         Me.Dispose()
