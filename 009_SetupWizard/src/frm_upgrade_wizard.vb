@@ -340,8 +340,8 @@ Fill_TRIGGER:
 
         ' Scripts may name either of two fixed databases. Both are pointed at the database chosen
         ' in frmserver.
-        i = i.Replace("USE [ait2]", "USE [" & frmserver.Selected_Database & "]" & vbNewLine)
-        i = i.Replace("USE [ait_erp]", "USE [" & frmserver.Selected_Database & "]" & vbNewLine)
+        i = i.Replace("USE [ait2]", "USE [" & Replace(frmserver.Selected_Database, "]", "]]") & "]" & vbNewLine)
+        i = i.Replace("USE [ait_erp]", "USE [" & Replace(frmserver.Selected_Database, "]", "]]") & "]" & vbNewLine)
 
         ' GO is a client-tool batch separator, not T-SQL, so it is turned into a line break. The
         ' whole script then runs as one command.
