@@ -199,9 +199,9 @@ Public Class frm_install_requerment
             End If
 
         Catch ex As Exception
-            ' The error is shown here, so the worker still ends normally and RunWorkerCompleted
-            ' still returns OK.
+            ' The error is shown here and passed on, so RunWorkerCompleted returns Cancel.
             MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 
@@ -236,11 +236,11 @@ Public Class frm_install_requerment
     End Sub
 
     ''' <summary>
-    ''' Runs on the UI thread after Run returns, including after a caught error.
+    ''' Runs on the UI thread after Run returns or fails.
     ''' </summary>
     Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         ProgressBar1.Value = ProgressBar1.Maximum
-        Me.DialogResult = DialogResult.OK
+        Me.DialogResult = If(e.Error Is Nothing, DialogResult.OK, DialogResult.Cancel)
     End Sub
 
     Private Sub btn_cancel_Click(sender As Object, e As EventArgs) Handles btn_cancel.Click
