@@ -253,6 +253,7 @@ Module mdl_mainform
                         ' the sale screen closes.
                         frmpos = obj.Handle
                         obj.ShowDialog()
+                        obj.Dispose()
                     Case Else
 
                         Dim foo As New Form
