@@ -248,6 +248,20 @@ Public Class ToolsScreensTests
     End Sub
 
     <Fact>
+    Public Sub Initializing_data_clears_only_the_ticked_payment_method_s_sales()
+        Dim f = OpenPage(703)
+        Dim methods = Find(Of CheckedListBox)(f, "CheckedListBoxPaymentMethods")
+        For k = 0 To 1
+            Pos.Query("INSERT INTO pos_job_order_payment (job_payment_id, job_order_id, net_amt, branch_payment_type_id, branch_master_id, company_master_id, sales_date) VALUES (@p0, @p0, 9, @p1, 1, 1, @p2)", k + 1, CInt(methods.Items(k).ToString().Split("-"c)(0)), Today)
+        Next
+        methods.SetItemChecked(0, True)
+        Find(Of CheckBox)(f, "systemSales").Checked = True
+
+        Assert.Contains("Delete process completed successfully.", StartDelete(f))
+        Assert.Equal({2}, Pos.Query("SELECT job_payment_id FROM pos_job_order_payment").Rows.Cast(Of DataRow)().Select(Function(r) CInt(r(0))).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub Initializing_data_refuses_the_menu_tables_without_the_password()
         Dim f = OpenPage(703)
         TickMenuTables(f, "guess")
