@@ -133,9 +133,9 @@ Public Class frm_sys_call_center_ext_master
             MsgBox("Successfully deleted", MsgBoxStyle.OkOnly, MessageBoxIcon.None)
         Catch ex As SqlException
             Select Case ex.ErrorCode
-                ' A SqlException with this ErrorCode is dropped without a message. All other codes
-                ' are shown.
+                ' Every SqlException carries this ErrorCode, so a failed delete is shown.
                 Case -2146232060
+                    MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
                 Case Else
                     MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
             End Select
