@@ -16,7 +16,7 @@ Public Class frm_select_item_modifier
             Dim Dst As New DataSet
             Dap.Fill(Dst, "inv_unit_master")
             Me.cmb_unit_master.DataSource = Dst.Tables("inv_unit_master")
-            If Selected_Language <> "other" Then
+            If Selected_Language <> "arabic" Then
                 Me.cmb_unit_master.DisplayMember = "unit_master_en_name"
             Else
                 Me.cmb_unit_master.DisplayMember = "unit_master_ar_name"
@@ -84,8 +84,6 @@ Public Class frm_select_item_modifier
             Me.DataGridView1.Columns("on_hand").Visible = True
             Me.DataGridView1.Columns("avg_cost").Visible = True
             Me.DataGridView1.Columns("item_master_en_name").Width = 500
-            ' This compares against "arabic", whereas the unit and basic-unit captions compare
-            ' against "other".
             If Selected_Language = "arabic" Then
                 Me.DataGridView1.Columns("item_master_ar_name").Visible = True
                 Me.DataGridView1.Columns("unit_master_ar_name").Visible = True
@@ -199,6 +197,7 @@ Public Class frm_select_item_modifier
                     End If
                 Else
                     btn_select_Click(sender, New System.EventArgs)
+                    e.Handled = True
                 End If
             Case 27
                 Me.DialogResult = Windows.Forms.DialogResult.Cancel
@@ -256,13 +255,13 @@ Public Class frm_select_item_modifier
                     ' Changing the unit can fire SelectedIndexChanged, which reloads txt_factor.
                     ' The factor line below runs after it, so the row's own factor is what
                     ' remains.
-                    Me.cmb_unit_master.SelectedValue = .Cells("basic_unit_id").Value
-                Else
                     Me.cmb_unit_master.SelectedValue = .Cells("unit_master_id").Value
+                Else
+                    Me.cmb_unit_master.SelectedValue = .Cells("basic_unit_id").Value
                 End If
                 Me.txt_factor.Text = IsNull(.Cells("factor").Value, 1)
                 Me.lblbasic_unit.Tag = .Cells("basic_unit_id").Value
-                If Selected_Language <> "other" Then
+                If Selected_Language <> "arabic" Then
                     Me.lblbasic_unit.Text = IsNull(.Cells("basic_unit_en_name").Value, "")
                 Else
                     Me.lblbasic_unit.Text = IsNull(.Cells("basic_unit_ar_name").Value, "")
