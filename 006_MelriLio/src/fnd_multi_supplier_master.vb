@@ -76,7 +76,7 @@ Public Class fnd_multi_supplier_master
     End Sub
 
     Private Sub DataGridView1_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellClick
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
             If DataGridView1.Columns(e.ColumnIndex).Name = "Select" Then
                 selected_item_dataset.Tables("selected").Rows.Add(DataGridView1.Rows(e.RowIndex).Cells("supplier_id").Value, DataGridView1.Rows(e.RowIndex).Cells("supplier_name_en").Value)
                 ' The Remove column is not bound, so the row just added to "selected" shows up
@@ -159,7 +159,7 @@ Public Class fnd_multi_supplier_master
     End Sub
 
     Private Sub DataGridView2_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView2.CellClick
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
             If DataGridView2.Columns(e.ColumnIndex).Name = "Remove" Then
 
                 ' The bound row is deleted (Mono's grid, told to remove the row, drops only its
