@@ -381,6 +381,7 @@ Public Class frm_pos_customer_master
             check_used = False
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
+            check_used = True
         End Try
     End Function
     Private Sub btn_ok_Click(sender As Object, e As EventArgs) Handles btn_delivery.Click
