@@ -258,8 +258,8 @@ Public Class frm_pu_supplier_master
     End Sub
 
     Private Sub btn_update_record_Click(sender As Object, e As EventArgs) Handles btn_update_record.Click
-        ' True blocks the save. If the check throws, the function ends without Return and yields
-        ' False, so the save still runs.
+        ' True blocks the save. If the check throws, the function returns True, so the save does
+        ' not run.
         If Not check_doublicate_name() Then
             update_supplier_master()
         End If
@@ -297,6 +297,7 @@ Public Class frm_pu_supplier_master
             Return False
         Catch ex As Exception
             MsgBox(ex)
+            Return True
         End Try
     End Function
 
