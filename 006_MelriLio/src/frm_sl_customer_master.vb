@@ -297,6 +297,7 @@ Public Class frm_sl_customer_master
 
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
+            Return True
         End Try
 
     End Function
