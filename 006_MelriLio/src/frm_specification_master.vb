@@ -246,6 +246,7 @@ Public Class frm_specification_master
             Return False
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
+            Return True
         End Try
     End Function
     ''' <summary>
