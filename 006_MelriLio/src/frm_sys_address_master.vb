@@ -171,8 +171,8 @@ Public Class frm_sys_address_master
     End Function
     ''' <summary>
     ''' This returns True only when the stored procedure returns at least one row for the
-    ''' concatenated address. If the query throws, the error is shown and the function returns the
-    ''' default False, so the caller treats the address as new.
+    ''' concatenated address. If the query throws, the error is shown and the function returns
+    ''' True, so the caller does not treat the address as new.
     ''' </summary>
     Public Function check_doublicate_address() As Boolean
         Try
@@ -199,6 +199,7 @@ Public Class frm_sys_address_master
             End If
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
+            Return True
         End Try
     End Function
     ''' <summary>
