@@ -173,6 +173,7 @@ Public Class frm_sys_area_master
             Return False
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.DefaultButton1, MessageBoxIcon.Stop)
+            Return True
 
         End Try
     End Function
