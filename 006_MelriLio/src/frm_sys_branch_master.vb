@@ -99,7 +99,7 @@ Public Class frm_sys_branch_master
 
     ''' <summary>
     ''' Returns True when either name already exists, which blocks the save. After an exception it
-    ''' shows the message and returns the default False, so the caller goes on to save.
+    ''' shows the message and returns True, so the caller does not save.
     ''' </summary>
     Public Function check_doublicate_name() As Boolean
         Try
@@ -131,6 +131,7 @@ Public Class frm_sys_branch_master
             Return False
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
+            Return True
         End Try
     End Function
 
