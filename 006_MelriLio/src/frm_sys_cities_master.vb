@@ -202,6 +202,7 @@ Public Class frm_sys_cities_master
             Return False
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
+            Return True
         End Try
     End Function
 
