@@ -145,6 +145,7 @@ Public Class frm_sys_country_master
             Return False
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
+            Return True
         End Try
     End Function
     ''' <summary>
@@ -173,6 +174,7 @@ Public Class frm_sys_country_master
 
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
+            Return True
         End Try
     End Function
 
