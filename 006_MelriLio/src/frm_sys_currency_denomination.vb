@@ -202,6 +202,7 @@ Partial Public Class frm_sys_currency_denomination
             Return False
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
+            Return True
         End Try
     End Function
 
@@ -228,6 +229,7 @@ Partial Public Class frm_sys_currency_denomination
             Return False
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
+            Return True
         End Try
     End Function
 
