@@ -58,6 +58,24 @@ INSERT INTO inv_item_master_assembly (main_item_master_id, main_barcode_master_i
         f.Close()
     End Sub
 
+    ''' <summary>A save on one size reloads the recipes of every size: the Regular's shows after a save on the Large.</summary>
+    <Fact>
+    Public Sub Recipe_of_the_other_size_still_shows_after_a_save()
+        Pos.Query("INSERT INTO inv_item_master_assembly (main_item_master_id, main_barcode_master_id, item_master_id, barcode_master_id, qty, unit_master_id, factor) VALUES (1, 1, 3, 4, 1, 1, 1)")
+        Dim name = Pos.Query("SELECT form_name FROM sys_pages WHERE form_name = N'frm_item_master_recipe' AND parent_page_id = 2").Rows(0)(0)
+        Dim f = DirectCast(GetType(MelriLio.frmsplash).Assembly.CreateInstance("MelriLio." & CStr(name)), MelriLio.frm_item_master_recipe)
+        f.Show()
+        FindItem("Burger")
+        f.btn_find_record.PerformClick()
+        f.cmb_barcode.SelectedIndex = 1
+        f.btn_update_record.PerformClick()
+        f.cmb_barcode.SelectedIndex = 0
+
+        Assert.Equal({"item updated successfully"}, Said)
+        Assert.Equal({"Patty"}, f.dg_recipe_list.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("item_master_en_name").Value.ToString()).ToArray())
+        f.Close()
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Boxes.Stop()
         Pos.Dispose()
