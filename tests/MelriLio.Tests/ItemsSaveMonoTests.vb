@@ -116,6 +116,21 @@ INSERT INTO inv_price_list_master (price_list_master_id, price_list_type_id, pri
         f.Close()
     End Sub
 
+    ''' <summary>Generate Barcode on a size typed in, with 13-digit (EAN) barcodes stored and typed: the next number.</summary>
+    <Fact>
+    Public Sub Generated_barcode_follows_13_digit_barcodes()
+        Pos.Query("INSERT INTO inv_item_master (item_master_id, item_master_en_name, unit_master_id, active) VALUES (1, N'Water', 1, 1);
+INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, unit_master_id, factor, active) VALUES (1, 1, N'6281000000013', 1, 1, 1)")
+        Dim f = Open()
+        TypeSizes(f.dg_price_list, "6281000000020|1|2", "Large|1|2")
+        Click(f.dg_price_list, "Dine In", 1)
+        f.btn_generate_barcode.PerformClick()
+
+        Assert.Empty(Said)
+        Assert.Equal("6281000000021", f.dg_price_list.Rows(1).Cells("barcode").Value.ToString())
+        f.Close()
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Boxes.Stop()
         Pos.Dispose()
