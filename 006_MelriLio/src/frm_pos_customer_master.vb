@@ -348,7 +348,9 @@ Public Class frm_pos_customer_master
         End Try
     End Function
 
+    Dim delete_failed As Boolean
     Public Sub delete_sl_customer_master(ByVal customer_id As String)
+        delete_failed = False
         Try
             Dim sql As String = "delete sl_customer_master where customer_id=@customer_id;"
             Dim cmd As New SqlCommand(sql, Connect)
@@ -356,6 +358,7 @@ Public Class frm_pos_customer_master
             cmd.Parameters.Add("@customer_id", customer_id)
             cmd.ExecuteNonQuery()
         Catch ex As Exception
+            delete_failed = True
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
         End Try
     End Sub
@@ -642,6 +645,7 @@ Public Class frm_pos_customer_master
                     Exit Sub
                 End If
                 delete_sl_customer_master(customer_id)
+                If delete_failed Then Exit Sub
 
                 Clear_form()
                 MsgBox("successfully deleted", MsgBoxStyle.OkOnly, MessageBoxIcon.None)
