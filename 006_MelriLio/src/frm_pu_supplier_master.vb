@@ -431,11 +431,13 @@ Public Class frm_pu_supplier_master
         btn_sub_edit_Click(sender, New System.EventArgs)
     End Sub
 
+    Dim delete_failed As Boolean
     ''' <summary>
     ''' Runs directly on the connection, outside any transaction, and shows errors instead of
     ''' raising them.
     ''' </summary>
     Sub delete_pu_supplier_master(ByVal supplier_id As Integer)
+        delete_failed = False
         Try
             Dim sSql As String = "delete_pu_supplier_master"
             Dim cmd As New SqlCommand(sSql, Connect)
@@ -443,6 +445,7 @@ Public Class frm_pu_supplier_master
             cmd.Parameters.Add("@supplier_id", supplier_id)
             cmd.ExecuteNonQuery()
         Catch ex As Exception
+            delete_failed = True
             MsgBox(ex)
         End Try
     End Sub
@@ -468,6 +471,7 @@ Public Class frm_pu_supplier_master
                     End If
                 Else
                     delete_pu_supplier_master(supplier_id)
+                    If delete_failed Then Exit Sub
                     Me.Clear_form()
                     MsgBox("successfully deleted")
                 End If
