@@ -454,7 +454,9 @@ Public Class frm_sl_customer_master
         ' Double-click reuses the edit handler, as the hint label above the grid says.
         btn_sub_edit_Click(sender, New EventArgs)
     End Sub
+    Dim delete_failed As Boolean
     Sub delete_sl_customer_master(customer_id As Integer)
+        delete_failed = False
         Try
 
             Dim cmd As New SqlCommand("delete_sl_customer_master", Connect)
@@ -463,6 +465,7 @@ Public Class frm_sl_customer_master
             cmd.ExecuteNonQuery()
 
         Catch ex As Exception
+            delete_failed = True
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
         End Try
 
@@ -493,6 +496,7 @@ Public Class frm_sl_customer_master
                     End If
                 Else
                     delete_sl_customer_master(customer_id)
+                    If delete_failed Then Exit Sub
                     Clear_form()
 
                     MsgBox("successfully deleted", MsgBoxStyle.OkOnly, MessageBoxIcon.None)
