@@ -817,7 +817,7 @@ Public Class frm_closing_stock
                     Dim stream1 As New MemoryStream()
                     bmp.Save(stream1, System.Drawing.Imaging.ImageFormat.Png)
                     Dim bytes1() As Byte
-                    bytes1 = stream1.GetBuffer()
+                    bytes1 = stream1.ToArray()
                     add_photo(bytes1, dg_grn_details.CurrentRow.Cells("tran_id").Value, get_new_photo_id, "")
                     dst_doc.AcceptChanges()
                     ' Rebinds the photo grid so the new photo shows under the current detail row.
