@@ -300,7 +300,7 @@ Public Class frm_sys_branch_master_payment_types
             Dim img_array As Byte()
             If Not IsNothing(frm.PictureBox1.Image) Then
                 frm.PictureBox1.Image.Save(image1, System.Drawing.Imaging.ImageFormat.Png)
-                img_array = image1.GetBuffer()
+                img_array = image1.ToArray()
 
             Else
                 img_array = Nothing
@@ -378,7 +378,7 @@ Public Class frm_sys_branch_master_payment_types
             Dim img_array As Byte()
             If Not IsNothing(frm.PictureBox1.Image) Then
                 frm.PictureBox1.Image.Save(image1, System.Drawing.Imaging.ImageFormat.Png)
-                img_array = image1.GetBuffer()
+                img_array = image1.ToArray()
 
             Else
                 img_array = Nothing
