@@ -89,8 +89,8 @@ Public Class frm_upload_section_photo
                 ' Always stored as PNG, whatever format the picker loaded.
                 bm.Save(ms, Imaging.ImageFormat.Png)
 
-                ' Call ms.GetBuffer
-                Dim bmBytes As Byte() = ms.GetBuffer()
+                ' Call ms.ToArray
+                Dim bmBytes As Byte() = ms.ToArray()
                 Dim insertstr As String = "update_sys_section_photo_master"
                 Dim cmd As New SqlCommand(insertstr, Connect) With {
                     .CommandType = System.Data.CommandType.StoredProcedure
