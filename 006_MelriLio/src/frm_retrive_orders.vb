@@ -348,13 +348,12 @@ Public Class frm_retrive_orders
     Public Sub Update_Table_Timing()
         Dim time_elapsed As TimeSpan
         For Each row As DataGridViewRow In dg_orders.Rows
-            ' Elapsed whole minutes since the order stamp are shown as hours:minutes without zero
-            ' padding. For example, 95 minutes shows as "1:35" and 65 minutes as "1:5".
-            ' TimeSpan.Hours wraps at 24, so 1500 minutes (25 h) shows as "1:0".
+            ' Elapsed whole minutes since the order stamp are shown as hours:minutes. For example,
+            ' 95 minutes shows as "1:35", 65 minutes as "1:05" and 1500 minutes as "25:00".
             time_elapsed = TimeSpan.FromMinutes(CInt(DateDiff(DateInterval.Minute, row.Cells("stamp").Value, Now)))
             ' The text is written into the bound Time column, which only the assign_to 3 query
             ' returns.
-            row.Cells("Time").Value = time_elapsed.Hours & ":" & time_elapsed.Minutes
+            row.Cells("Time").Value = CLng(Fix(time_elapsed.TotalHours)) & ":" & time_elapsed.Minutes.ToString("00")
         Next
     End Sub
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
