@@ -133,6 +133,38 @@ Public Class PosDeliveryTests
     End Sub
 
     <Fact>
+    Public Sub Order_status_keeps_the_driver_when_a_later_step_follows()
+        Drivers()
+        DeliveryOrder(1, 12.5D)
+        ' On the way with its driver (status 5), then paid (7) a minute later, as collection leaves it.
+        Pos.Query("EXEC update_sys_call_centre_order_status_details @job_order_id = 1, @job_order_status_id = 5, @branch_master_id = 1, @emp_id = 2")
+        Pos.Query("INSERT INTO sys_call_centre_order_status_details (job_order_id, branch_master_id, job_order_status_id, emp_id, status_time) VALUES (1, 1, 7, 1, DATEADD(minute, 1, GETDATE()))")
+        Dim status As New MelriLio.frm_order_status With {.job_order_id = 1, .branch_master_id = 1}
+        status.Show()
+        Application.DoEvents()
+        Dim driver = status.txt_driver_name.Text
+        status.Close()
+
+        Assert.Empty(Messages)
+        Assert.Equal("Driver Dan", driver)
+    End Sub
+
+    <Fact>
+    Public Sub Multi_payment_lists_the_payment_types_when_the_branch_has_no_default_one()
+        ' No default payment type (parameter 16), as a new branch has it.
+        Pos.Query("DELETE FROM sys_parameter_value WHERE sys_parameter_id = 16")
+        MelriLio.My.MyProject.Forms.frmsplash.load_sys_branch_payment_type_master()
+        Dim pay As New MelriLio.frm_multi_payment
+        pay.Show()
+        Application.DoEvents()
+        Dim types = pay.Ctn_payment_types1.Items.Count
+        pay.Close()
+
+        Assert.Empty(Messages)
+        Assert.NotEqual(0, types)
+    End Sub
+
+    <Fact>
     Public Sub Call_centre_sets_the_terminal_extension_and_shows_the_call_history()
         ' A SIP extension and a logged call, as the back office and a call keep them.
         Pos.Query("INSERT INTO sys_call_centre_devices (device_name, display_name, domain_name, domain_port, force_register, register_name, register_pass, user_name, call_code) VALUES (N'Front desk', N'Desk', N'pbx.local', 5060, 1, N'201', N'x', N'201', N'')")

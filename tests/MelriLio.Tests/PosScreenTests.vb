@@ -808,6 +808,29 @@ Public Class PosScreenTests
     End Sub
 
     <Fact>
+    Public Sub VAT_of_a_group_of_three_taxes_is_taken_on_the_price_with_the_taxes_before_it()
+        ' A tax group of 10%, 5% and 2% on the wrap (VAT added) and on a soup (VAT included).
+        Pos.Query("INSERT INTO sys_tax_master (tax_en_name, tax_ar_name, percentage) VALUES (N'T10', N'T10', 10), (N'T5', N'T5', 5), (N'T2', N'T2', 2);
+            INSERT INTO sys_tax_group_master (tax_group_id, tax_group_en_name, tax_group_ar_name) VALUES (2, N'Three', N'Three');
+            INSERT INTO sys_tax_group_details (tax_group_id, tax_id) SELECT 2, tax_id FROM sys_tax_master WHERE percentage < 15;
+            UPDATE inv_item_master SET tax_group_id = 2 WHERE item_master_id = 101;
+            INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, tax_group_id, vat_mode) VALUES (103, N'Lentil soup', N'Lentil soup', 1, 2, 2);
+            INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) VALUES (103, 11);
+            INSERT INTO inv_item_price_list (item_master_id, barcode_master_id, price_list_master_id, unit_master_id, factor, sales_price, net_price) VALUES (103, 3, 1, 1, 1, 11.781, 11.781);
+            INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, unit_master_id, factor) VALUES (3, 103, N'6003', 1, 1);")
+        MelriLio.My.MyProject.Forms.frmsplash.load_Vat_Group_Details()
+        Dim lines As String() = Nothing
+        OnPos(Sub(p)
+                  Item(p, "Sandwiches", "Falafel wrap")
+                  Item(p, "Sandwiches", "Lentil soup")
+                  lines = p.dst_job_order.Tables("tran").Rows.Cast(Of DataRow).Select(Function(r) $"{CStr(r("item_master_en_name")).Trim()} {CDec(r("net_price")):0.000} {CDec(r("vat_amt")):0.000}").ToArray()
+              End Sub)
+        ' 10 * 1.1 * 1.05 * 1.02 = 11.781, whichever way the VAT is kept.
+        Assert.Equal({"Falafel wrap 11.781 1.781", "Lentil soup 11.781 1.781"}, lines)
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
     Public Sub A_discount_above_the_privilege_limit_is_refused()
         Pos.Query("UPDATE sys_privilage_type_value SET sys_privilage_value = N'5' WHERE sys_privilage_type_id = 1 AND sys_privilage_id = 9")
         MelriLio.My.MyProject.Forms.frmsplash.load_sys_privilage_type_value(1)
