@@ -100,11 +100,12 @@ Public Class DayEndTests
         Assert.Contains("Closing Day Report", html)
         Assert.Contains("For Period  " & Today, html)
         Assert.Contains("12.500", html)
-        ' Printed through the browser control, which has no engine under Mono: the code's own message.
+        ' Printed through the browser control once its page has loaded; under Mono the control has no
+        ' engine and loads nothing, so nothing prints and no box shows. The report it was given is kept.
         Dim before = Said.Count
         z.ToolStripButton2.PerformClick()
-        WaitFor(Function() Said.Count > before)
-        Assert.Equal("The method or operation is not implemented.", Said(before))
+        Assert.Equal(before, Said.Count)
+        Assert.Contains("Closing Day Report", z.ClosedReport.PrintedHTML)
         ' Mailed from the Z report screen: the HTML report as the attachment.
         z.btn_find_record.PerformClick()
         WaitFor(Function() Said.Contains("Email Sent successfully"))
