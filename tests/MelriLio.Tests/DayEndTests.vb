@@ -122,6 +122,17 @@ Public Class DayEndTests
     End Sub
 
     <Fact>
+    Public Sub Z_report_keeps_its_sales_summary_with_the_cash_report_section_turned_off()
+        ' The branch's report settings (parameter 56) as the settings screen keeps them: the cash report off.
+        Pos.Query("DELETE FROM sys_parameter_value WHERE sys_parameter_id = 56;" &
+                  "INSERT INTO sys_parameter_value (company_master_id, branch_master_id, sys_parameter_id, value) VALUES (1, 1, 56, N'<cls_x_z_report_settings><Display_Day_Cash_Report>false</Display_Day_Cash_Report></cls_x_z_report_settings>')")
+        MelriLio.My.MyProject.Forms.frmsplash.get_company_sys_parameter_value(1, 1)
+        Dim html = New MelriLio.cls_new_day_end(1, Today, Today, New ToolStripProgressBar).GetHTML()
+        Assert.Contains("<caption>Sales Summary</caption>", html)
+        Assert.Empty(Said)
+    End Sub
+
+    <Fact>
     Public Sub Close_day_is_refused_while_a_drawer_with_orders_is_open_and_when_no_day_is_open()
         Pos.Query("UPDATE pos_open_drawer_master SET status = 1")
         Dim listed = -1
