@@ -431,6 +431,16 @@ INSERT INTO inv_item_price_list (price_list_master_id, item_master_id, barcode_m
         f.btn_print.PerformClick()
         Assert.Matches("Flour.*Dry Goods|Dry Goods.*Flour", printed)
         Assert.Matches("\b17(\.0+)?\b", printed)
+        ' Counted again the same on another day of the month: no difference, and the book stock stays.
+        f.DateTimePicker1.Value = If(Today.Day > 1, Today.AddDays(-1), Today.AddDays(1))
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_daily_stock_qty,
+                 Sub(x)
+                     DirectCast(x, MelriLio.frm_daily_stock_qty).TextBox1.Text = "17"
+                     Find(Of Button)(x, "btn_ok").PerformClick()
+                 End Sub)
+        GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.DataGridView1, {New DataGridViewCellEventArgs(qty, 0)})
+        Assert.Equal({"17.000|0.000"}, Rows("SELECT qty, variant_qty FROM inventory_close_document WHERE doc_id <> @p0", doc))
+        Assert.Equal({"17.000"}, Rows("SELECT CONVERT(decimal(18, 3), qty) FROM sc_qty WHERE item_master_id = 1 AND inv_master_id = 1"))
         f.Close()
     End Sub
 
