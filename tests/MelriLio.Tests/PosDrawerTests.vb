@@ -101,6 +101,40 @@ Public Class PosDrawerTests
     End Sub
 
     <Fact>
+    Public Sub Cash_entry_saved_after_clear_keeps_no_customer_of_the_entry_before()
+        Pos.Query("INSERT INTO pos_cash_master (pay_en_name, pay_ar_name, pay_type, assign_to) VALUES (N'Deposit', N'', N'Cash In', 1), (N'Float top-up', N'', N'Cash In', 0);" &
+                  "INSERT INTO sl_customer_master (customer_id, customer_name_en, customer_name_ar) VALUES (N'C1', N'Sara Ali', N'')")
+        OnTill(100D, Sub(till)
+                         WhenOpen(Function(f) TypeOf f Is MelriLio.frm_cash,
+                                  Sub(f)
+                                      Dim types = Find(Of ListBox)(f, "ListBox1")
+                                      Dim tools = Find(Of ToolStrip)(f, "ToolStrip2")
+                                      Find(Of ComboBox)(f, "ComboBox1").SelectedItem = "Cash In"
+                                      types.SelectedIndex = 0
+                                      WhenOpen(Function(x) TypeOf x Is MelriLio.pop_find,
+                                               Sub(x)
+                                                   Dim p = DirectCast(x, MelriLio.pop_find)
+                                                   p.DataGridView1.CurrentCell = p.DataGridView1.Rows(0).Cells("customer_id")
+                                                   ' Under Mono this dialog's Select reports CanSelect False, so PerformClick does nothing.
+                                                   GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(p.btn_select, {EventArgs.Empty})
+                                               End Sub)
+                                      Find(Of Button)(f, "Button1").PerformClick()
+                                      Find(Of TextBox)(f, "txt_amt").Text = "5"
+                                      tools.Items("btn_update_record").PerformClick()
+                                      tools.Items("btn_clear_record").PerformClick()
+                                      Find(Of ComboBox)(f, "ComboBox1").SelectedItem = "Cash In"
+                                      types.SelectedIndex = 1
+                                      Find(Of TextBox)(f, "txt_amt").Text = "3"
+                                      tools.Items("btn_update_record").PerformClick()
+                                      f.Close()
+                                  End Sub)
+                         till.Run_Function(18)
+                     End Sub)
+
+        Assert.Equal({"1|C1", "2|0"}, Pos.Query("SELECT doc_id, assign_ref FROM pos_cash_trans ORDER BY doc_id").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString() & "|" & r(1).ToString()).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub Close_shift_declares_the_drawer_closes_it_and_prints_the_X_report()
         ' Set up as the back office keeps it: the cash denominations, printing the shift end at
         ' closing (branch parameter 29); the cash in and out of the shift as the cash screen saves them.
