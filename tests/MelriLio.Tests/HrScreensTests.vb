@@ -220,12 +220,12 @@ Public Class HrScreensTests
         b.txt_other_name.Text = "A+ (other)"
         b.btn_update_record.PerformClick()
         Assert.Contains("This name A+ is already exist.", Said)
-        ' The used group: its delete is refused (answered No, so the form does not save it again).
-        NoTo = "already used"
+        ' The used group: its delete is refused with OK only, and the form's names are not saved over it.
         b.blood_id = 1
         b.btn_delete_record.PerformClick()
         Assert.Contains("This blood is already used you can not delete it !", Said)
         Assert.Equal(1, Pos.Query("SELECT COUNT(*) FROM hr_blood_master").Rows(0)(0))
+        Assert.Equal("A+|A+", Pos.Query("SELECT blood_en_name + '|' + blood_ar_name FROM hr_blood_master").Rows(0)(0))
         b.Close()
     End Sub
 
