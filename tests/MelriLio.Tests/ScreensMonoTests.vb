@@ -65,17 +65,23 @@ Public Class ScreensMonoTests
         Pos.Query("INSERT INTO inv_transfere_header (doc_ref, document_type_id, doc_date, status, branch_master_id, to_branch_master_id) VALUES (N'2-1-1', 1, CONVERT(datetime, CONVERT(nvarchar(10), GETDATE(), 120)), N'o', @p0, 1);" &
                   "INSERT INTO inv_transfere_details (doc_id, doc_ref, document_type_id, item_master_id, unit_master_id, factor, qty) VALUES (1, N'2-1-1', 1, 7, 1, 1, 6)", harbour)
         Dim t = Pos.Open(Of frm_inv_transfer)()
+        Dim left = -1
         WhenOpen(Function(d) TypeOf d Is frm_find_purchase_request,
                  Sub(d)
                      Dim find = DirectCast(d, frm_find_purchase_request)
                      find.rd_open_doc.Checked = True
                      Application.DoEvents()
+                     ' A day with no request shows none of the lines shown before.
+                     find.DateTimePicker1.Value = Today.AddDays(-1)
+                     left = find.dg_grn_details.Rows.Count
+                     find.DateTimePicker1.Value = Today
                      If find.DataGridView1.CurrentRow Is Nothing Then find.btn_cancel.PerformClick() Else find.btn_select.PerformClick()
                  End Sub)
         t.Button1.PerformClick()
 
         Dim lines = t.dg_grn_details.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) r.Cells("item_master_en_name").Value & ":" & CDec(r.Cells("request_qty").Value).ToString("0")).ToArray()
         Assert.Equal({"Flour:6"}, lines)
+        Assert.Equal(0, left)
         t.Close()
     End Sub
 
