@@ -854,6 +854,8 @@ Public Class frm_update_branches
     Private Sub Button4_Click(sender As System.Object, e As System.EventArgs) Handles Button4.Click
         ' If reading the branch list failed, dst_branches has no table and the click does nothing.
         If dst_branches.Tables.Count > 0 Then
+            Button4.Enabled = False
+            Try
             Dim cn As SqlConnection
             RichTextBox1.Text = ""
             cn = Get_Connection()
@@ -870,7 +872,7 @@ Public Class frm_update_branches
             For Each row As DataRow In dst_branches.Tables(0).Rows
 
                 ' A branch is processed only when it is ticked and marked connect_hq.
-                If row("select") AndAlso row("connect_hq") AndAlso Not IsNothing(row("con_string")) Then
+                If row("select") AndAlso row("connect_hq") AndAlso Not IsNothing(row("con_string")) AndAlso Not IsDBNull(row("con_string")) Then
                     RichTextBox1.AppendText("" & vbCrLf & "Start To Download From " & row("branch_master_en_name"))
                     Application.DoEvents()
                     Dim cntest As SqlConnection = Get_str_Connection(row("con_string"))
@@ -882,6 +884,9 @@ Public Class frm_update_branches
                     GC.Collect()
                 End If
             Next
+            Finally
+                Button4.Enabled = True
+            End Try
         End If
 
     End Sub
