@@ -63,11 +63,14 @@ Public Class Catalog
       Case "sys_schemas"
         spec = Cols("name nvarchar(128)", "schema_id int", "principal_id int")
         rows.Add({"dbo", 1L, 1L}) : rows.Add({"sys", 4L, 4L}) : rows.Add({"INFORMATION_SCHEMA", 3L, 3L})
-      Case "sys_columns", "sys_syscolumns", "dbo_syscolumns", "information_schema_columns", "information_schema_key_column_usage"
+      Case "sys_columns", "sys_syscolumns", "dbo_syscolumns", "information_schema_columns", "information_schema_key_column_usage", "information_schema_table_constraints"
         If key = "information_schema_key_column_usage" Then
           ' the primary key columns only (no foreign keys or unique constraints)
           spec = Cols("CONSTRAINT_CATALOG nvarchar(128)", "CONSTRAINT_SCHEMA nvarchar(128)", "CONSTRAINT_NAME nvarchar(128)", "TABLE_CATALOG nvarchar(128)", "TABLE_SCHEMA nvarchar(128)", "TABLE_NAME nvarchar(128)",
                       "COLUMN_NAME nvarchar(128)", "ORDINAL_POSITION int")
+        ElseIf key = "information_schema_table_constraints" Then
+          ' one row a table with a primary key, named as key_column_usage names it
+          spec = Cols("CONSTRAINT_CATALOG nvarchar(128)", "CONSTRAINT_SCHEMA nvarchar(128)", "CONSTRAINT_NAME nvarchar(128)", "TABLE_CATALOG nvarchar(128)", "TABLE_SCHEMA nvarchar(128)", "TABLE_NAME nvarchar(128)", "CONSTRAINT_TYPE varchar(11)")
         ElseIf key = "information_schema_columns" Then
           spec = Cols("TABLE_CATALOG nvarchar(128)", "TABLE_SCHEMA nvarchar(128)", "TABLE_NAME nvarchar(128)", "COLUMN_NAME nvarchar(128)", "ORDINAL_POSITION int", "COLUMN_DEFAULT nvarchar(4000)",
                       "IS_NULLABLE varchar(3)", "DATA_TYPE nvarchar(128)", "CHARACTER_MAXIMUM_LENGTH int", "NUMERIC_PRECISION tinyint", "NUMERIC_SCALE int", "DATETIME_PRECISION smallint")
@@ -90,6 +93,8 @@ Public Class Catalog
                   Dim nullable = r.GetInt64(3) = 0 AndAlso r.GetInt64(5) = 0
                   If key = "information_schema_key_column_usage" Then
                     If r.GetInt64(5) > 0 Then rows.Add({dbn, "dbo", "PK_" & o.Name, dbn, "dbo", o.Name, r.GetString(1), r.GetInt64(5)})
+                  ElseIf key = "information_schema_table_constraints" Then
+                    If r.GetInt64(5) = 1 Then rows.Add({dbn, "dbo", "PK_" & o.Name, dbn, "dbo", o.Name, "PRIMARY KEY"})
                   ElseIf key = "information_schema_columns" Then
                     Dim cls = Translator.TypeClass(t)
                     rows.Add({dbn, "dbo", o.Name, r.GetString(1), ord, If(r.IsDBNull(4), Nothing, "(" & r.GetString(4) & ")"), If(nullable, "YES", "NO"), b,
