@@ -206,6 +206,24 @@ INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, barc
     End Sub
 
     <Fact>
+    Public Sub Modifier_list_deleted_takes_its_items_and_their_links_with_it()
+        Pos.Query("INSERT INTO pos_modifier_groups (modifire_group_id, modifire_group_name, auto_popup) VALUES (N'1', N'Sauces', 0);
+INSERT INTO pos_modifier_header (pos_modifier_name, pos_modifier_alt_name, pos_modifier_descr, modifire_group_id) VALUES (N'Dips', N'', N'', N'1');
+INSERT INTO pos_modifier_details (pos_modifier_id, item_master_id, barcode_master_id, unit_master_id, caption_name, qty, factor, price, min_qty, max_qty) VALUES (1, 2, 0, 1, N'Garlic', 1, 1, 1.5, 1, 1);
+INSERT INTO pos_modifiers_item (item_master_id, pos_modifier_id) VALUES (1, 1)")
+        Answer = "yes"
+        Dim f As New MelriLio.frm_pos_modifiers With {.Selected_Group = "1", .pos_modifier_id = 1}
+        f.Show()
+        Application.DoEvents()
+
+        f.ToolStripButton4.PerformClick()
+
+        Assert.Equal({"Are you sure want to delete selected modifiers ?"}, Said)
+        Assert.Empty(Rows("SELECT pos_modifier_id FROM pos_modifier_header UNION ALL SELECT pos_modifier_id FROM pos_modifier_details UNION ALL SELECT pos_modifier_id FROM pos_modifiers_item"))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Modifier_group_is_given_to_the_items_of_the_menu_groups_ticked()
         PriceListsAndGroups()
         Pos.Query("INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, active, sort) VALUES (3, 1, N'Drinks', 1, 2);

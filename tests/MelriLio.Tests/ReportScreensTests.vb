@@ -281,6 +281,23 @@ Public Class ReportScreensTests
     End Sub
 
     <Fact>
+    Public Sub Modifiers_report_of_all_branches_takes_every_branch_s_lines()
+        Pos.Query("INSERT INTO pos_shift_master (pos_shift_id, pos_shift_date, branch_master_id, company_master_id) VALUES (242, '2024-06-06', 1, 1); " &
+                  "IF NOT EXISTS (SELECT 1 FROM inv_item_master WHERE item_master_id = 1) INSERT INTO inv_item_master (item_master_id, item_master_en_name) VALUES (1, N'Burger')")
+        Order(242, 1, "2024-06-06")
+        Pos.Query("UPDATE pos_job_order_master SET pos_shift_id = 242 WHERE job_order_id = 242; UPDATE pos_job_order_tran SET qty = -1, emp_id = 1 WHERE job_order_id = 242")
+        Dim f = OpenPage(610, #6/1/2024#, #6/30/2024#)
+        Find(Of ComboBox)(f, "cmb_branch_master").SelectedValue = 0
+
+        Find(Of Button)(f, "Button6").PerformClick()
+        Application.DoEvents()
+
+        Assert.Empty(Shown)
+        Dim viewer = Application.OpenForms.Cast(Of Form)().Last(Function(x) x.GetType().Name = "pop_report_viewer")
+        Assert.Contains("Data source load_pos_modifires_report (1 rows)", Find(Of Control)(viewer, "ReportViewer1").Controls(0).Text)
+    End Sub
+
+    <Fact>
     Public Sub Closing_inventory_lists_the_stock_counts_of_the_period_typed_in_its_date_boxes()
         Pos.Query("INSERT INTO purchase_header (doc_ref, document_type_id, doc_date, branch_master_id, status) VALUES (N'CL-9', 9, '2024-07-07', 1, N'p'), (N'CL-10', 9, '2024-08-08', 1, N'p'); " &
                   "INSERT INTO purchase_details (doc_id, doc_ref, item_master_id, qty, net_price) SELECT doc_id, doc_ref, 1, 6, 9 FROM purchase_header WHERE document_type_id = 9")

@@ -122,6 +122,22 @@ Public Class ToolsScreensTests
     End Sub
 
     <Fact>
+    Public Sub Download_gives_an_order_the_head_office_s_own_address_and_adds_no_copy()
+        Pos.Query("INSERT INTO sys_address_master (address_id, country_id, city_id, area_id, block, road, building, flat, mobile, phone) VALUES (N'5', 1, 1, 1, N'1', N'2', N'3', N'4', N'3300', N'1700')")
+        Dim db = Branch()
+        OnBranch(db, "INSERT INTO pos_job_order_master (job_order_id, branch_master_id, company_master_id, job_order_ref, pos_shift_id, job_order_mode_id, job_order_amt, job_order_tran_amt, emp_id, pos_job_order_type_id, drawer_branch_master_id, customer_id, address_id, stamp, modifiy_date) VALUES (8, 2, 1, N'B2-8', 4, 1, 9, 9, 1, 1, 2, N'1', N'5', getdate(), getdate())")
+        Dim f = OpenPage(700)
+        Tasks(f, "CheckBox3", 3, 5)
+
+        Find(Of Button)(f, "Button4").PerformClick()
+
+        Assert.Contains("Last Update On", Find(Of RichTextBox)(f, "RichTextBox1").Text)
+        Assert.Empty(Shown)
+        Assert.Equal("5", Pos.Query("SELECT address_id FROM pos_job_order_master WHERE job_order_id = 8 AND branch_master_id = 2").Rows(0)(0))
+        Assert.Equal(1, Pos.Query("SELECT address_id FROM sys_address_master").Rows.Count)
+    End Sub
+
+    <Fact>
     Public Sub Download_inventory_adds_a_branch_s_transfer_and_goods_received_with_their_lines_to_the_head_office()
         Dim db = Branch()
         ' The head office's own goods received (doc 1, line 1): the branch's document and line of the same ids are others.
