@@ -166,13 +166,14 @@ Public Class DayEndTests
         Assert.Equal(1, x.DataGridView1.Rows.Count)
         x.DataGridView1.Rows(0).Selected = True
         x.DataGridView1.CurrentCell = x.DataGridView1.Rows(0).Cells("open_drawer_master_id")
-        ' The drawer's X report: Preview (the browser's print preview, which Mono lacks and the code
-        ' passes over in silence) and Print (through the browser: the code's own message). The HTML
+        ' The drawer's X report: Preview (the browser's print preview, which Mono lacks: the error
+        ' shown) and Print (through the browser: the code's own message). The HTML
         ' they show is read back from the report class, for the drawer and branch of the row.
         x.ToolStripButton1.PerformClick()
         x.ToolStripButton2.PerformClick()
-        WaitFor(Function() Said.Count > 0)
-        Assert.Equal("The method or operation is not implemented.", Said(0))
+        WaitFor(Function() Said.Count > 1)
+        Assert.Contains("The method or operation is not implemented.", Said(0))
+        Assert.Equal("The method or operation is not implemented.", Said(1))
         Dim html = New MelriLio.cls_new_shift_report().GetHTML(1, 1, CStr(x.DataGridView1.Rows(0).Cells("branch_master_en_name").Value))
         Assert.Contains("Shift End Report", html)
         Assert.Contains("<td Class='payment_mode_summary_head'> Cash </td><td Class='payment_mode_summary_value'> 12.500 </td>", html)
