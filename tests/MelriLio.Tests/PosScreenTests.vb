@@ -396,7 +396,7 @@ Public Class PosScreenTests
                   Fn(p, 21)
               End Sub)
         Dim day = Pos.Query("SELECT item_master_id, buy_qty, damage_qty, close_qty FROM inv_daily_market").Rows.Cast(Of DataRow).Single()
-        Assert.Equal({"102", "5.000", "1.000", "6.000"}, day.ItemArray.Select(Function(v) v.ToString()).ToArray())
+        Assert.Equal({"102", "5.000", "1.000", "4.000"}, day.ItemArray.Select(Function(v) v.ToString()).ToArray())
         Assert.Empty(Messages)
     End Sub
 
