@@ -251,6 +251,10 @@ Public Class ReportScreensTests
         Pos.Query("INSERT INTO sl_customer_master (customer_id, customer_name_en) VALUES (N'C-9', N'Huda')")
         Order(231, 1, "2024-05-05", amount:=18) : Payment(231, 231, 1, "2024-05-05", 1, 18D)
         Pos.Query("INSERT INTO pos_job_order_payment_customer (job_payment_id, job_order_id, customer_id, net_amt, net_balance, emp_id, branch_master_id, company_master_id) VALUES (231, 231, N'C-9', 18, 18, 1, 1, 1)")
+        ' A charge of another company (2) stays out of the statement of the company picked.
+        Order(232, 2, "2024-05-05", amount:=20) : Payment(232, 232, 2, "2024-05-05", 1, 20D)
+        Pos.Query("SET IDENTITY_INSERT sys_company_master ON; INSERT INTO sys_company_master (company_master_id, company_master_en_name) VALUES (2, N'Other'); SET IDENTITY_INSERT sys_company_master OFF; " &
+                  "INSERT INTO pos_job_order_payment_customer (job_payment_id, job_order_id, customer_id, net_amt, net_balance, emp_id, branch_master_id, company_master_id) VALUES (232, 232, N'C-9', 20, 20, 1, 2, 2)")
         Dim f = OpenPage(616, #5/1/2024#, #5/31/2024#)
 
         Dim text = Preview(f, "Button6")
@@ -346,7 +350,12 @@ Public Class ReportScreensTests
         Order(251, 1, "2024-11-11", amount:=13)
         Pos.Query("UPDATE pos_job_order_master SET address_id = N'A-77' WHERE job_order_id = 251; " &
                   "INSERT INTO pos_delivery_master_orders (emp_id, job_order_id, branch_master_id, shift_branch_master_id) VALUES (5, 251, 1, 1)")
+        ' A delivery of another company's branch (9) stays out of All Branches.
+        Order(252, 9, "2024-11-11", amount:=14)
+        Pos.Query("UPDATE pos_job_order_master SET address_id = N'A-77', company_master_id = 2 WHERE job_order_id = 252; " &
+                  "INSERT INTO pos_delivery_master_orders (emp_id, job_order_id, branch_master_id, shift_branch_master_id) VALUES (5, 252, 9, 9)")
         Dim f = OpenPage(614, #11/1/2024#, #11/30/2024#)
+        Find(Of ComboBox)(f, "cmb_branch_master").SelectedValue = 0
         Find(Of ComboBox)(f, "cmb_driver").SelectedValue = 5
 
         Dim text = Preview(f, "Button1")
