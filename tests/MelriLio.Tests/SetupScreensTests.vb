@@ -651,6 +651,12 @@ Public Class SetupScreensTests
         f.txt_en_name.Text = "Gold Plus"
         f.btn_update_record.PerformClick()
         Assert.Equal({"Gold Plus"}, Pos.Query("SELECT member_en_name FROM sys_member_master").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+        ' ML2 was deleted, ML3 is left: a new member takes the next free ref.
+        Pos.Query("INSERT INTO sys_member_master (member_ref, member_en_name) VALUES ('ML3', 'Silver')")
+        f.btn_clear_record.PerformClick()
+        f.txt_en_name.Text = "Bronze"
+        f.btn_update_record.PerformClick()
+        Assert.Equal("ML4", Pos.Query("SELECT member_ref FROM sys_member_master WHERE member_en_name = 'Bronze'").Rows(0)(0))
         f.Close()
     End Sub
 
