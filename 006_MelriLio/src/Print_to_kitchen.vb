@@ -10,7 +10,6 @@ Imports System.Data
 ''' </summary>
 Public Class Print_to_kitchen
     Private dst_order As DataSet
-    Private kitchen_status_saved As Boolean
     Sub New(ByVal dst As DataSet)
         dst_order = dst
     End Sub
@@ -118,9 +117,7 @@ Public Class Print_to_kitchen
 
             ' Runs once, after all printers. Any earlier exception skips it, and the function then
             ' returns False.
-            update_kitchen_status(Get_Connection, dst_print.Tables("order").Rows(0).Item("job_order_id"), dst_print.Tables("order").Rows(0).Item("branch_master_id"))
-
-            result = kitchen_status_saved
+            result = update_kitchen_status(Get_Connection, dst_print.Tables("order").Rows(0).Item("job_order_id"), dst_print.Tables("order").Rows(0).Item("branch_master_id"))
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
             GC.Collect()
@@ -128,9 +125,8 @@ Public Class Print_to_kitchen
         End Try
         Return result
     End Function
-    Sub update_kitchen_status(ByVal cn As System.Data.SqlClient.SqlConnection, job_order_id As Integer, branch_master_id As Integer)
+    Function update_kitchen_status(ByVal cn As System.Data.SqlClient.SqlConnection, job_order_id As Integer, branch_master_id As Integer) As Boolean
         Try
-            kitchen_status_saved = False
             Dim sql As String = "update_pos_job_order_kitchen"
 
             Dim sqlcmd As New System.Data.SqlClient.SqlCommand(sql, cn)
@@ -141,7 +137,7 @@ Public Class Print_to_kitchen
 
             Try
                 sqlcmd.ExecuteNonQuery()
-                kitchen_status_saved = True
+                Return True
             Finally
                 'close connection
 
@@ -159,6 +155,7 @@ Public Class Print_to_kitchen
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
             Me.Finalize()
         End Try
-    End Sub
+        Return False
+    End Function
 
 End Class
