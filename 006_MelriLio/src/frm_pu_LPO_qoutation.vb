@@ -120,6 +120,7 @@ Public Class frm_pu_LPO_qoutation
             ' Reloading after commit makes the form show what the database now holds.
             select_LPOQ(txt_doc_ref.Text)
         Catch ex As Exception
+            If new_status = True Then txt_doc_ref.Text = ""
             Try
                 myTrans.Dispose()
                 MsgBox(ex.Message, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
@@ -148,7 +149,7 @@ Public Class frm_pu_LPO_qoutation
             cmd.Parameters.Clear()
             cmd.CommandText = "update_lpoq_details"
             cmd.Parameters.Add("@tran_id", dr("tran_id"))
-            cmd.Parameters.Add("@document_type_id", 2)
+            cmd.Parameters.Add("@document_type_id", 3)
             cmd.Parameters.Add("@doc_ref", txt_doc_ref.Text)
             cmd.Parameters.Add("@item_master_id", dr("item_master_id"))
             cmd.Parameters.Add("@barcode_master_id", dr("barcode_master_id"))
@@ -164,6 +165,7 @@ Public Class frm_pu_LPO_qoutation
         Catch ex As Exception
             myTrans.Rollback()
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
+            Throw
         End Try
     End Sub
     Sub clear_document()
