@@ -17,6 +17,7 @@ Public Class frm_qty
     ''' </summary>
     Private Sub frm_car_no_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown, TextBox1.KeyDown
         If e.KeyCode = Keys.Enter Then
+            e.Handled = True
             Call MyKeys1_OkButton(Me)
         End If
     End Sub
