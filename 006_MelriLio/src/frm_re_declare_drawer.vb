@@ -7,6 +7,7 @@ Public Class frm_re_declare_drawer
         ' ShowDialog blocks until the closing screen is dismissed; this form stays open afterward.
         Dim rdc As New frm_redeclare_closing_drawer
         rdc.ShowDialog()
+        rdc.Dispose()
 
     End Sub
 End Class
