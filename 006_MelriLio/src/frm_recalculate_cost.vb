@@ -65,6 +65,7 @@ Public Class frm_recalculate_cost
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Try
             Timer1.Enabled = True
+            Button1.Enabled = False
             main_progress.Value = 0
             current_value = 0
             Dim sqlstring As String
@@ -94,8 +95,9 @@ Public Class frm_recalculate_cost
             cmd.Parameters.AddWithValue("@item_master_id", txt_item_id.Text)
 
             Dim adp As New SqlDataAdapter(cmd)
-            ' The DataSet belongs to the form, so a later click adds rows to the table already
-            ' there, and the bar maximum and the loop cover all of them.
+            ' The DataSet belongs to the form, so its rows are cleared before each fill, and the
+            ' bar maximum and the loop cover only this selection.
+            dst_item_master.Clear()
             adp.Fill(dst_item_master, "inv_item_master")
             If dst_item_master.Tables.Count > 0 Then
                 ' Each item that finishes without error raises current_value by one, so a full bar
@@ -114,10 +116,13 @@ Public Class frm_recalculate_cost
             Next
 
             Timer1.Enabled = False
+            Timer1_Tick(Timer1, EventArgs.Empty)
 
         Catch ex As Exception
             Timer1.Enabled = False
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
+        Finally
+            Button1.Enabled = True
         End Try
     End Sub
 
@@ -136,11 +141,10 @@ Public Class frm_recalculate_cost
             Me.branch_master_id = branch_master_id
             Me.inventory_master_id = inventory_master_id
 
-            ' item_master_id and frm are set only when the connection is open; otherwise they stay
-            ' 0 and Nothing.
+            ' item_master_id is set only when the connection is open; otherwise it stays 0.
+            Me.frm = frm
             If connect.State = ConnectionState.Open Then
                 Me.item_master_id = item_master_id
-                Me.frm = frm
             Else
                 connect.Dispose()
                 Me.Finalize()
