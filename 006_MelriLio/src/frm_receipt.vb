@@ -24,8 +24,8 @@ Public Class frm_receipt
     ''' row, and the subquery has no ORDER BY.
     ''' </summary>
     Public Sub load_job_order_receipts(ByVal job_order_mode_id As Integer)
-        ' Errors are not reported here; a failing statement is skipped and the rest still runs.
-        On Error Resume Next
+        ' Any failing statement stops the load and the error is reported.
+        On Error GoTo load_error
 
         ' The name given here is replaced by CommandText below; the command runs as plain text.
         Dim cmd As SqlCommand = New SqlCommand("load_job_order_receipts", Connect)
@@ -82,6 +82,9 @@ Public Class frm_receipt
 
             End If
         End If
+        Exit Sub
+load_error:
+        MsgBox(Err.GetException, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
     End Sub
 
     ''' <summary>
@@ -202,9 +205,8 @@ Public Class frm_receipt
             End If
             If dg_orders.SelectedRows.Count > 0 Then
                 Dim dt As DataTable = Usr_bill1.dst_bill.Tables("delivery")
-                ' Customer fields change only when the order has a delivery row; otherwise they
-                ' keep what was shown before.
-                If dt.Rows.Count > 0 Then
+                ' Customer fields are always cleared and unbound; they are bound again only when
+                ' the order has a delivery row.
                     txt_block.Text = Nothing
                     txt_building.Text = Nothing
                     txt_city.Text = Nothing
@@ -228,6 +230,7 @@ Public Class frm_receipt
                     txt_email.DataBindings.Clear()
 
 
+                If dt.Rows.Count > 0 Then
                     txt_block.DataBindings.Add("Text", dt, "block")
                     txt_building.DataBindings.Add("Text", dt, "building")
                     txt_city.DataBindings.Add("Text", dt, "city_en_name")
@@ -429,7 +432,7 @@ Public Class frm_receipt
                 selectedrowindex = dg_orders.SelectedRows(0).Index
             Else
                 dg_orders.Rows(0).Selected = True
-                selectedrowindex = 1
+                selectedrowindex = -1
             End If
             dg_orders.Rows(selectedrowindex + 1).Selected = True
             dg_orders.FirstDisplayedScrollingRowIndex = selectedrowindex + 1
