@@ -130,16 +130,20 @@ Public Class frm_redeclare_closing_drawer
     End Sub
     ''' <summary>
     ''' Saves one row per denomination, then one row per payment type, then the summary. The summary
-    ''' runs last, after the detail rows are written. Each call stands alone, so a failure keeps the
-    ''' earlier rows and skips the rest.
+    ''' runs last, after the detail rows are written. All calls share one transaction, so a failure
+    ''' rolls back the earlier rows and skips the rest.
     ''' </summary>
     Public Sub update_pos_open_drawer_master()
+        Dim tr As SqlTransaction = Nothing
+        save_ok = False
         Try
+            tr = Connect.BeginTransaction()
             Dim cmd As New SqlClient.SqlCommand("update_pos_open_drawer_master", Connect)
             cmd.CommandType = CommandType.StoredProcedure
             For Each dr As DataRow In dst_shift_details.Tables("details").Rows
                 Dim cmd_details As New SqlClient.SqlCommand("update_pos_open_drawer_details", Connect)
                 cmd_details.CommandType = CommandType.StoredProcedure
+                cmd_details.Transaction = tr
                 cmd_details.Parameters.Add("@open_drawer_master_id", open_drawer_master_id)
                 cmd_details.Parameters.Add("@denomination_id", dr("denomination_id"))
                 cmd_details.Parameters.Add("@denomination_value", dr("denomination_value"))
@@ -153,6 +157,7 @@ Public Class frm_redeclare_closing_drawer
             For Each dr As DataRow In dst_shift_details.Tables("payments_master").Rows
                 Dim cmd_payment As New SqlClient.SqlCommand("update_pos_open_drawer_details_payment_type", Connect)
                 cmd_payment.CommandType = CommandType.StoredProcedure
+                cmd_payment.Transaction = tr
                 cmd_payment.Parameters.Add("@open_drawer_master_id", open_drawer_master_id)
                 cmd_payment.Parameters.Add("@branch_payment_type_id", dr("branch_payment_type_id"))
                 cmd_payment.Parameters.Add("@payment_type_rate", dr("payment_type_rate"))
@@ -164,15 +169,25 @@ Public Class frm_redeclare_closing_drawer
             Next
             Dim cmd_summary As New SqlClient.SqlCommand("update_pos_open_drawer_summary_payment_type", Connect)
             cmd_summary.CommandType = CommandType.StoredProcedure
+            cmd_summary.Transaction = tr
             cmd_summary.Parameters.Add("@open_drawer_master_id", open_drawer_master_id)
             cmd_summary.Parameters.Add("@branch_master_id", branch_master_id)
             cmd_summary.Parameters.Add("@company_master_id", company_master_id)
 
             cmd_summary.ExecuteNonQuery()
+            tr.Commit()
+            save_ok = True
         Catch ex As Exception
+            If tr IsNot Nothing Then
+                Try
+                    tr.Rollback()
+                Catch
+                End Try
+            End If
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
         End Try
     End Sub
+    Private save_ok As Boolean
 
 
     Private Sub frm_open_drawer_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -219,16 +234,17 @@ Public Class frm_redeclare_closing_drawer
         Dim _LocalReport As New LocalReport
     End Sub
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        ' Save errors are reported inside the call and not rethrown, so this always goes on to
-        ' print and return OK.
+        ' Save errors are reported inside the call and not rethrown; this stops before printing
+        ' when the save did not complete.
         update_pos_open_drawer_master()
+        If Not save_ok Then Exit Sub
         Print_Shift()
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
 
     Private Sub btn_drawers_Click(sender As Object, e As EventArgs) Handles btn_drawers.Click
-        Dim frm As New pop_find
+        Using frm As New pop_find
         frm.Find("select open_drawer_master_id ,emp_id,pos_shift_id ",
                            "pos_open_drawer_master", "", "", 0, {"open_drawer_master_id:Drawer ID", "emp_id:Employee ID", "pos_shift_id:Day ID"})
 
@@ -243,6 +259,7 @@ Public Class frm_redeclare_closing_drawer
             frm_cls.Show()
             Me.DialogResult = System.Windows.Forms.DialogResult.OK
         End If
+        End Using
     End Sub
 
     Private Sub TabPage1_Click(sender As Object, e As EventArgs) Handles TabPage1.Click
