@@ -541,7 +541,7 @@ Public Class frm_retrive_orders
                 index = dg_orders.SelectedRows(0).Index
             Else
                 dg_orders.Rows(0).Selected = True
-                index = 1
+                index = -1
             End If
             ' On the last row, index + 1 is past the end. The error is skipped and the selection
             ' stays put.
@@ -803,7 +803,9 @@ Public Class frm_retrive_orders
         frm_m.Text = "Record Count"
         If frm_m.ShowDialog = Windows.Forms.DialogResult.OK Then
             btn_counter.Text = frm_m.TextBox1.Text
-            find_pos_job_order(btn_counter.Tag("job_order_mode_id"), btn_counter.Tag)
+            If Not IsNothing(btn_counter.Tag) Then
+                find_pos_job_order(btn_counter.Tag("job_order_mode_id"), btn_counter.Tag)
+            End If
         End If
 
     End Sub
