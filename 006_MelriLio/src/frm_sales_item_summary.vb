@@ -130,7 +130,7 @@ Public Class frm_sales_item_summary
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        Dim frm As New fnd_multi_item_master()
+        Using frm As New fnd_multi_item_master()
         If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
             If TextBox1.Text <> "" Then
                 ' Cancel keeps the current list, Yes appends to it and can repeat ids, and No
@@ -154,5 +154,6 @@ Public Class frm_sales_item_summary
             End If
 
         End If
+        End Using
     End Sub
 End Class
