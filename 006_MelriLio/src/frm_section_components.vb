@@ -16,6 +16,7 @@ Public Class frm_section_components
     ''' opened on the shared command.
     ''' </summary>
     Dim myTrans As SqlTransaction
+    Dim save_succeeded As Boolean
 
     ''' <summary>
     ''' Returns 0 when no section is selected or no sections are loaded, and callers pass that 0
@@ -127,8 +128,8 @@ Public Class frm_section_components
         End If
     End Sub
     ''' <summary>
-    ''' The id is the sum of every section_component_id in the table, across all sections, plus one.
-    ''' For example, ids 3 and 5 give 9, and an empty table gives 1. With non-negative ids the
+    ''' The id is the largest section_component_id in the table, across all sections, plus one.
+    ''' For example, ids 3 and 5 give 6, and an empty table gives 1. With non-negative ids the
     ''' result is larger than every id present, so the new row's Tag matches only that row. It is
     ''' only an in-memory key: Save sends 0 for "new" rows, and the insert leaves
     ''' section_component_id to the database.
@@ -136,7 +137,7 @@ Public Class frm_section_components
     Public Function get_new_section_component_id() As Integer
         Dim new_id As Integer = 0
         For Each r As DataRow In dst_data.Tables("components").Rows
-            new_id += IsNull(r("section_component_id"), 0)
+            new_id = Math.Max(new_id, CInt(IsNull(r("section_component_id"), 0)))
         Next
         Return new_id + 1
     End Function
@@ -165,9 +166,9 @@ Public Class frm_section_components
     End Sub
 
     ''' <summary>
-    ''' Handles clicks on the buttons made by Load_conponents. In delete mode the row is only marked
-    ''' "delete" and the next Save removes it from the database. The button is disposed at once
-    ''' because Load_conponents is not rerun.
+    ''' Handles clicks on the buttons made by Load_conponents. In delete mode a saved row is only marked
+    ''' "delete" and the next Save removes it from the database; an unsaved "new" row is dropped from
+    ''' the table. The button is disposed at once because Load_conponents is not rerun.
     ''' </summary>
     Private Sub btn_Click(sender As Object, e As EventArgs) Handles btn.Click
         Dim rs() As DataRow
@@ -176,7 +177,11 @@ Public Class frm_section_components
         If CheckBox1.Checked Then
             rs = dst_data.Tables("components").Select("section_component_id=" & sender.tag & " and company_diagram_id=" & company_diagram_id)
             For ri = 0 To rs.Length - 1
-                rs(ri)("status") = "delete"
+                If rs(ri)("status") = "new" Then
+                    rs(ri).Delete()
+                Else
+                    rs(ri)("status") = "delete"
+                End If
             Next
             dst_data.Tables("components").AcceptChanges()
             dst_data.AcceptChanges()
@@ -206,7 +211,9 @@ Public Class frm_section_components
             Dim ds As New DataSet
             da.Fill(ds, "load_sys_section_photo_master")
             For Each e As DataRow In ds.Tables(0).Rows
-                img_tables.Images.Add(e("photo_id"), Load_Pic(e("photo")))
+                If Not IsDBNull(e("photo")) Then
+                    img_tables.Images.Add(e("photo_id"), Load_Pic(e("photo")))
+                End If
             Next
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
@@ -240,6 +247,9 @@ Public Class frm_section_components
     ''' </summary>
     Sub Load_conponents(company_diagram_id As Integer)
         Try
+            For i As Integer = UserControl11.Controls.Count - 1 To 0 Step -1
+                If TypeOf UserControl11.Controls(i) Is Button Then UserControl11.Controls(i).Dispose()
+            Next
             UserControl11.Controls.Clear()
             Dim comps() As DataRow = dst_data.Tables("components").Select("status <> 'delete' and company_diagram_id= " & company_diagram_id)
             For Each r As DataRow In comps
@@ -356,7 +366,12 @@ Public Class frm_section_components
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_save.Click
         dst_data.AcceptChanges()
         Save()
+        If Not save_succeeded Then Exit Sub
         MsgBox("Design saved", MsgBoxStyle.OkOnly, MessageBoxIcon.None)
+        ' The reload gives saved rows their stored ids and status 'old'; the section stays picked.
+        Dim cell = Usr_functions1.pos_function_button1.SelectedCell
+        load_sys_company_diagram(branch_master_id)
+        Usr_functions1.pos_function_button1.SelectedCell = cell
         Load_conponents(company_diagram_id)
 
     End Sub
@@ -480,6 +495,7 @@ Public Class frm_section_components
     Sub Save()
 
         Dim cmd As SqlClient.SqlCommand
+        save_succeeded = False
         cmd = Connect.CreateCommand
 
 
@@ -519,6 +535,7 @@ Public Class frm_section_components
 
             Next
             myTrans.Commit()
+            save_succeeded = True
 
         Catch ex As Exception
             Try
@@ -603,7 +620,7 @@ Public Class frm_section_components
         Catch ex As Exception
             ' Attempt to roll back the transaction.
             myTrans.Rollback()
-            MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
+            Throw
 
         End Try
 
@@ -651,7 +668,7 @@ Public Class frm_section_components
 
                 f.pic_photo.Image.Save(ms, f.pic_photo.Image.RawFormat)
 
-                cmd.Parameters.Add("@img", ms.GetBuffer)
+                cmd.Parameters.Add("@img", ms.ToArray)
 
             Else
                 cmd.Parameters.Add("@img", SqlDbType.Image).Value = DBNull.Value
@@ -746,7 +763,7 @@ Public Class frm_section_components
 
                         f.pic_photo.Image.Save(ms, f.pic_photo.Image.RawFormat)
 
-                        cmd.Parameters.Add("@img", ms.GetBuffer)
+                        cmd.Parameters.Add("@img", ms.ToArray)
 
                     Else
                         cmd.Parameters.Add("@img", SqlDbType.Image).Value = DBNull.Value
