@@ -35,6 +35,8 @@ Public Class frm_select_company_diagram
                     ' If the file cannot be read as an image, the message box shows and the
                     ' previous photo stays.
                     pic_photo.Image = Image.FromFile(OpenFileDialog3.FileName)
+                    If picked_image IsNot Nothing Then picked_image.Dispose()
+                    picked_image = pic_photo.Image
                 End If
 
             End If
@@ -43,8 +45,14 @@ Public Class frm_select_company_diagram
         End Try
     End Sub
 
+    ' The photo this dialog opened from a file. A photo the caller put in pic_photo (the section's
+    ' shown background) stays the caller's and is not disposed here.
+    Dim picked_image As Image
+
     Private Sub btn_clear_Click(sender As Object, e As EventArgs) Handles btn_clear.Click
         pic_photo.Image = Nothing
+        If picked_image IsNot Nothing Then picked_image.Dispose()
+        picked_image = Nothing
     End Sub
 
 
