@@ -207,7 +207,9 @@ Public Class frm_select_tables
 
             ' The cached bitmap is sized to the drawing area at load time. Paint only copies it
             ' and adds the focus and selection outlines.
+            Dim old_bit As Bitmap = bit
             bit = New Bitmap(UserControl11.Width, UserControl11.Height)
+            If Not IsNothing(old_bit) Then old_bit.Dispose()
             Dim gh = Graphics.FromImage(bit)
             gh.Clear(Color.White)
             gh.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
@@ -294,6 +296,7 @@ Public Class frm_select_tables
 
             Next
 
+            gh.Dispose()
             UserControl11.Refresh()
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
@@ -342,7 +345,10 @@ Public Class frm_select_tables
                     ' The outer Bitmap copies the decoded image so the result does not depend on
                     ' the stream staying open. DBNull or empty input gives Nothing, as does a
                     ' decoding error after its message is shown.
-                    Dim bt As New Drawing.Bitmap(New Drawing.Bitmap(startPicStream))
+                    Dim inner_bt As New Drawing.Bitmap(startPicStream)
+                    Dim bt As New Drawing.Bitmap(inner_bt)
+                    inner_bt.Dispose()
+                    startPicStream.Dispose()
 
 
                     Return bt
@@ -518,7 +524,7 @@ Public Class frm_select_tables
                     Case language_master.English
                         x.Label1.Text = "Enter Count Of Guest?"
                 End Select
-                x.TextBox1.Text = tbl.Guest_No
+                x.TextBox1.Text = tbl.Data(0)("guest_count")
                 If x.ShowDialog = Windows.Forms.DialogResult.OK Then
                     tbl.Guest_No = x.TextBox1.Text
                     update_quest_no(tbl)
@@ -641,7 +647,8 @@ Public Class frm_select_tables
 
                 Catch ex As Exception
                     MsgBox(ex)
-
+                    Selected_Function = TableFunctions.None
+                    Exit Sub
                 End Try
             Case TableFunctions.Merge
                 If IsNothing(tbl.Data) Then
@@ -807,6 +814,7 @@ Public Class frm_select_tables
         End Get
         Set(value As TableFunctions)
             tblfunctions = value
+            MergeTables = Nothing
             For Each ctrl As Control In grp_options.Controls
                 ctrl.Enabled = False
                 Select Case tblfunctions
