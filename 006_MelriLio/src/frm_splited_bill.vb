@@ -22,7 +22,11 @@ Public Class frm_splited_bill
             ' The bill control must be on the tab before SelectedIndex is set, because the
             ' selection handler only loads data into a usr_bill it finds on the selected tab.
             TabControl1.TabPages.Item(tab_name).Controls.Add(temp_bill)
-            TabControl1.SelectedIndex = i
+            If TabControl1.SelectedIndex = i Then
+                TabControl1_SelectedIndexChanged(TabControl1, EventArgs.Empty)
+            Else
+                TabControl1.SelectedIndex = i
+            End If
         Next
     End Sub
 
@@ -59,13 +63,16 @@ Public Class frm_splited_bill
         temp_wait = New frm_pleasewait
         temp_wait.Label1.Text = "Please wait untill printing ..."
         temp_wait.Show(Me)
-        ' Prints from a fresh load of the selected bill, not from what the tab currently shows.
-        Dim temp_ds As DataSet = load_pos_job_order(Bills(TabControl1.SelectedIndex).Item("job_order_id"), Nothing, Nothing, Bills(TabControl1.SelectedIndex).Item("branch_master_id"), Connect, False)
-        Dim c As Print_ticket
-        c = New Print_ticket(temp_ds, "Bill Copy")
-        c.print_receipt(1)
-        GC.Collect()
-        temp_wait.Close()
+        Try
+            ' Prints from a fresh load of the selected bill, not from what the tab currently shows.
+            Dim temp_ds As DataSet = load_pos_job_order(Bills(TabControl1.SelectedIndex).Item("job_order_id"), Nothing, Nothing, Bills(TabControl1.SelectedIndex).Item("branch_master_id"), Connect, False)
+            Dim c As Print_ticket
+            c = New Print_ticket(temp_ds, "Bill Copy")
+            c.print_receipt(1)
+            GC.Collect()
+        Finally
+            temp_wait.Close()
+        End Try
     End Sub
 
     Private Sub btn_select_Click(sender As Object, e As EventArgs) Handles btn_select.Click
