@@ -30,7 +30,7 @@ Public Class frm_summary_report
             ' range filters nothing out.
             sql &= " and  (pos_job_order_master.sales_date between isnull(convert(datetime,@from_date),pos_job_order_master.sales_date) and  isnull(convert(datetime,@to_date ),pos_job_order_master.sales_date))  "
             If sysposid > 0 Then
-                sql &= " "
+                sql &= " and (pos_job_order_master.sys_pos_id = @sys_pos_id) "
             End If
             ' Grouping by branch gives one row per branch and order mode, not one per mode.
             sql &= " GROUP BY pos_job_order_master.branch_master_id, pos_job_order_mode_list.job_order_mode_en_name, pos_job_order_mode_list.job_order_mode_ar_name "
@@ -69,7 +69,7 @@ Public Class frm_summary_report
             WebBrowser1.DocumentText = summary.GetHTML(0, 0, Sales_Date, pos_id)
             summary.PrintReport(kitchen_printername, 0, 0, Sales_Date, pos_id)
         Catch ex As Exception
-
+            MsgBox(ex)
         End Try
     End Sub
 
