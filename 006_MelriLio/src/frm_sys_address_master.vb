@@ -96,7 +96,7 @@ Public Class frm_sys_address_master
             cmd_select_command.CommandType = CommandType.StoredProcedure
             cmd_select_command.Parameters.Add("@area_en_name", txt_block.Text)
             cmd_select_command.Parameters.Add("@area_ar_name", txt_road.Text)
-            cmd_select_command.Parameters.Add("@city_id", cmb_country.SelectedValue)
+            cmd_select_command.Parameters.Add("@city_id", cmb_city.SelectedValue)
             cmd_select_command.ExecuteNonQuery()
             MsgBox("Successfully inserted record", MsgBoxStyle.OkOnly, MessageBoxIcon.None)
             MsgBox("Successfully updated record", MsgBoxStyle.OkOnly, MessageBoxIcon.None)
@@ -290,7 +290,7 @@ Public Class frm_sys_address_master
     End Sub
     ''' <summary>
     ''' Only SqlException is caught here, and other exceptions reach the caller. A SqlException with
-    ''' this ErrorCode is reported as the address being in use, and any other SQL error is shown in
+    ''' this error Number is reported as the address being in use, and any other SQL error is shown in
     ''' full.
     ''' </summary>
     Public Sub delete_address_master(ByVal address_id As String)
@@ -305,8 +305,8 @@ Public Class frm_sys_address_master
             cmd_delete_command.ExecuteNonQuery()
             MsgBox("Successfully deleted", MsgBoxStyle.OkOnly, MessageBoxIcon.None)
         Catch ex As SqlClient.SqlException
-            Select Case ex.ErrorCode
-                Case -2146232060
+            Select Case ex.Number
+                Case 547
                     MsgBox("This address is already used you can not delete it !", MsgBoxStyle.OkOnly, MessageBoxIcon.None)
                 Case Else
                     MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
