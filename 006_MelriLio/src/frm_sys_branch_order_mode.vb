@@ -48,7 +48,7 @@ Public Class frm_sys_branch_order_mode
     Public Function load_pos_job_order_mode_list(ByVal branch_master_id As Integer)
         Try
 
-            Dim sql As String = "select * from pos_job_order_mode_list"
+            Dim sql As String = "select * from pos_job_order_mode_list where branch_master_id=@branch_master_id"
             Dim sql_comm As New SqlCommand(sql, Connect)
             sql_comm.CommandType = CommandType.Text
             sql_comm.Parameters.Add("@branch_master_id", branch_master_id)
@@ -120,8 +120,8 @@ Public Class frm_sys_branch_order_mode
             sql += "declare @counter int ;"
             sql += "declare @new_id int ;"
             ' The new id is one more than the highest id in the table, e.g. ids 1, 2 and 7 give 8.
-            ' On an empty table max() is NULL, so @new_id is NULL as well.
-            sql += "set @new_id = 1+(select max(job_order_mode_id) from  pos_job_order_mode_list);"
+            ' On an empty table max() is NULL and counts as 0, so the first id is 1.
+            sql += "set @new_id = 1+isnull((select max(job_order_mode_id) from  pos_job_order_mode_list),0);"
             ' @counter picks the branch below. An id matching an existing row updates that row,
             ' and any other id inserts. Clear_form sets txt_id to 0, so a cleared form inserts
             ' unless a row with id 0 exists.
@@ -140,6 +140,7 @@ Public Class frm_sys_branch_order_mode
                         "branch_master_id, sort, srv_percentage, srv_amount, company_master_id, ask_waiter_id,count_of_receipt_copy,count_of_done_copy,print_with_additional_order,price_list_master_id) " & _
                         "values (@new_id, @job_order_mode_en_name, @job_order_mode_ar_name, @assign_to, " & _
                         "@branch_master_id, @sort, @srv_percentage, @srv_amount, @company_master_id, @ask_waiter_id,@count_of_receipt_copy,@count_of_done_copy,@print_with_additional_order,@price_list_master_id)   end ;"
+            sql += "select case when @counter > 0 then @job_order_mode_id else @new_id end ;"
 
             sp_comm.CommandText = sql
             sp_comm.Parameters.Clear()
@@ -166,7 +167,7 @@ Public Class frm_sys_branch_order_mode
             ' This is the price_list_master_id from the bound table, 0 when the added "Non" row is
             ' chosen.
             sp_comm.Parameters.Add("@price_list_master_id", cmb_price_list.SelectedValue)
-            sp_comm.ExecuteNonQuery()
+            Dim saved_id As Object = sp_comm.ExecuteScalar()
 
             sp_comm.Parameters.Clear()
             sp_comm.CommandType = CommandType.Text
@@ -181,9 +182,11 @@ Public Class frm_sys_branch_order_mode
                 Dim k As New Bitmap(PictureBox1.Image)
                 Dim s As New System.IO.MemoryStream
                 k.Save(s, System.Drawing.Imaging.ImageFormat.Png)
+                k.Dispose()
 
                 sp_comm.CommandText = "update pos_job_order_mode_list set img = @img where job_order_mode_id=@job_order_mode_id;"
                 sp_comm.Parameters.Add("@img", s.GetBuffer)
+                s.Dispose()
 
             Else
 
@@ -191,7 +194,7 @@ Public Class frm_sys_branch_order_mode
 
 
             End If
-            sp_comm.Parameters.Add("@job_order_mode_id", txt_id.Text)
+            sp_comm.Parameters.Add("@job_order_mode_id", saved_id)
             sp_comm.CommandType = CommandType.Text
 
             sp_comm.ExecuteNonQuery()
@@ -234,7 +237,10 @@ Public Class frm_sys_branch_order_mode
                     Pic.Write(b, 0, b.Length)
                     ' The outer Bitmap copies the pixels. A Bitmap built straight from a stream
                     ' needs that stream for its whole life, and the copy does not.
-                    Load_Pic = New Bitmap(New Bitmap(Pic))
+                    Using inner As New Bitmap(Pic)
+                        Load_Pic = New Bitmap(inner)
+                    End Using
+                    Pic.Dispose()
                 Else
                     Load_Pic = Nothing
                 End If
@@ -306,6 +312,7 @@ Public Class frm_sys_branch_order_mode
         nm_receipt_after_done.Value = 0
         nm_receipt_after_settle.Value = 0
         chk_print_after_additional.Checked = False
+        cmb_price_list.SelectedValue = 0
         PictureBox1.Image = Nothing
     End Sub
 
@@ -412,7 +419,11 @@ Public Class frm_sys_branch_order_mode
 
                 If OpenFileDialog1.FileName <> "" Then
                     ' Image.FromFile keeps the file open until the image is disposed.
-                    PictureBox1.Image = Image.FromFile(OpenFileDialog1.FileName)
+                    Dim old_image As Image = PictureBox1.Image
+                    Using file_image As Image = Image.FromFile(OpenFileDialog1.FileName)
+                        PictureBox1.Image = New Bitmap(file_image)
+                    End Using
+                    If Not IsNothing(old_image) Then old_image.Dispose()
                 End If
             End If
 
