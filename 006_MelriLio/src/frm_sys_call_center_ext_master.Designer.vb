@@ -299,7 +299,7 @@ Partial Class frm_sys_call_center_ext_master
         'txt_domain
         '
         Me.txt_domain.Location = New System.Drawing.Point(460, 23)
-        Me.txt_domain.Mode = MelriLio.STextBox.TextMode.Numbers
+        Me.txt_domain.Mode = MelriLio.STextBox.TextMode.Text
         Me.txt_domain.Name = "txt_domain"
         Me.txt_domain.Size = New System.Drawing.Size(124, 20)
         Me.txt_domain.TabIndex = 4
