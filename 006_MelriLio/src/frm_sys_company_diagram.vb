@@ -239,6 +239,7 @@ Public Class frm_sys_company_diagram
         Try
             ' Every row is sent on each save, not only changed ones. The branch comes from the
             ' combo box, not from the row.
+            Dim new_ids As New Dictionary(Of String, Integer)
             For Each row As DataRow In dst.Tables(0).Rows
                 cmd.Parameters.Clear()
                 cmd.CommandText = "update_sys_company_diagram"
@@ -246,7 +247,11 @@ Public Class frm_sys_company_diagram
                 ' used for the unit's components and schedule.
                 cmd.Parameters.Add("@company_diagram_id", SqlDbType.Int).Direction = ParameterDirection.InputOutput
                 cmd.Parameters.Add("@company_diagram_type_id", row("company_diagram_type_id"))
-                cmd.Parameters.Add("@company_diagram_parent_id", row("company_diagram_parent_id"))
+                Dim parent_id As Object = row("company_diagram_parent_id")
+                If Not IsDBNull(parent_id) AndAlso new_ids.ContainsKey(parent_id.ToString) Then
+                    parent_id = new_ids(parent_id.ToString)
+                End If
+                cmd.Parameters.Add("@company_diagram_parent_id", parent_id)
                 cmd.Parameters.Add("@company_diagram_en_name", row("company_diagram_en_name"))
                 cmd.Parameters.Add("@company_diagram_ar_name", row("company_diagram_ar_name"))
                 cmd.Parameters.Add("@branch_master_id", cmb_branch_master.SelectedValue)
@@ -257,6 +262,9 @@ Public Class frm_sys_company_diagram
                 End If
                 cmd.ExecuteNonQuery()
                 Dim company_diagram_id As Integer = cmd.Parameters("@company_diagram_id").Value
+                If row("status") = "new" Then
+                    new_ids(row("company_diagram_id").ToString) = company_diagram_id
+                End If
                 ' Child rows are still keyed by the local id, so both ids are passed: the old one
                 ' to find the rows and the new one to save them under.
                 update_sys_section_component_master(cmd, company_diagram_id, row("company_diagram_id"))
@@ -317,7 +325,7 @@ Public Class frm_sys_company_diagram
             Next
         Catch ex As Exception
             myTrans.Rollback()
-            MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
+            Throw
         End Try
     End Sub
     Public Sub update_sys_studio_schedule_master(ByVal cmd As SqlCommand, ByVal company_diagram_id As Integer, ByVal old_company_diagram_id As Integer)
@@ -346,7 +354,7 @@ Public Class frm_sys_company_diagram
             Next
         Catch ex As Exception
             myTrans.Rollback()
-            MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
+            Throw
         End Try
     End Sub
     Private Sub btn_edit_Click(sender As Object, e As EventArgs) Handles btn_edit.Click
@@ -383,8 +391,14 @@ Public Class frm_sys_company_diagram
                 ' The database delete runs at once, on its own connection call and outside the
                 ' Save transaction.
                 cmd.ExecuteNonQuery()
-                ' Only the selected unit's row is removed from the DataSet. The removed node takes
-                ' its child nodes with it.
+                ' The selected unit's row and the rows of all its descendants are removed from the
+                ' DataSet. The removed node takes its child nodes with it.
+                get_child()
+                If Not IsNothing(all_child) Then
+                    For Each child_id As String In all_child.Split(","c)
+                        dst.Tables(0).Rows.Remove(dst.Tables(0).Select("company_diagram_id=" & child_id)(0))
+                    Next
+                End If
                 dst.Tables(0).Rows.Remove(dst.Tables(0).Select("company_diagram_id=" & TreeView1.SelectedNode.Name)(0))
                 TreeView1.SelectedNode.Remove()
                 dst.AcceptChanges()
