@@ -156,8 +156,7 @@ Public Class frm_sys_company_master
             cmd.CommandText = sql
             cmd.ExecuteNonQuery()
 
-            ' A branch row whose save throws is skipped silently, and the remaining rows still
-            ' commit.
+            ' A branch row whose save throws ends the save, and nothing is committed.
             For Each rs As DataGridViewRow In dg_branches.Rows
                 Try
 
@@ -166,7 +165,7 @@ Public Class frm_sys_company_master
                         saddress.Update_branch(cmd, IsNull(rs.Cells("branch_master_id").Value, 0), 1, IsNull(rs.Cells("branch_master_en_name").Value, ""), IsNull(rs.Cells("branch_master_en_name").Value, ""))
                     End If
                 Catch ex As Exception
-
+                    Throw
                 End Try
             Next
             ' Commit must come before the reload. Commands on Connect that carry no transaction
