@@ -225,6 +225,7 @@ Public Class frm_sys_country_master
         frm.cmb_country.SelectedValue = country_id
         frm.load_city_master()
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub txt_country_name_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles txt_country_name.Validating
