@@ -219,7 +219,7 @@ Public Class frm_sys_page_privilage
             Try
                 ' Disposing an uncommitted SqlTransaction rolls it back, which undoes the delete
                 ' as well as any inserts.
-                myTrans.Dispose()
+                If myTrans IsNot Nothing Then myTrans.Dispose()
                 mymodule.MsgBox(ex.Message, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
             Catch ex2 As SqlException
                 If Not myTrans.Connection Is Nothing Then
