@@ -194,6 +194,7 @@ Partial Public Class frm_sys_payment_type_master
 
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
+            Return True
         End Try
     End Function
 
