@@ -6,6 +6,7 @@ Public Class frm_sys_pos_master
     Inherits myform
     Dim dst_functions As New DataSet
     Dim postrans As SqlClient.SqlTransaction
+    Private pos_master_saved As Boolean
 
     Public Sub Set_Functions(ByVal posid As String)
         Try
@@ -402,8 +403,11 @@ Public Class frm_sys_pos_master
         Dim cur_posid As Integer = txt_pos_id.Text
 
         update_sys_pos_master()
-        ' update_sys_pos_master handles its own errors, so this step runs whether or not the
+        ' update_sys_pos_master handles its own errors, so this step runs only when the
         ' master row and function list were saved.
+        If Not pos_master_saved Then
+            Exit Sub
+        End If
         Update_POS_Parameteres()
         load_sys_pos_master(cmb_branch_master.SelectedValue)
         ' When the edited POS is the one this terminal runs as, its in-memory settings are
@@ -420,7 +424,7 @@ Public Class frm_sys_pos_master
     End Sub
 
     Public Sub update_sys_pos_master()
-
+        pos_master_saved = False
         Dim cmd As SqlCommand = Connect.CreateCommand
         cmd.CommandType = CommandType.StoredProcedure
         ' The transaction is on the shared Connect connection, and every command in this method
@@ -525,6 +529,7 @@ Public Class frm_sys_pos_master
             Next
             ' The commit covers the master update, the delete and all inserts together.
             postrans.Commit()
+            pos_master_saved = True
             postrans.Dispose()
         Catch ex As Exception
 
@@ -728,13 +733,15 @@ Public Class frm_sys_pos_master
         End Select
     End Function
     Public Sub Update_POS_Parameteres()
+        Dim con As SqlClient.SqlConnection = Nothing
+        Dim cmd As SqlClient.SqlCommand = Nothing
         Try
             Dim qr As String
 
             ' This uses its own connection from conn.Get_Connection, outside the transaction in
             ' update_sys_pos_master, so these writes are not undone by a rollback there.
-            Dim con = conn.Get_Connection()
-            Dim cmd As New SqlClient.SqlCommand(qr, con)
+            con = conn.Get_Connection()
+            cmd = New SqlClient.SqlCommand(qr, con)
 
             ' Each control in grb_parameter with a numeric Tag is one parameter row, and the Tag
             ' is its sys_parameter_id. Tags 17 and 20 are each used by two controls. The same row
@@ -748,6 +755,7 @@ Public Class frm_sys_pos_master
                     qr = "delete sys_pos_parameter_value where branch_master_id=@branch_master_id and sys_pos_id=@sys_pos_id and sys_parameter_id=@sys_parameter_id;"
                     qr = qr & "insert into  sys_pos_parameter_value ( branch_master_id, company_master_id, sys_pos_id, sys_parameter_id, value) values (@branch_master_id, @company_master_id, @sys_pos_id, @sys_parameter_id, @value) ;  "
 
+                    cmd.Dispose()
                     cmd = New SqlClient.SqlCommand(qr, con)
                     cmd.Parameters.Clear()
                     cmd.CommandType = CommandType.Text
@@ -766,6 +774,9 @@ Public Class frm_sys_pos_master
                 End If
 
             Next
+        Catch ex As Exception
+            MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
+        Finally
             If Not IsNothing(con) Then
                 If con.State = ConnectionState.Open Then
                     SqlClient.SqlConnection.ClearAllPools()
@@ -773,9 +784,9 @@ Public Class frm_sys_pos_master
                 End If
                 con.Dispose()
             End If
-            cmd.Dispose()
-        Catch ex As Exception
-            MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
+            If Not IsNothing(cmd) Then
+                cmd.Dispose()
+            End If
         End Try
 
     End Sub
