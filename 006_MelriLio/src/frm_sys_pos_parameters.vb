@@ -44,8 +44,8 @@ Public Class frm_sys_pos_parameters
     ''' terminal shown.
     ''' </summary>
     Public Sub update_sys_pos_parameter_value(ByVal dr As DataRow)
+        Dim cn As SqlConnection = Nothing
         Try
-            Dim cn As SqlConnection
 
             cn = conn.Get_Connection
             Dim sql As String
@@ -70,6 +70,7 @@ Public Class frm_sys_pos_parameters
 
         Catch x As Exception
             MsgBox(x, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
+            If Not IsNothing(cn) Then cn.Dispose()
         End Try
     End Sub
 
@@ -90,8 +91,8 @@ Public Class frm_sys_pos_parameters
     ''' hidden columns of the edited row.
     ''' </summary>
     Private Sub DataGridView1_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
+        Dim cn As SqlConnection = Nothing
         Try
-            Dim cn As SqlConnection
 
             cn = conn.Get_Connection
             Dim sql As String
@@ -116,6 +117,7 @@ Public Class frm_sys_pos_parameters
 
         Catch x As Exception
             MsgBox(x, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
+            If Not IsNothing(cn) Then cn.Dispose()
         End Try
     End Sub
 
