@@ -136,6 +136,7 @@ Public Class frm_sys_zone_master
             Com.Parameters.Add("@branch_master_id", cmb_branches.SelectedValue)
             Com.CommandType = CommandType.Text
             Com.ExecuteNonQuery()
+            dg_city.EndEdit()
             For Each row As DataGridViewRow In dg_city.Rows
                 ' Cities that were never ticked still hold the False from convert(bit,0).
                 If row.Cells("Select").Value = True Then
