@@ -165,12 +165,13 @@ Public Class frm_system_promotions
             ' from 00:00.
             dt_fromtime.Text = "00:00"
             dt_totime.Text = "00:00"
+            txt_doc_ref.Text = ""
 
             ' The four result sets fill Tables(0) to Tables(3) in this order. The indexes used
             ' below depend on it.
             Dim cmd As String = "select * from pos_promotion_header where doc_ref=@doc_ref;"
             cmd &= "select item_master_id,(select item_master_en_name from inv_item_master where inv_item_master.item_master_id=pos_promotion_items.item_master_id) as item_master_en_name  from pos_promotion_items where doc_ref=@doc_ref;"
-            cmd &= "select * from pos_promotions_order_mode;"
+            cmd &= "select * from pos_promotions_order_mode where doc_ref=@doc_ref;"
             ' Every mode starts with Select = 1, so a new promotion covers all modes until some
             ' are unticked.
             cmd &= "select job_order_mode_id,job_order_mode_en_name,convert(bit,1) as [Select] from job_order_mode_master;"
@@ -209,9 +210,7 @@ Public Class frm_system_promotions
                 chk_Friday.Checked = IsNull(header("Friday"), 0)
                 For Each r As DataRow In dst_promotion.Tables(3).Rows
                     ' A mode is ticked when its id appears in the saved order-mode rows.
-                    If dst_promotion.Tables(2).Select($"job_order_mode_id={r("job_order_mode_id")}").Length > 0 Then
-                        r("Select") = True
-                    End If
+                    r("Select") = dst_promotion.Tables(2).Select($"job_order_mode_id={r("job_order_mode_id")}").Length > 0
                 Next
                 ' The loaded values become the baseline, so the ticks set above are not pending
                 ' changes.
@@ -247,7 +246,7 @@ Public Class frm_system_promotions
                 cmdtext &= "insert into pos_promotion_header (from_date, to_date, promotion_type, disc_perc, Saturday, Sunday, Monday, Tuesday, Wednesday, Thursday, Friday,from_time,to_time) values ( @from_date, @to_date, @promotion_type, @disc_perc, @Saturday, @Sunday, @Monday, @Tuesday, @Wednesday, @Thursday, @Friday,@from_time,@to_time) ;"
                 ' The number given to the new header is read back through the InputOutput @doc_ref
                 ' parameter. The item and mode rows below are saved under it.
-                cmdtext &= "  set @doc_ref = (select max(doc_ref) from pos_promotion_header ) ;"
+                cmdtext &= "  set @doc_ref = scope_identity() ;"
                 cmdtext &= "end "
                 cmdtext &= " if @counter <> 0 begin "
                 cmdtext &= "update pos_promotion_header set from_date=@from_date, to_date=@to_date, promotion_type=@promotion_type, disc_perc=@disc_perc, Saturday=@Saturday, Sunday=@Sunday, Monday=@Monday, Tuesday=@Tuesday, Wednesday=@Wednesday, Thursday=@Thursday, Friday=@Friday ,from_time=@from_time,to_time =@to_time  where doc_ref=@doc_ref;"
