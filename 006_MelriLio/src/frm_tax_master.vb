@@ -10,6 +10,7 @@ Public Class frm_tax_master
         txt_id.Text = 0
         txt_en_name.Text = ""
         txt_ar_name.Text = ""
+        NumericUpDown1.Value = 0
         Load_tax_Master()
 
     End Sub
