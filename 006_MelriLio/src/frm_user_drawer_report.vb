@@ -15,7 +15,7 @@ Public Class frm_user_drawer_report
 
     Private Sub Button4_Click(sender As System.Object, e As System.EventArgs) Handles Button4.Click
         Dim F As New pop_find
-        F.Find("select open_drawer_master_id  ", "pos_open_drawer_master", "", "", 0, New String() {"open_drawer_master_id:Drawer ID"})
+        F.Find("select open_drawer_master_id ,pos_shift_id ", "pos_open_drawer_master", "", "", 0, New String() {"open_drawer_master_id:Drawer ID", "pos_shift_id:Day ID"})
         If F.ShowDialog = Windows.Forms.DialogResult.OK Then
             txt_drawer_id.Text = F.DataGridRow.Cells("open_drawer_master_id").Value
         Else
@@ -40,11 +40,14 @@ Public Class frm_user_drawer_report
                        FROM      sys_branch_master
                        WHERE   (branch_master_id = pos_open_drawer_master.branch_master_id)) AS branch_master_en_name, sys_pos_master.sys_pos_name as POS_Name
 FROM     pos_open_drawer_master INNER JOIN
-                  sys_pos_master ON pos_open_drawer_master.sys_pos_id = sys_pos_master.sys_pos_id  where pos_open_drawer_master.open_time between CONVERT(datetime,@from_date) and  CONVERT(datetime,@to_date)  order by  pos_open_drawer_master.branch_master_id,pos_open_drawer_master.open_drawer_master_id ;"
+                  sys_pos_master ON pos_open_drawer_master.sys_pos_id = sys_pos_master.sys_pos_id  where pos_open_drawer_master.open_time between CONVERT(datetime,@from_date) and  CONVERT(datetime,@to_date)
+                  and (@open_drawer_master_id = '' or pos_open_drawer_master.open_drawer_master_id = @open_drawer_master_id)
+                  and (@emp_id = '' or pos_open_drawer_master.emp_id = @emp_id)  order by  pos_open_drawer_master.branch_master_id,pos_open_drawer_master.open_drawer_master_id ;"
 
             Dim cmd As New SqlClient.SqlCommand(str, Connect)
             cmd.CommandType = CommandType.Text
             cmd.Parameters.Add("@open_drawer_master_id", txt_drawer_id.Text)
+            cmd.Parameters.AddWithValue("@emp_id", txt_employee_id.Text)
             ' The from date carries no time, so the range starts at midnight. The query parses
             ' both values with CONVERT(datetime), so date_frmt must yield text the server can
             ' read.
