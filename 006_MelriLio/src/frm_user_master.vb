@@ -238,7 +238,7 @@ Public Class frm_user_master
             If Valid() Then
                 If IsNull(txtempid.Text, 0) = 0 Then
                 End If
-                Dim cnn As SqlConnection = conn.Get_Connection
+                Using cnn As SqlConnection = conn.Get_Connection
                 Dim sSQL As String = "update_hr_employee_master"
                 Dim cmd As New SqlCommand(sSQL, cnn)
                 cmd.CommandType = CommandType.StoredProcedure
@@ -277,6 +277,7 @@ Public Class frm_user_master
                 End If
                 cmd.Dispose()
                 txtempid.Text = cmd.Parameters("@emp_id").Value
+                End Using
                 Save_employee_photo()
                 save_login_data()
                 If IsNull(txtempid.Text, 0) <> 0 Then
@@ -421,9 +422,13 @@ Public Class frm_user_master
         Try
             If Not IsDBNull(b) Then
                 If b.Length > 0 Then
-                    Dim mstream As New System.IO.MemoryStream(b, True)
-                    mstream.Write(b, 0, b.Length)
-                    Load_Pic = New Bitmap(New Bitmap(mstream))
+                    Using mstream As New System.IO.MemoryStream(b, True)
+                        mstream.Write(b, 0, b.Length)
+                        mstream.Position = 0
+                        Using inner As New Bitmap(mstream)
+                            Load_Pic = New Bitmap(inner)
+                        End Using
+                    End Using
                 Else
                     Load_Pic = Nothing
                 End If
@@ -511,7 +516,7 @@ Public Class frm_user_master
             Dim counter As Int32 = 0
             If dst.Tables.Count > 0 Then
                 If dst.Tables(0).Rows.Count > 0 Then
-                    counter = dst.Tables(0).Rows(0).Item("counter")
+                    counter = IsNull(dst.Tables(0).Rows(0).Item("counter"), 0)
                 End If
             End If
             Return counter
