@@ -78,13 +78,14 @@ Public Class frm_warehouse
     Private Sub btn_update_record_Click(sender As Object, e As EventArgs) Handles btn_update_record.Click
         Try
             Dim stm As String
+            Dim new_id As Object
 
             If inventory_master_id = 0 Then
                 stm &= "declare @counter int ;"
-                ' The new id is the current row count plus one, so with 5 rows the insert gets id
-                ' 6.
-                stm &= "set @counter  = isnull((select count (inventory_master_id) from inventory_master),1)+1"
+                ' The new id is the highest existing id plus one, and it is returned to the caller.
+                stm &= "set @counter  = isnull((select max (inventory_master_id) from inventory_master),0)+1"
                 stm &= "insert into inventory_master  (inventory_master_id, branch_master_id, company_master_id, inventory_master_name) values (@counter, @branch_master_id, @company_master_id, @inventory_master_name);"
+                stm &= "select @counter;"
             Else
                 stm &= "update inventory_master set inventory_master_name=@inventory_master_name where branch_master_id=@branch_master_id and inventory_master_id=@inventory_master_id"
                 stm &= "" & ""
@@ -100,13 +101,18 @@ Public Class frm_warehouse
                 .Parameters.AddWithValue("@branch_master_id", cmb_branch.SelectedValue)
                 .Parameters.AddWithValue("@company_master_id", MelriLio.company_master_id)
                 .Parameters.AddWithValue("@inventory_master_name", txt_branch_name.Text)
-                .ExecuteNonQuery()
+                new_id = .ExecuteScalar()
             End With
             If inventory_master_id = 0 Then
                 MsgBox("Successfully inserted record")
             Else
                 MsgBox("Successfully updated record")
             End If
+            Dim saved_name As String = txt_branch_name.Text
+            Dim saved_id As Integer = If(inventory_master_id = 0, CInt(new_id), inventory_master_id)
+            load_inventory_master(cmb_branch.SelectedValue)
+            inventory_master_id = saved_id
+            txt_branch_name.Text = saved_name
 
         Catch ex As Exception
             MsgBox(ex)
