@@ -15,6 +15,8 @@ Public Class frmconvertion
 
             Dim ds As New DataSet
             da.Fill(ds, "tables")
+            txtupdateboard.Clear()
+            txtupdateboard2.Clear()
             For Each dr As DataRow In ds.Tables(0).Rows
 
 
@@ -22,7 +24,7 @@ Public Class frmconvertion
                 ' truncated.
                 Dim q As Char = dr("obj").ToString.Replace(" ", "")
                 Dim w As Char = dr("val").ToString.Replace(" ", "")
-                ' Output is appended without clearing, so each click repeats every Case line.
+                ' Output is appended to boxes that were cleared before the loop.
                 txtupdateboard.AppendText("Case " & Chr(34) & q & Chr(34) & vbCrLf)
                 txtupdateboard.AppendText("Return " & Chr(34) & w & Chr(34) & vbCrLf)
 
