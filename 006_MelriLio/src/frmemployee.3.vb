@@ -12,7 +12,7 @@ Partial Public Class frmemployee
                 conn.insert_log("Creating New Employee Information\ " & txt_emp_code.Text & " And Employee ID \ " & txtempid.Text, login_emp_id)
             End If
 
-            Dim cnn As SqlConnection = conn.Get_Connection
+            Using cnn As SqlConnection = conn.Get_Connection
             Dim sql As String = "update_hr_employee_master"
             Dim cmd As New SqlClient.SqlCommand(sql, cnn)
             cmd.CommandType = CommandType.StoredProcedure
@@ -60,6 +60,7 @@ Partial Public Class frmemployee
             End If
             MsgBox("Updated successfully", MsgBoxStyle.OkOnly, MessageBoxIcon.None)
             Save_Main_data = True
+            End Using
 
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
@@ -69,7 +70,7 @@ Partial Public Class frmemployee
     Public Sub save_login_data()
         Try
 
-            Dim cnn As SqlConnection = conn.Get_Connection
+            Using cnn As SqlConnection = conn.Get_Connection
             Dim sql As String = "update_hr_emp_login_data"
             Dim cmd As New SqlClient.SqlCommand(sql, cnn)
             cmd.CommandType = CommandType.StoredProcedure
@@ -86,15 +87,16 @@ Partial Public Class frmemployee
                 cnn.Dispose()
             End If
             cmd.Dispose()
+            End Using
 
         Catch ex As Exception
-            MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
+            Throw
         End Try
     End Sub
     Public Sub Load_employee_data(ByVal emp_id As Integer)
         Try
             TabControl1.SelectTab(0)
-            Dim cnn As SqlConnection = conn.Get_Connection
+            Using cnn As SqlConnection = conn.Get_Connection
             dst_emp = New DataSet
             Dim sql As String = "load_hr_employee_master"
             Dim cmd As New SqlClient.SqlCommand(sql, cnn)
@@ -111,6 +113,7 @@ Partial Public Class frmemployee
             End If
 
             cmd.Dispose()
+            End Using
             dst_emp.Tables(0).TableName = "emp"
             dst_emp.Tables(1).TableName = "photo"
             dst_emp.Tables(2).TableName = "login"
@@ -181,7 +184,7 @@ Partial Public Class frmemployee
     End Sub
     Public Sub update_hr_employee_pos_discount(emp_id, disc_amt, disc_per, max_amt)
         Try
-            Dim cnn As SqlConnection = conn.Get_Connection
+            Using cnn As SqlConnection = conn.Get_Connection
             Dim sql As String = "update_hr_employee_pos_discount"
             Dim cmd As New SqlClient.SqlCommand(sql, cnn)
             cmd.CommandType = CommandType.StoredProcedure
@@ -199,6 +202,7 @@ Partial Public Class frmemployee
             End If
 
             cmd.Dispose()
+            End Using
 
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
@@ -213,7 +217,7 @@ Partial Public Class frmemployee
                 Dim temp() As Byte = arr.ToArray()
 
                 Dim sql As String = "update_hr_employee_photos"
-                Dim cnn As SqlConnection = conn.Get_Connection
+                Using cnn As SqlConnection = conn.Get_Connection
                 Dim cmd As New SqlClient.SqlCommand(sql, cnn)
                 cmd.CommandType = CommandType.StoredProcedure
                 cmd.Parameters.Add("@emp_id", txtempid.Text)
@@ -227,18 +231,21 @@ Partial Public Class frmemployee
                     cnn.Dispose()
                 End If
                 cmd.Dispose()
+                End Using
             Else
 
-                Dim cnn As SqlConnection = conn.Get_Connection
+                Using cnn As SqlConnection = conn.Get_Connection
                 Dim sql As String = "delete hr_employee_photos where emp_id=@emp_id"
                 Dim cmd As New SqlClient.SqlCommand(sql, cnn)
                 cmd.CommandType = CommandType.Text
                 cmd.Parameters.Add("@emp_id", txtempid.Text)
                 cmd.ExecuteNonQuery()
+                cmd.Dispose()
+                End Using
             End If
 
         Catch ex As Exception
-            MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
+            Throw
         End Try
     End Sub
 
@@ -329,12 +336,12 @@ Partial Public Class frmemployee
     Sub Fill_employee_address(emp_id As Integer)
         Try
 
-            Dim cnn As SqlConnection = conn.Get_Connection
+            Dim dss As New DataSet
+            Using cnn As SqlConnection = conn.Get_Connection
             Dim sql As String = "load_hr_emp_address_master"
             Dim cmd As New SqlClient.SqlCommand(sql, cnn)
             cmd.Parameters.Add("@emp_id", emp_id)
             cmd.CommandType = CommandType.StoredProcedure
-            Dim dss As New DataSet
             Dim da As New SqlDataAdapter(cmd)
             da.Fill(dss, "load_hr_emp_address_master")
 
@@ -346,6 +353,7 @@ Partial Public Class frmemployee
                 cnn.Dispose()
             End If
             cmd.Dispose()
+            End Using
             dgaddress.DataSource = dss
             dgaddress.DataMember = "load_hr_emp_address_master"
 
@@ -375,12 +383,12 @@ Partial Public Class frmemployee
     Sub Fill_employee_contacts(emp_id As Integer)
         Try
 
-            Dim cnn As SqlConnection = conn.Get_Connection
+            Dim dss As New DataSet
+            Using cnn As SqlConnection = conn.Get_Connection
             Dim sql As String = "load_hr_emp_contacts"
             Dim cmd As New SqlClient.SqlCommand(sql, cnn)
             cmd.Parameters.Add("@emp_id", emp_id)
             cmd.CommandType = CommandType.StoredProcedure
-            Dim dss As New DataSet
             Dim da As New SqlDataAdapter(cmd)
             da.Fill(dss, "load_hr_emp_contacts")
 
@@ -392,6 +400,7 @@ Partial Public Class frmemployee
                 cnn.Dispose()
             End If
             cmd.Dispose()
+            End Using
             dgempcontacts.DataSource = dss
             dgempcontacts.DataMember = "load_hr_emp_contacts"
             dgempcontacts.Columns("emp_contact_id").Visible = False
@@ -407,12 +416,12 @@ Partial Public Class frmemployee
     Sub Fill_employee_Qualifications(emp_id As Integer)
         Try
 
-            Dim cnn As SqlConnection = conn.Get_Connection
+            Dim dss As New DataSet
+            Using cnn As SqlConnection = conn.Get_Connection
             Dim sql As String = "load_hr_emp_qualifications"
             Dim cmd As New SqlClient.SqlCommand(sql, cnn)
             cmd.Parameters.Add("@emp_id", emp_id)
             cmd.CommandType = CommandType.StoredProcedure
-            Dim dss As New DataSet
             Dim da As New SqlDataAdapter(cmd)
             da.Fill(dss, "load_hr_emp_qualifications")
 
@@ -424,6 +433,7 @@ Partial Public Class frmemployee
                 cnn.Dispose()
             End If
             cmd.Dispose()
+            End Using
             dgqualifications.DataSource = dss
             dgqualifications.DataMember = "load_hr_emp_qualifications"
             dgqualifications.Columns("emp_id").Visible = False
@@ -439,7 +449,8 @@ Partial Public Class frmemployee
     Sub Fill_employee_language(emp_id As Integer)
         Try
 
-            Dim cnn As SqlConnection = conn.Get_Connection
+            Dim dss As New DataSet
+            Using cnn As SqlConnection = conn.Get_Connection
             Dim sqll As String = "SELECT   dbo.hr_language_master.language_en_name,dbo.hr_emp_languages.emp_id, dbo.hr_emp_languages.language_master_id, dbo.hr_emp_languages.lread AS [read level], dbo.hr_emp_languages.lwrite AS [write level], " & _
                                  "                         dbo.hr_emp_languages.lconversation AS [conversion level], dbo.hr_emp_languages.emp_language_id FROM            dbo.hr_emp_languages INNER JOIN" & _
                                  "                         dbo.hr_language_master ON dbo.hr_emp_languages.language_master_id = dbo.hr_language_master.language_master_id " & _
@@ -447,7 +458,6 @@ Partial Public Class frmemployee
             Dim cmd As New SqlClient.SqlCommand(sqll, cnn)
             cmd.Parameters.Add("@emp_id", emp_id)
             cmd.CommandType = CommandType.Text
-            Dim dss As New DataSet
             Dim da As New SqlDataAdapter(cmd)
             da.Fill(dss, "load_hr_emp_languages")
 
@@ -459,6 +469,7 @@ Partial Public Class frmemployee
                 cnn.Dispose()
             End If
             cmd.Dispose()
+            End Using
             dglanguage.DataSource = dss
             dglanguage.DataMember = "load_hr_emp_languages"
 
