@@ -235,9 +235,12 @@ Partial Public Class frmemployee
         pop.cmb_type.SelectedValue = 7
         If pop.ShowDialog() = Windows.Forms.DialogResult.OK Then
 
-            Dim conn As SqlConnection = Get_Connection()
+            Dim conn As SqlConnection = Nothing
+            Dim com As SqlCommand = Nothing
+            Try
+            conn = Get_Connection()
             Dim sql As String = "update_sys_address_master"
-            Dim com As New SqlCommand(sql, conn)
+            com = New SqlCommand(sql, conn)
             com.CommandType = CommandType.StoredProcedure
             com.Parameters.Add("@objectid", txtempid.Text)
             com.Parameters.Add("@address_type_id", 7)
@@ -258,6 +261,10 @@ Partial Public Class frmemployee
             com.Parameters.Add("@website", pop.txt_website.Text)
             com.Parameters.Add("@other", pop.txt_other.Text)
             com.ExecuteNonQuery()
+            Catch ex As Exception
+                MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
+                Exit Sub
+            Finally
             If Not IsNothing(conn) Then
                 If conn.State = ConnectionState.Open Then
                     SqlConnection.ClearAllPools()
@@ -265,7 +272,8 @@ Partial Public Class frmemployee
                 End If
                 conn.Dispose()
             End If
-            com.Dispose()
+            If Not IsNothing(com) Then com.Dispose()
+            End Try
             ' The log entry is written only after the procedure has returned without an error. It
             ' names the employee by both the att code and the ID.
             insert_log("Add Employee Address\ Att Code Is\ " & txt_emp_code.Text & " And Employee ID \ " & txtempid.Text, login_emp_id)
@@ -304,9 +312,12 @@ Partial Public Class frmemployee
             End With
 
             If pop.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Dim conn As SqlConnection = Get_Connection()
+                Dim conn As SqlConnection = Nothing
+                Dim com As SqlCommand = Nothing
+                Try
+                conn = Get_Connection()
                 Dim sql As String = "update_sys_address_master"
-                Dim com As New SqlCommand(sql, conn)
+                com = New SqlCommand(sql, conn)
                 com.CommandType = CommandType.StoredProcedure
                 com.Parameters.Add("@objectid", txtempid.Text)
                 com.Parameters.Add("@address_type_id", 7)
@@ -325,6 +336,10 @@ Partial Public Class frmemployee
                 com.Parameters.Add("@website", pop.txt_website.Text)
                 com.Parameters.Add("@other", pop.txt_other.Text)
                 com.ExecuteNonQuery()
+                Catch ex As Exception
+                    MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
+                    Exit Sub
+                Finally
                 If Not IsNothing(conn) Then
                     If conn.State = ConnectionState.Open Then
                         SqlConnection.ClearAllPools()
@@ -332,7 +347,8 @@ Partial Public Class frmemployee
                     End If
                     conn.Dispose()
                 End If
-                com.Dispose()
+                If Not IsNothing(com) Then com.Dispose()
+                End Try
                 insert_log("Update Employee Address\ Att Code Is\ " & txt_emp_code.Text & " And Employee ID \ " & txtempid.Text, login_emp_id)
                 Fill_employee_address(txtempid.Text)
             End If
