@@ -87,6 +87,13 @@ Public Class frmreligion_master
                 SqlCmd.Parameters.Add("@religion_ar_name", SqlDbType.NVarChar).Value = txtreligion_ar_name.Text
                 SqlCmd.Parameters.Add("@emp_id", SqlDbType.Int).Value = login_emp_id
                 SqlCmd.ExecuteNonQuery()
+                If txtreligion_id.Text = "0" Then
+                    SqlCmd = New SqlCommand("select top 1 religion_id from hr_religion_master where religion_en_name=@religion_en_name and religion_ar_name=@religion_ar_name order by religion_id desc", Connect)
+                    SqlCmd.Parameters.Add("@religion_en_name", SqlDbType.NVarChar).Value = txtreligion_name.Text
+                    SqlCmd.Parameters.Add("@religion_ar_name", SqlDbType.NVarChar).Value = txtreligion_ar_name.Text
+                    Dim newId As Object = SqlCmd.ExecuteScalar()
+                    If newId IsNot Nothing AndAlso Not IsDBNull(newId) Then txtreligion_id.Text = newId.ToString()
+                End If
                 Fill_Grid()
                 MsgBox("successfully action", MsgBoxStyle.OkOnly, MessageBoxIcon.None)
 
