@@ -21,7 +21,7 @@ Public Class frmspecialist_master
 
     ''' <summary>
     ''' Returns True when another row already has this name. After an exception it shows the message
-    ''' and returns False, the Boolean default.
+    ''' and returns True, so the name is not accepted.
     ''' </summary>
     Function check_ar_name(ByVal ar_name As String) As Boolean
         Try
@@ -32,9 +32,12 @@ Public Class frmspecialist_master
             ' Leaving out the current ID stops a record being edited from matching its own name.
             ' With ID "0", every row is compared.
             cmd.Parameters.AddWithValue("@specialist_id", txtspecialist_id.Text)
-            Return cmd.ExecuteReader.HasRows
+            Using reader As SqlDataReader = cmd.ExecuteReader()
+                Return reader.HasRows
+            End Using
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
+            Return True
         End Try
     End Function
 
@@ -45,9 +48,12 @@ Public Class frmspecialist_master
             cmd.CommandType = Data.CommandType.Text
             cmd.Parameters.AddWithValue("@specialist_en_name", en_name)
             cmd.Parameters.AddWithValue("@specialist_id", txtspecialist_id.Text)
-            Return cmd.ExecuteReader.HasRows
+            Using reader As SqlDataReader = cmd.ExecuteReader()
+                Return reader.HasRows
+            End Using
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
+            Return True
         End Try
     End Function
 
@@ -113,6 +119,7 @@ Public Class frmspecialist_master
         If txtspecialist_id.Text = "0" OrElse MsgBox("are you sure saving", MsgBoxStyle.YesNo, MessageBoxIcon.None) = DialogResult.Yes Then
 
 2:
+            If Not Valid() Then Exit Sub
             Try
                 Dim sp1 As String = "update_hr_specialist_master"
                 Dim cmd As New SqlCommand(sp1, Connect)
