@@ -178,6 +178,7 @@ Public Class frmsystempages
             cmd.Parameters.AddWithValue("@page_id", page_id)
             ' ExecuteReader needs Get_Connection to return an already open connection.
             Dim reader As SqlDataReader = cmd.ExecuteReader
+            Try
             ' If no row is found, the fields keep the previous page's values.
             If reader.HasRows = True Then
                 reader.Read()
@@ -190,6 +191,7 @@ Public Class frmsystempages
                 STextBox1.Text = IsNull(reader("sort"), 0)
                 txt_ar_name.Text = IsNull(reader("ar_name"), "")
             End If
+            Finally
             reader.Close()
             If Not IsNothing(conn) Then
                 If conn.State = ConnectionState.Open Then
@@ -199,6 +201,7 @@ Public Class frmsystempages
                 conn.Dispose()
             End If
             cmd.Dispose()
+            End Try
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
         End Try
@@ -289,7 +292,9 @@ Public Class frmsystempages
                 cmd.Parameters.Add("@flag", "Update_sys_pages")
                 cmd.Parameters.Add("@ar_name", txt_ar_name.Text)
 
+                Try
                 cmd.ExecuteNonQuery()
+                Finally
                 If Not IsNothing(conn) Then
                     If conn.State = ConnectionState.Open Then
                         SqlConnection.ClearAllPools()
@@ -298,6 +303,7 @@ Public Class frmsystempages
                     conn.Dispose()
                 End If
                 cmd.Dispose()
+                End Try
                 ' Load_Tree clears the tree, so the saved page has to be reselected afterwards.
                 Load_Tree()
                 If page_id <> 0 Then
@@ -344,7 +350,7 @@ Public Class frmsystempages
     Public Sub add_nodes(ByVal node As TreeNode)
 
         For Each childnode As TreeNode In node.Nodes
-            page_id = page_id & "," & childnode.Tag
+            selected = selected & "," & childnode.Tag
             If node.Nodes.Count > 0 Then
                 add_nodes(childnode)
             End If
@@ -378,10 +384,12 @@ Public Class frmsystempages
             Dim cmd As SqlCommand = New SqlCommand(str, conn)
             cmd.CommandType = CommandType.StoredProcedure
             selected = selected.Replace("(", "")
-            page_id = selected.Replace(")", "")
-            cmd.Parameters.Add("@page_id", page_id)
+            selected = selected.Replace(")", "")
+            cmd.Parameters.Add("@page_id", selected)
             cmd.Parameters.Add("@flag", "delete_sys_pages")
+            Try
             cmd.ExecuteNonQuery()
+            Finally
             If Not IsNothing(conn) Then
                 If conn.State = ConnectionState.Open Then
                     SqlConnection.ClearAllPools()
@@ -390,6 +398,7 @@ Public Class frmsystempages
                 conn.Dispose()
             End If
             cmd.Dispose()
+            End Try
             Load_Tree()
 
         End If
