@@ -27,7 +27,9 @@ Public Class lstv_menu_groups
         MyBase.OnDrawItem(e)
         e.DrawBackground()
         e.DrawFocusRectangle()
-        e.Graphics.DrawString(CType(e.Item.Tag, DataRow)("specifications_en_name"), Font, New SolidBrush(ForeColor), e.Bounds)
+        Using brsh As New SolidBrush(ForeColor)
+            e.Graphics.DrawString(CType(e.Item.Tag, DataRow)("specifications_en_name"), Font, brsh, e.Bounds)
+        End Using
     End Sub
 
 End Class
