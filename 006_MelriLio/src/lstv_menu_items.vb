@@ -10,7 +10,7 @@ Public Class lstv_menu_items
         Try
             Me.Items.Clear()
             For Each row As DataRow In dst.Tables(0).Rows
-                Me.Items.Add(row!item_master_id, row!item_master_en_name)
+                Me.Items.Add(row!item_master_id.ToString(), row!item_master_en_name.ToString(), -1)
             Next
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
