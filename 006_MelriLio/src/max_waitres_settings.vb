@@ -33,10 +33,12 @@ Public Class max_waitres_settings
             sql = "delete from sys_max_waiter_settings ;"
             ' The commands run without opening cn, so Get_Connection must return an open
             ' connection.
-            Dim cn As SqlClient.SqlConnection = Get_Connection()
+            Using cn As SqlClient.SqlConnection = Get_Connection()
+            Dim tr As SqlClient.SqlTransaction = cn.BeginTransaction()
 
             Dim cmd As SqlClient.SqlCommand = New SqlClient.SqlCommand(sql, cn)
             cmd.CommandType = CommandType.Text
+            cmd.Transaction = tr
             cmd.ExecuteNonQuery()
 
             sql = "insert into sys_max_waiter_settings " & _
@@ -45,15 +47,18 @@ Public Class max_waitres_settings
 
             Dim cmd1 As SqlClient.SqlCommand = New SqlClient.SqlCommand(sql, cn)
             cmd1.CommandType = CommandType.Text
+            cmd1.Transaction = tr
             cmd1.Parameters.AddWithValue("@order_mode", btn_order_mode.Text)
             cmd1.Parameters.AddWithValue("@receipt_printer", txt_cashier_printer.Text)
             ' Width and height are sent as the text typed in, not converted to numbers.
             cmd1.Parameters.AddWithValue("@peper_width", txt_peper_width.Text)
             cmd1.Parameters.AddWithValue("@peper_height", txt_peper_height.Text)
             cmd1.ExecuteNonQuery()
+            tr.Commit()
             cn.Close()
             cn.Dispose()
             cmd1.Dispose()
+            End Using
             mymodule.MsgBox("Data Saved", MsgBoxStyle.OkOnly, MessageBoxIcon.None)
         Catch ex As Exception
             mymodule.MsgBox(ex.Message, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
@@ -68,8 +73,8 @@ Public Class max_waitres_settings
     Private Sub max_waitres_settings_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             Dim sql As String = "select *  from sys_max_waiter_settings ;"
-            Dim cn As SqlClient.SqlConnection = Get_Connection()
-            Dim cmd As SqlClient.SqlCommand = New SqlClient.SqlCommand(sql, cn)
+            Using cn As SqlClient.SqlConnection = Get_Connection()
+            Using cmd As SqlClient.SqlCommand = New SqlClient.SqlCommand(sql, cn)
             cmd.CommandType = CommandType.Text
             Dim dt As New DataTable
             dt.Load(cmd.ExecuteReader)
@@ -91,6 +96,8 @@ Public Class max_waitres_settings
             cn.Dispose()
             cmd.Dispose()
             dt.Dispose()
+            End Using
+            End Using
         Catch ex As Exception
             mymodule.MsgBox(ex.Message, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
         End Try
