@@ -1,15 +1,15 @@
 Module mdl_item_master
 
     ''' <summary>
-    ''' Collects checked nodes at any depth, keyed by Name. Hashtable.Add throws on a repeated key,
-    ''' so two checked nodes with the same Name end in the message box and a return of Nothing.
+    ''' Collects checked nodes at any depth, keyed by Name. When two checked nodes share a Name,
+    ''' the one visited last is kept under that key.
     ''' </summary>
     Public Function get_tree_selected_items(ByVal tree As TreeView) As Hashtable
         Try
             Dim hsh_list As New Hashtable
             For Each nd As TreeNode In tree.Nodes
                 If nd.Checked = True Then
-                    hsh_list.Add(nd.Name, nd)
+                    hsh_list(nd.Name) = nd
                 End If
                 ' Children are visited even when their parent is unchecked.
                 get_sub_tree_selected_items(hsh_list, nd)
@@ -22,7 +22,7 @@ Module mdl_item_master
     Public Sub get_sub_tree_selected_items(ByVal hsh As Hashtable, ByVal nd As TreeNode)
         For Each sub_nd As TreeNode In nd.Nodes
             If sub_nd.Checked = True Then
-                hsh.Add(sub_nd.Name, sub_nd)
+                hsh(sub_nd.Name) = sub_nd
             End If
             get_sub_tree_selected_items(hsh, sub_nd)
         Next
