@@ -216,15 +216,15 @@ Module mdl_order
                 cmd.Parameters.Clear()
                 cmd.CommandType = CommandType.Text
                 ' If no shift row exists for this sales day and terminal, a new one is inserted
-                ' with the branch's highest id plus one. Otherwise the branch's highest shift id
-                ' is taken, with no filter on date or terminal.
+                ' with the branch's highest id plus one. Otherwise the highest shift id of this
+                ' branch for the same sales day and terminal is taken.
                 str_row_count = "declare @counter int ;set @counter = (select count(*) from pos_shift_master where convert(datetime,pos_shift_date)=convert(datetime,@pos_shift_date) and sys_pos_id=@sys_pos_id);"
                 str_row_count += "if @counter =0 begin "
-                str_row_count += " set @pos_shift_id = (select max(pos_shift_id) + 1 from pos_shift_master where company_master_id=@company_master_id and  branch_master_id=@branch_master_id ) ;"
+                str_row_count += " set @pos_shift_id = (select isnull(max(pos_shift_id),0) + 1 from pos_shift_master where company_master_id=@company_master_id and  branch_master_id=@branch_master_id ) ;"
                 str_row_count += "  insert into pos_shift_master (pos_shift_id,company_master_id, branch_master_id, pos_shift_date, emp_id, sys_pos_id, status) values (@pos_shift_id,@company_master_id, @branch_master_id, @pos_shift_date, @emp_id, @sys_pos_id, @status)  ;"
                 str_row_count += " end "
                 str_row_count += " If @counter > 0 begin  "
-                str_row_count += " set @pos_shift_id = (select max(pos_shift_id) from pos_shift_master where company_master_id=@company_master_id And  branch_master_id=@branch_master_id );"
+                str_row_count += " set @pos_shift_id = (select max(pos_shift_id) from pos_shift_master where company_master_id=@company_master_id And  branch_master_id=@branch_master_id And convert(datetime,pos_shift_date)=convert(datetime,@pos_shift_date) And sys_pos_id=@sys_pos_id );"
                 str_row_count += "  End "
                 cmd.CommandText = str_row_count
                 'find
@@ -280,6 +280,8 @@ Module mdl_order
                 cmd.Parameters.Add("@drawer_branch_master_id", branch_master_id)
                 If price_list_master_id > 0 Then
                     cmd.Parameters.Add("@price_list_master_id", price_list_master_id)
+                Else
+                    cmd.Parameters.Add("@price_list_master_id", DBNull.Value)
                 End If
 
                 cmd.Parameters.Add("@vat_amt", dr("vat_amt"))
@@ -429,7 +431,8 @@ where pos_job_order_master.job_order_id=@job_order_id and drawer_branch_master_i
                 ' The reload reads back the stored ids, totals and reference, and it closes and
                 ' disposes cn. The caller's dst_job_order is disposed next, so callers must use
                 ' st.dst.
-                st.dst = load_pos_job_order(job_order_id, Nothing, dst_job_order, dr("branch_master_id"), cn).Copy
+                Dim dst_loaded As DataSet = load_pos_job_order(job_order_id, Nothing, dst_job_order, dr("branch_master_id"), cn)
+                st.dst = If(IsNothing(dst_loaded), dst_job_order.Copy, dst_loaded.Copy)
                 dst_job_order.Dispose()
                 st.dst.AcceptChanges()
 
@@ -577,7 +580,7 @@ where pos_job_order_master.job_order_id=@job_order_id and drawer_branch_master_i
                     ' modifier rows carry the parent's id.
                     dg.Sort(dg.Columns("job_order_tran_id"), System.ComponentModel.ListSortDirection.Ascending)
                     dg.Columns("line_discount").Visible = True
-                    dg.Columns("line_discount").HeaderText = "Discount"
+                    If default_language_master_id = 2 Then dg.Columns("line_discount").HeaderText = "Discount"
                     dg.Columns("line_discount").DefaultCellStyle.Format = "0.000"
                     ' Places the discount column just before the price column.
                     dg.Columns("line_discount").DisplayIndex = dg.Columns("net_price").Index - 1
@@ -612,9 +615,9 @@ where pos_job_order_master.job_order_id=@job_order_id and drawer_branch_master_i
     Public Function get_update_pos_book_master() As String
         Dim sql As String
         sql += "declare @check int ; set @check = (select count(book_master_id) from pos_book_master where book_master_id=@book_master_id);"
-        ' A new booking id is "L" followed by the table's row count plus one. With 41 rows, the
-        ' new id is "L42".
-        sql += "if @check = 0   begin   set @book_master_id = N'L' + convert(varchar(50),((SELECT count(*) from pos_book_master )+1)) "
+        ' A new booking id is "L" followed by the table's row count plus one, raised until no row
+        ' has that id. With 41 rows and no "L42" stored, the new id is "L42".
+        sql += "if @check = 0   begin   declare @book_no int ; set @book_no = (SELECT count(*) from pos_book_master )+1 ; while exists (select 1 from pos_book_master where book_master_id = N'L' + convert(varchar(50),@book_no)) set @book_no = @book_no + 1 ; set @book_master_id = N'L' + convert(varchar(50),@book_no) ; "
         sql += "insert into pos_book_master (book_master_id,customer_id,from_date,to_date,section_component_id,company_master_id, branch_master_id,emp_id,guest_count,modifiy_date)  values (@book_master_id, @customer_id,@from_date,@to_date,@section_component_id,@company_master_id ,@branch_master_id,@emp_id,@guest_count,( getdate()));  end  "
         sql += "if @check > 0   begin   update pos_book_master set customer_id=@customer_id,from_date=@from_date,to_date=@to_date, section_component_id=@section_component_id,company_master_id=@company_master_id,branch_master_id=@branch_master_id ,emp_id=@emp_id,guest_count=@guest_count,modifiy_date=(getdate())  where book_master_id=@book_master_id;  end  "
         Return sql
@@ -1025,6 +1028,7 @@ where pos_job_order_master.job_order_id=@job_order_id and drawer_branch_master_i
             Dim M As System.Drawing.Bitmap
             M = GenerateEInvoicingQR(compnay_name, IsNull(Company_Vat_Ref, ""), Img_Date, total_amt, total_vat, 300, 300)
             M.Save(path, System.Drawing.Imaging.ImageFormat.Bmp)
+            M.Dispose()
             Return path
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
