@@ -5,7 +5,7 @@ Module mdl_stock
     End Sub
     ''' <summary>
     ''' Runs on the caller's command, so it joins any connection and transaction already set on cmd.
-    ''' Errors are shown to the user, not rethrown.
+    ''' Errors are shown to the user, then rethrown.
     ''' </summary>
     Sub pos_minus_stock(cmd As SqlClient.SqlCommand, ByVal dst_job_order As DataSet, ByVal job_order_id As Integer, ByVal branch_id As Integer, ByVal store_id As Integer)
         Try
@@ -20,6 +20,7 @@ Module mdl_stock
 
         Catch ex As Exception
             MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
     Sub update_grn_stock(doc_ref As String, branch_id As Integer, cmd As SqlClient.SqlCommand)
@@ -36,6 +37,7 @@ Module mdl_stock
 
         Catch ex As Exception
             MsgBox(ex.Message)
+            Throw
         End Try
 
     End Sub
