@@ -210,15 +210,17 @@ Module mymodule
     ''' </summary>
     Public Function load_mail_parameters() As M_Setting
         Dim m_set As New M_Setting
+        Dim cn As SqlClient.SqlConnection = Nothing
+        Dim cmd As SqlClient.SqlCommand = Nothing
         Try
 
-            Dim cn As SqlClient.SqlConnection = conn.Get_Connection
+            cn = conn.Get_Connection
             Dim sql_get_user = "select *," & _
               "(select top(1) company_master_en_name from sys_company_master) as name" & _
               " from sys_parameter_value where sys_parameter_id in (38,40,48) and branch_master_id=" & branch_master_id & ";"
 
 
-            Dim cmd As New SqlClient.SqlCommand(sql_get_user, cn)
+            cmd = New SqlClient.SqlCommand(sql_get_user, cn)
 
             Dim dt As New DataTable
             dt.Load(cmd.ExecuteReader())
@@ -259,6 +261,11 @@ Module mymodule
             Return m_set
 
         Catch ex As Exception
+            If cmd IsNot Nothing Then cmd.Dispose()
+            If cn IsNot Nothing Then
+                cn.Close()
+                cn.Dispose()
+            End If
             ' This is the module's own MsgBox. After it the function falls through and returns an
             ' empty M_Setting.
             MsgBox("cls_email.load_parameters : ... " & ex.Message, MsgBoxStyle.OkCancel)
@@ -586,7 +593,7 @@ Module mymodule
                            Optional ByVal icon As MessageBoxIcon = MessageBoxIcon.None) As DialogResult
 
 
-        Dim frm As New frmmessage
+        Using frm As New frmmessage
         frm.Buttons = Buttons
         If TypeOf Prompt Is Exception Then
             frm.LinkLabel1.Text = GetExceptionInfo(CType(Prompt, Exception))
@@ -594,12 +601,13 @@ Module mymodule
             frm.LinkLabel1.Text = Prompt.ToString
         End If
         Return frm.ShowDialog
+        End Using
     End Function
 
     ''' <summary>
     ''' Cash rounding to steps of 0.005 on the third decimal. Without state the last digit drops:
     ''' 1-4 become 0 and 5-9 become 5, so 1.237 gives 1.235 and 1.234 gives 1.230. With state, 1-2
-    ''' go to 0, 3-6 go to 5 and 8-9 carry to the next hundredth, so 1.232 gives 1.230, 1.234 gives
+    ''' go to 0, 3-7 go to 5 and 8-9 carry to the next hundredth, so 1.232 gives 1.230, 1.234 gives
     ''' 1.235 and 1.238 gives 1.240.
     ''' </summary>
     Public Function Round(ByVal No As String, Optional state As Boolean = False) As Decimal
@@ -633,7 +641,7 @@ Module mymodule
                         nn = nn.Substring(0, nn.Length - 1) & 0
 
 
-                    ElseIf n Mod 10 < 7 And n Mod 10 >= 3 Then
+                    ElseIf n Mod 10 <= 7 And n Mod 10 >= 3 Then
                         nn = nn.Substring(0, nn.Length - 1) & 5
 
                     ElseIf n Mod 10 <= 9 And n Mod 10 > 7 Then
@@ -742,7 +750,7 @@ Module mymodule
                     Dim frm_a As New frm_qty
                     frm_a.TextBox1.Text = src_rows(0)("qty")
                     If frm_a.ShowDialog = DialogResult.OK Then
-                        qty = CDec(frm_a.TextBox1.Text)
+                        qty = Math.Min(CDec(frm_a.TextBox1.Text), CDec(row_main("qty")))
                     Else
                         Exit Sub
                     End If
@@ -782,7 +790,7 @@ Module mymodule
                     Dim frm_a As New frm_qty
                     frm_a.TextBox1.Text = src_rows(0)("qty")
                     If frm_a.ShowDialog = DialogResult.OK Then
-                        qty = CDec(frm_a.TextBox1.Text)
+                        qty = Math.Min(CDec(frm_a.TextBox1.Text), CDec(row_main("qty")))
                     Else
                         Exit Sub
                     End If
@@ -809,13 +817,14 @@ Module mymodule
             ' the original qty. Continuing the example, 3 - 2 leaves qty 1 at net_price 3.000.
             Dim new_qty As Decimal = row_main("qty") - qty
             If new_qty <> 0 Then
-                ' A prompted quantity larger than the line's qty makes this negative, and the sign
-                ' is dropped.
+                ' The prompted quantity is capped at the line's qty, so this is not negative
+                ' here.
                 If new_qty < 0 Then
                     new_qty *= -1
                 End If
                 Dim nnet As Decimal = Format(CDec((row_main("net_price") / row_main("qty")) * new_qty), currency_format)
                 row_main("net_price") = nnet
+                row_main("vat_amt") = Format(CDec((row_main("vat_amt") / row_main("qty")) * new_qty), currency_format)
                 row_main("qty") = new_qty
 
                 For Each row In src_rows_modifiers
@@ -856,6 +865,7 @@ Module mymodule
     ''' </summary>
     Sub update_sys_call_history_master(ByVal phone_no As String, ByVal customer_id As String, ByVal call_status As String, ByVal extension As String, ByVal emp_id As String)
         Dim cn As Data.SqlClient.SqlConnection = conn.Get_Connection
+        Try
         ' DoEvents lets other UI events run before the insert.
         Application.DoEvents()
         Dim sql_insert As String = "insert into sys_call_history_master ( phone_no," & _
@@ -871,9 +881,11 @@ Module mymodule
         cmd.Parameters.AddWithValue("@emp_id", emp_id)
         cmd.ExecuteNonQuery()
         Data.SqlClient.SqlConnection.ClearAllPools()
+        cmd.Dispose()
+        Finally
         cn.Close()
         cn.Dispose()
-        cmd.Dispose()
+        End Try
     End Sub
     ''' <summary>
     ''' Quotes are stripped so the name can't end the quoted argument. Shell doesn't wait for the
