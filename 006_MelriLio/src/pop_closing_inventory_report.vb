@@ -36,6 +36,7 @@ Public Class pop_closing_inventory_report
             End If
 
         End If
+        fnd_item.Dispose()
     End Sub
 
     Private Sub btn_preview_report_Click(sender As Object, e As EventArgs) Handles btn_preview_report.Click
@@ -123,5 +124,6 @@ Public Class pop_closing_inventory_report
                 Next
             End If
         End If
+        fnd_item.Dispose()
     End Sub
 End Class
