@@ -38,8 +38,8 @@ Public Class pop_lpo_report
             Dim frm As New frm_rpt_view
             report.SetDataSource(ds)
             frm.CrystalReportViewer1.ReportSource = report
-            report.SetParameterValue("fromdate", Now.ToString())
-            report.SetParameterValue("todate", Now.ToString())
+            report.SetParameterValue("fromdate", dt_from.Value.ToString())
+            report.SetParameterValue("todate", dt_to.Value.ToString())
             report.SetParameterValue("seecost", 0)
             frm.Show()
 
