@@ -92,8 +92,9 @@ FROM     pos_job_order_master INNER JOIN
             ' The dates go in as text and SQL Server's convert parses them, so date_frmt must be a
             ' format the server can read. BETWEEN includes both ends.
             sql_text = sql_text & " where pos_job_order_payment.sales_date between convert(datetime,@fromdate) and convert(datetime,@todate) "
-            ' A branch value of 0 leaves out the drawer branch filter, so every branch in the date
-            ' range is included.
+            sql_text = sql_text & " and sys_branch_master.company_master_id = @company_master_id "
+            ' A branch value of 0 leaves out the drawer branch filter, so every branch of the
+            ' selected company in the date range is included.
             If cmb_branch_master.SelectedValue <> 0 Then
                 sql_text = sql_text & " and pos_job_order_payment.drawer_branch_master_id  = @branch_master_id"
             End If
