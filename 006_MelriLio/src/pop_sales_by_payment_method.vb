@@ -88,9 +88,11 @@ FROM     sys_branch_master INNER JOIN
             ' includes both ends.
             sql += " where pos_job_order_payment.sales_date between convert(datetime,@fromdate) and convert(datetime,@todate) "
             ' Branch id 0 is the "All Branches" row, so the branch filter is left out and every
-            ' branch is included.
+            ' branch of the selected company is included.
             If cmb_branch_master.SelectedValue <> 0 Then
                 sql += " and pos_job_order_payment.drawer_branch_master_id  = @branch_master_id"
+            Else
+                sql += " and sys_branch_master.company_master_id = @company_master_id"
             End If
             sql += " order by  pos_job_order_payment.job_order_id "
             Dim cmd As New SqlClient.SqlCommand(sql, Connect)
