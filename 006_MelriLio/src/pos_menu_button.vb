@@ -124,8 +124,7 @@ Public Class pos_menu_button
                 Case Is > Total_Page() 'next page
                     value = 0
             End Select
-            ' The field must be stored before Load_Page runs, because Load_Page builds its row
-            ' filter from Page_No, not from its own parameter.
+            ' Load_Page stores its page argument in the field and builds its row filter from it.
             pgno = value
 
             Load_Page(value)
@@ -141,7 +140,7 @@ Public Class pos_menu_button
     ''' </summary>
     Public Function Total_Page() As Integer
         If Not IsNothing(dtItems) Then
-            Return dtItems.Tables(0).Rows.Count \ Item_Count_Per_Page
+            Return (dtItems.Tables(0).Rows.Count - 1) \ Item_Count_Per_Page
         Else
             Return 0
         End If
@@ -200,6 +199,7 @@ Public Class pos_menu_button
     ''' </summary>
     Public Sub Load_Page(ByVal pgno As Integer)
         Try
+            Me.pgno = pgno
             SelectedCell = Nothing
             FocusedCell = Nothing
             If Me.Height > 0 AndAlso Me.Width > 0 Then
@@ -295,6 +295,7 @@ Public Class pos_menu_button
                 string_format.LineAlignment = StringAlignment.Center
 
                 bit = New Bitmap(Width, Height)
+                Dim g As Graphics = Graphics.FromImage(bit)
                 Dim menu_design As cl_menu_design
                 For i = 0 To Item_Count_Per_Page - 1
                     menu_design = Items(i).Menu_Design
@@ -302,61 +303,68 @@ Public Class pos_menu_button
                     Dim bsh As New SolidBrush(Color.White)
                     Dim rec As Rectangle = Items(i).Rec
                     If Not IsNothing(Items(i).Item_Data) Then
-                        Dim fq As Font
+                        Dim fq As Font = Nothing
+                        Dim tb As SolidBrush = Nothing
 
                         Select Case Browse_Mode
                             Case Browsmode.Groups
                                 bsh = New SolidBrush(menu_design.GroupBackColor)
-                                Graphics.FromImage(bit).FillRectangle(bsh, rec)
-                                Graphics.FromImage(bit).DrawRectangle(Pens.Gray, rec)
+                                g.FillRectangle(bsh, rec)
+                                g.DrawRectangle(Pens.Gray, rec)
                                 fq = New Font(menu_design.GroupFontName, menu_design.GroupFontSize, menu_design.GroupFontStyle)
                                 ' The resource image is drawn over the fill before the text, so
                                 ' the label stays on top.
-                                Graphics.FromImage(bit).DrawImage(My.Resources.Resources.buttoneff75x60, rec)
-                                Graphics.FromImage(bit).DrawString(Items(i).Value, fq, New SolidBrush(menu_design.GroupFontColor), New Rectangle(rec.X + 2, rec.Y + 2, rec.Width - 4, rec.Height - 4), string_format)
+                                g.DrawImage(My.Resources.Resources.buttoneff75x60, rec)
+                                tb = New SolidBrush(menu_design.GroupFontColor)
+                                g.DrawString(Items(i).Value, fq, tb, New Rectangle(rec.X + 2, rec.Y + 2, rec.Width - 4, rec.Height - 4), string_format)
 
                             Case Browsmode.Items
                                 If Not IsNothing(Items(i).Item_Data) Then
                                     fq = New Font(menu_design.ItemFontName, menu_design.ItemFontSize, menu_design.ItemsFontStyle)
+                                    tb = New SolidBrush(menu_design.ItemFontColor)
                                     bsh = New SolidBrush(menu_design.ItemBackColor)
-                                    Graphics.FromImage(bit).FillRectangle(bsh, rec)
-                                    Graphics.FromImage(bit).DrawRectangle(Pens.Gray, rec)
+                                    g.FillRectangle(bsh, rec)
+                                    g.DrawRectangle(Pens.Gray, rec)
                                     If Not IsDBNull(Items(i).Item_Data("img")) Then
                                         Dim imgb() As Byte = Items(i).Item_Data("img")
                                         If imgb.Length > 0 Then
                                             Dim strm As New MemoryStream(imgb, True)
                                             strm.Write(CType(imgb, Byte()), 0, imgb.Length())
+                                            If Not IsNothing(Items(i).Item_Image) Then Items(i).Item_Image.Dispose()
                                             Items(i).Item_Image = New Bitmap(strm)
                                             ' The picture takes the top 60% of the cell. For
                                             ' example, a 100 px tall cell gives a 60 px tall
                                             ' picture.
-                                            Graphics.FromImage(bit).DrawImage(Items(i).Item_Image, New Rectangle(rec.X + 2, rec.Y + 2, rec.Width, rec.Height * 0.6))
+                                            g.DrawImage(Items(i).Item_Image, New Rectangle(rec.X + 2, rec.Y + 2, rec.Width, rec.Height * 0.6))
                                             ' The label goes to the bottom so it sits under the
                                             ' picture.
                                             string_format.LineAlignment = StringAlignment.Far
                                         End If
                                         imgb = Nothing
-                                        Graphics.FromImage(bit).DrawString(Items(i).Value, fq, New SolidBrush(menu_design.ItemFontColor), New Rectangle(rec.X + 2, rec.Y + 2, rec.Width - 4, rec.Height - 4), string_format)
+                                        g.DrawString(Items(i).Value, fq, tb, New Rectangle(rec.X + 2, rec.Y + 2, rec.Width - 4, rec.Height - 4), string_format)
                                     Else
                                         string_format.LineAlignment = StringAlignment.Center
-                                        Graphics.FromImage(bit).DrawString(Items(i).Value, fq, New SolidBrush(menu_design.ItemFontColor), New Rectangle(rec.X + 2, rec.Y + 2, rec.Width - 4, rec.Height - 4), string_format)
+                                        g.DrawString(Items(i).Value, fq, tb, New Rectangle(rec.X + 2, rec.Y + 2, rec.Width - 4, rec.Height - 4), string_format)
                                     End If
 
                                 End If
 
 
                         End Select
+                        If Not IsNothing(tb) Then tb.Dispose()
+                        If Not IsNothing(fq) Then fq.Dispose()
 
                     Else
 
                         bsh = New SolidBrush(Color.White)
-                        Graphics.FromImage(bit).FillRectangle(bsh, rec)
-                        Graphics.FromImage(bit).DrawRectangle(Pens.Gray, rec)
-                        Graphics.FromImage(bit).DrawString("", Font, Brushes.Black, rec, string_format)
+                        g.FillRectangle(bsh, rec)
+                        g.DrawRectangle(Pens.Gray, rec)
+                        g.DrawString("", Font, Brushes.Black, rec, string_format)
 
                     End If
                     bsh.Dispose()
                 Next
+                g.Dispose()
 
             End If
             Refresh()
@@ -484,11 +492,13 @@ Public Class pos_menu_button
     Public Sub ResetControl()
         Init_Items()
         FocusedCell = Nothing
-        Load_Page(0)
-        If Not IsNothing(SelectedCell) Then
+        Dim prevCell As Item = SelectedCell
+        ' The page shown stays, so a resize keeps the page and its selected cell.
+        Load_Page(Page_No)
+        If Not IsNothing(prevCell) Then
             ' Init_Items replaced the list, so the selection is matched again by position to an
             ' Item in the new list.
-            SelectedCell = Items.Find(Function(m) m.Column_Index = SelectedCell.Column_Index AndAlso m.Row_Index = SelectedCell.Row_Index)
+            SelectedCell = Items.Find(Function(m) m.Column_Index = prevCell.Column_Index AndAlso m.Row_Index = prevCell.Row_Index)
         End If
         Refresh()
     End Sub
