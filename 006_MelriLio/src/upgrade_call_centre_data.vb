@@ -54,8 +54,8 @@ Public Class upgrade_call_centre_data
     Dim myTrans As SqlClient.SqlTransaction
 
     ''' <summary>
-    ''' Copies all eleven loaded tables into the new tables, one stored procedure call per row. No
-    ''' return value is ever set, so callers get Nothing.
+    ''' Copies all eleven loaded tables into the new tables, one stored procedure call per row.
+    ''' Returns True after the commit and False when a step or the commit fails.
     ''' </summary>
     Function update_call_centre_data()
 
@@ -89,6 +89,7 @@ Public Class upgrade_call_centre_data
             ' Empties every SqlClient connection pool in the process, so later connections are
             ' opened fresh rather than reused.
             SqlClient.SqlConnection.ClearAllPools()
+            Return True
         Catch ex As Exception
             Try
                 myTrans.Dispose()
@@ -97,6 +98,7 @@ Public Class upgrade_call_centre_data
                 Dim _Connection As SqlClient.SqlConnection = myTrans.Connection
                 MsgBox(ex2)
             End Try
+            Return False
         Finally
             myTrans.Dispose()
         End Try
@@ -127,6 +129,7 @@ Public Class upgrade_call_centre_data
         Catch ex As Exception
             myTrans.Rollback()
             MsgBox(ex)
+            Throw
         End Try
     End Sub
     Private Sub update_inv_specifications_master(ByVal cmd As SqlClient.SqlCommand)
@@ -147,6 +150,7 @@ Public Class upgrade_call_centre_data
         Catch ex As Exception
             myTrans.Rollback()
             MsgBox(ex)
+            Throw
         End Try
     End Sub
     Private Sub update_inv_item_master(ByVal cmd As SqlClient.SqlCommand)
@@ -168,6 +172,7 @@ Public Class upgrade_call_centre_data
         Catch ex As Exception
             myTrans.Rollback()
             MsgBox(ex)
+            Throw
         End Try
     End Sub
 
@@ -187,6 +192,7 @@ Public Class upgrade_call_centre_data
         Catch ex As Exception
             myTrans.Rollback()
             MsgBox(ex)
+            Throw
         End Try
     End Sub
 
@@ -211,6 +217,7 @@ Public Class upgrade_call_centre_data
         Catch ex As Exception
             myTrans.Rollback()
             MsgBox(ex)
+            Throw
         End Try
     End Sub
 
@@ -231,6 +238,7 @@ Public Class upgrade_call_centre_data
         Catch ex As Exception
             myTrans.Rollback()
             MsgBox(ex)
+            Throw
         End Try
     End Sub
     ''' <summary>
@@ -260,6 +268,7 @@ Public Class upgrade_call_centre_data
         Catch ex As Exception
             myTrans.Rollback()
             MsgBox(ex)
+            Throw
         End Try
     End Sub
     Private Sub update_sys_branch_master(ByVal cmd As SqlClient.SqlCommand)
@@ -283,6 +292,7 @@ Public Class upgrade_call_centre_data
         Catch ex As Exception
             myTrans.Rollback()
             MsgBox(ex)
+            Throw
         End Try
     End Sub
 
@@ -316,6 +326,7 @@ Public Class upgrade_call_centre_data
         Catch ex As Exception
             myTrans.Rollback()
             MsgBox(ex)
+            Throw
         End Try
     End Sub
 
@@ -355,6 +366,7 @@ Public Class upgrade_call_centre_data
         Catch ex As Exception
             myTrans.Rollback()
             MsgBox(ex)
+            Throw
         End Try
     End Sub
 
@@ -384,6 +396,7 @@ Public Class upgrade_call_centre_data
         Catch ex As Exception
             myTrans.Rollback()
             MsgBox(ex)
+            Throw
         End Try
     End Sub
 
