@@ -215,7 +215,7 @@ Public Class usr_bill
                 Exit Sub
             End If
             If dst_bill.Tables.Count > 0 Then
-                If dst_bill.Tables("order").Rows.Count > 0 Then
+                If dst_bill.Tables("order").Rows.Count > 0 AndAlso dst_bill.Tables("tran").Rows.Count > 0 Then
                     If dst_bill.Tables.Count > 0 Then
 
                         ' Make the price of return lines negative
