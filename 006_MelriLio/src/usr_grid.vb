@@ -129,7 +129,7 @@ Public Class usr_grid
     Public Sub Collaps()
         ' This only runs when the selected row has an appointment code and is not flagged as
         ' expanded.
-        If Not IsNothing(dst_rows) AndAlso Not IsDBNull(Selected_Item.dr("appoint_code")) AndAlso mymodule.IsNull(Selected_Item.dr("@@expand"), False) = False Then
+        If Not IsNothing(dst_rows) AndAlso Not IsNothing(Selected_Item.dr) AndAlso Not IsDBNull(Selected_Item.dr("appoint_code")) AndAlso mymodule.IsNull(Selected_Item.dr("@@expand"), False) = False Then
 
             Dim q As String = Selected_Item.dr("appoint_code")
             Dim _time As Date = Selected_Item.dr("time")
@@ -166,6 +166,7 @@ Public Class usr_grid
                 Next
                 ' The rebuild uses source order with no sort, so the inserted item rows stay right
                 ' below their appointment.
+                v_scroll_Max = Item_Count
                 Update_Binding_Source(Nothing)
                 init_rows()
             End If
@@ -189,8 +190,7 @@ Public Class usr_grid
         End If
 
         If v_scroll_value < 0 Then
-            v_scroll_value = v_scroll_value_step
-            Exit Sub
+            v_scroll_value = 0
         End If
         ' The last window starts at v_scroll_Max - Item_Per_Page, with a floor of 0. With 50 rows
         ' (max 49) and 10 per page, the top clamps to 39.
@@ -284,9 +284,11 @@ Public Class usr_grid
         If IsNothing(rows_ground_pth) Then Exit Sub
         If Not IsNothing(dt) Then
             If dt.Rows.Count = 0 Then
+                If Not IsNothing(row_img) Then row_img.Dispose()
                 row_img = New Bitmap(CInt(rows_ground_pth.GetBounds().Width + 2), CInt(rows_ground_pth.GetBounds().Height + 2))
                 Dim g As Graphics = Graphics.FromImage((row_img))
                 g.Clear(Color.White)
+                g.Dispose()
 
 
                 Exit Sub
@@ -296,6 +298,7 @@ Public Class usr_grid
 
             ' The bitmap is sized to the path bounds plus 2, so the outline on the right and
             ' bottom edges fits.
+            If Not IsNothing(row_img) Then row_img.Dispose()
             row_img = New Bitmap(CInt(rows_ground_pth.GetBounds().Width + 2), CInt(rows_ground_pth.GetBounds().Height + 2))
             Dim g2 As Graphics = Graphics.FromImage((row_img))
 
@@ -317,7 +320,9 @@ Public Class usr_grid
                           New Point(CInt(row_height / 2), row_height),
                           Color.SlateBlue,
                           Color.DarkGray)
-                g2.DrawPath(New Pen(linGrBrush, 2), Hovered_Item.ground_pth)
+                Using hovPen As New Pen(linGrBrush, 2)
+                    g2.DrawPath(hovPen, Hovered_Item.ground_pth)
+                End Using
                 linGrBrush.Dispose()
             End If
             If Not IsNothing(Selected_Item.ground_pth) Then
@@ -338,6 +343,7 @@ Public Class usr_grid
     End Sub
     Public Sub Draw_Columns()
         If IsNothing(Column_Header_gpth) OrElse Column_Header_height <= 0 Then Exit Sub
+        If Not IsNothing(col_img) Then col_img.Dispose()
         col_img = New Bitmap(CInt(Column_Header_gpth.GetBounds().Width + 2), CInt(Column_Header_gpth.GetBounds().Height + 2))
         Dim g As Graphics = Graphics.FromImage((col_img))
         g.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
@@ -361,9 +367,12 @@ Public Class usr_grid
                      Color.Red,
                        Color.Yellow)
 
-            g.DrawPath(New Pen(linGrBrush2, 1), Selected_Column("ground_pth"))
+            Using selPen As New Pen(linGrBrush2, 1)
+                g.DrawPath(selPen, Selected_Column("ground_pth"))
+            End Using
             linGrBrush2.Dispose()
         End If
+        g.Dispose()
 
 
     End Sub
