@@ -8,7 +8,7 @@ Public Class frm_add_database
         Try
             ' The connection targets master so that databases can be listed before one is chosen.
             Dim str As String = "Data Source=" & Me.cmbServer.Text & ";Initial Catalog=master;Password=" & Me.txt_password.Text & ";User Id=" & Me.txt_user_id.Text & ";"
-            Dim cnDetails As New SqlConnection
+            Using cnDetails As New SqlConnection
             cnDetails.ConnectionString = str
             If cnDetails.State = ConnectionState.Open Or cnDetails.State = ConnectionState.Connecting Then
             Else
@@ -30,6 +30,7 @@ Public Class frm_add_database
                     End If
                 Next
             End If
+            End Using
 
         Catch ex As Exception
             code.Log.Message(ex.Message, EventLogEntryType.Error)
@@ -168,7 +169,7 @@ Public Class frm_add_database
             If Me.cmb_database.Items.Count > 0 Then
                 Dim DatabaseName As String = Me.cmb_database.Text
                 Dim str As String = "Data Source=" & Me.cmbServer.Text & ";Initial Catalog=" & DatabaseName & ";Password=" & Me.txt_password.Text & ";User Id=" & Me.txt_user_id.Text & ";"
-                Dim cnDetails As New SqlConnection
+                Using cnDetails As New SqlConnection
                 cnDetails.ConnectionString = str
                 If cnDetails.State = ConnectionState.Open Or cnDetails.State = ConnectionState.Connecting Then
                 Else
@@ -193,6 +194,7 @@ Public Class frm_add_database
                         Return Path
                     End If
                 End If
+                End Using
             End If
             Return Nothing
         Catch ex As Exception
