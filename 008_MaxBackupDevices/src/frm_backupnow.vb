@@ -13,7 +13,7 @@ Public Class frm_backupnow
     Public Sub load_Database()
         Try
             Dim str_connection = "Data Source=" & cmbServer.Text & ";Initial Catalog=master;Password=" & txt_password.Text & ";User Id=" & txt_user_id.Text & ";"
-            Dim _SqlConnection As New SqlConnection
+            Using _SqlConnection As New SqlConnection
             Dim _SqlCommand As SqlCommand
             _SqlConnection.ConnectionString = str_connection
             If _SqlConnection.State <> ConnectionState.Open And _SqlConnection.State <> ConnectionState.Connecting Then
@@ -32,6 +32,7 @@ Public Class frm_backupnow
                     End If
                 Next
             End If
+            End Using
         Catch ex As Exception
             Log.Message(ex.Message, EventLogEntryType.Error)
             MsgBox(ex.Message)
@@ -122,10 +123,10 @@ Public Class frm_backupnow
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         Try
             If Check() Then
-                ' This folder check runs on this machine even in server mode, where the path came
-                ' from the server's data file location.
-                If System.IO.Directory.Exists(txt_path.Text) Then
-                    Dim _SqlConnection As New SqlConnection("Data Source=" & cmbServer.Text & ";Initial Catalog=" & cmb_database.Text & ";Password=" & txt_password.Text & ";User Id=" & txt_user_id.Text & ";")
+                ' This folder check runs on this machine, so server mode, where the server picks
+                ' its own backup folder, skips it.
+                If rd_server.Checked OrElse System.IO.Directory.Exists(txt_path.Text) Then
+                    Using _SqlConnection As New SqlConnection("Data Source=" & cmbServer.Text & ";Initial Catalog=" & cmb_database.Text & ";Password=" & txt_password.Text & ";User Id=" & txt_user_id.Text & ";")
                     If _SqlConnection.State <> ConnectionState.Open Then
                         _SqlConnection.Open()
                         Dim str_command As String
@@ -145,6 +146,7 @@ Public Class frm_backupnow
                         MsgBox("Finished Backup Process ")
                         GC.Collect()
                     End If
+                    End Using
                 Else
                     MsgBox("does not exist backup directory,please check directory path !")
                 End If
@@ -167,7 +169,7 @@ Public Class frm_backupnow
             If cmb_database.Items.Count > 0 Then
                 Dim currentdb = cmb_database.Text
                 Dim str_connection = "Data Source=" & cmbServer.Text & ";Initial Catalog=" & currentdb & ";Password=" & txt_password.Text & ";User Id=" & txt_user_id.Text & ";"
-                Dim _SqlConnection As New SqlConnection
+                Using _SqlConnection As New SqlConnection
                 _SqlConnection.ConnectionString = str_connection
                 If _SqlConnection.State <> ConnectionState.Open And _SqlConnection.State <> ConnectionState.Connecting Then
                     _SqlConnection.Open()
@@ -190,6 +192,7 @@ Public Class frm_backupnow
                         Return path
                     End If
                 End If
+                End Using
             End If
             Return Nothing
         Catch ex As Exception
