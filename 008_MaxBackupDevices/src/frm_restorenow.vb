@@ -5,8 +5,8 @@ Public Class frm_restorenow
   Public Sub load_Database()
     Try
       cmb_database.Items.Clear()
-      Dim connstr As String = "Data Source=" & cmbServer.Text & ";Initial Catalog=master;Password=" & txt_password.Text & ";User Id=" & txt_user_id.Text & ";"
-      Dim cn As New SqlClient.SqlConnection
+      Dim connstr As String = (New SqlConnectionStringBuilder With {.DataSource = cmbServer.Text, .InitialCatalog = "master", .Password = txt_password.Text, .UserID = txt_user_id.Text}).ConnectionString
+      Using cn As New SqlClient.SqlConnection
       cn.ConnectionString = connstr
       If cn.State <> ConnectionState.Open And cn.State <> ConnectionState.Connecting Then
         cn.Open()
@@ -23,6 +23,7 @@ Public Class frm_restorenow
       For Each DRow As DataRow In ds.Tables(0).Rows
         cmb_database.Items.Add(DRow("name"))
       Next
+      End Using
     Catch ex As Exception
       code.Log.Message(ex.Message, EventLogEntryType.Error)
       MsgBox(ex.Message)
@@ -91,7 +92,7 @@ Public Class frm_restorenow
   ''' </summary>
   Public Function Check() As Boolean
     Try
-      Dim connstr As String = "Data Source=" & cmbServer.Text & ";Initial Catalog=master;Password=" & txt_password.Text & ";User Id=" & txt_user_id.Text & ";"
+      Dim connstr As String = (New SqlConnectionStringBuilder With {.DataSource = cmbServer.Text, .InitialCatalog = "master", .Password = txt_password.Text, .UserID = txt_user_id.Text}).ConnectionString
       Dim cn As New SqlClient.SqlConnection
       cn.ConnectionString = connstr
       If cn.State <> ConnectionState.Open And cn.State <> ConnectionState.Connecting Then
@@ -131,7 +132,7 @@ Public Class frm_restorenow
   Private Sub Button3_Click(sender As System.Object, e As System.EventArgs) Handles Button3.Click
     Try
       If Check() Then
-        Dim cn As New SqlClient.SqlConnection("Data Source=" & cmbServer.Text & ";Initial Catalog=master;Password=" & txt_password.Text & ";User Id=" & txt_user_id.Text & ";")
+        Using cn As New SqlClient.SqlConnection((New SqlConnectionStringBuilder With {.DataSource = cmbServer.Text, .InitialCatalog = "master", .Password = txt_password.Text, .UserID = txt_user_id.Text}).ConnectionString)
         If cn.State <> ConnectionState.Open Then
           cn.Open()
           Dim SQL_File_Location As String = Get_Sql_File_Location(cn)
@@ -183,6 +184,7 @@ Public Class frm_restorenow
           ' This returns the database to normal multi-user access after the restore.
           s_sql_backup = s_sql_backup & "ALTER DATABASE " & db_quoted & "  SET MULTI_USER; "
           cmd = New SqlCommand(s_sql_backup, cn)
+          cmd.CommandTimeout = 0
           cmd.Parameters.AddWithValue("@db_name", cmb_database.Text)
           cmd.Parameters.AddWithValue("@path", txt_path.Text)
           cmd.Parameters.AddWithValue("@data_logical", If(DataLogicalName, ""))
@@ -196,6 +198,7 @@ Public Class frm_restorenow
           GC.Collect()
 
         End If
+        End Using
       End If
     Catch ex As Exception
       code.Log.Message(ex.Message, EventLogEntryType.Error)
@@ -212,8 +215,8 @@ Public Class frm_restorenow
     Try
       If cmb_database.Items.Count > 0 Then
         Dim db_name As String = cmb_database.Text
-        Dim connstr As String = "Data Source=" & cmbServer.Text & ";Initial Catalog=" & db_name & ";Password=" & txt_password.Text & ";User Id=" & txt_user_id.Text & ";"
-        Dim cn As New SqlClient.SqlConnection
+        Dim connstr As String = (New SqlConnectionStringBuilder With {.DataSource = cmbServer.Text, .InitialCatalog = db_name, .Password = txt_password.Text, .UserID = txt_user_id.Text}).ConnectionString
+        Using cn As New SqlClient.SqlConnection
         cn.ConnectionString = connstr
         If cn.State <> ConnectionState.Open And cn.State <> ConnectionState.Connecting Then
           cn.Open()
@@ -234,6 +237,7 @@ Public Class frm_restorenow
 
           End If
         End If
+        End Using
       End If
 
 
