@@ -14,7 +14,7 @@ Module code
         Public wProcessorLevel As Integer
         Public wProcessorRevision As Integer
     End Structure
-    Private Declare Sub GetNativeSystemInfo Lib "kernel32" (ByVal lpSystemInfo As SYSTEM_INFO)
+    Private Declare Sub GetNativeSystemInfo Lib "kernel32" (ByRef lpSystemInfo As SYSTEM_INFO)
     Const PROCESSOR_ARCHITECTURE_AMD64 As Long = 9
     Const PROCESSOR_ARCHITECTURE_IA64 As Long = 6
     Const PROCESSOR_ARCHITECTURE_INTEL As Long = 0
@@ -74,7 +74,12 @@ Err_Handler:
     Public Function Is_OS_64Bit() As Boolean
         Dim regKey As Microsoft.Win32.RegistryKey
         regKey = My.Computer.Registry.LocalMachine.OpenSubKey("Hardware\Description\System\CentralProcessor\0")
-        Dim ident As String = regKey.GetValue("Identifier").ToString()
+        Dim ident As String
+        Try
+            ident = regKey.GetValue("Identifier").ToString()
+        Finally
+            If regKey IsNot Nothing Then regKey.Close()
+        End Try
         If ident.Contains("64") Then
             Return True
         Else
