@@ -395,6 +395,8 @@ Public Class frm_create_files
 
                     ProgressBar1.Value += 1
                     System.Windows.Forms.Application.DoEvents()
+                Catch ex As IOException
+                    Throw
                 Catch ex As Exception
                 End Try
             End While
@@ -478,6 +480,7 @@ Public Class frm_create_files
                             sc.Start()
                         Case ServiceProcess.ServiceControllerStatus.Running
                             sc.Stop()
+                            sc.WaitForStatus(ServiceProcess.ServiceControllerStatus.Stopped, TimeSpan.FromSeconds(30))
                         Case ServiceProcess.ServiceControllerStatus.Paused
                             sc.Continue()
 
@@ -502,9 +505,10 @@ Public Class frm_create_files
         Dim ms As New MemoryStream()
         Dim total As Integer = CInt(inputStream.Length)
 
-        While inputStream.Read(bytes, 0, bytes.Length) > 0
-            ms.Write(bytes, 0, total)
-            total -= 1
+        Dim count As Integer = inputStream.Read(bytes, 0, bytes.Length)
+        While count > 0
+            ms.Write(bytes, 0, count)
+            count = inputStream.Read(bytes, 0, bytes.Length)
         End While
         ms.Flush()
         Return ms
@@ -543,9 +547,10 @@ Public Class frm_create_files
             Dim SetupLocation As String = TextBox1.Text
 
             Dim regKey As Microsoft.Win32.RegistryKey
-            regKey = My.Computer.Registry.LocalMachine.OpenSubKey(
+            Dim uninstallKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey(
                         "Software\Microsoft\Windows\CurrentVersion\Uninstall",
-                         True).CreateSubKey(DisplayName)
+                         True)
+            regKey = uninstallKey.CreateSubKey(DisplayName)
             regKey.SetValue("DisplayName", DisplayName, Microsoft.Win32.RegistryValueKind.String)
             regKey.SetValue("DisplayVersion", DisplayVersion, Microsoft.Win32.RegistryValueKind.String)
             regKey.SetValue("DisplayIcon", DisplayIcon, Microsoft.Win32.RegistryValueKind.String)
@@ -554,6 +559,8 @@ Public Class frm_create_files
             regKey.SetValue("UninstallPath", UninstallString, Microsoft.Win32.RegistryValueKind.String)
             regKey.SetValue("InstallLocation", InstallPath, Microsoft.Win32.RegistryValueKind.String)
             regKey.SetValue("SetupLocation", SetupLocation, Microsoft.Win32.RegistryValueKind.String)
+            regKey.Close()
+            uninstallKey.Close()
         Catch ex As Exception
             MsgBox(ex.Message)
 
