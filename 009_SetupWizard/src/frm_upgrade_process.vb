@@ -45,7 +45,7 @@ Public Class frm_upgrade_process
     Public Function Test_Connection() As Boolean
         Try
             Dim Connect_Str As String
-            Connect_Str = "Data Source=" & cmbServer.Text & ";Initial Catalog=" & ComboBox2.Text & " ;Password=" & txt_password.Text & ";User Id=" & txt_user_id.Text & ";"
+            Connect_Str = (New SqlConnectionStringBuilder With {.DataSource = cmbServer.Text, .InitialCatalog = ComboBox2.Text, .Password = txt_password.Text, .UserID = txt_user_id.Text}).ConnectionString
             Dim st_con As New SqlClient.SqlConnection
             st_con.ConnectionString = Connect_Str
             ' A new connection starts Closed, so Open always runs here. A failed open throws and
@@ -65,7 +65,7 @@ Public Class frm_upgrade_process
         Try
             ' Only SqlException is caught. It is shown to the user and Nothing is returned, so
             ' callers must check for Nothing.
-            current_connection.ConnectionString = "Data Source=" & cmbServer.Text & ";Initial Catalog=" & ComboBox2.Text & " ;Password=" & txt_password.Text & ";User Id=" & txt_user_id.Text & ";"
+            current_connection.ConnectionString = (New SqlConnectionStringBuilder With {.DataSource = cmbServer.Text, .InitialCatalog = ComboBox2.Text, .Password = txt_password.Text, .UserID = txt_user_id.Text}).ConnectionString
             If current_connection.State <> ConnectionState.Open And current_connection.State <> ConnectionState.Connecting Then
                 current_connection.Open()
                 Return (current_connection)
@@ -81,7 +81,7 @@ Public Class frm_upgrade_process
     Private Sub btn_next_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_next.Click
         If Check_Value() = True Then
             If Test_Connection() = True Then
-                Dim frm As New frm_upgrade_wizard
+                Using frm As New frm_upgrade_wizard
                 frm.Old_Version = "30.1.18"
                 ' OK moves on by hiding this form. Any other result leaves it showing for another
                 ' attempt.
@@ -90,6 +90,7 @@ Public Class frm_upgrade_process
                 Else
                     Me.Show()
                 End If
+                End Using
             Else
                 MsgBox("Connection Faild")
             End If
