@@ -59,7 +59,10 @@ Public Class frmaddnewconnection
             'Set the member properties of the ComboBox.
             cmbServer.DataSource = dst_servers
             cmbServer.DisplayMember = "InstanceName"
-            cmbServer.SelectedValue = "InstanceName"
+            cmbServer.ValueMember = "InstanceName"
+            If cmbServer.Items.Count > 0 Then
+                currentinstance = cmbServer.SelectedValue.ToString
+            End If
         End If
     End Sub
 
@@ -85,8 +88,13 @@ Public Class frmaddnewconnection
         Try
 
             ' Uses cmbServer.Text, so a typed server name not in the list also works.
-            Dim connectionString As String = "Data Source=" & cmbServer.Text & ";Initial Catalog=master;Password=" & txt_password.Text & ";User Id=" & txt_user_id.Text & ";"
-            Dim myConnection As New SqlClient.SqlConnection(connectionString)
+            Dim csb As New SqlClient.SqlConnectionStringBuilder()
+            csb.DataSource = cmbServer.Text
+            csb.InitialCatalog = "master"
+            csb.Password = txt_password.Text
+            csb.UserID = txt_user_id.Text
+            Dim connectionString As String = csb.ConnectionString
+            Using myConnection As New SqlClient.SqlConnection(connectionString)
 
             If myConnection.State <> ConnectionState.Open Then
                 myConnection.Open()
@@ -104,6 +112,7 @@ Public Class frmaddnewconnection
                 ' SelectedValue is the numeric database_id, while Text holds the name.
                 ComboBox2.ValueMember = "database_id"
             End If
+            End Using
         Catch ex As System.Exception
             MsgBox(ex.Message)
         End Try
