@@ -12,7 +12,7 @@ Public Class frm_backupnow
     Dim defaultinstance As String = Environment.MachineName
     Public Sub load_Database()
         Try
-            Dim str_connection = "Data Source=" & cmbServer.Text & ";Initial Catalog=master;Password=" & txt_password.Text & ";User Id=" & txt_user_id.Text & ";"
+            Dim str_connection = (New SqlConnectionStringBuilder With {.DataSource = cmbServer.Text, .InitialCatalog = "master", .Password = txt_password.Text, .UserID = txt_user_id.Text}).ConnectionString
             Using _SqlConnection As New SqlConnection
             Dim _SqlCommand As SqlCommand
             _SqlConnection.ConnectionString = str_connection
@@ -105,7 +105,7 @@ Public Class frm_backupnow
     ''' </summary>
     Public Function Check() As Boolean
         Try
-            Dim str_connection = "Data Source=" & cmbServer.Text & ";Initial Catalog=" & cmb_database.Text & ";Password=" & txt_password.Text & ";User Id=" & txt_user_id.Text & ";"
+            Dim str_connection = (New SqlConnectionStringBuilder With {.DataSource = cmbServer.Text, .InitialCatalog = cmb_database.Text, .Password = txt_password.Text, .UserID = txt_user_id.Text}).ConnectionString
             Dim _SqlConnection As New SqlConnection
             _SqlConnection.ConnectionString = str_connection
             If _SqlConnection.State <> ConnectionState.Open And _SqlConnection.State <> ConnectionState.Connecting Then
@@ -126,7 +126,7 @@ Public Class frm_backupnow
                 ' This folder check runs on this machine, so server mode, where the server picks
                 ' its own backup folder, skips it.
                 If rd_server.Checked OrElse System.IO.Directory.Exists(txt_path.Text) Then
-                    Using _SqlConnection As New SqlConnection("Data Source=" & cmbServer.Text & ";Initial Catalog=" & cmb_database.Text & ";Password=" & txt_password.Text & ";User Id=" & txt_user_id.Text & ";")
+                    Using _SqlConnection As New SqlConnection((New SqlConnectionStringBuilder With {.DataSource = cmbServer.Text, .InitialCatalog = cmb_database.Text, .Password = txt_password.Text, .UserID = txt_user_id.Text}).ConnectionString)
                     If _SqlConnection.State <> ConnectionState.Open Then
                         _SqlConnection.Open()
                         Dim str_command As String
@@ -142,6 +142,7 @@ Public Class frm_backupnow
                         End If
 
                         Dim _SqlCommand As New SqlCommand(str_command, _SqlConnection)
+                        _SqlCommand.CommandTimeout = 0
                         _SqlCommand.ExecuteNonQuery()
                         MsgBox("Finished Backup Process ")
                         GC.Collect()
@@ -168,7 +169,7 @@ Public Class frm_backupnow
             ' Nothing and the path box is cleared.
             If cmb_database.Items.Count > 0 Then
                 Dim currentdb = cmb_database.Text
-                Dim str_connection = "Data Source=" & cmbServer.Text & ";Initial Catalog=" & currentdb & ";Password=" & txt_password.Text & ";User Id=" & txt_user_id.Text & ";"
+                Dim str_connection = (New SqlConnectionStringBuilder With {.DataSource = cmbServer.Text, .InitialCatalog = currentdb, .Password = txt_password.Text, .UserID = txt_user_id.Text}).ConnectionString
                 Using _SqlConnection As New SqlConnection
                 _SqlConnection.ConnectionString = str_connection
                 If _SqlConnection.State <> ConnectionState.Open And _SqlConnection.State <> ConnectionState.Connecting Then
