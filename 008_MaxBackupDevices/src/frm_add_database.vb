@@ -7,7 +7,7 @@ Public Class frm_add_database
     Public Sub load_Database()
         Try
             ' The connection targets master so that databases can be listed before one is chosen.
-            Dim str As String = "Data Source=" & Me.cmbServer.Text & ";Initial Catalog=master;Password=" & Me.txt_password.Text & ";User Id=" & Me.txt_user_id.Text & ";"
+            Dim str As String = (New SqlConnectionStringBuilder With {.DataSource = Me.cmbServer.Text, .InitialCatalog = "master", .Password = Me.txt_password.Text, .UserID = Me.txt_user_id.Text}).ConnectionString
             Using cnDetails As New SqlConnection
             cnDetails.ConnectionString = str
             If cnDetails.State = ConnectionState.Open Or cnDetails.State = ConnectionState.Connecting Then
@@ -127,7 +127,7 @@ Public Class frm_add_database
             ' Check opens a real connection to the chosen database. A bad login or a missing
             ' database throws and ends in the catch, so Check returns False and the dialog stays
             ' open.
-            Dim str As String = "Data Source=" & Me.cmbServer.Text & ";Initial Catalog=" & Me.cmb_database.Text & ";Password=" & Me.txt_password.Text & ";User Id=" & Me.txt_user_id.Text & ";"
+            Dim str As String = (New SqlConnectionStringBuilder With {.DataSource = Me.cmbServer.Text, .InitialCatalog = Me.cmb_database.Text, .Password = Me.txt_password.Text, .UserID = Me.txt_user_id.Text}).ConnectionString
             Dim cnDetails As New SqlConnection
             cnDetails.ConnectionString = str
             If cnDetails.State = ConnectionState.Open Or cnDetails.State = ConnectionState.Connecting Then
@@ -168,7 +168,7 @@ Public Class frm_add_database
             ' This returns Nothing until the database list has been loaded at least once.
             If Me.cmb_database.Items.Count > 0 Then
                 Dim DatabaseName As String = Me.cmb_database.Text
-                Dim str As String = "Data Source=" & Me.cmbServer.Text & ";Initial Catalog=" & DatabaseName & ";Password=" & Me.txt_password.Text & ";User Id=" & Me.txt_user_id.Text & ";"
+                Dim str As String = (New SqlConnectionStringBuilder With {.DataSource = Me.cmbServer.Text, .InitialCatalog = DatabaseName, .Password = Me.txt_password.Text, .UserID = Me.txt_user_id.Text}).ConnectionString
                 Using cnDetails As New SqlConnection
                 cnDetails.ConnectionString = str
                 If cnDetails.State = ConnectionState.Open Or cnDetails.State = ConnectionState.Connecting Then
