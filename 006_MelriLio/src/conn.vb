@@ -107,7 +107,7 @@ Module conn
         Dim cn As SqlConnection
         Try
             If Not IsNothing(con.servername) Then
-                cn = New SqlConnection("Data Source=" & con.servername & ";Initial Catalog=" & con.databasename & ";Password=" & con.password & ";User Id=" & con.userid & ";")
+                cn = New SqlConnection((New SqlConnectionStringBuilder With {.DataSource = con.servername, .InitialCatalog = con.databasename, .Password = con.password, .UserID = con.userid}).ConnectionString)
             Else
                 Return Nothing
             End If
