@@ -90,7 +90,7 @@ Public Class frm_initializing_data
     End Function
 
     Public Function getCOnnectionstring() As String
-        Return "Data Source=" & con.servername & ";Initial Catalog=" & con.databasename & ";Password=" & con.password & ";User Id=" & con.userid & ";"
+        Return (New SqlConnectionStringBuilder With {.DataSource = con.servername, .InitialCatalog = con.databasename, .Password = con.password, .UserID = con.userid}).ConnectionString
     End Function
 
     Private Sub btnBackup_Click(sender As Object, e As EventArgs) Handles btnBackup.Click
@@ -135,6 +135,7 @@ Public Class frm_initializing_data
             Using cmd As New SqlCommand(commandText, conn)
                 cmd.Parameters.AddWithValue("@DatabaseName", databaseName)
                 cmd.Parameters.AddWithValue("@BackupFilePath", backupFilePath)
+                cmd.CommandTimeout = 0
                 cmd.ExecuteNonQuery()
             End Using
 
