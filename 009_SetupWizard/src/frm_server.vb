@@ -470,7 +470,7 @@ Public Class frm_server
 
             cmbServer.DataSource = dst_servers
             cmbServer.DisplayMember = "InstanceName"
-            cmbServer.SelectedValue = "InstanceName"
+            cmbServer.ValueMember = "InstanceName"
             If IsNull(saved_instance, "") <> "" Then
                 cmbServer.Text = saved_instance
             End If
