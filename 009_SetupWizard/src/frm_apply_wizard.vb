@@ -86,7 +86,14 @@ Public Class frm_apply_wizard
 
             Dim cn_drop As SqlConnection = frmserver.connect(True)
             Dim cmd_drop As New SqlCommand("create database [" + Replace(frmserver.Selected_Database, "]", "]]") + "]", cn_drop)
-            cmd_drop.ExecuteNonQuery()
+            Try
+                cmd_drop.ExecuteNonQuery()
+            Catch
+                cmd_drop.Dispose()
+                cn_drop.Close()
+                cn_drop.Dispose()
+                Throw
+            End Try
             SqlConnection.ClearAllPools()
             cn_drop.Close()
             cn_drop.Dispose()
@@ -307,6 +314,11 @@ Public Class frm_apply_wizard
                     cn.Close()
                     cn.Dispose()
                     ProgressBar1.Value = 0
+                    If resercch_Data.Tables(0).Select("state='False' and file_type in ('Tables','Query','View','StoredProcedure','Function','TRIGGER')").Length > 0 Then
+                        RichTextBox1.AppendText(vbCrLf & "Database Created With Errors ...")
+                        btn_cancel.Enabled = True
+                        Exit Sub
+                    End If
                     RichTextBox1.AppendText(vbCrLf & "Database Created Successfully ...")
                     btn_next.Enabled = True
                     btn_cancel.Enabled = True
@@ -349,8 +361,8 @@ Public Class frm_apply_wizard
     End Sub
     Function Filter_Query(ByVal i As String) As String
 
-        i = i.Replace("USE [" + "ait2]", "USE [" + Replace(frmserver.Selected_Database, "]", "]]") + "]" + vbCrLf)
-        i = i.Replace("USE [" + "ait_erp]", "USE [" + Replace(frmserver.Selected_Database, "]", "]]") + "]" + vbCrLf)
+        i = i.Replace("USE [" + "ait2]", vbCrLf)
+        i = i.Replace("USE [" + "ait_erp]", vbCrLf)
 
 
         i = i.Replace(vbLf + "GO", vbCrLf)
