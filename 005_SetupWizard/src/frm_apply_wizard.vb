@@ -288,6 +288,11 @@ Public Class frm_apply_wizard
                 End Using
 
                 ProgressBar1.Value = 0
+                If Actived_Version.Tables(0).Select("state='False' and file_type in ('Tables','Query','View','StoredProcedure','Function','TRIGGER')").Length > 0 Then
+                    RichTextBox1.AppendText(vbNewLine & "Database Created With Errors ...")
+                    btn_cancel.Enabled = True
+                    Exit Sub
+                End If
                 RichTextBox1.AppendText(vbNewLine & "Database Created Successfully ...")
                 btn_next.Enabled = True
                 btn_cancel.Enabled = True
@@ -325,14 +330,15 @@ Public Class frm_apply_wizard
         Dispose()
     End Sub
     ''' <summary>
-    ''' Prepares a bundled script to run as one batch. USE points it at the selected database. A GO
+    ''' Prepares a bundled script to run as one batch. A USE line is dropped, as the connection
+    ''' already targets the selected database, so a CREATE after it still starts the batch. A GO
     ''' at the start of a line becomes a line break, because GO is a batch separator and not T-SQL.
     ''' The SET option lines are removed. For example, "CREATE TABLE t (a int)" &amp; vbLf &amp;
     ''' "GO" becomes "CREATE TABLE t (a int)" &amp; vbCrLf.
     ''' </summary>
     Public Function Filter_Query(i As String) As String
-        i = i.Replace("USE [ait2]", "USE [" & frmserver.Selected_Database.Replace("]", "]]") & "]" & vbCrLf)
-        i = i.Replace("USE [ait_erp]", "USE [" & frmserver.Selected_Database.Replace("]", "]]") & "]" & vbCrLf)
+        i = i.Replace("USE [ait2]", vbCrLf)
+        i = i.Replace("USE [ait_erp]", vbCrLf)
         i = i.Replace(vbLf & "GO", vbCrLf)
         i = i.Replace(vbLf & " GO", vbCrLf)
         i = i.Replace("SET ANSI_NULLS ON", "")
