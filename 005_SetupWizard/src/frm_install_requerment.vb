@@ -234,7 +234,7 @@ Public Class frm_install_requerment
             ' passes 100 after about 100 seconds, and ProgressChanged then holds the bar at 100.
             reportProgress.Invoke(counter)
 
-            If installerProcess.HasExited Then installerProcess.Close()
+            If installerProcess.HasExited Then Exit While
         End While
     End Sub
 
