@@ -86,7 +86,7 @@ Public Class frm_install_requerment
                     BackgroundWorker1.ReportProgress(counter)
 
                     If myProcess.HasExited Then
-                        myProcess.Close()
+                        Exit Do
                     End If
                 Loop
             End If
@@ -103,6 +103,7 @@ Public Class frm_install_requerment
 
                 ' At one tick per second, 900 is fifteen minutes.
                 max = 900
+                counter = 0
                 myProcess.StartInfo.FileName = requirementfilepath & "\" & "SQLEXPRWT_x86_ENU.exe"
 
 
@@ -133,7 +134,7 @@ Public Class frm_install_requerment
                     End If
                     BackgroundWorker1.ReportProgress(counter)
                     If myProcess.HasExited Then
-                        myProcess.Close()
+                        Exit Do
                     End If
                 Loop
 
@@ -162,7 +163,7 @@ Public Class frm_install_requerment
                     End If
                     BackgroundWorker1.ReportProgress(counter)
                     If myProcess.HasExited Then
-                        myProcess.Close()
+                        Exit Do
                     End If
                 Loop
             End If
@@ -189,7 +190,7 @@ Public Class frm_install_requerment
                     End If
                     BackgroundWorker1.ReportProgress(counter)
                     If myProcess.HasExited Then
-                        myProcess.Close()
+                        Exit Do
                     End If
                 Loop
             End If
@@ -207,9 +208,9 @@ Public Class frm_install_requerment
 
 
     Private Sub frm_install_requerment_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' The worker starts only when the reporting runtime or the database server was picked.
-        ' Otherwise the dialog closes at once with OK.
-        If Install_Crystal_report = True Or Install_Sqlserver2005 = True Then
+        ' The worker starts only when the reporting runtime, the database server or the report
+        ' viewer was picked. Otherwise the dialog closes at once with OK.
+        If Install_Crystal_report = True Or Install_Sqlserver2005 = True Or Install_Report_Viewer = True Then
                 BackgroundWorker1.RunWorkerAsync()
         Else
                 Me.DialogResult = DialogResult.OK
@@ -223,12 +224,16 @@ Public Class frm_install_requerment
     End Sub
 
     Private Sub BackgroundWorker1_ProgressChanged(sender As Object, e As ProgressChangedEventArgs) Handles BackgroundWorker1.ProgressChanged
-        If IsNothing(myProcess) = True AndAlso myProcess.Threads(0).ThreadState = ThreadState.Running Then
-            If ProgressBar1.Value >= ProgressBar1.Maximum Then
-                counter = 0
-                ProgressBar1.Value = 0
+        Try
+            If IsNothing(myProcess) = False AndAlso myProcess.Threads(0).ThreadState = ThreadState.Running Then
+                If ProgressBar1.Value >= ProgressBar1.Maximum Then
+                    counter = 0
+                    ProgressBar1.Value = 0
+                End If
             End If
-        End If
+        Catch ex As InvalidOperationException
+            ' The process has exited or has not started yet, so there is nothing to reset.
+        End Try
         ' Maximum is set before Value so each step's own limit applies.
         ProgressBar1.Maximum = max
         ProgressBar1.Value = e.ProgressPercentage
