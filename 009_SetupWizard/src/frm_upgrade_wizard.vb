@@ -158,9 +158,9 @@ Fill_Views:
             Try
                 If stop_install Then Exit For
                 file_name = dr.Item("file_name")
-                ' The view is dropped before its script runs. If the drop throws, the create for
+                ' The view is dropped first if it exists. If the drop throws, the create for
                 ' that row is not reached and its state stays False.
-                comd = New SqlCommand("drop view " & dr.Item("file_name"), cn)
+                comd = New SqlCommand("IF EXISTS (SELECT * FROM sys.objects WHERE type = 'V' AND name = '" & file_name & "')  begin   drop view  " & file_name & "   end", cn)
                 comd.CommandType = CommandType.Text
                 comd.ExecuteNonQuery()
 
@@ -201,19 +201,22 @@ Fill_Procedure:
                 Application.DoEvents()
             Catch ex As Exception
 
-                ' If the drop was refused, the create is still attempted here. In this loop only
-                ' "already an object named" messages reach the log.
+                ' If the drop was refused, the create is still attempted here. In this loop every
+                ' other message except "already an object named" reaches the log.
                 If ex.Message.Contains("Cannot drop the procedure") Then
-                    comd = New SqlCommand(dr.Item("file_data"), cn)
-                    comd.CommandType = CommandType.Text
-                    comd.ExecuteNonQuery()
-                    comd.Dispose()
-                    dr.Item("state") = True
-                    dt_c.AcceptChanges()
-                    ProgressBar1.Value += 1
-                    Application.DoEvents()
-                End If
-                If ex.Message.Contains("There is already an object named ") Then
+                    Try
+                        comd = New SqlCommand(dr.Item("file_data"), cn)
+                        comd.CommandType = CommandType.Text
+                        comd.ExecuteNonQuery()
+                        comd.Dispose()
+                        dr.Item("state") = True
+                        dt_c.AcceptChanges()
+                        ProgressBar1.Value += 1
+                        Application.DoEvents()
+                    Catch ex2 As Exception
+                        RichTextBox1.AppendText(vbNewLine & file_name & "-" & ex2.Message)
+                    End Try
+                ElseIf ex.Message.Contains("There is already an object named ") = False Then
 
                     RichTextBox1.AppendText(vbNewLine & file_name & "-" & ex.Message)
                 End If
@@ -225,9 +228,9 @@ Fill_function:
             Try
                 If stop_install Then Exit For
                 file_name = dr.Item("file_name")
-                ' Only types TF and FN are checked, so another kind of function with this name is
+                ' Only types TF, FN and IF are checked, so another kind of function with this name is
                 ' not dropped first.
-                comd = New SqlCommand("IF EXISTS (SELECT * FROM sys.objects WHERE type in('TF','FN') AND name = '" & file_name & "')  begin   drop Function  " & file_name & "   end", cn)
+                comd = New SqlCommand("IF EXISTS (SELECT * FROM sys.objects WHERE type in('TF','FN','IF') AND name = '" & file_name & "')  begin   drop Function  " & file_name & "   end", cn)
                 comd.CommandType = CommandType.Text
                 comd.ExecuteNonQuery()
 
@@ -241,17 +244,20 @@ Fill_function:
                 Application.DoEvents()
             Catch ex As Exception
 
-                If ex.Message.Contains("Cannot drop the Function") Then
-                    comd = New SqlCommand(dr.Item("file_data"), cn)
-                    comd.CommandType = CommandType.Text
-                    comd.ExecuteNonQuery()
-                    comd.Dispose()
-                    dr.Item("state") = True
-                    dt_c.AcceptChanges()
-                    ProgressBar1.Value += 1
-                    Application.DoEvents()
-                End If
-                If ex.Message.Contains("There is already an object named ") Then
+                If ex.Message.Contains("Cannot drop the function") Then
+                    Try
+                        comd = New SqlCommand(dr.Item("file_data"), cn)
+                        comd.CommandType = CommandType.Text
+                        comd.ExecuteNonQuery()
+                        comd.Dispose()
+                        dr.Item("state") = True
+                        dt_c.AcceptChanges()
+                        ProgressBar1.Value += 1
+                        Application.DoEvents()
+                    Catch ex2 As Exception
+                        RichTextBox1.AppendText(vbNewLine & file_name & "-" & ex2.Message)
+                    End Try
+                ElseIf ex.Message.Contains("There is already an object named ") = False Then
 
                     RichTextBox1.AppendText(vbNewLine & file_name & "-" & ex.Message)
                 End If
@@ -279,17 +285,20 @@ Fill_TRIGGER:
                 ' Triggers match the broader "Cannot drop the " text, unlike the procedure and
                 ' function loops.
                 If ex.Message.Contains("Cannot drop the ") Then
-                    comd = New SqlCommand(dr.Item("file_data"), cn)
-                    comd.CommandType = CommandType.Text
-                    comd.ExecuteNonQuery()
-                    comd.Dispose()
+                    Try
+                        comd = New SqlCommand(dr.Item("file_data"), cn)
+                        comd.CommandType = CommandType.Text
+                        comd.ExecuteNonQuery()
+                        comd.Dispose()
 
-                    dr.Item("state") = True
-                    dt_c.AcceptChanges()
-                    ProgressBar1.Value += 1
-                    Application.DoEvents()
-                End If
-                If ex.Message.Contains("There is already an object named ") Then
+                        dr.Item("state") = True
+                        dt_c.AcceptChanges()
+                        ProgressBar1.Value += 1
+                        Application.DoEvents()
+                    Catch ex2 As Exception
+                        RichTextBox1.AppendText(vbNewLine & file_name & "-" & ex2.Message)
+                    End Try
+                ElseIf ex.Message.Contains("There is already an object named ") = False Then
 
                     RichTextBox1.AppendText(vbNewLine & file_name & "-" & ex.Message)
                 End If
@@ -338,10 +347,10 @@ Fill_TRIGGER:
 
     Function Filter_Query(ByVal i As String) As String
 
-        ' Scripts may name either of two fixed databases. Both are pointed at the database chosen
-        ' in frmserver.
-        i = i.Replace("USE [ait2]", "USE [" & Replace(frmserver.Selected_Database, "]", "]]") & "]" & vbNewLine)
-        i = i.Replace("USE [ait_erp]", "USE [" & Replace(frmserver.Selected_Database, "]", "]]") & "]" & vbNewLine)
+        ' Scripts may name either of two fixed databases. Their USE lines are removed, because the
+        ' upgrade connection already targets the database being upgraded.
+        i = i.Replace("USE [ait2]", vbNewLine)
+        i = i.Replace("USE [ait_erp]", vbNewLine)
 
         ' GO is a client-tool batch separator, not T-SQL, so it is turned into a line break. The
         ' whole script then runs as one command.
