@@ -192,7 +192,7 @@ Public Class frm_upgrade_wizard
 
     Private Sub ProcessFunction(row As DataRow, cn As SqlConnection, objname As String)
         ' Drop function if exists
-        Using delCmd As New SqlCommand($"IF EXISTS (SELECT * FROM sys.objects WHERE type IN ('TF', 'FN') AND name = @name) DROP FUNCTION [{row("file_name")}];", cn)
+        Using delCmd As New SqlCommand($"IF EXISTS (SELECT * FROM sys.objects WHERE type IN ('TF', 'FN', 'IF') AND name = @name) DROP FUNCTION [{row("file_name")}];", cn)
             delCmd.Parameters.AddWithValue("@name", row("file_name").ToString())
             delCmd.ExecuteNonQuery()
         End Using
