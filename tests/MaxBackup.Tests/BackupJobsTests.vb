@@ -180,6 +180,22 @@ Public Class BackupJobsTests
         Assert.Equal("tea", Exec(Db & "_copy", "SELECT name FROM items WHERE id = 1"))
     End Sub
 
+    <Fact>
+    Public Sub Backup_now_in_server_mode_writes_the_BAK_to_the_servers_own_folder()
+        Dim main = OpenManager()
+        WhenOpen(Function(f) f.Name = "frm_backupnow",
+                 Sub(f)
+                     Login(f, Db)
+                     Find(Of RadioButton)(f, "rd_server").Checked = True
+                     AnswerMsgBox("OK")
+                     Find(Of Button)(f, "Button3").PerformClick()
+                     Find(Of Button)(f, "Button4").PerformClick()
+                 End Sub)
+        Find(Of Button)(main, "Button2").PerformClick()
+
+        Assert.Single(Directory.GetFiles(Path.Combine(Sql.DataDir, "backup"), Db & "  *.BAK"))
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each f In Opened
             f.Dispose()
