@@ -95,7 +95,7 @@ Public Class pos_function_button
         If Not IsNothing(dtItems) Then
             ' Integer division gives the zero-based index of the last page. With 25 rows and 12
             ' per page this is 2, so pages 0, 1 and 2 exist.
-            Return dtItems.Tables(0).Rows.Count \ Item_Count_Per_Page
+            Return (dtItems.Tables(0).Rows.Count - 1) \ Item_Count_Per_Page
         End If
         Return 0
     End Function
@@ -150,6 +150,7 @@ Public Class pos_function_button
     End Property
     Public Sub Load_Page(ByVal pgno As Integer)
         Try
+            Me.pgno = pgno
             SelectedCell = Nothing
             FocusedCell = Nothing
             If Height <= 0 OrElse Width <= 0 Then
@@ -161,8 +162,8 @@ Public Class pos_function_button
             Dim dt As New DataTable
             If Not IsNothing(dtItems) Then
                 Dim v As New BindingSource(dtItems, dtItems.Tables(0).TableName)
-                ' The filter uses the stored Page_No, not the pgno argument, so a new page must be
-                ' stored before this runs. Rows from that rowid onward are returned, and the loop
+                ' The filter uses Page_No, stored from the pgno argument above. Rows from that
+                ' rowid onward are returned, and the loop
                 ' below takes only the first Item_Count_Per_Page of them.
                 v.Filter = "rowid>=" & Page_No * Item_Count_Per_Page
                 dt = CType(v.List, DataView).ToTable
@@ -458,11 +459,12 @@ Public Class pos_function_button
     Public Sub ResetControl()
         Init_Items()
         FocusedCell = Nothing
-        Load_Page(0)
-        If Not IsNothing(SelectedCell) Then
+        Dim prevCell As Item = SelectedCell
+        Load_Page(Page_No)
+        If Not IsNothing(prevCell) Then
             ' Maps the selection onto the cell at the same grid position in the current list.
-            SelectedCell = Items.Find(Function(m) m.Column_Index = SelectedCell.Column_Index AndAlso
-                                    m.Row_Index = SelectedCell.Row_Index)
+            SelectedCell = Items.Find(Function(m) m.Column_Index = prevCell.Column_Index AndAlso
+                                    m.Row_Index = prevCell.Row_Index)
         End If
         Refresh()
     End Sub
