@@ -211,6 +211,21 @@ Public Class PosOrderEditTests
     End Sub
 
     <Fact>
+    Public Sub A_line_at_a_typed_price_is_saved_with_its_order()
+        OnPos(Sub(p)
+                  Answer(Of MelriLio.frm_qty)(Sub(f)
+                                                  f.TextBox1.Text = "7"
+                                                  Find(Of Button)(f, "btn_ok").PerformClick()
+                                              End Sub)
+                  p.btn_price.PerformClick()
+                  Item(p, "Mint tea")
+                  p.Run_Function(1)
+              End Sub)
+        Assert.Empty(Messages)
+        Assert.Equal({"104|7.000|7.000"}, Rows("SELECT t.item_master_id, t.net_price, m.job_order_amt FROM pos_job_order_tran t JOIN pos_job_order_master m ON m.job_order_id = t.job_order_id"))
+    End Sub
+
+    <Fact>
     Public Sub A_size_cancelled_adds_nothing_and_a_quantity_of_no_number_or_zero_leaves_the_line()
         Dim lines As Integer = -1, total As String = Nothing
         OnPos(Sub(p)
