@@ -323,6 +323,20 @@ Public Class PosOrderEditTests
     End Sub
 
     <Fact>
+    Public Sub A_table_is_booked_after_an_older_booking_was_cleared()
+        DineInHall()
+        ' L1 was cleared (frm_initializing_data deletes bookings by date); L2 stays.
+        Pos.Query("INSERT INTO pos_book_master (book_master_id, section_component_id, branch_master_id, company_master_id) VALUES (N'L2', 1, 1, 1)")
+        OnPos(Sub(p)
+                  OnFloor(p, AddressOf T1)
+                  Item(p, "Mint tea")
+                  p.Run_Function(1)
+              End Sub)
+        Assert.Empty(Messages)
+        Assert.Equal({"L2", "L3"}, Rows("SELECT book_master_id FROM pos_book_master ORDER BY book_master_id"))
+    End Sub
+
+    <Fact>
     Public Sub Part_of_a_line_split_off_takes_its_share_of_the_price_and_its_modifiers()
         DineInHall()
         Dim bills As List(Of String) = Nothing
