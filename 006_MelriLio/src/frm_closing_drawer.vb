@@ -139,14 +139,14 @@ Public Class frm_closing_drawer
         update_total_payments()
     End Sub
     ''' <summary>
-    ''' Closes the drawer and writes the closing figures. The steps are separate commands with no
-    ''' shared transaction, so a failure part way shows a message and leaves the earlier writes in
-    ''' place.
+    ''' Closes the drawer and writes the closing figures. All steps share one transaction, so a
+    ''' failure part way shows a message and rolls back the earlier writes.
     ''' </summary>
     Public Sub update_pos_open_drawer_master()
-
+        Dim tr As SqlTransaction = Nothing
+        save_ok = False
         Try
-
+            tr = Connect.BeginTransaction()
             Dim sql As String
             ' status is set to 0 and close_time is stamped from the database server's clock, not
             ' the till's.
@@ -160,7 +160,7 @@ Public Class frm_closing_drawer
           " and   branch_master_id=@branch_master_id and " & _
         "company_master_id=@company_master_id;" & _
            "  "
-            Dim cmd As New SqlCommand(sql, Connect)
+            Dim cmd As New SqlCommand(sql, Connect, tr)
             cmd.CommandType = CommandType.Text
 
             cmd.Parameters.Add("@open_drawer_master_id", SqlDbType.Int).Direction = ParameterDirection.InputOutput
@@ -176,7 +176,7 @@ Public Class frm_closing_drawer
             open_drawer_master_id = cmd.Parameters("@open_drawer_master_id").Value
             'open_drawer_details _________________________________-
             For Each r As DataRow In dst_shift_details.Tables("details").Rows
-                cmd = New SqlCommand("update_pos_open_drawer_details", Connect)
+                cmd = New SqlCommand("update_pos_open_drawer_details", Connect, tr)
                 cmd.CommandType = CommandType.StoredProcedure
                 cmd.Parameters.Add("@open_drawer_master_id", open_drawer_master_id)
                 cmd.Parameters.Add("@denomination_id", r("denomination_id"))
@@ -190,7 +190,7 @@ Public Class frm_closing_drawer
             ' Closing payment-type amounts must be written before the summary batch runs, because
             ' declare_cash is summed from these 'c' rows.
             For Each r As DataRow In dst_shift_details.Tables("payments_master").Rows
-                cmd = New SqlCommand("update_pos_open_drawer_details_payment_type", Connect)
+                cmd = New SqlCommand("update_pos_open_drawer_details_payment_type", Connect, tr)
                 cmd.CommandType = CommandType.StoredProcedure
                 cmd.Parameters.Add("@open_drawer_master_id", open_drawer_master_id)
                 cmd.Parameters.Add("@branch_payment_type_id", r("branch_payment_type_id"))
@@ -204,7 +204,7 @@ Public Class frm_closing_drawer
 
             '______________________________________
 
-            cmd = New SqlCommand("update_pos_open_drawer_summary_payment_type", Connect)
+            cmd = New SqlCommand("update_pos_open_drawer_summary_payment_type", Connect, tr)
             cmd.CommandType = CommandType.StoredProcedure
             cmd.Parameters.Add("@open_drawer_master_id", open_drawer_master_id)
             cmd.Parameters.Add("@branch_master_id", branch_master_id)
@@ -212,18 +212,26 @@ Public Class frm_closing_drawer
             cmd.ExecuteNonQuery()
             ' Rebuilds pos_drawer_summary for this drawer from the rows just written, so it must
             ' stay the last step.
-            cmd = New SqlCommand(Get_Close_Drawer_SQl, Connect)
+            cmd = New SqlCommand(Get_Close_Drawer_SQl, Connect, tr)
             cmd.CommandType = CommandType.Text
             cmd.Parameters.Add("@open_drawer_master_id", open_drawer_master_id)
             cmd.Parameters.Add("@branch_master_id", branch_master_id)
             cmd.Parameters.Add("@company_master_id", company_master_id)
             cmd.Parameters.Add("@pos_shift_id", pos_shift_id)
             cmd.ExecuteNonQuery()
+            tr.Commit()
+            save_ok = True
         Catch ex As Exception
-
+            If tr IsNot Nothing Then
+                Try
+                    tr.Rollback()
+                Catch
+                End Try
+            End If
             MsgBox(ex)
         End Try
     End Sub
+    Private save_ok As Boolean
     ''' <summary>
     ''' Builds one SQL batch that deletes and reinserts this drawer's summary row, then fills each
     ''' column with its own UPDATE. Deleting first means closing the same drawer again replaces the
@@ -557,6 +565,7 @@ Public Class frm_closing_drawer
     ''' </summary>
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         update_pos_open_drawer_master()
+        If Not save_ok Then Exit Sub
         Print_Shift()
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
