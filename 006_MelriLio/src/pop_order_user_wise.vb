@@ -137,6 +137,8 @@ FROM     pos_job_order_master INNER JOIN
             ' the other, the query references an unset parameter or carries an unused one.
             If cmb_branch_master.SelectedValue <> 0 Then
                 sqlCommand = sqlCommand & " and pos_job_order_master.branch_master_id  = @branch_master_id"
+            Else
+                sqlCommand = sqlCommand & " and pos_job_order_master.company_master_id  = @company_master_id"
             End If
             If cmb_driver.SelectedValue <> 0 Then
                 sqlCommand = sqlCommand & " and hr_employee_master.emp_id  = @emp_id"
@@ -148,6 +150,8 @@ FROM     pos_job_order_master INNER JOIN
             command.Parameters.Add("@todate", Format(dt_to.Value, date_frmt))
             If cmb_branch_master.SelectedValue <> 0 Then
                 command.Parameters.AddWithValue("@branch_master_id", cmb_branch_master.SelectedValue)
+            Else
+                command.Parameters.AddWithValue("@company_master_id", cmb_company_master.SelectedValue)
             End If
             If cmb_driver.SelectedValue <> 0 Then
                 command.Parameters.AddWithValue("@emp_id", cmb_driver.SelectedValue)
