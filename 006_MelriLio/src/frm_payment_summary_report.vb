@@ -99,6 +99,8 @@ FROM     dbo.pos_job_order_payment INNER JOIN
         ' is still added to the command either way.
         If cmb_branch_master.SelectedValue <> 0 Then
             VSQL += " and  (pos_job_order_payment.drawer_branch_master_id = @branch_master_id)  "
+        Else
+            VSQL += " and  (sys_branch_master.company_master_id = @company_master_id)  "
         End If
 
         Return VSQL
@@ -114,6 +116,7 @@ FROM     dbo.pos_job_order_payment INNER JOIN
             SqlCommand.Parameters.Add("@fromdate", Format(dt_from.Value, date_frmt))
             SqlCommand.Parameters.Add("@todate", Format(dt_to.Value, date_frmt))
             SqlCommand.Parameters.Add("@branch_master_id", cmb_branch_master.SelectedValue)
+            SqlCommand.Parameters.Add("@company_master_id", cmb_company_master.SelectedValue)
             Dim SqlAdapter As New SqlClient.SqlDataAdapter(SqlCommand)
 
             SqlAdapter.Fill(DST, "payment_summary")
