@@ -210,6 +210,20 @@ Public Class ReportScreensTests
     End Sub
 
     <Fact>
+    Public Sub Sales_reports_of_all_branches_keep_to_the_company_picked()
+        Pos.Query("SET IDENTITY_INSERT sys_company_master ON; INSERT INTO sys_company_master (company_master_id, company_master_en_name) VALUES (2, N'Other'); SET IDENTITY_INSERT sys_company_master OFF;" &
+                  "SET IDENTITY_INSERT sys_branch_master ON; INSERT INTO sys_branch_master (branch_master_id, company_master_id, branch_master_en_name, branch_master_ar_name) VALUES (2, 2, N'Other', N'Other'); SET IDENTITY_INSERT sys_branch_master OFF")
+        Order(121, 1, "2025-04-10") : Payment(121, 121, 1, "2025-04-10", 1, 5D)
+        Order(122, 2, "2025-04-11") : Payment(122, 122, 2, "2025-04-11", 1, 6D)
+        Pos.Query("UPDATE pos_job_order_master SET company_master_id = 2 WHERE job_order_id = 122; UPDATE pos_job_order_payment SET company_master_id = 2 WHERE job_order_id = 122")
+        For Each page In {(600, "payment_summary", "Button6"), (601, "sales_payment_mode_wise", "Button6"), (602, "sales_order_mode_wise", "Button6"), (604, "order_user_wise", "Button1")}
+            Dim f = OpenPage(page.Item1, #4/1/2025#, #4/30/2025#)
+            Find(Of ComboBox)(f, "cmb_branch_master").SelectedValue = 0
+            Assert.Contains("Table " & page.Item2 & " (1 rows)", Preview(f, page.Item3))
+        Next
+    End Sub
+
+    <Fact>
     Public Sub Cashier_status_gives_each_cashier_s_orders_collected_and_open_amounts()
         Order(201, 1, "2024-02-05", amount:=20) : Payment(201, 201, 1, "2024-02-05", 1, 20D)
         Order(202, 1, "2024-02-06", amount:=7)
