@@ -187,6 +187,22 @@ Public Class DayEndTests
     End Sub
 
     <Fact>
+    Public Sub Drawers_of_a_period_keep_to_the_drawer_picked()
+        Pos.Query("INSERT INTO pos_open_drawer_master (open_drawer_master_id, pos_shift_id, emp_id, sys_pos_id, status, open_time, sales_date, branch_master_id, company_master_id) VALUES (2, 1, 1, 1, 1, GETDATE(), CONVERT(datetime, @p0), 1, 1)", Today)
+        Dim f = Open(Of MelriLio.frm_user_drawer_report)(501)
+        f.dt_from.Value = Now.Date
+        f.dt_to.Value = Now.Date
+        PickInFinder("open_drawer_master_id", 2)
+        f.Button4.PerformClick()
+        f.Button6.PerformClick()
+        Dim x = Application.OpenForms.OfType(Of MelriLio.frm_browse_xreport)().Single()
+        Dim listed = x.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CInt(r.Cells("open_drawer_master_id").Value)).ToArray()
+        x.Close()
+        f.Close()
+        Assert.Equal({2}, listed)
+    End Sub
+
+    <Fact>
     Public Sub Receipts_of_a_drawer_are_listed_and_one_is_printed_again_on_the_cashier_printer()
         ' The terminal's cashier printer (parameter 17), a CUPS queue that Mono knows, reloaded as the
         ' splash loads it; the PrintUI stand-in (rundll32 on PATH) makes it the default, and the
