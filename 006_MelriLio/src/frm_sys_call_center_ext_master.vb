@@ -19,17 +19,20 @@ Public Class frm_sys_call_center_ext_master
             Dim SQL_dataset As New DataSet
             ' Fill puts the connection back in the state it found it, so the close below only runs
             ' if Get_Connection returned an open connection.
-            SQL_adapter.Fill(SQL_dataset, "sys_call_centre_devices")
-            If Not IsNothing(SQL_Connection) Then
-                If SQL_Connection.State = ConnectionState.Open Then
-                    ' ClearAllPools empties every SqlClient pool in the process, not just this
-                    ' connection's.
-                    SqlConnection.ClearAllPools()
-                    SQL_Connection.Close()
+            Try
+                SQL_adapter.Fill(SQL_dataset, "sys_call_centre_devices")
+            Finally
+                If Not IsNothing(SQL_Connection) Then
+                    If SQL_Connection.State = ConnectionState.Open Then
+                        ' ClearAllPools empties every SqlClient pool in the process, not just this
+                        ' connection's.
+                        SqlConnection.ClearAllPools()
+                        SQL_Connection.Close()
+                    End If
+                    SQL_Connection.Dispose()
                 End If
-                SQL_Connection.Dispose()
-            End If
-            Sql_Command.Dispose()
+                Sql_Command.Dispose()
+            End Try
             ' The DataSet is disconnected, so the grid keeps its rows after the connection is
             ' disposed.
             DataGridView1.DataSource = SQL_dataset
@@ -57,17 +60,20 @@ Public Class frm_sys_call_center_ext_master
             Sql_Command.Parameters.Add("@domain_name", CObj(txt_domain.Text))
             Sql_Command.Parameters.Add("@domain_port", CObj(txt_domain_port.Text))
             Sql_Command.Parameters.Add("@call_code", CObj(txt_call_code.Text))
-            ' ExecuteNonQuery needs an open connection. If it throws, the catch skips the dispose
-            ' steps below.
-            Sql_Command.ExecuteNonQuery()
-            If Not IsNothing(SQL_Connection) Then
-                If SQL_Connection.State = ConnectionState.Open Then
-                    SqlConnection.ClearAllPools()
-                    SQL_Connection.Close()
+            ' ExecuteNonQuery needs an open connection. The dispose steps below run even if it
+            ' throws.
+            Try
+                Sql_Command.ExecuteNonQuery()
+            Finally
+                If Not IsNothing(SQL_Connection) Then
+                    If SQL_Connection.State = ConnectionState.Open Then
+                        SqlConnection.ClearAllPools()
+                        SQL_Connection.Close()
+                    End If
+                    SQL_Connection.Dispose()
                 End If
-                SQL_Connection.Dispose()
-            End If
-            Sql_Command.Dispose()
+                Sql_Command.Dispose()
+            End Try
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
         End Try
@@ -89,8 +95,8 @@ Public Class frm_sys_call_center_ext_master
             txt_user_name.Text = IsNull(dr.Cells("user_name").Value, "")
             ' A null force_register loads as checked, matching the Clear_form default.
             chk_force.Checked = IsNull(dr.Cells("force_register").Value, 1)
-            txt_register_name.Text = IsNull(dr.Cells("register_name").Value, 0)
-            txt_register_pass.Text = IsNull(dr.Cells("register_pass").Value, 0)
+            txt_register_name.Text = IsNull(dr.Cells("register_name").Value, "")
+            txt_register_pass.Text = IsNull(dr.Cells("register_pass").Value, "")
             txt_domain.Text = IsNull(dr.Cells("domain_name").Value, "")
             txt_domain_port.Text = IsNull(dr.Cells("domain_port").Value, 0)
             txt_call_code.Text = IsNull(dr.Cells("call_code").Value, 0)
