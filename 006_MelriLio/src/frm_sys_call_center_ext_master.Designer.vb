@@ -261,7 +261,7 @@ Partial Class frm_sys_call_center_ext_master
         'txt_register_name
         '
         Me.txt_register_name.Location = New System.Drawing.Point(157, 101)
-        Me.txt_register_name.Mode = MelriLio.STextBox.TextMode.Numbers
+        Me.txt_register_name.Mode = MelriLio.STextBox.TextMode.Text
         Me.txt_register_name.Name = "txt_register_name"
         Me.txt_register_name.Size = New System.Drawing.Size(124, 20)
         Me.txt_register_name.TabIndex = 4
@@ -280,7 +280,7 @@ Partial Class frm_sys_call_center_ext_master
         'txt_register_pass
         '
         Me.txt_register_pass.Location = New System.Drawing.Point(157, 127)
-        Me.txt_register_pass.Mode = MelriLio.STextBox.TextMode.Numbers
+        Me.txt_register_pass.Mode = MelriLio.STextBox.TextMode.Text
         Me.txt_register_pass.Name = "txt_register_pass"
         Me.txt_register_pass.Size = New System.Drawing.Size(124, 20)
         Me.txt_register_pass.TabIndex = 4
