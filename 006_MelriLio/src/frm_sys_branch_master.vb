@@ -290,6 +290,7 @@ Public Class frm_sys_branch_master
                     update_addresses(branch_master_id, row)
                 End If
             End If
+            frm.Dispose()
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
         End Try
