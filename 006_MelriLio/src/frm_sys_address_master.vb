@@ -261,6 +261,7 @@ Public Class frm_sys_address_master
             frm_city.cmb_country.SelectedValue = cmb_country.SelectedValue
             frm_city.load_city_master()
             frm_city.ShowDialog()
+            frm_city.Dispose()
             load_cities_master()
         End If
     End Sub
