@@ -220,6 +220,7 @@ Public Class frm_sys_area_master
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles btn_add_country.Click
         Dim frm_city As New frm_sys_cities_master
         frm_city.ShowDialog()
+        frm_city.Dispose()
         ' The city list is rebound so that a city added in the dialog appears.
         load_cities_master()
     End Sub
