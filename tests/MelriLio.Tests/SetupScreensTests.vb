@@ -270,8 +270,11 @@ Public Class SetupScreensTests
         f.txt_sort.Text = "9"
         f.txt_serv_per.Text = "5"
         f.nm_receipt_after_settle.Value = 2
+        f.PictureBox1.Image = New Drawing.Bitmap(4, 4)
         f.btn_update_record.PerformClick()
         Assert.Equal("Updated successfully", Said.Last())
+        ' The new mode keeps its picture (it was written to id 0, the cleared form's id).
+        Assert.Equal(1, Pos.Query("SELECT COUNT(*) FROM pos_job_order_mode_list WHERE job_order_mode_en_name = 'Drive Thru' AND img IS NOT NULL").Rows(0)(0))
         Dim row = Pos.Query("SELECT job_order_mode_id, branch_master_id, sort, srv_percentage, count_of_receipt_copy, (SELECT MAX(job_order_mode_id) FROM pos_job_order_mode_list WHERE job_order_mode_en_name <> 'Drive Thru') FROM pos_job_order_mode_list WHERE job_order_mode_en_name = 'Drive Thru'").Rows(0)
         Assert.Equal({CInt(row(5)) + 1, 1, 9, 5, 2}, {CInt(row(0)), CInt(row(1)), CInt(row(2)), CInt(row(3)), CInt(row(4))})
 
