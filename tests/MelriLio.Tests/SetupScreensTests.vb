@@ -854,6 +854,27 @@ Public Class SetupScreensTests
     End Sub
 
     <Fact>
+    Public Sub Floor_plan_unit_added_under_a_new_unit_is_saved_under_it()
+        ' Another branch has a unit, so the server's ids are past the tree's own numbering.
+        Pos.Query("INSERT INTO sys_company_diagram (company_diagram_id, company_diagram_type_id, company_diagram_en_name, company_diagram_ar_name, branch_master_id) VALUES (40, 6, 'Patio', 'Patio', 2)")
+        Dim f = Pos.Open(Of MelriLio.frm_sys_company_diagram)()
+        Pick(f.cmb_company_master, 1)
+        For Each name In {"Ground Floor", "Hall"}
+            WhenOpen(Function(x) TypeOf x Is MelriLio.frm_select_company_diagram,
+                     Sub(x)
+                         DirectCast(x, MelriLio.frm_select_company_diagram).txt_en_name.Text = name
+                         DirectCast(x, MelriLio.frm_select_company_diagram).txt_ar_name.Text = name
+                         DirectCast(x, MelriLio.frm_select_company_diagram).btn_ok.PerformClick()
+                     End Sub)
+            f.btn_add.PerformClick()
+            f.TreeView1.SelectedNode = AllNodes(f.TreeView1.Nodes).Single(Function(n) n.Text = name)
+        Next
+        f.btn_update_record.PerformClick()
+        Assert.Equal({"Ground Floor"}, Pos.Query("SELECT p.company_diagram_en_name FROM sys_company_diagram c INNER JOIN sys_company_diagram p ON p.company_diagram_id = c.company_diagram_parent_id WHERE c.company_diagram_en_name = 'Hall'").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Floor_plan_section_added_in_the_tree_takes_a_table()
         Dim f = Pos.Open(Of MelriLio.frm_sys_company_diagram)()
         Pick(f.cmb_company_master, 1)
