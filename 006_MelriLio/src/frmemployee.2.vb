@@ -78,7 +78,7 @@ Partial Public Class frmemployee
             ' No selection is set. After binding, the first religion is selected if the table has
             ' rows.
             cmbreligion.DataSource = ds.Tables("hr_religion_master")
-            If Selected_Language = "Arabic" Then
+            If Selected_Language = "arabic" Then
                 cmbreligion.DisplayMember = "religion_ar_name"
             Else
                 cmbreligion.DisplayMember = "religion_en_name"
@@ -205,7 +205,7 @@ Partial Public Class frmemployee
             End If
             cmd.Dispose()
             cmbnationality.DataSource = ds.Tables("load_sys_country_master")
-            If Selected_Language = "Arabic" Then
+            If Selected_Language = "arabic" Then
                 cmbnationality.DisplayMember = "country_ar_name"
             Else
                 cmbnationality.DisplayMember = "country_en_name"
@@ -238,7 +238,7 @@ Partial Public Class frmemployee
             End If
             cmd.Dispose()
             cmbbloodgroup.DataSource = ds.Tables("hr_blood_master")
-            If Selected_Language = "Arabic" Then
+            If Selected_Language = "arabic" Then
                 cmbbloodgroup.DisplayMember = "blood_ar_name"
             Else
                 cmbbloodgroup.DisplayMember = "blood_en_name"
@@ -270,7 +270,7 @@ Partial Public Class frmemployee
             End If
             cmd.Dispose()
             cmbsocialstate.DataSource = ds.Tables("hr_social_states_master")
-            If Selected_Language = "Arabic" Then
+            If Selected_Language = "arabic" Then
                 cmbsocialstate.DisplayMember = "social_state_ar_name"
             Else
                 cmbsocialstate.DisplayMember = "social_state_en_name"
@@ -302,7 +302,7 @@ Partial Public Class frmemployee
             End If
             cmd.Dispose()
             cmbcontacttype.DataSource = ds.Tables("hr_contact_type_master")
-            If Selected_Language = "Arabic" Then
+            If Selected_Language = "arabic" Then
                 cmbcontacttype.DisplayMember = "contact_type_ar_name"
             Else
                 cmbcontacttype.DisplayMember = "contact_type_en_name"
@@ -335,7 +335,7 @@ Partial Public Class frmemployee
             End If
             cmd.Dispose()
             cmbgender.DataSource = ds.Tables("hr_gender_master")
-            If Selected_Language = "Arabic" Then
+            If Selected_Language = "arabic" Then
                 cmbgender.DisplayMember = "gender_ar_name"
             Else
                 cmbgender.DisplayMember = "gender_en_name"
@@ -371,7 +371,7 @@ Partial Public Class frmemployee
             End If
             cmd.Dispose()
             cmb_position.DataSource = ds.Tables("hr_emp_position_master")
-            If Selected_Language = "Arabic" Then
+            If Selected_Language = "arabic" Then
                 cmb_position.DisplayMember = "hr_emp_position_master_ar_name"
             Else
                 cmb_position.DisplayMember = "hr_emp_position_master_en_name"
