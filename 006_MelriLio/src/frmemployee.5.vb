@@ -190,9 +190,9 @@ Partial Public Class frmemployee
             ' DataSource is set before DisplayMember and ValueMember. The table is looked up in
             ' the DataSet by the name given to Fill.
             cmb_system_language.DataSource = ds.Tables("hr_language_master")
-            ' Only the exact value "Arabic" shows the Arabic names. Any other value shows the
+            ' Only the exact value "arabic" shows the Arabic names. Any other value shows the
             ' English names.
-            If Selected_Language = "Arabic" Then
+            If Selected_Language = "arabic" Then
                 cmb_system_language.DisplayMember = "language_ar_name"
             Else
                 cmb_system_language.DisplayMember = "language_en_name"
