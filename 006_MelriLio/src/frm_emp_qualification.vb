@@ -29,9 +29,9 @@ Public Class frm_emp_qualification
             cmd.Dispose()
             ' Rebinding replaces the list, so the earlier selection is not kept.
             cmbQualification.DataSource = dsr.Tables("hr_qualifications_master")
-            ' Only the exact string "Arabic" selects Arabic names; any other value falls back to
+            ' Only the exact string "arabic" selects Arabic names; any other value falls back to
             ' English.
-            If Selected_Language = "Arabic" Then
+            If Selected_Language = "arabic" Then
                 cmbQualification.DisplayMember = "qualifications_ar_name"
             Else
                 cmbQualification.DisplayMember = "qualifications_en_name"
@@ -62,7 +62,7 @@ Public Class frm_emp_qualification
             End If
             cmd.Dispose()
             cmbqualificationspecialist.DataSource = dsr.Tables("hr_specialist_master")
-            If Selected_Language = "Arabic" Then
+            If Selected_Language = "arabic" Then
                 cmbqualificationspecialist.DisplayMember = "specialist_ar_name"
             Else
                 cmbqualificationspecialist.DisplayMember = "specialist_en_name"
@@ -94,7 +94,7 @@ Public Class frm_emp_qualification
             End If
             cmd.Dispose()
             cmbqualcountry.DataSource = dsr.Tables("load_sys_country_master")
-            If Selected_Language = "Arabic" Then
+            If Selected_Language = "arabic" Then
                 cmbqualcountry.DisplayMember = "country_ar_name"
             Else
                 cmbqualcountry.DisplayMember = "country_en_name"
