@@ -28,8 +28,8 @@ Public Class frm_employee_language
             ' still works.
             cmblanguage.DataSource = ds.Tables("hr_language_master")
 
-            ' Any value other than "Arabic" falls back to the English names.
-            If Selected_Language = "Arabic" Then
+            ' Any value other than "arabic" falls back to the English names.
+            If Selected_Language = "arabic" Then
                 cmblanguage.DisplayMember = "language_ar_name"
             Else
                 cmblanguage.DisplayMember = "language_en_name"
