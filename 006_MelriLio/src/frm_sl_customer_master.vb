@@ -15,6 +15,7 @@ Public Class frm_sl_customer_master
         myTrans = Connect.BeginTransaction()
         cmd.Connection = Connect
         cmd.Transaction = myTrans
+        Dim saved_customer_id As Integer = customer_id
 
         Try
             cmd.CommandText = "update_sl_customer_master"
@@ -54,6 +55,7 @@ Public Class frm_sl_customer_master
             MsgBox("item updated successfully", MsgBoxStyle.OkOnly, MessageBoxIcon.None)
 
         Catch ex As Exception
+            customer_id = saved_customer_id
             Try
                 myTrans.Dispose()
                 MsgBox(ex.Message, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
@@ -88,6 +90,7 @@ Public Class frm_sl_customer_master
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
             myTrans.Rollback()
+            Throw
         End Try
     End Sub
 
@@ -126,6 +129,7 @@ Public Class frm_sl_customer_master
         Catch ex As Exception
             myTrans.Rollback()
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
+            Throw
         End Try
 
     End Function
