@@ -169,6 +169,7 @@ Public Class usr_call_center
         myTrans = sql_conn.BeginTransaction
         cmd.Connection = sql_conn
         cmd.Transaction = myTrans
+        Dim saved_customer_id As String = customer_id
         Try
             cmd.CommandText = "update_sl_customer_master"
             ' InputOutput: "0" is sent for a new customer, and the procedure returns the id it
@@ -203,6 +204,7 @@ Public Class usr_call_center
             select_customer(customer_id, address_id)
 
         Catch e As Exception
+            customer_id = saved_customer_id
             Try
                 myTrans.Dispose()
                 MsgBox(e.Message)
@@ -285,6 +287,7 @@ Public Class usr_call_center
         Catch e As Exception
             myTrans.Rollback()
             MsgBox(e, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
+            Throw
         End Try
     End Function
 
