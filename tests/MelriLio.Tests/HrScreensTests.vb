@@ -212,6 +212,41 @@ Public Class HrScreensTests
     End Sub
 
     <Fact>
+    Public Sub Religion_and_specialist_saved_twice_are_stored_once()
+        Dim f = Open(Of MelriLio.frmemployee)(400)
+        SaveEmployee(f, "Omar")
+        ' Save pressed again on the religion just added; the same specialist typed and saved again.
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frmreligion_master,
+                 Sub(x)
+                     Dim r = DirectCast(x, MelriLio.frmreligion_master)
+                     r.txtreligion_name.Text = "Islam"
+                     r.btn_update_record.PerformClick()
+                     r.btn_update_record.PerformClick()
+                     r.Close()
+                 End Sub)
+        f.Button20.PerformClick()
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_emp_qualification,
+                 Sub(x)
+                     WhenOpen(Function(y) TypeOf y Is MelriLio.frmspecialist_master,
+                              Sub(y)
+                                  Dim s = DirectCast(y, MelriLio.frmspecialist_master)
+                                  For i = 1 To 2
+                                      s.txtspecialist_name.Text = "Surgery"
+                                      s.ToolStripButton2.PerformClick()
+                                  Next
+                                  s.Close()
+                              End Sub)
+                     DirectCast(x, MelriLio.frm_emp_qualification).Button14.PerformClick()
+                     x.Close()
+                 End Sub)
+        f.TabControl1.SelectedTab = f.Qualifications
+        f.Button4.PerformClick()
+        Assert.Equal(1, Pos.Query("SELECT COUNT(*) FROM hr_religion_master").Rows(0)(0))
+        Assert.Equal(1, Pos.Query("SELECT COUNT(*) FROM hr_specialist_master").Rows(0)(0))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Blood_group_of_a_used_or_duplicate_name_is_neither_saved_twice_nor_deleted()
         Pos.Query("INSERT INTO hr_blood_master (blood_en_name, blood_ar_name) VALUES (N'A+', N'A+'); UPDATE hr_employee_master SET blood_master_id = 1 WHERE emp_id = 1")
         Dim b = Open(Of MelriLio.frm_hr_blood_master)(401)
