@@ -54,7 +54,7 @@ Public Class frmqualifications_master
     End Function
     Private Sub frmprinters_Load(sender As Object, e As EventArgs) Handles Me.Load
         Fill_Grid()
-        ' The id box is disabled, so it changes only here, on clear, and on double-click.
+        ' The id box is disabled: it changes only here, on clear, on double-click and on a new save.
         txtQualification_id.Text = 0
         txtQualification_name.Text = ""
         txtQualification_ar_name.Text = ""
@@ -107,6 +107,11 @@ Public Class frmqualifications_master
                 cmm.Parameters.AddWithValue("@qualifications_ar_name", txtQualification_ar_name.Text)
 
                 cmm.ExecuteNonQuery()
+                If txtQualification_id.Text = "0" Then
+                    cmm = New SqlCommand("select max(qualifications_id) from hr_qualifications_master where qualifications_en_name=@qualifications_en_name", Connect)
+                    cmm.Parameters.AddWithValue("@qualifications_en_name", txtQualification_name.Text)
+                    txtQualification_id.Text = IsNull(cmm.ExecuteScalar(), 0)
+                End If
 
                 ' Runs only if the procedure did not throw, so the grid reflects the saved values.
                 Fill_Grid()
