@@ -313,7 +313,7 @@ Public Class frm_user_master
             End If
             cmd.Dispose()
         Catch ex As Exception
-            MsgBox(ex)
+            Throw
         End Try
     End Sub
 
