@@ -29,8 +29,8 @@ Module mdl_mainform
     ''' error it shows the message and returns False.
     ''' </summary>
     Public Function FillPages() As Boolean
+        Dim cn As SqlClient.SqlConnection = Nothing
         Try
-            Dim cn As SqlClient.SqlConnection
             cn = Get_Connection()
 
             Dim cm As SqlClient.SqlCommand
@@ -61,6 +61,7 @@ Module mdl_mainform
             da.Dispose()
             Return True
         Catch ex As Exception
+            If IsNothing(cn) = False Then cn.Dispose()
             MsgBox(ex.Message)
         End Try
     End Function
@@ -83,8 +84,8 @@ Module mdl_mainform
         menu.AutoSize = True
         menu.ImageScalingSize = New Drawing.Size(32, 32)
         menu.Refresh()
+        Dim cn As SqlClient.SqlConnection = Nothing
         Try
-            Dim cn As SqlClient.SqlConnection
             cn = Get_Connection()
 
             Dim cm As SqlClient.SqlCommand
@@ -114,6 +115,7 @@ Module mdl_mainform
             menu.Refresh()
             Return filltree(menu, dst)
         Catch ex As Exception
+            If IsNothing(cn) = False Then cn.Dispose()
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
         End Try
     End Function
