@@ -65,7 +65,9 @@ Public Class frm_upload_section_photo
                     ms.Write(b, 0, b.Length)
                     ' The outer copy detaches the image from the MemoryStream, which GDI+ needs
                     ' kept open for a bitmap built straight from a stream.
-                    x_img = New Bitmap(New Bitmap(ms))
+                    Using tmp As New Bitmap(ms)
+                        x_img = New Bitmap(tmp)
+                    End Using
                 Else
                     x_img = Nothing
                 End If
@@ -101,9 +103,12 @@ Public Class frm_upload_section_photo
                 ' Unlike Fill, ExecuteNonQuery does not open the connection, so Connect must
                 ' already be open.
                 cmd.ExecuteNonQuery()
+                bm.Dispose()
+                ms.Dispose()
                 Call load_sys_section_photo_master(cmb_section_component_type.SelectedValue)
 
             End If
+            openfile.Dispose()
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
         End Try
@@ -111,15 +116,18 @@ Public Class frm_upload_section_photo
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        On Error Resume Next
-        Dim photo_id As Integer = DataGridView1.CurrentRow.Cells("photo_id").Value
-        Dim StrSQL As String = "delete_sys_section_photo_master"
-        Dim command As SqlCommand = New SqlCommand(StrSQL, Connect) With {
-            .CommandType = CommandType.StoredProcedure
-            }
-        command.Parameters.Add("@photo_id", photo_id)
-        command.ExecuteNonQuery()
-        Call load_sys_section_photo_master(cmb_section_component_type.SelectedValue)
+        Try
+            Dim photo_id As Integer = DataGridView1.CurrentRow.Cells("photo_id").Value
+            Dim StrSQL As String = "delete_sys_section_photo_master"
+            Dim command As SqlCommand = New SqlCommand(StrSQL, Connect) With {
+                .CommandType = CommandType.StoredProcedure
+                }
+            command.Parameters.Add("@photo_id", photo_id)
+            command.ExecuteNonQuery()
+            Call load_sys_section_photo_master(cmb_section_component_type.SelectedValue)
+        Catch ex As Exception
+            MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
+        End Try
     End Sub
 
     Private Sub cmb_section_component_type_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmb_section_component_type.SelectedIndexChanged
