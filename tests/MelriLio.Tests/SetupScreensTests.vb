@@ -1135,6 +1135,29 @@ Public Class SetupScreensTests
     End Sub
 
     <Fact>
+    Public Sub Section_editor_saved_twice_keeps_one_copy_of_a_new_table()
+        Pos.Query("INSERT INTO sys_company_diagram (company_diagram_id, company_diagram_type_id, company_diagram_en_name, company_diagram_ar_name, branch_master_id) VALUES (21, 6, 'Hall', 'Hall', 1)")
+        Dim f = Pos.Open(Of MelriLio.frm_sys_company_diagram)()
+        Pick(f.cmb_company_master, 1)
+        f.TreeView1.SelectedNode = f.TreeView1.Nodes.Find("21", True).Single()
+        Dim shown As Integer
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_section_components,
+                 Sub(x)
+                     Dim d = DirectCast(x, MelriLio.frm_section_components)
+                     Raise(d.Usr_functions1.pos_function_button1, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+                     d.Button1.PerformClick()
+                     d.btn_save.PerformClick()
+                     d.btn_save.PerformClick()
+                     shown = d.UserControl11.Controls.OfType(Of Button).Count()
+                     d.btnclose.PerformClick()
+                 End Sub)
+        f.btn_edit_components.PerformClick()
+        Assert.Equal(1, shown)
+        Assert.Equal(1, CInt(Pos.Query("SELECT COUNT(*) FROM sys_section_component_master WHERE company_diagram_id = 21").Rows(0)(0)))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Section_editor_applies_a_size_and_strict_transfer_to_all_tables()
         Pos.Query("INSERT INTO sys_company_diagram (company_diagram_id, company_diagram_type_id, company_diagram_en_name, company_diagram_ar_name, branch_master_id) VALUES (21, 6, 'Hall', 'Hall', 1)")
         Pos.Query("INSERT INTO sys_section_component_master (section_component_id, company_diagram_id, section_component_type_id, section_component_en_caption, loc_x, loc_y, size_width, size_height, transfere_access) VALUES (1, 21, 1, 'T1', 10, 10, 80, 80, 0), (2, 21, 1, 'T2', 100, 10, 80, 80, 0)")
