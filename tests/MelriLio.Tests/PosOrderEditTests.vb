@@ -360,6 +360,26 @@ Public Class PosOrderEditTests
     End Sub
 
     <Fact>
+    Public Sub A_split_of_more_than_the_line_holds_moves_only_the_line()
+        DineInHall()
+        Dim bills As List(Of String) = Nothing
+        OnPos(Sub(p)
+                  OnFloor(p, AddressOf T1)
+                  Item(p, "Mint tea")
+                  Item(p, "Falafel wrap")
+                  Answer(Of MelriLio.frm_qty)(Sub(f)
+                                                  f.TextBox1.Text = "3"
+                                                  Find(Of Button)(f, "btn_ok").PerformClick()
+                                              End Sub)
+                  p.btn_qty.PerformClick()
+                  p.Run_Function(1)
+                  bills = SplitAtT1(p, "Falafel", "5", 0)
+              End Sub)
+        ' 5 asked of a line of 3 wraps moves the 3 (30.000), and makes no wraps from nothing.
+        Assert.Equal({"4.000", "30.000"}, bills)
+    End Sub
+
+    <Fact>
     Public Sub A_modifier_follows_the_line_quantity_and_never_takes_the_line_below_zero()
         Pos.Query("INSERT INTO pos_modifier_details (pos_modifier_id, item_master_id, barcode_master_id, unit_master_id, caption_name, qty, factor, price, min_qty, max_qty) VALUES (1, 103, 0, 1, N'No wrap', 1, 1, -12, 1, 1)")
         Dim totals As New List(Of String)
