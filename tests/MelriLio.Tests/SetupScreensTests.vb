@@ -574,6 +574,32 @@ Public Class SetupScreensTests
     End Sub
 
     <Fact>
+    Public Sub System_page_is_deleted_with_the_pages_under_it()
+        Pos.Query("INSERT INTO sys_pages (page_id, name, parent_page_id, sort, active) VALUES (9001, 'Notes', 1, 1, 1), (9002, 'Notes A', 9001, 1, 1), (9003, 'Notes A1', 9002, 1, 1)")
+        Dim f = Pos.Open(Of MelriLio.frmsystempages)()
+        Answer = "yes"
+        f.TreeView1.SelectedNode = AllNodes(f.TreeView1.Nodes).Single(Function(n) CStr(n.Tag) = "9001")
+        f.Button2.PerformClick()
+        Assert.Equal(0, Pos.Query("SELECT COUNT(*) FROM sys_pages WHERE page_id IN (9001, 9002, 9003)").Rows(0)(0))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Promotion_shows_its_own_order_modes_and_clear_starts_a_new_one()
+        Dim m = Pos.Query("SELECT job_order_mode_id FROM job_order_mode_master ORDER BY job_order_mode_id").Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))).ToArray()
+        Pos.Query("INSERT INTO pos_promotion_header (promotion_type, from_date, to_date, from_time, to_time, disc_perc) VALUES (0, '2026-01-01', '2026-12-31', 0, 1439, 25), (0, '2026-01-01', '2026-12-31', 0, 1439, 10)")
+        Pos.Query("INSERT INTO pos_promotions_order_mode (doc_ref, job_order_mode_id) VALUES (1, @p0), (2, @p1)", m(0), m(1))
+        Dim f = Pos.Open(Of MelriLio.frm_system_promotions)()
+        f.Load_Promotion("1")
+        Assert.Equal({m(0)}, f.dg_modes.Rows.Cast(Of DataGridViewRow).Where(Function(r) CBool(r.Cells("Select").Value)).Select(Function(r) CInt(r.Cells("job_order_mode_id").Value)).ToArray())
+        f.btn_clear_record.PerformClick()
+        f.txt_perc.Text = "5"
+        f.btn_update_record.PerformClick()
+        Assert.Equal({"25", "10", "5"}, Pos.Query("SELECT disc_perc FROM pos_promotion_header ORDER BY doc_ref").Rows.Cast(Of DataRow).Select(Function(r) CDec(r(0)).ToString("0")).ToArray())
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Mail_settings_send_a_test_mail_to_the_added_receiver()
         Dim drop = IO.Path.Combine(IO.Path.GetTempPath(), "setup-mail-" & Guid.NewGuid().ToString("N"))
         Environment.SetEnvironmentVariable("MAXMAIL_DROP", drop)
