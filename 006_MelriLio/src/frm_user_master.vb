@@ -61,7 +61,7 @@ Public Class frm_user_master
             End If
             cmd.Dispose()
             cmb_position.DataSource = dst.Tables("hr_emp_position_master")
-            If Selected_Language = "Arabic" Then
+            If Selected_Language = "arabic" Then
                 cmb_position.DisplayMember = "hr_emp_position_master_ar_name"
             Else
                 cmb_position.DisplayMember = "hr_emp_position_master_en_name"
@@ -196,7 +196,7 @@ Public Class frm_user_master
             End If
             cmd.Dispose()
             cmb_system_language.DataSource = dst.Tables("hr_language_master")
-            If Selected_Language = "Arabic" Then
+            If Selected_Language = "arabic" Then
                 cmb_system_language.DisplayMember = "language_ar_name"
             Else
                 cmb_system_language.DisplayMember = "language_en_name"
