@@ -49,6 +49,7 @@ Public Class frm_pu_supplier_master
         ' Assign transaction object for a pending local transaction
         cmd.Connection = Connect
         cmd.Transaction = myTrans
+        Dim old_supplier_id As Integer = supplier_id
 
         Try
 
@@ -90,6 +91,7 @@ Public Class frm_pu_supplier_master
             MsgBox("item updated successfully", MsgBoxStyle.OkOnly)
 
         Catch ex As Exception
+            supplier_id = old_supplier_id
             ' Handle the exception if the transaction fails to commit.
             Try
                 ' Attempt to roll back the transaction.
@@ -128,6 +130,7 @@ Public Class frm_pu_supplier_master
         Catch ex As Exception
             MsgBox(ex)
             myTrans.Rollback()
+            Throw
         End Try
     End Sub
     Function update_addresses(ByVal cmd As SqlClient.SqlCommand, ByVal supplier_id As Integer, ByVal dr As DataRow) As Boolean
@@ -165,6 +168,7 @@ Public Class frm_pu_supplier_master
         Catch ex As Exception
             myTrans.Rollback()
             MsgBox(ex)
+            Throw
         End Try
 
     End Function
@@ -368,16 +372,16 @@ Public Class frm_pu_supplier_master
                 frm.cmb_country.SelectedValue = .Cells("country_id").Value
                 frm.cmb_city.SelectedValue = .Cells("city_id").Value
                 frm.cmb_area.SelectedValue = .Cells("area_id").Value
-                frm.txt_block.Text = .Cells("block").Value
-                frm.txt_building.Text = .Cells("building").Value
-                frm.txt_email.Text = .Cells("email").Value
-                frm.txt_fax.Text = .Cells("fax").Value
-                frm.txt_flat.Text = .Cells("flat").Value
-                frm.txt_mobile.Text = .Cells("mobile").Value
-                frm.txt_other.Text = .Cells("other").Value
-                frm.txt_phone.Text = .Cells("phone").Value
-                frm.txt_road.Text = .Cells("road").Value
-                frm.txt_website.Text = .Cells("website").Value
+                frm.txt_block.Text = IsNull(.Cells("block").Value, "")
+                frm.txt_building.Text = IsNull(.Cells("building").Value, "")
+                frm.txt_email.Text = IsNull(.Cells("email").Value, "")
+                frm.txt_fax.Text = IsNull(.Cells("fax").Value, "")
+                frm.txt_flat.Text = IsNull(.Cells("flat").Value, "")
+                frm.txt_mobile.Text = IsNull(.Cells("mobile").Value, "")
+                frm.txt_other.Text = IsNull(.Cells("other").Value, "")
+                frm.txt_phone.Text = IsNull(.Cells("phone").Value, "")
+                frm.txt_road.Text = IsNull(.Cells("road").Value, "")
+                frm.txt_website.Text = IsNull(.Cells("website").Value, "")
 
             End With
 
