@@ -65,8 +65,8 @@ Public Class pop_purchase_report
             cry_rpt.SetDataSource(ds)
 
             frm.CrystalReportViewer1.ReportSource = cry_rpt
-            cry_rpt.SetParameterValue("fromdate", Now.ToString)
-            cry_rpt.SetParameterValue("todate", Now.ToString)
+            cry_rpt.SetParameterValue("fromdate", dt_from.Value.ToString())
+            cry_rpt.SetParameterValue("todate", dt_to.Value.ToString())
 
             cry_rpt.SetParameterValue("seecost", 0)
 
