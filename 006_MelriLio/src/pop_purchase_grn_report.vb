@@ -16,6 +16,7 @@ Public Class pop_purchase_grn_report
             Next
             txt_items.Text = selected_items
         End If
+        pop.Dispose()
     End Sub
 
     ''' <summary>
@@ -145,6 +146,7 @@ Public Class pop_purchase_grn_report
             Next
             txt_supplier.Text = selected_items
         End If
+        pop.Dispose()
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
