@@ -32,6 +32,7 @@ Public Class pop_purchase_header_report
         Else
 
         End If
+        selectitem.Dispose()
     End Sub
 
     Private Sub btn_preview_report_Click(sender As Object, e As EventArgs) Handles btn_preview_report.Click
@@ -111,6 +112,7 @@ Public Class pop_purchase_header_report
         Else
 
         End If
+        selectitem.Dispose()
     End Sub
 
     Private Sub btn_close_Click(sender As Object, e As EventArgs) Handles btn_close.Click
