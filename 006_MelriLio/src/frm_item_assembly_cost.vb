@@ -9,6 +9,7 @@ Public Class frm_item_assembly_cost
                 Dim it_ As DialogResult = MsgBox("You already select some item ,are you want to append selected item list with currenct  item list?", MsgBoxStyle.YesNoCancel, MessageBoxIcon.None)
                 Select Case it_
                     Case Windows.Forms.DialogResult.Cancel
+                        fnd.Dispose()
                         Exit Sub
                     Case Windows.Forms.DialogResult.Yes
 
@@ -29,6 +30,7 @@ Public Class frm_item_assembly_cost
                 Next
             End If
         End If
+        fnd.Dispose()
     End Sub
 
     Private Sub btn_preview_report_Click(sender As Object, e As EventArgs) Handles btn_preview_report.Click
