@@ -68,9 +68,9 @@ Public Class frm_specification_master
     
     ''' <summary>
     ''' Adds every row whose parent is parentcode under pTreeNode, scanning rows from index counter
-    ''' down to 0, one row per call. Each match recurses from the last row to collect its own
-    ''' children. With 3 rows the scan runs counter 2, 1, 0 and stops at -1, so a scan nests rows+1
-    ''' calls deep. Children are added in reverse table order. Parent links must form a tree: a
+    ''' down to 0 in a loop. Each match recurses from the last row to collect its own
+    ''' children. With 3 rows the scan runs counter 2, 1, 0 and stops at -1; recursion nests one
+    ''' call per tree level. Children are added in reverse table order. Parent links must form a tree: a
     ''' cycle would recurse until the stack overflows.
     ''' </summary>
     Function fillchildnodes(ByVal parentcode As Integer, ByVal ds As DataSet, ByVal counter As Integer, ByVal pTreeNode As TreeNode, ByVal key As Integer) As Long
@@ -85,6 +85,7 @@ Public Class frm_specification_master
                 Exit Function
             End If
 
+            Do While counter >= 0
             If IsNull(ds.Tables(0).Rows(counter).Item("specifications_parent_id"), 0) = parentcode Then
                 Dim pNode As New TreeNode
                 pNode.Name = ds.Tables(0).Rows(counter).Item("specifications_id")
@@ -92,7 +93,8 @@ Public Class frm_specification_master
                 pTreeNode.Nodes.Add(pNode)
                 Dim x As Integer = fillchildnodes(ds.Tables(0).Rows(counter).Item("specifications_id"), ds, ds.Tables(0).Rows.Count - 1, pNode, pNode.Name)
             End If
-            Dim y As Integer = fillchildnodes(parentcode, ds, counter - 1, pTreeNode, key)
+                counter = counter - 1
+            Loop
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
         End Try
