@@ -83,12 +83,14 @@ Public Class frm_select_specification
 
     ''' <summary>
     ''' Builds the subtree under parentcode by scanning rows from index counter down to 0, so
-    ''' children are added in reverse row order and recursion depth grows with the row count.
+    ''' children are added in reverse row order; the scan is a loop, so recursion depth grows with
+    ''' the tree's depth only.
     ''' </summary>
     Function fillchildnodes(ByVal parentcode As Integer, ByVal ds As DataSet, ByVal counter As Integer, ByVal pTreeNode As TreeNode, ByVal key As Integer) As Long
         ' Returns 1 once every row has been scanned; other paths return the Function default.
         If counter = -1 Then Return 1
         Dim node As TreeNode
+        Do While counter >= 0
         If IsNull(ds.Tables(0).Rows(counter).Item("specifications_parent_id"), 0) = parentcode Then
             node = New TreeNode
             node.Name = CStr(ds.Tables(0).Rows(counter).Item("specifications_id"))
@@ -98,7 +100,8 @@ Public Class frm_select_specification
             ' children.
             Dim resp As Integer = fillchildnodes(CInt(ds.Tables(0).Rows(counter).Item("specifications_id")), ds, ds.Tables(0).Rows.Count - 1, node, CInt(node.Name))
         End If
-        Dim resp2 As Integer = fillchildnodes(parentcode, ds, counter - 1, pTreeNode, key)
+            counter = counter - 1
+        Loop
     End Function
 
     Private Sub frm_select_specification_Load(sender As Object, e As EventArgs) Handles MyBase.Load
