@@ -43,13 +43,14 @@ Public Class frm_load_pos_groups
 
     ''' <summary>
     ''' Scans rows from index counter down to 0, so children appear in reverse row order. Each match
-    ''' restarts a full scan for its own children, so work grows with rows times nodes and recursion
-    ''' depth grows with the row count.
+    ''' restarts a full scan for its own children, so work grows with rows times nodes; the scan is
+    ''' a loop, so recursion depth grows with the tree's depth only.
     ''' </summary>
     Public Function fillchildnodes(ByVal parentcode As Integer, ByVal ds As DataSet, ByVal counter As Integer, ByVal pTreeNode As TreeNode, ByVal key As Integer) As Long
         If counter = -1 Then
             Return 1
         Else
+            Do While counter >= 0
             If IsNull(ds.Tables(0).Rows.Item(counter).Item("specifications_parent_id"), 0) = parentcode Then
                 Dim mynode As New TreeNode
                 mynode.Name = ds.Tables(0).Rows.Item(counter).Item("specifications_id")
@@ -57,7 +58,8 @@ Public Class frm_load_pos_groups
                 pTreeNode.Nodes.Add(mynode)
                 fillchildnodes(ds.Tables(0).Rows.Item(counter).Item("specifications_id"), ds, ds.Tables(0).Rows.Count - 1, mynode, mynode.Name)
             End If
-            fillchildnodes(parentcode, ds, counter - 1, pTreeNode, key)
+                counter = counter - 1
+            Loop
         End If
     End Function
 
