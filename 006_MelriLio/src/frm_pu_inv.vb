@@ -1033,6 +1033,7 @@ Public Class frm_pu_inv
             cmd.ExecuteNonQuery()
         Catch ex As Exception
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
+            Throw
         End Try
     End Sub
 
