@@ -230,6 +230,7 @@ Public Class frm_pu_PR
         Catch ex As Exception
             myTrans.Rollback()
             MsgBox(ex)
+            Throw
 
         End Try
     End Sub
@@ -267,6 +268,7 @@ Public Class frm_pu_PR
         Catch ex As Exception
             myTrans.Rollback()
             MsgBox(ex)
+            Throw
 
         End Try
     End Sub
