@@ -268,6 +268,7 @@ Public Class frm_pu_grn
         Catch ex As Exception
             myTrans.Rollback()
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
+            Throw
         End Try
     End Sub
     Function get_purchase_details_tran_id_array() As String
@@ -298,6 +299,7 @@ Public Class frm_pu_grn
         Catch ex As Exception
             myTrans.Rollback()
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
+            Throw
         End Try
     End Sub
     Sub clear_document()
