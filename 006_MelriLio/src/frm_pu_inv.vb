@@ -365,6 +365,7 @@ Public Class frm_pu_inv
         Catch ex As Exception
             myTrans.Rollback()
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
+            Throw
         End Try
     End Sub
 
@@ -400,6 +401,7 @@ Public Class frm_pu_inv
         Catch ex As Exception
             myTrans.Rollback()
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
+            Throw
         End Try
     End Sub
     ''' <summary>
@@ -453,6 +455,7 @@ Public Class frm_pu_inv
         Catch ex As Exception
             myTrans.Rollback()
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
+            Throw
         End Try
     End Sub
 
@@ -476,6 +479,7 @@ Public Class frm_pu_inv
         Catch ex As Exception
             myTrans.Rollback()
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
+            Throw
         End Try
     End Sub
 #End Region
