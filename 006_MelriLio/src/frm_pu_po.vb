@@ -137,6 +137,7 @@ Public Class frm_pu_po
         Catch ex As Exception
             myTrans.Rollback()
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
+            Throw
         End Try
 
     End Sub
@@ -172,6 +173,7 @@ Public Class frm_pu_po
         Catch ex As Exception
             myTrans.Rollback()
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
+            Throw
         End Try
     End Sub
 
