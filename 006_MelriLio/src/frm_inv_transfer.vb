@@ -273,6 +273,7 @@ Public Class frm_inv_transfer
         Catch ex As Exception
             myTrans.Rollback()
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
+            Throw
         End Try
     End Sub
 
@@ -315,6 +316,7 @@ Public Class frm_inv_transfer
         Catch ex As Exception
             myTrans.Rollback()
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
+            Throw
         End Try
     End Sub
 
