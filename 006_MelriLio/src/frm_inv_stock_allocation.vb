@@ -274,6 +274,7 @@ Public Class frm_inv_stock_allocation
         Catch ex As Exception
             myTrans.Rollback()
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
+            Throw
         End Try
     End Sub
 
