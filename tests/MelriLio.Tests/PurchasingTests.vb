@@ -95,6 +95,24 @@ Public Class PurchasingTests
     End Sub
 
     <Fact>
+    Public Sub Supplier_address_with_empty_fields_opens_for_editing()
+        Dim mills = Supplier("Gulf Flour Mills")
+        Pos.Query("INSERT INTO sys_address_master (address_id, objectid, address_type_id, block, road) VALUES (N'1', @p0, 2, N'12', N'Harbour Road')", CStr(mills))
+        Dim f = OpenPage(Of frm_pu_supplier_master)(300)
+        f.select_supplier(mills)
+        f.DataGridView1.Rows(0).Selected = True
+        Dim road As String = Nothing
+        WhenOpen(Function(d) TypeOf d Is frm_sys_address_master,
+                 Sub(d)
+                     road = DirectCast(d, frm_sys_address_master).txt_road.Text
+                     DirectCast(d, frm_sys_address_master).btn_clear_record.PerformClick()
+                 End Sub)
+        f.btn_sub_edit.PerformClick()
+        Assert.Equal("Harbour Road", road)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Supplier_saved_after_Clear_takes_no_account_of_the_supplier_shown_before()
         Pos.Query("INSERT INTO acc_chart_of_account (acc_code, acc_name, acc_ar_name, acc_type_id, acc_kind_master_id, company_master_id, active) VALUES (N'2100', N'Mills payable', N'دائن', 2, 2, 1, 1), (N'2200', N'Bakery payable', N'دائن', 2, 2, 1, 1)")
         ' Gulf Flour Mills on Mills payable, the second account listed (by name).
