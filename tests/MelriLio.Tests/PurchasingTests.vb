@@ -414,6 +414,7 @@ Public Class PurchasingTests
         Dim line = Pos.Query("SELECT h.doc_ref, h.from_doc_ref, h.supplier_id, d.item_master_id, d.qty, d.buy_price, d.actual_price FROM purchase_header h JOIN purchase_details d ON d.doc_id = h.doc_id WHERE h.document_type_id = 3").Rows.Cast(Of DataRow).Single()
         Assert.Equal({"1-3-1", "1-2-1", CStr(supplier_id), "7"}, line.ItemArray.Take(4).Select(Function(v) v.ToString()).ToArray())
         Assert.Equal({50D, 3.5D, 3.2D}, {CDec(line("qty")), CDec(line("buy_price")), CDec(line("actual_price"))})
+        Assert.Equal(3, CInt(Pos.Query("SELECT document_type_id FROM purchase_details WHERE doc_ref = N'1-3-1'").Rows(0)(0)))
     End Sub
 
     <Fact>
