@@ -344,6 +344,18 @@ INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) V
         s.Close()
     End Sub
 
+    <Fact>
+    Public Sub Warehouse_added_after_one_was_deleted_takes_a_free_id_and_a_second_save_adds_no_row()
+        Pos.Query("INSERT INTO inventory_master (inventory_master_id, inventory_master_name, branch_master_id, company_master_id) VALUES (2, N'Dry Store', 1, 1)")
+        Dim w = Open(Of MelriLio.frm_warehouse)()
+        w.cmb_branch.SelectedValue = 1
+        w.txt_branch_name.Text = "Cold Room"
+        w.btn_update_record.PerformClick()
+        w.btn_update_record.PerformClick()
+        w.Close()
+        Assert.Equal({"2|Dry Store", "3|Cold Room"}, Rows("SELECT inventory_master_id, inventory_master_name FROM inventory_master ORDER BY inventory_master_id"))
+    End Sub
+
     ''' <summary>A second branch with its warehouse (2), warehouse 1 of branch 1, and 20 kg of item 1 (Flour) received in warehouse 1 a week ago.</summary>
     Private Sub FlourInTheMainStore()
         Pos.Query("INSERT INTO sys_branch_master (company_master_id, branch_master_en_name, branch_master_ar_name) VALUES (1, N'Harbour', N'Harbour');
