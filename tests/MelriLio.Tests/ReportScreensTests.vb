@@ -441,6 +441,10 @@ Public Class ReportScreensTests
         Assert.Contains("Table load_inv_pr_report (1 rows)", text)
         Assert.Contains("| PR-5 | 06/06/2022 00:00:00 |", text)
         Assert.Contains("| 2.000 | 3.000 | 6.000 |", text)
+        ' The screen sets the period after giving the viewer its report: shown again, the viewer shows it.
+        Dim viewer As Object = Find(Of Control)(Application.OpenForms.OfType(Of MelriLio.frm_rpt_view)().Last(), "CrystalReportViewer1")
+        viewer.RefreshReport()
+        Assert.Matches("fromdate = [^\r\n]*2022", viewer.Controls(0).Text)
     End Sub
 
     <Fact>
