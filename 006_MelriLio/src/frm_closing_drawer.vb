@@ -142,9 +142,8 @@ Public Class frm_closing_drawer
     ''' Closes the drawer and writes the closing figures. All steps share one transaction, so a
     ''' failure part way shows a message and rolls back the earlier writes.
     ''' </summary>
-    Public Sub update_pos_open_drawer_master()
+    Public Function update_pos_open_drawer_master() As Boolean
         Dim tr As SqlTransaction = Nothing
-        save_ok = False
         Try
             tr = Connect.BeginTransaction()
             Dim sql As String
@@ -220,7 +219,7 @@ Public Class frm_closing_drawer
             cmd.Parameters.Add("@pos_shift_id", pos_shift_id)
             cmd.ExecuteNonQuery()
             tr.Commit()
-            save_ok = True
+            Return True
         Catch ex As Exception
             If tr IsNot Nothing Then
                 Try
@@ -230,8 +229,8 @@ Public Class frm_closing_drawer
             End If
             MsgBox(ex)
         End Try
-    End Sub
-    Private save_ok As Boolean
+        Return False
+    End Function
     ''' <summary>
     ''' Builds one SQL batch that deletes and reinserts this drawer's summary row, then fills each
     ''' column with its own UPDATE. Deleting first means closing the same drawer again replaces the
@@ -564,8 +563,7 @@ Public Class frm_closing_drawer
     ''' printing and email start, and the form closes without waiting for the email to finish.
     ''' </summary>
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        update_pos_open_drawer_master()
-        If Not save_ok Then Exit Sub
+        If Not update_pos_open_drawer_master() Then Exit Sub
         Print_Shift()
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()

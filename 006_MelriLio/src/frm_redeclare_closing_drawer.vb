@@ -133,9 +133,8 @@ Public Class frm_redeclare_closing_drawer
     ''' runs last, after the detail rows are written. All calls share one transaction, so a failure
     ''' rolls back the earlier rows and skips the rest.
     ''' </summary>
-    Public Sub update_pos_open_drawer_master()
+    Public Function update_pos_open_drawer_master() As Boolean
         Dim tr As SqlTransaction = Nothing
-        save_ok = False
         Try
             tr = Connect.BeginTransaction()
             Dim cmd As New SqlClient.SqlCommand("update_pos_open_drawer_master", Connect)
@@ -176,7 +175,7 @@ Public Class frm_redeclare_closing_drawer
 
             cmd_summary.ExecuteNonQuery()
             tr.Commit()
-            save_ok = True
+            Return True
         Catch ex As Exception
             If tr IsNot Nothing Then
                 Try
@@ -186,8 +185,8 @@ Public Class frm_redeclare_closing_drawer
             End If
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
         End Try
-    End Sub
-    Private save_ok As Boolean
+        Return False
+    End Function
 
 
     Private Sub frm_open_drawer_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -236,8 +235,7 @@ Public Class frm_redeclare_closing_drawer
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         ' Save errors are reported inside the call and not rethrown; this stops before printing
         ' when the save did not complete.
-        update_pos_open_drawer_master()
-        If Not save_ok Then Exit Sub
+        If Not update_pos_open_drawer_master() Then Exit Sub
         Print_Shift()
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()

@@ -16,7 +16,6 @@ Public Class frm_section_components
     ''' opened on the shared command.
     ''' </summary>
     Dim myTrans As SqlTransaction
-    Dim save_succeeded As Boolean
 
     ''' <summary>
     ''' Returns 0 when no section is selected or no sections are loaded, and callers pass that 0
@@ -365,8 +364,7 @@ Public Class frm_section_components
     ''' </summary>
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_save.Click
         dst_data.AcceptChanges()
-        Save()
-        If Not save_succeeded Then Exit Sub
+        If Not Save() Then Exit Sub
         MsgBox("Design saved", MsgBoxStyle.OkOnly, MessageBoxIcon.None)
         ' The reload gives saved rows their stored ids and status 'old'; the section stays picked.
         Dim cell = Usr_functions1.pos_function_button1.SelectedCell
@@ -492,10 +490,9 @@ Public Class frm_section_components
     ''' All sections and their components are written in one transaction. Tables(0) is the "diagram"
     ''' table only because load_sys_company_diagram renames the first result set.
     ''' </summary>
-    Sub Save()
+    Function Save() As Boolean
 
         Dim cmd As SqlClient.SqlCommand
-        save_succeeded = False
         cmd = Connect.CreateCommand
 
 
@@ -535,7 +532,7 @@ Public Class frm_section_components
 
             Next
             myTrans.Commit()
-            save_succeeded = True
+            Return True
 
         Catch ex As Exception
             Try
@@ -554,8 +551,8 @@ Public Class frm_section_components
         Finally
             myTrans.Dispose()
         End Try
-
-    End Sub
+        Return False
+    End Function
 
     ''' <summary>
     ''' Rows marked "delete" become a DELETE by id. All other rows go through one batch that counts

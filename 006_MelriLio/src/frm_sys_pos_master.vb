@@ -6,7 +6,6 @@ Public Class frm_sys_pos_master
     Inherits myform
     Dim dst_functions As New DataSet
     Dim postrans As SqlClient.SqlTransaction
-    Private pos_master_saved As Boolean
 
     Public Sub Set_Functions(ByVal posid As String)
         Try
@@ -402,10 +401,9 @@ Public Class frm_sys_pos_master
         End If
         Dim cur_posid As Integer = txt_pos_id.Text
 
-        update_sys_pos_master()
         ' update_sys_pos_master handles its own errors, so this step runs only when the
         ' master row and function list were saved.
-        If Not pos_master_saved Then
+        If Not update_sys_pos_master() Then
             Exit Sub
         End If
         Update_POS_Parameteres()
@@ -423,8 +421,8 @@ Public Class frm_sys_pos_master
         MsgBox("System Updated", MsgBoxStyle.OkOnly, MessageBoxIcon.None)
     End Sub
 
-    Public Sub update_sys_pos_master()
-        pos_master_saved = False
+    Public Function update_sys_pos_master() As Boolean
+
         Dim cmd As SqlCommand = Connect.CreateCommand
         cmd.CommandType = CommandType.StoredProcedure
         ' The transaction is on the shared Connect connection, and every command in this method
@@ -529,8 +527,8 @@ Public Class frm_sys_pos_master
             Next
             ' The commit covers the master update, the delete and all inserts together.
             postrans.Commit()
-            pos_master_saved = True
             postrans.Dispose()
+            Return True
         Catch ex As Exception
 
 
@@ -553,7 +551,8 @@ Public Class frm_sys_pos_master
         Finally
             postrans.Dispose()
         End Try
-    End Sub
+        Return False
+    End Function
 
     Private Sub txt_country_name_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_pos_id.Validating
         If txt_pos_name.Text = "" Then
