@@ -144,7 +144,6 @@ Public Class pos_function_button
                 Case Is > Total_Page()
                     value = 0
             End Select
-            pgno = value
             Load_Page(value)
         End Set
     End Property

@@ -125,8 +125,6 @@ Public Class pos_menu_button
                     value = 0
             End Select
             ' Load_Page stores its page argument in the field and builds its row filter from it.
-            pgno = value
-
             Load_Page(value)
 
         End Set
