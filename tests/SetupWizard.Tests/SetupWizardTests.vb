@@ -14,6 +14,7 @@ Public Class SetupWizardTests
     Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), Db)
     Private ReadOnly Messages As New List(Of String)
     Private ReadOnly Made As New List(Of String)
+    Private ReadOnly Boxes As New Timer With {.Interval = 100, .Enabled = True}
 
     Public Sub New()
         code.frm_conn.MainName = "SetupWizardTests-" & Db
@@ -21,8 +22,7 @@ Public Class SetupWizardTests
         HostKey("Hardware\Description\System\CentralProcessor\0").SetValue("Identifier", "Intel64 Family 6")
         HostKey("Software\Microsoft\Windows\CurrentVersion\Uninstall")
         HostKey("Software\Microsoft\Windows\CurrentVersion\Uninstall\Grapes")
-        Dim tm As New Timer With {.Interval = 100, .Enabled = True}
-        AddHandler tm.Tick, Sub()
+        AddHandler Boxes.Tick, Sub()
                                 For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType().Name = "MessageBoxForm" AndAlso x.Visible).ToList()
                                     Messages.Add(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
                                     f.Close()
@@ -174,6 +174,7 @@ Public Class SetupWizardTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        Boxes.Stop()
         For Each f In Application.OpenForms.Cast(Of Form)().ToList()
             f.Hide()
         Next
