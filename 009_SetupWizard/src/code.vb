@@ -48,6 +48,8 @@ Module code
                 If x.ProcessName = processname Then
                     Return x
                 End If
+            Catch ex As InvalidOperationException
+                ' The process has exited since the list was taken: it is not running.
             Catch ex As Exception
                 MsgBox(ex.Message)
             End Try
