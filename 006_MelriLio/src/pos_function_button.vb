@@ -162,8 +162,8 @@ Public Class pos_function_button
             If Not IsNothing(dtItems) Then
                 Dim v As New BindingSource(dtItems, dtItems.Tables(0).TableName)
                 ' The filter uses Page_No, stored from the pgno argument above. Rows from that
-                ' rowid onward are returned, and the loop
-                ' below takes only the first Item_Count_Per_Page of them.
+                ' rowid onward are returned, and the loop below takes only the first
+                ' Item_Count_Per_Page of them.
                 v.Filter = "rowid>=" & Page_No * Item_Count_Per_Page
                 dt = CType(v.List, DataView).ToTable
             End If
