@@ -1,4 +1,4 @@
-' Back office slips (issue 27, items 1-6): finders, account lists and documents reopened, behind the
+' Back office slips: finders, account lists and documents reopened, behind the
 ' licence check (PosBehindLicence). Each screen opened as frm_backoffice opens a page, by its
 ' sys_pages.form_name from the POS assembly; filled and its buttons pressed as a user would; then
 ' what the screen shows and what the database holds.

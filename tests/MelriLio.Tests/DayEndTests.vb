@@ -1,4 +1,4 @@
-' Back office, day end and drawers (issue 17): each screen opened as frm_backoffice opens a page (by
+' Back office, day end and drawers: each screen opened as frm_backoffice opens a page (by
 ' its sys_pages.form_name, from the POS assembly) or by the caller that opens it in code, behind the
 ' licence check (PosBehindLicence); filled and its buttons pressed as a user would; then what the
 ' database holds and what the screen said or built (the Z report's HTML).

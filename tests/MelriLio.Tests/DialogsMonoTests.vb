@@ -1,7 +1,7 @@
-' Dialogs of the till and the back office that stopped under Mono's WinForms (issue 25): a modal
+' Dialogs of the till and the back office that stopped under Mono's WinForms: a modal
 ' dialog that ended with Dispose() (its loop never ended: the screen under it stayed disabled), the
 ' drawer dialogs' hidden amounts grid, the items screen's Save and the recipe's second ingredient;
-' the balance box after a payment (issue 30), which ran on a second thread's loop, clicked for real.
+' the balance box after a payment, which ran on a second thread's loop, clicked for real.
 ' Behind the licence check (PosBehindLicence), through the till (PosTill) or the back-office page.
 Imports System.Reflection
 

@@ -1,4 +1,4 @@
-' Back office, HR (issue 16): each screen opened as frm_backoffice opens a page (by its
+' Back office, HR: each screen opened as frm_backoffice opens a page (by its
 ' sys_pages.form_name, from the POS assembly) or by the caller that opens it in code, behind the
 ' licence check (PosBehindLicence); filled and its buttons pressed as a user would; then what the
 ' database holds and what the screen said.

@@ -1,4 +1,4 @@
-' Back office, items, menu and inventory (issue 14): each screen opened as frm_backoffice opens a
+' Back office, items, menu and inventory: each screen opened as frm_backoffice opens a
 ' page, by its sys_pages.form_name from the POS assembly, behind the licence check
 ' (PosBehindLicence); filled and its buttons pressed as a user would; then what the database holds
 ' and what the screen said. The rules these jobs rest on follow, grouped by screen.
@@ -706,7 +706,7 @@ INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) V
         Pick(f.cmb_branch_master, 1)
         f.cmb_warehouse.SelectedValue = 1
         AddPicked(f.btn_sub_add, "Flour", "10")
-        ' Issue 52: the line's specification and photo are stored under the line's new tran_id, and a
+        ' The line's specification and photo are stored under the line's new tran_id, and a
         ' photo added to the count reopened after the save is stored beside the first.
         Dim addSpec = Sub()
                           WhenOpen(Function(x) TypeOf x Is MelriLio.frm_select_specification,
@@ -726,12 +726,12 @@ INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) V
                            f.btn_add_photo.PerformClick()
                        End Sub
         addPhoto()
-        ' Issue 58: the database gives the first line id 2 (the GRN's line has 1), the second line's
+        ' The database gives the first line id 2 (the GRN's line has 1), the second line's
         ' local number; the second line's photo stays its own and the first line's rows stay on it.
         AddPicked(f.btn_sub_add, "Flour", "7")
         f.dg_grn_details.CurrentCell = f.dg_grn_details.Rows(1).Cells("qty")
         addPhoto()
-        ' Issue 62: a third line given a specification and a photo, then removed, leaves neither; the
+        ' A third line given a specification and a photo, then removed, leaves neither; the
         ' next new line takes its local number 3, shows empty boxes and stores nothing.
         Answer = "yes"
         AddPicked(f.btn_sub_add, "Flour", "5")

@@ -1,4 +1,4 @@
-' Back office, items (issue 14, part B): item prices and their history, recipes and ingredients,
+' Back office, items: item prices and their history, recipes and ingredients,
 ' export and import of items. Each screen opened as frm_backoffice opens a page, by its
 ' sys_pages.form_name from the POS assembly, behind the licence check (PosBehindLicence); filled
 ' and its buttons pressed as a user would; then what the database holds and what the screen shows.

@@ -1,4 +1,4 @@
-' Items screen under Mono (issue 25 item 6, issue 30 item 4, issue 34 item 1): sizes and their
+' Items screen under Mono: sizes and their
 ' prices typed into the price grid's last (blank) row as a user types them, then Save; a size
 ' deleted. The screen opened as frm_backoffice opens a page, by its sys_pages.form_name from the POS
 ' assembly, behind the licence check (PosBehindLicence).
@@ -89,7 +89,7 @@ INSERT INTO inv_price_list_master (price_list_master_id, price_list_type_id, pri
         f.Button8.PerformClick()
     End Sub
 
-    ''' <summary>Issue 34 item 1: Delete Price on the middle size, Save, the item reopened (Last); then
+    ''' <summary>Delete Price on the middle size, Save, the item reopened (Last); then
     ''' Delete Price on the last size (the row before the blank one). Mono's grid removed only its
     ''' own row and wrote the cell being edited into the next (MJ-L was saved as a second MJ-XL); and,
     ''' entering the blank row after a delete, it added a row while it rebuilt its own (the first

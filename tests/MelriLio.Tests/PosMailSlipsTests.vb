@@ -1,5 +1,5 @@
-' Issue 27, items 7-11: the customer screen's keypad for a missing block number, the Close Day sales
-' mail's company and the Mail Settings page; issues 30, item 2, and 34, item 4: the customer screen opened again on an
+' The customer screen's keypad for a missing block number, the Close Day sales
+' mail's company and the Mail Settings page; the customer screen opened again on an
 ' order that has a customer. Each screen is opened as the program opens it: from the
 ' till (PosTill) or as frm_backoffice opens a page (by its sys_pages.form_name, from the POS
 ' assembly), behind the licence check.
@@ -154,7 +154,7 @@ Public Class PosMailSlipsTests
 
     <Fact>
     Public Sub Delivery_to_a_city_made_on_the_cities_page_takes_the_customer_with_no_delivery_charge()
-        ' Issue 35 item 2: Bahrain on Countries, Hamad Town on Cities (whose save writes login's city list again).
+        ' Bahrain on Countries, Hamad Town on Cities (whose save writes login's city list again).
         Dim c = Pos.Open(Of MelriLio.frm_sys_country_master)()
         c.txt_country_name.Text = "Bahrain"
         c.txt_other_name.Text = "Bahrain"

@@ -1,4 +1,4 @@
-' The POS screen's order-editing jobs (issue 11, part B), driven from frm_new_main's Point Of Sale
+' The POS screen's order-editing jobs, driven from frm_new_main's Point Of Sale
 ' button (PosTill) as a cashier would: modifiers (function 3), sizes and quantity, split.
 ' The menu: group "Sandwiches" with "Falafel wrap" (10.000, no VAT, modifier group "Sauces": "Garlic"
 ' at 1.500), "Juice" in two sizes (Small 3.000, Large 5.000) and "Mint tea" (4.000).

@@ -1,4 +1,4 @@
-' Back office, purchasing and documents (issue 15), behind the licence check (PosBehindLicence):
+' Back office, purchasing and documents, behind the licence check (PosBehindLicence):
 ' each screen opened as frm_backoffice opens it, by the form_name of its sys_pages row from the POS
 ' assembly, filled and its buttons pressed; then the rows the documents leave in the database.
 Imports MelriLio

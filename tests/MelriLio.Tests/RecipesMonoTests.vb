@@ -1,4 +1,4 @@
-' Recipes under Mono (issue 25 item 7): the recipe screen opened as frm_backoffice opens its page,
+' Recipes under Mono: the recipe screen opened as frm_backoffice opens its page,
 ' behind the licence check, for an item of two sizes; ingredients added and removed as a user does.
 Public Class RecipesMonoTests
     Implements IDisposable

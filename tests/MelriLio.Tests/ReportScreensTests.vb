@@ -1,4 +1,4 @@
-' Back office, reports (issue 18), behind the licence check (PosBehindLicence): each report screen opened as Back Office opens it (the form its sys_pages row names, from
+' Back office, reports, behind the licence check (PosBehindLicence): each report screen opened as Back Office opens it (the form its sys_pages row names, from
 ' the POS assembly), its period and branch filled, its button pressed, and the report stand-in's text
 ' in the preview window read back.
 Imports System.Windows.Forms

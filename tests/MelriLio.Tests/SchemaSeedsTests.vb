@@ -1,4 +1,4 @@
-' Schema and seeds on a new install (issue 26), behind the licence check (PosTill): the HQ screens
+' Schema and seeds on a new install, behind the licence check (PosTill): the HQ screens
 ' with the tasks they tick by default, Promotions' Add Items as the POS then prices the items, and
 ' the POS screen's menu groups with branch 1's seeded menu type (parameter 24, set by no test here).
 ' A branch is a second database on the same SQL Server stand-in, a copy of the head office's, as in
@@ -214,7 +214,7 @@ Public Class SchemaSeedsTests
         Return lines
     End Function
 
-    ''' <summary>Issue 38: an item the branch holds (its copy) priced anew on the Items page, whose Save
+    ''' <summary>An item the branch holds (its copy) priced anew on the Items page, whose Save
     ''' writes the prices again under new ids, and Update run twice: the branch added the new price
     ''' beside the old one (the till's barcode then offered both).</summary>
     <Fact>
@@ -240,9 +240,9 @@ Public Class SchemaSeedsTests
         Assert.Equal({"Lentil soup Piece 3.250"}, RingOnBranch(db, 1, "7001"))
     End Sub
 
-    ''' <summary>Issue 41: a modifier list made on the Modifiers page with two items, saved once, and
+    ''' <summary>A modifier list made on the Modifiers page with two items, saved once, and
     ''' Update run twice: the new list kept no modify date, so Update sent neither it nor its items.
-    ''' Issue 44: a second list then sent alone: the branch had taken its own next ids for the first
+    ''' Then a second list sent alone: the branch had taken its own next ids for the first
     ''' list's items, and the second list's delete by the head office's ids removed them.</summary>
     <Fact>
     Public Sub A_modifier_list_saved_once_and_updated_twice_is_the_branch_s_one_list_and_stays_when_the_next_is_sent()

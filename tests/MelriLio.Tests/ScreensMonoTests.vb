@@ -1,4 +1,4 @@
-' Screens that stopped under Mono (issue 25, items 1 and 2: lists filled only from
+' Screens that stopped under Mono (lists filled only from
 ' SelectedValueChanged, a grid given its DataMember before its DataSource), behind the licence check
 ' (PosBehindLicence): each screen opened as frm_backoffice opens it, by the form_name of its sys_pages
 ' row from the POS assembly, with the one company and branch the database is created with.

@@ -1,5 +1,5 @@
-' Set-up pages that list a company's branches, and grids whose removed rows must stay removed (issue
-' 25 items 1 and 5, issue 30 item 3): each page opened by its sys_pages.form_name behind the licence
+' Set-up pages that list a company's branches, and grids whose removed rows must stay removed:
+' each page opened by its sys_pages.form_name behind the licence
 ' check, with the one company the install makes, as a user finds it; no list is picked for it.
 
 Public Class SetupListsMonoTests

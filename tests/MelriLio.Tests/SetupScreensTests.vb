@@ -1,4 +1,4 @@
-' Back office, set-up and users (issue 13): each screen opened as frm_backoffice opens a page, by its
+' Back office, set-up and users: each screen opened as frm_backoffice opens a page, by its
 ' sys_pages.form_name from the POS assembly, behind the licence check (PosBehindLicence); filled and
 ' its buttons pressed as a user would; then what the database holds and what the screen said.
 

@@ -1,4 +1,4 @@
-' Back office, HQ sync and tools (issue 19), behind the licence check (PosBehindLicence): the SQL
+' Back office, HQ sync and tools, behind the licence check (PosBehindLicence): the SQL
 ' console as the company screen opens it (Ctrl+B), and the branch screens opened as Back Office opens
 ' them (the form its sys_pages row names). A branch is a second database on the same SQL Server
 ' stand-in: a copy of the head office's, restored from its backup, whose connection string the head
