@@ -194,7 +194,7 @@ Public Class frm_server
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        PopulateComboBoxes(0)
+        PopulateComboBoxes(False)
 
     End Sub
 
@@ -421,7 +421,7 @@ Public Class frm_server
 
         Try
             ' Called for its side effect: it sets selected_master_connection_string and
-            ' Selected_Connection_String, which connect(1) reads next. Without this call connect
+            ' Selected_Connection_String, which connect(True) reads next. Without this call connect
             ' would use whatever strings an earlier call left.
             Dim selected_connection_string As String = Get_Connection_String()
 
@@ -429,7 +429,7 @@ Public Class frm_server
             ' matches sys.master_files by logical file name or by owning database.
             Dim sql_databasename_logicalfilename As String = "select name as DatabaseName ,name as LogicalFileName from [sys].[databases] where name in (@dbname)" & ";SELECT DB_NAME(database_id) AS DatabaseName, name AS LogicalFileName, physical_name AS PhysicalFileName FROM sys.master_files AS mf where  name =@dbname or DB_NAME(database_id)=@dbname"
 
-            Using conn As SqlConnection = Me.connect(1)
+            Using conn As SqlConnection = Me.connect(True)
 
 
             Dim sqlcommand As New SqlCommand(sql_databasename_logicalfilename, conn)
@@ -515,7 +515,7 @@ Public Class frm_server
 
     Private Sub frm_server_Shown(sender As Object, e As EventArgs) Handles Me.Shown
 
-        PopulateComboBoxes(0)
+        PopulateComboBoxes(False)
         ' instance_name also follows cmbServer_SelectedIndexChanged, so this shows the server last
         ' picked.
         cmbServer.Text = instance_name

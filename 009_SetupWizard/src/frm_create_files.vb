@@ -16,15 +16,15 @@ Public Class frm_create_files
     Public conn_name As String = "Grapes Solution"
 
     ''' <summary>
-    ''' e.Cancel is always set, so this form never closes itself; 6 is the Yes result, and only then
-    ''' is Form1 closed.
+    ''' e.Cancel is always set, so this form never closes itself; only on a Yes answer is Form1
+    ''' closed.
     ''' </summary>
     Private Sub frm_welcome_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         e.Cancel = True
 
         Dim ans As Integer
         ans = MsgBox("Are you sure ,you want to cancel installing application?", MsgBoxStyle.YesNo)
-        If (ans = 6) Then
+        If (ans = MsgBoxResult.Yes) Then
             Form1.Close()
         End If
 
