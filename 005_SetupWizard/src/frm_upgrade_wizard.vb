@@ -301,7 +301,7 @@ Public Class frm_upgrade_wizard
             ' with Procedure tested first. If no line matches, the result is StoredProcedure, the
             ' enum's zero value.
             If itm.Contains("CREATE ") Then
-                itm = itm.ToString.ToLower
+                itm = itm.ToLower
                 If itm.Contains("Procedure".ToLower) Then
                     out_type = SQLTypes.StoredProcedure
                     Exit For

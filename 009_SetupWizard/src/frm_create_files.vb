@@ -271,7 +271,7 @@ Public Class frm_create_files
             Application_path = app_path & "\MelriLio.exe"
 
             If CheckBox1.Checked = True Then
-                CreateShortCut(My.Computer.FileSystem.SpecialDirectories.Desktop.ToString(), app_path & "\MelriLio.exe", "MelriLio")
+                CreateShortCut(My.Computer.FileSystem.SpecialDirectories.Desktop, app_path & "\MelriLio.exe", "MelriLio")
             End If
 
             Delete_Old_files(app_path)

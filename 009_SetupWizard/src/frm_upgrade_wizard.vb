@@ -371,7 +371,7 @@ Fill_TRIGGER:
             ' "CREATE " must be upper case, but the type words are matched in lower case.
             ' Procedure is tested before View and Table, so the first matching word wins.
             If ln.Contains("CREATE ") Then
-                ln = ln.ToString.ToLower
+                ln = ln.ToLower
                 If ln.Contains("Procedure".ToLower) Then
                     Return SQLTypes.StoredProcedure
                 ElseIf ln.Contains("View".ToLower) Then
