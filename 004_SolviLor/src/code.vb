@@ -89,10 +89,7 @@ Module code
     Public Function GetQR_File(ByVal bill_no As String, compnay_name As String, stamp As String, total_amt As Double, total_vat As Double, Company_Vat_Ref As String) As String
         Try
             Dim printPath As String
-            Dim tempName As String
-            tempName = System.IO.Path.GetTempFileName
-
-            printPath = tempName
+            printPath = System.IO.Path.GetTempFileName
 
             Dim dts As DateTime
             dts = DateTime.Parse(stamp)
@@ -145,8 +142,7 @@ Module code
         Dim data As Byte() = System.Text.Encoding.UTF8.GetBytes(stringData)
         ' The length is a single byte, so CByte throws when the UTF-8 text exceeds 255 bytes. For
         ' example, "ABC" gives {id, 3, 65, 66, 67}.
-        Dim result = Enumerable.Concat(New Byte() {id, CByte(data.Length)}, data).ToArray()
-        Return result
+        Return Enumerable.Concat(New Byte() {id, CByte(data.Length)}, data).ToArray()
     End Function
 #End Region
 

@@ -498,9 +498,7 @@ Public Class frm_server
     ''' </summary>
     Private Sub frm_server_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
 
-        Dim key1 As Keys = e.KeyCode
-
-        Select Case key1
+        Select Case e.KeyCode
 
             Case Is = Keys.Enter
             Case Is = Keys.Escape

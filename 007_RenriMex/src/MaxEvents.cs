@@ -60,9 +60,8 @@ namespace RenriMex
         public string GetStartupPath()
         {
             // This is the folder of this class's assembly file, not the current working directory.
-            string path = System.IO.Path.GetDirectoryName(
+            return System.IO.Path.GetDirectoryName(
                 System.Reflection.Assembly.GetExecutingAssembly().Location);
-            return path;
         }
     }
 }

@@ -111,8 +111,7 @@ Err_Handler:
             ' The runas verb, which requests elevation, is honoured only because UseShellExecute
             ' is True below.
             processInfo.Verb = "runas"
-            Dim args As String = "/q /Action=Install /Hideconsole /IAcceptSQLServerLicenseTerms=True /Features=SQL,Tools /InstanceName=SQLExpress /SQLSYSADMINACCOUNTS=Builtin\Administrators /SQLSVCPASSWORD=<sql-service-password>"
-            processInfo.Arguments = args
+            processInfo.Arguments = "/q /Action=Install /Hideconsole /IAcceptSQLServerLicenseTerms=True /Features=SQL,Tools /InstanceName=SQLExpress /SQLSYSADMINACCOUNTS=Builtin\Administrators /SQLSVCPASSWORD=<sql-service-password>"
             processInfo.WindowStyle = ProcessWindowStyle.Normal
 
             processInfo.UseShellExecute = True

@@ -200,10 +200,9 @@ Public Class frm_create_files
     ''' </summary>
     Public Sub StopService(ByVal serviceName As String)
         Try
-            Dim _serviceName As String = serviceName
             Dim sc As ServiceController
             For Each sc In ServiceController.GetServices
-                If sc.ServiceName = _serviceName Then
+                If sc.ServiceName = serviceName Then
                     If sc.Status = ServiceProcess.ServiceControllerStatus.Running Then
                         sc.Stop()
                     End If
@@ -254,9 +253,7 @@ Public Class frm_create_files
             Dim fs As IO.FileStream
             Dim progeress As IDictionaryEnumerator
 
-            Dim x_64 As Boolean = Is_OS_64Bit()
-
-            If x_64 = True Then
+            If Is_OS_64Bit() = True Then
                 memStream = New System.IO.MemoryStream(My.Resources.MelriLio)
             Else
                 memStream = New System.IO.MemoryStream(My.Resources.MelriLio)
@@ -450,10 +447,9 @@ Public Class frm_create_files
 
     Public Sub TerminateService(ByVal serviceName As String)
         Try
-            Dim _serviceName As String = serviceName
             Dim sc As ServiceController
             For Each sc In ServiceController.GetServices
-                If sc.ServiceName = _serviceName Then
+                If sc.ServiceName = serviceName Then
                     If sc.Status = ServiceProcess.ServiceControllerStatus.Running Then
                         sc.Stop()
                     End If
