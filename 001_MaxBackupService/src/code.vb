@@ -20,11 +20,11 @@ Public Module code
         Try
             Dim list As New List(Of DeviceInfo.Max_BackUp_Device_Info)
             Dim serializer As New Xml.Serialization.XmlSerializer(GetType(DeviceInfo.Max_BackUp_Device_Info))
-            Using nfp As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\MaxAutoBackup")
-                If nfp IsNot Nothing Then
-                    For Each name As String In nfp.GetSubKeyNames
+            Using devicesKey As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\MaxAutoBackup")
+                If devicesKey IsNot Nothing Then
+                    For Each name As String In devicesKey.GetSubKeyNames
                         Try
-                            Using rk As RegistryKey = nfp.OpenSubKey(name)
+                            Using rk As RegistryKey = devicesKey.OpenSubKey(name)
                                 Using reader As New StringReader(CStr(rk.GetValue("data")))
                                     list.Add(serializer.Deserialize(reader))
                                 End Using

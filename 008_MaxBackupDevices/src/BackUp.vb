@@ -19,7 +19,7 @@ Public Class BackUp
     End Enum
     Dim _service_name As String = "MaxAutoBackup"
     Private Windows_Bit As OsBit
-    Dim filename As String = "MaxAutoBackup"
+    Dim key_name As String = "MaxAutoBackup"
     Dim dst_device_list As DataSet
     Dim counter As Integer = 0
     Dim max As Integer
@@ -65,10 +65,10 @@ Public Class BackUp
 
 
     Public Function check_key(ByVal name As String) As Boolean
-        Dim sofHKCU As RegistryKey = Registry.LocalMachine
-        Dim rk As RegistryKey = sofHKCU.OpenSubKey("SOFTWARE", True)
-        Dim nfp As RegistryKey = rk.OpenSubKey(filename, True)
-        For Each str As String In nfp.GetSubKeyNames
+        Dim hklm As RegistryKey = Registry.LocalMachine
+        Dim rk As RegistryKey = hklm.OpenSubKey("SOFTWARE", True)
+        Dim devicesKey As RegistryKey = rk.OpenSubKey(key_name, True)
+        For Each str As String In devicesKey.GetSubKeyNames
             If str = name Then
                 Return True
             End If
@@ -82,26 +82,26 @@ Public Class BackUp
     ''' subkey names.
     ''' </summary>
     Private Sub Save()
-        Dim sofHKCU As RegistryKey = Registry.LocalMachine
-        Dim rk As RegistryKey = sofHKCU.OpenSubKey("SOFTWARE", True)
-        Dim nfp As RegistryKey = rk.OpenSubKey(filename, True)
-        If IsNothing(nfp) Then
-            nfp = rk.CreateSubKey(filename)
+        Dim hklm As RegistryKey = Registry.LocalMachine
+        Dim rk As RegistryKey = hklm.OpenSubKey("SOFTWARE", True)
+        Dim devicesKey As RegistryKey = rk.OpenSubKey(key_name, True)
+        If IsNothing(devicesKey) Then
+            devicesKey = rk.CreateSubKey(key_name)
         End If
 
         For Each row As DataRow In dst_device_list.Tables(0).Rows
             If Not check_key(row("name")) Then
-                nfp.CreateSubKey(row("name"))
+                devicesKey.CreateSubKey(row("name"))
             End If
-            nfp.OpenSubKey(row("name"), True).SetValue("name", row("name"))
-            nfp.OpenSubKey(row("name"), True).SetValue("data", row("data"))
+            devicesKey.OpenSubKey(row("name"), True).SetValue("name", row("name"))
+            devicesKey.OpenSubKey(row("name"), True).SetValue("data", row("data"))
             ' Each entry is one subkey under HKLM\SOFTWARE\MaxAutoBackup, holding three values:
             ' name, data (the XML of the device) and lastbackup. A lastbackup that is not a date
             ' is replaced with the current time.
             If Not IsDate(row("lastbackup")) Then
-                nfp.OpenSubKey(row("name"), True).SetValue("lastbackup", Now)
+                devicesKey.OpenSubKey(row("name"), True).SetValue("lastbackup", Now)
             Else
-                nfp.OpenSubKey(row("name"), True).SetValue("lastbackup", row("lastbackup"))
+                devicesKey.OpenSubKey(row("name"), True).SetValue("lastbackup", row("lastbackup"))
             End If
 
         Next
@@ -134,14 +134,14 @@ Public Class BackUp
             dst_device_list.Tables(0).Columns.Add("data", GetType(String))
             dst_device_list.Tables(0).Columns.Add("lastbackup", GetType(Date))
             dst_device_list.AcceptChanges()
-            Dim sofHKCU As RegistryKey = Registry.LocalMachine
+            Dim hklm As RegistryKey = Registry.LocalMachine
 
 
             Dim rk As RegistryKey
             While True
-2:              rk = sofHKCU.OpenSubKey("SOFTWARE", True)
-                If IsNothing(rk.OpenSubKey(filename)) Then
-                    rk.CreateSubKey(filename)
+2:              rk = hklm.OpenSubKey("SOFTWARE", True)
+                If IsNothing(rk.OpenSubKey(key_name)) Then
+                    rk.CreateSubKey(key_name)
                 Else
 
                     Exit While
@@ -149,14 +149,14 @@ Public Class BackUp
 
             End While
 
-            Dim nfp As RegistryKey = rk.OpenSubKey(filename, True)
+            Dim devicesKey As RegistryKey = rk.OpenSubKey(key_name, True)
 
-            For Each str As String In nfp.GetSubKeyNames
+            For Each str As String In devicesKey.GetSubKeyNames
 
                 Dim row As DataRow = dst_device_list.Tables(0).Rows.Add()
-                row("name") = nfp.OpenSubKey(str).GetValue("name")
-                row("data") = nfp.OpenSubKey(str).GetValue("data")
-                Dim temp As Object = nfp.OpenSubKey(str).GetValue("lastbackup")
+                row("name") = devicesKey.OpenSubKey(str).GetValue("name")
+                row("data") = devicesKey.OpenSubKey(str).GetValue("data")
+                Dim temp As Object = devicesKey.OpenSubKey(str).GetValue("lastbackup")
                 ' A missing or non-date lastbackup value is shown as the current time.
                 If IsDate(temp) Then
                     row("lastbackup") = temp
@@ -239,11 +239,11 @@ Public Class BackUp
             Dim deserializer1 As System.Xml.Serialization.XmlSerializer
             deserializer1 = New System.Xml.Serialization.XmlSerializer(GetType(Max_BackUp_Device_Info))
             Dim reader1 As New StringReader(vl)
-            Dim tmp_dept1 As Max_BackUp_Device_Info
-            tmp_dept1 = deserializer1.Deserialize(reader1)
+            Dim device As Max_BackUp_Device_Info
+            device = deserializer1.Deserialize(reader1)
             reader1.Close()
             reader1.Dispose()
-            Return tmp_dept1
+            Return device
         Catch ex As Exception
 
             Return New Max_BackUp_Device_Info
@@ -308,7 +308,7 @@ Public Class BackUp
         ' selected name.
         Dim rows() As DataRow = dst_device_list.Tables(0).Select("name='" & Replace(lst_devices.Text, "'", "''") & "'")
         If rows.Length > 0 Then
-            Registry.LocalMachine.OpenSubKey("SOFTWARE\" & filename, True).DeleteSubKeyTree(rows(0)("name"))
+            Registry.LocalMachine.OpenSubKey("SOFTWARE\" & key_name, True).DeleteSubKeyTree(rows(0)("name"))
             dst_device_list.Tables(0).Rows.Remove(rows(0))
             Save()
         End If
@@ -317,24 +317,24 @@ Public Class BackUp
         Dim p As New Process
         Dim linkToExe As String = "MSIEXEC.EXE"
 
-        Dim PathMig As String = Application.StartupPath
-        Dim installFile As String = PathMig & "\MaxAutoBackup.msi"
+        Dim startupPath As String = Application.StartupPath
+        Dim installFile As String = startupPath & "\MaxAutoBackup.msi"
 
         Dim startArgument As String = " "
 
         ' /q runs the installer without UI, /i installs the package from the startup folder, and
         ' /L*V writes a verbose log to Backuplog.txt there.
         startArgument += " /q /i  " & Chr(34) & installFile & Chr(34)
-        startArgument += " APPDIR=" & Chr(34) & PathMig & Chr(34)
-        startArgument += " INSTALLFOLDER=" & Chr(34) & PathMig & Chr(34)
-        startArgument += " TARGETDIR=" & Chr(34) & PathMig & Chr(34)
-        startArgument += " PRODUCTDIR=" & Chr(34) & PathMig & Chr(34)
+        startArgument += " APPDIR=" & Chr(34) & startupPath & Chr(34)
+        startArgument += " INSTALLFOLDER=" & Chr(34) & startupPath & Chr(34)
+        startArgument += " TARGETDIR=" & Chr(34) & startupPath & Chr(34)
+        startArgument += " PRODUCTDIR=" & Chr(34) & startupPath & Chr(34)
         startArgument += " ADDLOCAL=ALL "
 
 
         startArgument += " /norestart "
         startArgument += "/L*V "
-        startArgument += Chr(34) & PathMig & "/Backuplog.txt" & Chr(34)
+        startArgument += Chr(34) & startupPath & "/Backuplog.txt" & Chr(34)
 
 
         p.StartInfo.FileName = linkToExe
