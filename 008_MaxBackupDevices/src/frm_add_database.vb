@@ -238,27 +238,27 @@ Public Class frm_add_database
     End Sub
 
     Private Sub btn_path_Click(sender As Object, e As EventArgs) Handles btn_path.Click
-        Dim e_os As New FolderBrowserDialog
-        If e_os.ShowDialog = DialogResult.OK Then
-            If Not IsNothing(e_os.SelectedPath) Then
-                Me.txt_path.Text = e_os.SelectedPath
+        Dim folder As New FolderBrowserDialog
+        If folder.ShowDialog = DialogResult.OK Then
+            If Not IsNothing(folder.SelectedPath) Then
+                Me.txt_path.Text = folder.SelectedPath
             End If
         End If
     End Sub
     Public Function Load_Connection_File() As Boolean
 
         Try
-            Dim myconnections As MyRegistery.SolviLorConnection = New MyRegistery().Get_Connection(False, Nothing)
+            Dim saved_connection As MyRegistery.SolviLorConnection = New MyRegistery().Get_Connection(False, Nothing)
             ' A saved connection is used only when its server name is set and not empty. Otherwise
             ' False is returned and the fields are left unchanged.
-            If IsNothing(myconnections.Server_Name) = False Then
-                If myconnections.Server_Name <> "" Then
+            If IsNothing(saved_connection.Server_Name) = False Then
+                If saved_connection.Server_Name <> "" Then
                     Me.con = New Connection_details()
-                    Me.con.servername = myconnections.Server_Name
-                    Me.con.databasename = myconnections.Database_Name
-                    Me.con.password = myconnections.Password
-                    Me.con.userid = myconnections.User
-                    Me.con.license_type = myconnections.License_Type
+                    Me.con.servername = saved_connection.Server_Name
+                    Me.con.databasename = saved_connection.Database_Name
+                    Me.con.password = saved_connection.Password
+                    Me.con.userid = saved_connection.User
+                    Me.con.license_type = saved_connection.License_Type
                     Return True
                 Else
                     Return False
