@@ -173,7 +173,7 @@ Public Class MyRegistery
     ''' </summary>
     Public Function Get_All_Connections(ByVal License_type As String) As List(Of SolviLorConnection)
         Try
-            Dim listgreen As New List(Of SolviLorConnection)
+            Dim connections As New List(Of SolviLorConnection)
             Dim reg_key As Microsoft.Win32.RegistryKey = Get_Connection_Registery_Key()
             Dim subkey_value As SolviLorConnection
 
@@ -198,10 +198,10 @@ Public Class MyRegistery
                         subkey_value.App_Path = Environment.CurrentDirectory
                     End If
                     If IsNothing(k.GetValue("report_path")) = False Then subkey_value.Report_Path = k.GetValue("report_path").ToString()
-                    listgreen.Add(subkey_value)
+                    connections.Add(subkey_value)
                 End If
             Next
-            Return listgreen
+            Return connections
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
