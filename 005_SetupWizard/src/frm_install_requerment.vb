@@ -22,8 +22,8 @@ Public Class frm_install_requerment
     ''' Returns True when an instance row matches vl exactly. Callers pass the "MACHINE\NAME" form.
     ''' </summary>
     Public Function Available_Server_Name(vl As String) As Boolean
-        Dim q1 As New Setup_Wizard.SQLServiceList
-        Dim t As DataTable = q1.Instances.ToTable
+        Dim serviceList As New Setup_Wizard.SQLServiceList
+        Dim t As DataTable = serviceList.Instances.ToTable
         Dim avaliable = t.Select("instancename='" & vl & "'")
         If avaliable.Length > 0 Then
             Available_Server_Name = True

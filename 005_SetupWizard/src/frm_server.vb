@@ -354,8 +354,8 @@ Public Class frm_server
                     If rd_new_database.Checked Then
 
 
-                        Dim conn As New frm_apply_wizard
-                        Dim dr As DialogResult = conn.ShowDialog()
+                        Dim wizard As New frm_apply_wizard
+                        Dim dr As DialogResult = wizard.ShowDialog()
                         If dr = DialogResult.OK Then
                             Me.Hide()
 

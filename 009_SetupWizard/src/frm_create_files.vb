@@ -251,7 +251,7 @@ Public Class frm_create_files
             Dim app_path As String = TextBox1.Text
             Dim memStream As System.IO.MemoryStream
             Dim fs As IO.FileStream
-            Dim progeress As IDictionaryEnumerator
+            Dim resourceEntries As IDictionaryEnumerator
 
             If Is_OS_64Bit() = True Then
                 memStream = New System.IO.MemoryStream(My.Resources.MelriLio)
@@ -337,43 +337,43 @@ Public Class frm_create_files
             memStream.Dispose()
             fs.Dispose()
 
-            Dim icoq As Drawing.Icon = EmbeddedImage("Setup_Wizard.grapesicon.ico")
+            Dim appIcon As Drawing.Icon = EmbeddedImage("Setup_Wizard.grapesicon.ico")
             fs = New System.IO.FileStream(app_path & "\grapesicon.ico", FileMode.Create)
 
-            icoq.Save(fs)
-            icoq.Dispose()
+            appIcon.Save(fs)
+            appIcon.Dispose()
             fs.Close()
             fs.Dispose()
 
             ' Resources are enumerated twice. The first pass only counts entries to size the
             ' progress bar, and Reset rewinds for the second pass, which writes the files.
-            progeress = (New System.Resources.ResourceManager(My.Resources.rs_dll_files.ResourceManager.BaseName, Me.[GetType]().Assembly)).GetResourceSet(CultureInfo.InvariantCulture, True, False).GetEnumerator()
+            resourceEntries = (New System.Resources.ResourceManager(My.Resources.rs_dll_files.ResourceManager.BaseName, Me.[GetType]().Assembly)).GetResourceSet(CultureInfo.InvariantCulture, True, False).GetEnumerator()
             ProgressBar1.Maximum = 0
-            While progeress.MoveNext
+            While resourceEntries.MoveNext
                 ProgressBar1.Maximum += 1
 
             End While
             ProgressBar1.Value = 0
 
-            progeress.Reset()
-            While (progeress.MoveNext())
+            resourceEntries.Reset()
+            While (resourceEntries.MoveNext())
 
                 Try
                     ' DoEvents lets the label and progress bar repaint, because the copy runs on
                     ' the UI thread.
                     System.Windows.Forms.Application.DoEvents()
-                    Label2.Text = "Creating " & progeress.Key.ToString
-                    Dim rs As Object = My.Resources.rs_dll_files.ResourceManager.GetObject(progeress.Key)
+                    Label2.Text = "Creating " & resourceEntries.Key.ToString
+                    Dim rs As Object = My.Resources.rs_dll_files.ResourceManager.GetObject(resourceEntries.Key)
                     ' Each resource key becomes a DLL name with underscores turned into dots. For
                     ' example, Foo_Bar becomes Foo.Bar.dll in the install folder.
-                    Dim filename = app_path & "\" & Replace(progeress.Key.ToString, "_", ".") & ".dll"
+                    Dim filename = app_path & "\" & Replace(resourceEntries.Key.ToString, "_", ".") & ".dll"
 
                     ' MaxTP goes next to the installed MaxAutoBackup service executable when that
                     ' service exists; otherwise it stays in the install folder.
-                    If progeress.Key = "MaxTP" Then
+                    If resourceEntries.Key = "MaxTP" Then
                         Dim serviec_path As String = GetServiceFilePath("MaxAutoBackup")
                         If (Not IsNothing(serviec_path)) Then
-                            filename = serviec_path & "\" & Replace(progeress.Key.ToString, "_", ".") & ".dll"
+                            filename = serviec_path & "\" & Replace(resourceEntries.Key.ToString, "_", ".") & ".dll"
                         End If
                     End If
                     If (File.Exists(filename)) Then

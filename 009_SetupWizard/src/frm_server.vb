@@ -152,8 +152,8 @@ Public Class frm_server
                 con = "select * from [sys].[databases] where name not in ('master','tempdb','model','msdb','ReportServer','ReportServerTempDB')"
                 Dim sqlcommandSQL As New SqlClient.SqlCommand(con, sqlconnectionSQL)
                 Dim DS As New DataSet
-                Dim cmb_databases As New SqlClient.SqlDataAdapter(sqlcommandSQL)
-                cmb_databases.Fill(DS, "master")
+                Dim adapter As New SqlClient.SqlDataAdapter(sqlcommandSQL)
+                adapter.Fill(DS, "master")
                 ComboBox2.DataSource = DS.Tables("master")
                 ComboBox2.DisplayMember = "name"
                 ' The value is database_id, but the rest of this form reads the name from
@@ -361,8 +361,8 @@ Public Class frm_server
             sqlcommandSQL = New SqlClient.SqlCommand(get_Database, sqlconnectionSQL)
             sqlcommandSQL.Parameters.AddWithValue("@database_name", ComboBox2.Text)
             Dim DS As New DataSet
-            Dim cmb_SQLInstance As New SqlClient.SqlDataAdapter(sqlcommandSQL)
-            cmb_SQLInstance.Fill(DS, "master")
+            Dim adapter As New SqlClient.SqlDataAdapter(sqlcommandSQL)
+            adapter.Fill(DS, "master")
             ' Fill names the tables "master" and "master1". Merging the second into the first lets
             ' one row count cover both checks. The shared columns line up, and PhysicalFileName is
             ' added as a new column.
