@@ -84,21 +84,21 @@ Public Class frm_apply_wizard
             ProgressBar1.Value = 0
             RichTextBox1.AppendText(vbCrLf & "Generating DataBase")
 
-            Dim cn_drop As SqlConnection = frmserver.connect(True)
-            Dim cmd_drop As New SqlCommand("create database [" + Replace(frmserver.Selected_Database, "]", "]]") + "]", cn_drop)
+            Dim cn_create As SqlConnection = frmserver.connect(True)
+            Dim cmd_create As New SqlCommand("create database [" + Replace(frmserver.Selected_Database, "]", "]]") + "]", cn_create)
             Try
-                cmd_drop.ExecuteNonQuery()
+                cmd_create.ExecuteNonQuery()
             Catch
-                cmd_drop.Dispose()
-                cn_drop.Close()
-                cn_drop.Dispose()
+                cmd_create.Dispose()
+                cn_create.Close()
+                cn_create.Dispose()
                 Throw
             End Try
             SqlConnection.ClearAllPools()
-            cn_drop.Close()
-            cn_drop.Dispose()
-            cmd_drop.Dispose()
-            If stop_install = True Then Me.cancel_setup(cn_drop) : Exit Sub
+            cn_create.Close()
+            cn_create.Dispose()
+            cmd_create.Dispose()
+            If stop_install = True Then Me.cancel_setup(cn_create) : Exit Sub
             'end
 
             Application.DoEvents()
@@ -109,7 +109,7 @@ Public Class frm_apply_wizard
 
             'start update tables
             Dim Current_File As String = ""
-            Dim cmd As SqlCommand = cmd_drop
+            Dim cmd As SqlCommand = cmd_create
             '#########################################################################################
             'start query structure
             '#####################################################////////////////////////////
@@ -299,18 +299,18 @@ Public Class frm_apply_wizard
                     If stop_install = True Then Me.cancel_setup(cn) : Exit Sub
 
                     Dim str_updatecunpanydata = "update sys_company_master set company_master_en_name=@company_master_en_name,company_master_ar_name=@company_master_ar_name,register=@register where company_master_id=@company_master_id"
-                    Dim cmd13 As New SqlCommand(str_updatecunpanydata, cn)
-                    cmd13.CommandType = CommandType.Text
-                    cmd13.Parameters.AddWithValue("@company_master_id", 1)
-                    cmd13.Parameters.AddWithValue("@company_master_en_name", frmcompany.txt_company_name.Text)
-                    cmd13.Parameters.AddWithValue("@company_master_ar_name", frmcompany.txt_company_name.Text)
-                    cmd13.Parameters.AddWithValue("@register", "")
+                    Dim company_cmd As New SqlCommand(str_updatecunpanydata, cn)
+                    company_cmd.CommandType = CommandType.Text
+                    company_cmd.Parameters.AddWithValue("@company_master_id", 1)
+                    company_cmd.Parameters.AddWithValue("@company_master_en_name", frmcompany.txt_company_name.Text)
+                    company_cmd.Parameters.AddWithValue("@company_master_ar_name", frmcompany.txt_company_name.Text)
+                    company_cmd.Parameters.AddWithValue("@register", "")
 
-                    cmd13.ExecuteNonQuery()
+                    company_cmd.ExecuteNonQuery()
 
                     Application.DoEvents()
                     If stop_install = True Then Me.cancel_setup(cn) : Exit Sub
-                    cmd13.Dispose()
+                    company_cmd.Dispose()
                     cn.Close()
                     cn.Dispose()
                     ProgressBar1.Value = 0
