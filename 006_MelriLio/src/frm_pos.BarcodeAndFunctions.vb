@@ -10,7 +10,7 @@ Imports Ozeki.VoIP
 Partial Public Class frm_pos
     Inherits MelriLio.myform
 
-#If False Then ' repeat of frm_pos.2.vb Customer_Info
+#If False Then ' repeat of frm_pos.CallerIdAndSetup.vb Customer_Info
     Structure Customer_Info
         Dim ID As String
         Dim Name As String

@@ -1,6 +1,6 @@
 ' The POS screen (frm_pos) behind the licence check (PosBehindLicence), driven as a cashier drives it
 ' from frm_new_main's Point Of Sale button: the menu's group and item buttons, the function buttons
-' (dispatched by id in frm_pos.7.vb) and the dialogs they open. Each test reads back the order rows,
+' (dispatched by id in frm_pos.BarcodeAndFunctions.vb) and the dialogs they open. Each test reads back the order rows,
 ' the report stand-in's spool (kitchen tickets, receipts, stickers) and what the screen shows.
 ' The menu: group "Sandwiches" with "Falafel wrap" (10.000, VAT 15% added: 11.500) and "Mint tea"
 ' (4.000, no VAT); the kitchen printer "Grill" takes the group; the take-away mode of the seeds.
