@@ -112,7 +112,7 @@ Partial Public Class frm_pos
 
             ' Looks up the barcode only within Selected_price_list, so the same barcode can give a
             ' different price under another list.
-            Dim shift_cmd = "SELECT   dbo.inv_item_master.item_master_id, dbo.inv_item_master.item_master_en_name, dbo.inv_item_master.item_master_ar_name, dbo.inv_item_price_list.sales_price, dbo.inv_item_price_list.net_price, " & _
+            Dim barcode_cmd = "SELECT   dbo.inv_item_master.item_master_id, dbo.inv_item_master.item_master_en_name, dbo.inv_item_master.item_master_ar_name, dbo.inv_item_price_list.sales_price, dbo.inv_item_price_list.net_price, " & _
                      "                          dbo.inv_item_price_list.barcode, dbo.inv_item_price_list.factor, dbo.inv_item_price_list.avg_cost, dbo.inv_unit_master.unit_master_en_name, dbo.inv_unit_master.unit_master_ar_name, " & _
                      "                          dbo.inv_item_price_list.price_list_master_id, dbo.inv_item_price_list.unit_master_id,isnull(inv_item_price_list.avg_cost,0) as avg_cost ,isnull(vat_mode,0) as vat_mode,inv_item_master.modifire_group_id,isnull(inv_item_master.tax_group_id,0) as tax_group_id " & _
                      " FROM            dbo.inv_item_master INNER JOIN" & _
@@ -121,13 +121,13 @@ Partial Public Class frm_pos
                      " where inv_item_price_list.barcode=@barcode and  inv_item_price_list.price_list_master_id=" & Selected_price_list
 
 
-            Dim shift_dataadapter As SqlDataAdapter
-            Dim shift_command As SqlCommand
-            shift_command = New SqlCommand(shift_cmd, Connect)
-            shift_command.Parameters.AddWithValue("@barcode", If(barcode, ""))
+            Dim barcode_dataadapter As SqlDataAdapter
+            Dim barcode_command As SqlCommand
+            barcode_command = New SqlCommand(barcode_cmd, Connect)
+            barcode_command.Parameters.AddWithValue("@barcode", If(barcode, ""))
             Dim ds As New DataSet
-            shift_dataadapter = New SqlDataAdapter(shift_command)
-            shift_dataadapter.Fill(ds, "barcode")
+            barcode_dataadapter = New SqlDataAdapter(barcode_command)
+            barcode_dataadapter.Fill(ds, "barcode")
             Dim row As DataRow = Nothing
             ' No match leaves silently, and one match is used directly. Several matches open the
             ' item finder filtered on the barcode.
@@ -211,8 +211,8 @@ ok:
 clean:
                 ds.Dispose()
 
-                shift_command.Dispose()
-                shift_dataadapter.Dispose()
+                barcode_command.Dispose()
+                barcode_dataadapter.Dispose()
 
                 row = Nothing
             End If

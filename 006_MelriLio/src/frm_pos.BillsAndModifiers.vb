@@ -350,11 +350,11 @@ err:
         Timer1.Stop()
         ' Without the collect privilege, nothing is collected and the screen is simply re-enabled.
         Dim str_privilage As Boolean = get_emp_privilage(Privilage_parameters.Collect_Sales_From_Customer, Nothing)(0)("sys_privilage_value")
-        Dim Factor_Parameter As Boolean = IsNull(get_parameter(BranchParameters.Ask_Customer_Type_Before_Payment, False)(0)("value"), 0)
+        Dim ask_customer_type As Boolean = IsNull(get_parameter(BranchParameters.Ask_Customer_Type_Before_Payment, False)(0)("value"), 0)
         If str_privilage = True Then
             If Not IsNothing(dst_job_order) Then
                 If dst_job_order.Tables.Count > 0 Then
-                    If Factor_Parameter = True Then
+                    If ask_customer_type = True Then
                         If SetCustomer_Member() = False Then
                             Exit Sub
                         End If
@@ -465,8 +465,8 @@ Collected:
                     Dim unit_price As Decimal = IsNull(dr("unit_price"), "")
 
                     Dim pos_modifier_alt_name As String = IsNull(dr("pos_modifier_alt_name"), "")
-                    Dim unit_master_level As Integer = 2
-                    Dim unit_master_parent_id As Integer = 1
+                    Dim job_order_tran_type_id As Integer = 2
+                    Dim job_order_tran_status_id As Integer = 1
                     Dim unit_master_id As Integer = IsNull(dr("unit_master_id"), "")
                     Dim unit_master_en_name As String = IsNull(dr("unit_master_en_name"), "")
 
@@ -478,8 +478,8 @@ Collected:
                     ' stays at zero or above. For example, net 5 with a modifier of -7 gives -2,
                     ' so nothing is added.
                     If CDec(IsNull(dg_order_details.SelectedRows(0).Cells("net_price").Value, 0) + IsNull(dr("unit_price"), "")) >= 0 Then
-                        add_pos_job_order_modifier(generate_new_job_order_modifier_id, tran_id, item_master_id, modifier_caption, modifier_desc, qty, unit_master_id, unit_master_level _
-                                                   , unit_master_parent_id, unit_master_en_name, unit_master_ar_name, cost, unit_price, pos_modifier_alt_name, branch_master_id, factor, dr("barcode_master_id"))
+                        add_pos_job_order_modifier(generate_new_job_order_modifier_id, tran_id, item_master_id, modifier_caption, modifier_desc, qty, unit_master_id, job_order_tran_type_id _
+                                                   , job_order_tran_status_id, unit_master_en_name, unit_master_ar_name, cost, unit_price, pos_modifier_alt_name, branch_master_id, factor, dr("barcode_master_id"))
                         dst_job_order.AcceptChanges()
 
                         dg_order_details.Sort(dg_order_details.Columns("job_order_modifier_id"), System.ComponentModel.ListSortDirection.Ascending)

@@ -255,9 +255,9 @@ Partial Public Class frm_pos
                         qty = btn_qty.Text
                     End If
                     Dim item_sales_price As Decimal
-                    Dim line_discount As Integer = 1
-                    Dim discount_type As Integer = 1
-                    Dim discount_added_by As Integer = mymodule.login_emp_id
+                    Dim job_order_tran_type_id As Integer = 1
+                    Dim job_order_tran_status_id As Integer = 1
+                    Dim emp_id As Integer = mymodule.login_emp_id
                     Dim unit_master_id As Integer = mymodule.IsNull(sender.Item_Data("unit_master_id"), "")
                     Dim unit_master_en_name As String = mymodule.IsNull(sender.Item_Data("unit_master_en_name"), "")
                     Dim unit_master_ar_name As String = mymodule.IsNull(sender.Item_Data("unit_master_ar_name"), "")
@@ -327,7 +327,7 @@ Partial Public Class frm_pos
 
                     If add_pos_job_order_tran(job_order_tran_id, job_order_id, item_master_id, barcode_master_id,
                                               barcode, item_master_en_name, item_master_ar_name, qty, item_sales_price, promotion_price,
-                                              unit_master_id, line_discount, discount_type, discount_added_by, unit_master_en_name,
+                                              unit_master_id, job_order_tran_type_id, job_order_tran_status_id, emp_id, unit_master_en_name,
                                               unit_master_ar_name, price_list_master_id, barcode_name, item_avg_cost, item_vat_mode, sys_modifire_group, factor, sys_tax_list_id) Then
                         Update_Row_Prices(job_order_tran_id, promotion_price, promotion_disc)
 
