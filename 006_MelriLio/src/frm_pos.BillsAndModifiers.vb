@@ -178,9 +178,9 @@ ending:
         ' The order table always holds exactly one row after a reset, with fire starting at 0.
         dst_job_order.Tables("order").Rows.Add()
         dst_job_order.Tables("order").Rows(0)("fire") = 0
-        dst_job_order.Tables("order").Rows(0)("pos_shift_id") = CInt(pos_shift_id)
-        dst_job_order.Tables("order").Rows(0)("branch_master_id") = CInt(branch_master_id)
-        dst_job_order.Tables("order").Rows(0)("company_master_id") = CInt(company_master_id)
+        dst_job_order.Tables("order").Rows(0)("pos_shift_id") = pos_shift_id
+        dst_job_order.Tables("order").Rows(0)("branch_master_id") = branch_master_id
+        dst_job_order.Tables("order").Rows(0)("company_master_id") = company_master_id
         ' The default order mode comes from a branch parameter, with null treated as 0.
         job_order_mode_id = IsNull(get_sys_pos_parameter(BranchParameters.Defaulte_Pos_Order_Mode_New_Order, False)(0)("value"), 0)
         ' If the mode dialog is cancelled, the rest of the reset is skipped and only the totals

@@ -366,7 +366,7 @@ Partial Public Class frm_pos
             If sr_charg > 0 Then
                 Return sr_charg
             ElseIf sr_perc > 0 Then
-                Return Format(CDbl(sr_perc * total_bill / 100), currency_format)
+                Return Format(sr_perc * total_bill / 100, currency_format)
             Else
                 Return btn_service_charge.Text
             End If
@@ -420,7 +420,7 @@ Partial Public Class frm_pos
                 ' VAT is not added to the total, e.g. sub total 100.00 plus service 10.00 gives
                 ' 110.00 while VAT is shown on its own button. Formatting rounds the total to
                 ' currency_format.
-                total = Format(CDec(sub_total) + Service_Charge, currency_format)
+                total = Format(sub_total + Service_Charge, currency_format)
                 Dim Discount_Amt As Double = 0
                 If dst_job_order.Tables("tran").Rows.Count > 0 Then
                     ' The discount stored and shown is the sum of the lines' discounts.
