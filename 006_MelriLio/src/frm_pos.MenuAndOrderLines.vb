@@ -46,8 +46,7 @@ Partial Public Class frm_pos
     End Function
     Public Function load_pos_group_items(specifications_id As Integer, menu_design As String)
         Try
-            Dim qlist = Get_Group_items()
-            Dim cmd_list As New SqlClient.SqlCommand(qlist, Connect)
+            Dim cmd_list As New SqlClient.SqlCommand(Get_Group_items(), Connect)
             cmd_list.CommandType = CommandType.Text
             cmd_list.Parameters.Add("@company_master_id", company_master_id)
             cmd_list.Parameters.Add("@branch_master_id", branch_master_id)

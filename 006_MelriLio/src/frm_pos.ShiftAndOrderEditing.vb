@@ -164,8 +164,7 @@ Partial Public Class frm_pos
             com.Parameters.Add("@sys_pos_id", pos_id)
             ' The new shift takes the date after the latest shift, or the sales date when Day_Mode
             ' is not "0".
-            Dim max_shift_date As String = get_max_shift_date()
-            com.Parameters.Add("@pos_shift_date", Format(CDate(max_shift_date), date_frmt))
+            com.Parameters.Add("@pos_shift_date", Format(CDate(get_max_shift_date()), date_frmt))
             com.ExecuteNonQuery()
             com.Dispose()
         Catch ex As Exception
