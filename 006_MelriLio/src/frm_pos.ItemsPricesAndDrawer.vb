@@ -96,7 +96,7 @@ Partial Public Class frm_pos
                 ' A privilege login can stand in for the missing right. The approving employee,
                 ' not the logged-in one, is recorded as emp_id.
                 Dim frm_pass As New frm_privilage_login
-                frm_pass.Privilage_parameters = 8
+                frm_pass.Privilage_parameters = Privilage_parameters.Allow_Enter_Opening_Balance
                 If frm_pass.ShowDialog = Windows.Forms.DialogResult.OK Then
                     frm.open_drawer_master_id = open_drawer_master_id
                     frm.emp_id = frm_pass.selectd_emp_id
@@ -117,7 +117,7 @@ Partial Public Class frm_pos
 
             Else
                 Dim frm_pass As New frm_privilage_login
-                frm_pass.Privilage_parameters = 10
+                frm_pass.Privilage_parameters = Privilage_parameters.Allow_Modifiy_Opening_Balance_For_Other_Users
                 If frm_pass.ShowDialog = Windows.Forms.DialogResult.OK Then
 
                     frm.open_drawer_master_id = open_drawer_master_id
@@ -500,7 +500,7 @@ Partial Public Class frm_pos
             code.Open_drawer()
         Else
             Dim frm_pass As New frm_privilage_login
-            frm_pass.Privilage_parameters = 25
+            frm_pass.Privilage_parameters = Privilage_parameters.Open_cash_drawer
             If frm_pass.ShowDialog = Windows.Forms.DialogResult.OK Then
                 code.Open_drawer()
             Else
@@ -565,7 +565,7 @@ Partial Public Class frm_pos
             Timer1.Start()
         Else
             Dim frm_pass As New frm_privilage_login
-            frm_pass.Privilage_parameters = 3
+            frm_pass.Privilage_parameters = Privilage_parameters.Override_Price
             If frm_pass.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Dim frm As New frm_qty
                 frm.Label1.Text = "Enter Price"
