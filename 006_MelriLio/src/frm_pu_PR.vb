@@ -17,7 +17,7 @@ Public Class frm_pu_PR
         Try
             Dim str_query As String = "load_sys_branch_master"
             Dim cmd As New SqlClient.SqlCommand(str_query, Connect)
-            cmd.CommandType = 4
+            cmd.CommandType = CommandType.StoredProcedure
             cmd.Parameters.Add("@company_master_id", company_master_id)
             Dim dap As New SqlDataAdapter(cmd)
             Dim dst As New DataSet
@@ -38,7 +38,7 @@ Public Class frm_pu_PR
 
             Dim str_query As String = "select * ,0.000 as on_hand,0 as avg_cost from inventory_master where branch_master_id=@branch_master_id and company_master_id=@company_master_id"
             Dim cmd As New SqlClient.SqlCommand(str_query, Connect)
-            cmd.CommandType = 1
+            cmd.CommandType = CommandType.Text
             cmd.Parameters.Add("@company_master_id", company_master_id)
             cmd.Parameters.Add("@branch_master_id", cmb_branch_master.SelectedValue)
             Dim dap As New SqlDataAdapter(cmd)
@@ -55,7 +55,7 @@ Public Class frm_pu_PR
         Try
             Dim str_query As String = "select * from sys_branch_master where company_master_id=@company_master_id "
             Dim cmd As New SqlClient.SqlCommand(str_query, Connect)
-            cmd.CommandType = 1
+            cmd.CommandType = CommandType.Text
             cmd.Parameters.Add("@company_master_id", company_master_id)
             Dim dap As New SqlDataAdapter(cmd)
             Dim dst As New DataSet
@@ -76,7 +76,7 @@ Public Class frm_pu_PR
 
             Dim str_query As String = "select *  from inventory_master where branch_master_id=@branch_master_id and company_master_id=@company_master_id"
             Dim cmd As New SqlClient.SqlCommand(str_query, Connect)
-            cmd.CommandType = 1
+            cmd.CommandType = CommandType.Text
             cmd.Parameters.Add("@company_master_id", company_master_id)
             cmd.Parameters.Add("@branch_master_id", cmb_to_branch.SelectedValue)
             Dim dap As New SqlDataAdapter(cmd)
@@ -295,7 +295,7 @@ Public Class frm_pu_PR
             ' used by ToolStripButton1_Click.
             Dim str_query As String = "select *  from sys_parameter_value where sys_parameter_id in(36,37,38,39) and branch_master_id=@branch_master_id"
             Dim cmd As New SqlClient.SqlCommand(str_query, Connect)
-            cmd.CommandType = 1
+            cmd.CommandType = CommandType.Text
             cmd.Parameters.Add("@branch_master_id", branch_master_id)
             Dim dap As New SqlDataAdapter(cmd)
             Dim dst As New DataSet
@@ -497,7 +497,7 @@ Public Class frm_pu_PR
             dst_specific_array = New DataSet
             Dim str_query As String = "select value  from sys_parameter_value where sys_parameter_id = 34 and branch_master_id=@branch_master_id"
             Dim cmd As New SqlClient.SqlCommand(str_query, Connect)
-            cmd.CommandType = 1
+            cmd.CommandType = CommandType.Text
             cmd.Parameters.Add("@branch_master_id", branch_master_id)
             Dim dap As New SqlDataAdapter(cmd)
             Dim dst As New DataSet

@@ -24,7 +24,7 @@ Public Class frm_select_credit_customer
             sql = "find_credit_customer"
             cmd = New SqlCommand(sql, con)
             ' 4 is CommandType.StoredProcedure.
-            cmd.CommandType = 4
+            cmd.CommandType = CommandType.StoredProcedure
             cmd.Parameters.Add("@flag", get_find_flag)
             cmd.Parameters.Add("@find", txt_find.Text)
             da = New SqlDataAdapter(cmd)

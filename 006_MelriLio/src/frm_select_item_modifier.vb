@@ -10,7 +10,7 @@ Public Class frm_select_item_modifier
         Try
             Dim Qur As String = "load_inv_unit_master"
             Dim Com As New SqlCommand(Qur, Connect)
-            Com.CommandType = 4
+            Com.CommandType = CommandType.StoredProcedure
             Com.Parameters.Add("@active", 1)
             Dim Dap As New SqlDataAdapter(Com)
             Dim Dst As New DataSet
@@ -61,7 +61,7 @@ Public Class frm_select_item_modifier
             Com.Parameters.Add("@inventory_master_id", inventory_master_id)
             Com.Parameters.Add("@branch_master_id", branch_master_id)
             Com.Parameters.Add("@specific_array", specific_array)
-            Com.CommandType = 4
+            Com.CommandType = CommandType.StoredProcedure
             Dim DAP As New SqlDataAdapter
             DAP.SelectCommand = Com
             Dim Datsec As New DataSet
@@ -161,7 +161,7 @@ Public Class frm_select_item_modifier
     End Sub
 
     Private Sub DataGridView1_KeyDown(sender As Object, e As KeyEventArgs) Handles DataGridView1.KeyDown
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
             btn_select_Click(sender, New System.EventArgs)
         End If
     End Sub
@@ -228,7 +228,7 @@ Public Class frm_select_item_modifier
         Try
             Dim Qur As String = "load_inv_item_specifications"
             Dim Com As New SqlCommand(Qur, Connect)
-            Com.CommandType = 4
+            Com.CommandType = CommandType.StoredProcedure
             Com.Parameters.Add("@item_master_id", item_master_id)
             Dim Dap As New SqlDataAdapter(Com)
             Dim Dst As New DataSet
@@ -293,7 +293,7 @@ Public Class frm_select_item_modifier
 
             Dim Qur As String = "load_unit_item_factor"
             Dim Com As New SqlCommand(Qur, Connect)
-            Com.CommandType = 4
+            Com.CommandType = CommandType.StoredProcedure
             Com.Parameters.Add("@item_master_id", item_master_id)
             Com.Parameters.Add("@unit_master_id", unit_master_id)
             Dim Dap As New SqlDataAdapter(Com)
@@ -318,7 +318,7 @@ Public Class frm_select_item_modifier
             Dim Qur As String = "update_item_master_id_on_hand"
             Dim com As New SqlCommand(Qur, Connect)
             With com
-                .CommandType = 4
+                .CommandType = CommandType.StoredProcedure
                 .Parameters.Add("@item_master_id", item_master_id)
                 .Parameters.Add("@on_hand_qty", on_hand)
 
