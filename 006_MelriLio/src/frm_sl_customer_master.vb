@@ -26,7 +26,7 @@ Public Class frm_sl_customer_master
             cmd.Parameters.Add("@customer_name_en", txt_customer_name.Text)
             cmd.Parameters.Add("@customer_name_ar", txt_other_name.Text)
             cmd.Parameters.Add("@cr_no", txt_cr.Text)
-            cmd.Parameters.Add("@active", CBool(chk_active.Checked))
+            cmd.Parameters.Add("@active", chk_active.Checked)
             cmd.Parameters.Add("@account_id", IsNull(cmb_account.SelectedValue, ""))
             cmd.Parameters.Add("@branch_master_id", branch_master_id)
 
