@@ -51,7 +51,7 @@ Public Class frm_sys_company_diagram
                 ' The DataRow is kept on the node so AfterSelect can read the unit type without a
                 ' lookup.
                 cd.Tag = ds.Tables(0).Rows(i)
-                Dim yhnp As Integer = fillchildnodes(cd.Name, ds, ds.Tables(0).Rows.Count - 1, cd, cd.Name)
+                Dim result As Integer = fillchildnodes(cd.Name, ds, ds.Tables(0).Rows.Count - 1, cd, cd.Name)
             End If
         Next
     End Sub
@@ -84,9 +84,9 @@ Public Class frm_sys_company_diagram
             ' own id.
             cd.Name = ds.Tables(0).Rows(counter)("company_diagram_id")
             cd.Tag = ds.Tables(0).Rows(counter)
-            Dim yhnp As Integer = fillchildnodes(cd.Name, ds, ds.Tables(0).Rows.Count - 1, cd, cd.Name)
+            Dim result1 As Integer = fillchildnodes(cd.Name, ds, ds.Tables(0).Rows.Count - 1, cd, cd.Name)
         End If
-        Dim defghw As Integer = fillchildnodes(parentcode, ds, counter - 1, pTreeNode, key)
+        Dim result2 As Integer = fillchildnodes(parentcode, ds, counter - 1, pTreeNode, key)
     End Function
     Public Sub load_sys_company_master()
         Try
@@ -380,7 +380,7 @@ Public Class frm_sys_company_diagram
     End Sub
     Private Sub btn_delete_Click(sender As Object, e As EventArgs) Handles btn_delete.Click
         If Not IsNothing(TreeView1.SelectedNode) Then
-            Dim npode As TreeNode = TreeView1.SelectedNode.Parent
+            Dim parent_node As TreeNode = TreeView1.SelectedNode.Parent
 
             If MsgBox("Are you sure you want to delete selected diagram ?", MsgBoxStyle.YesNo, MessageBoxIcon.None) = Windows.Forms.DialogResult.Yes Then
                 Dim Command_Name As String = "delete_sys_company_diagram"

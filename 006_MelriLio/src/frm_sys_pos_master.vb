@@ -244,9 +244,9 @@ Public Class frm_sys_pos_master
             ' The shortcut column is read-only in the grid and changes only through this
             ' key-capture dialog.
             If e.ColumnIndex = dg_functions.Columns("short_cut_key").Index Then
-                Dim ferm As New frm_get_keys
-                If ferm.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                    dg_functions.Rows(e.RowIndex).Cells("short_cut_key").Value = ferm.Label2.Text
+                Dim frm As New frm_get_keys
+                If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                    dg_functions.Rows(e.RowIndex).Cells("short_cut_key").Value = frm.Label2.Text
                 End If
 
             Else
