@@ -831,13 +831,13 @@ Public Class frm_pu_inv
     End Sub
 
     Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles Button2.Click
-        Dim temp_cust_id As Integer
+        Dim temp_supplier_id As Integer
         ' The current supplier is kept and re-selected after the list reloads.
-        If IsNumeric(cmb_supplier.SelectedValue) Then temp_cust_id = cmb_supplier.SelectedValue
+        If IsNumeric(cmb_supplier.SelectedValue) Then temp_supplier_id = cmb_supplier.SelectedValue
         Dim frm As New frm_pu_supplier_master
         frm.ShowDialog()
         load_supplier_master()
-        cmb_supplier.SelectedValue = temp_cust_id
+        cmb_supplier.SelectedValue = temp_supplier_id
     End Sub
 
     Private Sub Button3_Click(sender As System.Object, e As System.EventArgs) Handles Button3.Click

@@ -382,7 +382,7 @@ Public Class frm_sys_branch_order_mode
     End Sub
 
     Private Sub btn_delete_record_Click_1(sender As Object, e As EventArgs) Handles btn_delete_record.Click
-        Dim rec_name As Integer
+        Dim rec_count As Integer
         Try
             ' A mode that any row in pos_job_order_master refers to is never deleted. The count
             ' decides this before the delete runs.
@@ -391,14 +391,14 @@ Public Class frm_sys_branch_order_mode
             comm.Parameters.Add("@job_order_mode_id", txt_id.Text)
             Dim dr As SqlDataReader
             dr = comm.ExecuteReader
-            ' count() always returns one row, so rec_name holds the usage count. It stays 0 only
+            ' count() always returns one row, so rec_count holds the usage count. It stays 0 only
             ' if no row comes back.
             If dr.HasRows Then
                 dr.Read()
-                rec_name = dr("count")
+                rec_count = dr("count")
                 dr.Close()
             End If
-            If rec_name > 0 Then
+            If rec_count > 0 Then
                 MsgBox("You can not delete this mode ,its already used before ", MsgBoxStyle.OkOnly, MessageBoxIcon.None)
             Else
                 comm = New SqlCommand("delete from pos_job_order_mode_list where job_order_mode_id=@job_order_mode_id", Connect)
