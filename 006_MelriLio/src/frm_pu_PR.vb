@@ -435,7 +435,7 @@ Public Class frm_pu_PR
             MsgBox(ex, )
         End Try
     End Sub
-    Private Sub frm_pu_grn_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm_pu_PR_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If Not Me.DesignMode Then
             ' Order matters here. The branch list must exist before clear_document and the
             ' selection. Selecting the login branch then loads the warehouses and the

@@ -79,7 +79,7 @@ Public Class frm_pu_cash_payment
         End Try
     End Sub
 
-    Private Sub frm_acc_add_new_group_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+    Private Sub frm_pu_cash_payment_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         Select Case e.KeyCode
             Case Keys.Enter
                 ' KeyPreview lets the form see Enter first, so it runs the same checks as the Ok

@@ -15,7 +15,7 @@ Public Class frm_qty
     ''' KeyPreview lets Enter reach this handler from anywhere on the form; it runs the same numeric
     ''' check as the OK key.
     ''' </summary>
-    Private Sub frm_car_no_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown, TextBox1.KeyDown
+    Private Sub frm_qty_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown, TextBox1.KeyDown
         If e.KeyCode = Keys.Enter Then
             e.Handled = True
             Call MyKeys1_OkButton(Me)

@@ -189,7 +189,7 @@ Public Class frm_redeclare_closing_drawer
     End Function
 
 
-    Private Sub frm_open_drawer_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frm_redeclare_closing_drawer_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         load_shift_details()
         ' Disposing the tab also disposes dg_open. The "details" table stays loaded and is still
         ' saved by update_pos_open_drawer_master.

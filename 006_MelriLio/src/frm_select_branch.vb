@@ -67,7 +67,7 @@ Public Class frm_select_branch
 
     End Sub
 
-    Private Sub frm_sales_item_summary_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm_select_branch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         load_sys_company_branches_list(company_master_id)
 
     End Sub

@@ -185,7 +185,7 @@ Public Class frm_select_item_modifier
     ''' <summary>
     ''' KeyPreview is on, so the form sees these keys before the focused control.
     ''' </summary>
-    Private Sub fnd_item_master_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub frm_select_item_modifier_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
         Select Case e.KeyCode
             Case 13
                 ' Enter with nothing selected only moves focus to the grid. A second Enter then
@@ -206,7 +206,7 @@ Public Class frm_select_item_modifier
         End Select
     End Sub
 
-    Private Sub frm_add_pr_item_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frm_select_item_modifier_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' Keeps the designer from opening a database call.
         If Me.DesignMode = True Then Exit Sub
         load_units_master()

@@ -143,7 +143,7 @@ Public Class frm_specification_master
     End Sub
 
 
-    Private Sub frm_units_master_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frm_specification_master_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Skips the database load while the form is open in the designer.
         If Not Me.DesignMode Then
             load_specific_tree()

@@ -29,7 +29,7 @@ Public Class frm_split_job_order
         End Set
     End Property
     Dim Selected_User_Bill As usr_bill
-    Private Sub frm_return_job_order_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frm_split_job_order_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         If Not Me.DesignMode Then
             Select Case Return_type
                 Case ReturnType.Paid

@@ -55,13 +55,13 @@ Public Class frm_studio_schedule
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Hand)
         End Try
     End Sub
-    Private Sub frm_section_components_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frm_studio_schedule_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Every close runs RejectChanges, even after Ok; Ok has already called AcceptChanges, so
         ' its edits stay.
         Button3_Click(sender, New EventArgs)
     End Sub
 
-    Private Sub frm_section_components_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm_studio_schedule_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
         Load_conponents()
     End Sub
 

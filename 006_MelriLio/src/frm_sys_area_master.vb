@@ -89,7 +89,7 @@ Public Class frm_sys_area_master
         End Try
     End Sub
 
-    Private Sub frm_units_master_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frm_sys_area_master_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' This guard keeps the designer from running the database calls.
         If Not Me.DesignMode Then
             load_area_master()

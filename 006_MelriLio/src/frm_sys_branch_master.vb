@@ -55,7 +55,7 @@ Public Class frm_sys_branch_master
         End Try
     End Sub
 
-    Private Sub frm_units_master_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm_sys_branch_master_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         If Not DesignMode Then
             load_sys_company_master()

@@ -252,7 +252,7 @@ Public Class frm_sys_branch_order_mode
         End Try
     End Function
 
-    Private Sub frm_sys_branch_master_payment_types_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frm_sys_branch_order_mode_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' This keeps the designer from touching the database.
         If Not Me.DesignMode Then
             ' Price lists load first. Loading companies fires cmb_company's SelectedValueChanged

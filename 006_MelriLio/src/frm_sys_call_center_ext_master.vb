@@ -79,7 +79,7 @@ Public Class frm_sys_call_center_ext_master
         End Try
     End Sub
 
-    Private Sub frm_units_master_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frm_sys_call_center_ext_master_Load(sender As Object, e As EventArgs) Handles Me.Load
         If Not Me.DesignMode Then
             ' Keeps the designer from querying the database.
             load_sys_call_centre_devices()

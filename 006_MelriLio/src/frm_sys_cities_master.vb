@@ -97,7 +97,7 @@ Public Class frm_sys_cities_master
         End Try
     End Sub
 
-    Private Sub frm_units_master_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm_sys_cities_master_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         If DesignMode Then Exit Sub
         ' Countries load before cities because load_city_master reads cmb_country.SelectedValue.
         ' When a caller has disabled the combo, its list is left as the caller set it.

@@ -140,7 +140,7 @@ Public Class frm_sys_company_diagram
             load_sys_company_branches_list(cmb_company_master.SelectedValue)
         End If
     End Sub
-    Private Sub frm_units_master_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frm_sys_company_diagram_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Keeps the designer from opening a database connection.
         If Not Me.DesignMode Then
             load_sys_company_master()

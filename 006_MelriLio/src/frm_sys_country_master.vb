@@ -60,7 +60,7 @@ Public Class frm_sys_country_master
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
         End Try
     End Sub
-    Private Sub frm_units_master_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frm_sys_country_master_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' Skipped in the designer so no database calls run there.
         If DesignMode = True Then Exit Sub
         load_country_master()

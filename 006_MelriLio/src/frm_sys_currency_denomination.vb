@@ -100,7 +100,7 @@ Partial Public Class frm_sys_currency_denomination
         End Try
     End Sub
 
-    Private Sub frm_units_master_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frm_sys_currency_denomination_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         If Not Me.DesignMode Then
             ' While the currency list is disabled it keeps its current contents, and the grid
             ' loads for whatever is selected.

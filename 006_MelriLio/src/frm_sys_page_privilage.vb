@@ -98,7 +98,7 @@ Public Class frm_sys_page_privilage
         Dim x As Integer = fillchildnodes(parentcode, ds, counter - 1, pTreeNode, key)
     End Function
 
-    Private Sub frmchartofaccount_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frm_sys_page_privilage_Load(sender As Object, e As EventArgs) Handles Me.Load
         If DesignMode = True Then Exit Sub
         ' Load the privilege rows before the tree, because filltree reads dst_sys_page_privilage
         ' to set the check marks. txt_privilage_name.Tag must already hold the privilege type id

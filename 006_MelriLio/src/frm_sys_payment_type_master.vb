@@ -110,7 +110,7 @@ Partial Public Class frm_sys_payment_type_master
 
     End Sub
 
-    Private Sub frm_units_master_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm_sys_payment_type_master_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
         If Not (Me.DesignMode) Then
 
             load_specific_tree()

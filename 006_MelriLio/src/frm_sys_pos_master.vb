@@ -360,7 +360,7 @@ Public Class frm_sys_pos_master
             _Loaded = vl
         End Set
     End Property
-    Private Sub frm_units_master_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm_sys_pos_master_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If Me.DesignMode Then
             Exit Sub
         End If

@@ -90,7 +90,7 @@ Public Class frm_system_promotions
         End Try
 
     End Function
-    Private Sub frm_pos_offer_items_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm_system_promotions_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' No database calls are made while the form is open in the designer.
         If Not Me.DesignMode Then
             load_sys_company_master()

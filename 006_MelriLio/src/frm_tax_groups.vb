@@ -39,7 +39,7 @@ Public Class frm_tax_groups
             MsgBox(ex.Message, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
         End Try
     End Sub
-    Private Sub frm_units_master_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frm_tax_groups_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' This skips database access while the form is open in the designer.
         If Me.DesignMode = False Then
             Load_Groups()
