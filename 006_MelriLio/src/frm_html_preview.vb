@@ -15,7 +15,7 @@ Public Class frm_html_preview
         Dim doc = WebBrowser1.Document.GetElementsByTagName("tr")
         For Each val As HtmlElement In doc
             Dim bals = val.Children.GetElementsByName("balance")
-            If IsNothing(val.Id) = False AndAlso val.Id.ToString.Contains("row") = True Then
+            If IsNothing(val.Id) = False AndAlso val.Id.Contains("row") = True Then
                 ' Whatever is left after removing "row" must be numeric, e.g. "row12" gives 12, or
                 ' the conversion throws.
                 Dim rowIndex As Integer = val.Id.Replace("row", "")

@@ -1581,7 +1581,7 @@ Public Class frm_items_master
             Dim open As New SaveFileDialog
             open.Filter = "All Excel Files|*.xls;"
             ' The time in the name uses spaces instead of colons, which file names do not allow.
-            open.FileName = "Tablewise Exported Menu " & Format(Now, "dd MMM yyyy HH mm ss").ToString
+            open.FileName = "Tablewise Exported Menu " & Format(Now, "dd MMM yyyy HH mm ss")
             If open.ShowDialog = Windows.Forms.DialogResult.OK Then
 
                 Dim cmd As New SqlClient.SqlCommand(strsql, Connect)

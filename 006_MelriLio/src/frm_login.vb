@@ -12,7 +12,7 @@ Public Class frm_login
             cn = Get_Connection()
             Dim cmd As New SqlCommand("select (select default_language_master_id from hr_employee_master where emp_id =hr_emp_login_data.emp_id) as default_language_master_id,*,(select emp_name from hr_employee_master where emp_id =hr_emp_login_data.emp_id) as name,(select sys_privilage_type_name from sys_privilage_type_master where sys_privilage_type_master.sys_privilage_type_id=hr_emp_login_data.sys_privilage_type_id) as sys_privilage_type_name from hr_emp_login_data where hr_emp_login_data.password=@password", cn)
             cmd.CommandType = CommandType.Text
-            cmd.Parameters.Add("@password", mymodule.get_numeric_value(CStr(IsNull(txt_password.Text.ToString, 0))))
+            cmd.Parameters.Add("@password", mymodule.get_numeric_value(CStr(IsNull(txt_password.Text, 0))))
 
 
             Dim da As New SqlDataAdapter(cmd)
@@ -60,7 +60,7 @@ Public Class frm_login
     End Sub
     Private Sub frm_login_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        lbl_version.Text = "Version." & Application.ProductVersion.ToString
+        lbl_version.Text = "Version." & Application.ProductVersion
     End Sub
     Function get_new_pos_id() As Integer
         Try

@@ -14,7 +14,7 @@ Public Class frm_new_main
     Public Sub Load_system_language()
     End Sub
     Private Sub frmmain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        lbl_version.Text = "Version." + Application.ProductVersion.ToString
+        lbl_version.Text = "Version." + Application.ProductVersion
         ' In the designer, stop after the version label.
         If DesignMode Then
             Return
@@ -26,7 +26,7 @@ Public Class frm_new_main
         Else
             PictureBox2.Image = Nothing
         End If
-        lbl_server_name.Text = conn.con.servername & "\" & Connect.Database.ToString
+        lbl_server_name.Text = conn.con.servername & "\" & Connect.Database
         lbl_privilage_name.Text = sys_privilage_type_name
         Load_system_language()
         lbllicenseremaining.Text = Remaining_License

@@ -56,7 +56,7 @@ Public Class frm_order_status
                     ' The earliest step has no predecessor, so it shows zero elapsed time.
                     dgr.Cells("Process").Value = "00:00:00"
                 Else
-                    Dim i As Integer = Integer.Parse(CInt(DateDiff(DateInterval.Second, CDate(Me.DataGridView1.Rows(dgr.Index - 1).Cells("status_time").Value), CDate(dgr.Cells("status_time").Value))))
+                    Dim i As Integer = CInt(DateDiff(DateInterval.Second, CDate(Me.DataGridView1.Rows(dgr.Index - 1).Cells("status_time").Value), CDate(dgr.Cells("status_time").Value)))
                     ' Hours do not wrap at 24, so 3725 s gives 01:02:05 and 90000 s gives
                     ' 25:00:00.
                     Dim hours As Integer = i \ 3600
