@@ -6,8 +6,8 @@ Public Class frm_item_assembly_cost
             If Me.TextBox1.Text <> "" Then
                 ' Yes appends the new picks to the current list, No replaces it, Cancel keeps it
                 ' unchanged. Appending keeps ids that are already listed, so duplicates can occur.
-                Dim it_ As DialogResult = MsgBox("You already select some item ,are you want to append selected item list with currenct  item list?", MsgBoxStyle.YesNoCancel, MessageBoxIcon.None)
-                Select Case it_
+                Dim answer As DialogResult = MsgBox("You already select some item ,are you want to append selected item list with currenct  item list?", MsgBoxStyle.YesNoCancel, MessageBoxIcon.None)
+                Select Case answer
                     Case Windows.Forms.DialogResult.Cancel
                         fnd.Dispose()
                         Exit Sub

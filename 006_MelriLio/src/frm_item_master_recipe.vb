@@ -236,21 +236,21 @@ Public Class frm_item_master_recipe
 
     Function get_specification_array() As String
         If dst_specific_array.Tables.Count > 0 Then
-            Dim aa As String
+            Dim specification_str As String
             For Each dr As DataRow In dst_specific_array.Tables(0).Rows
                 ' This joins the value column into a comma list in row order, for example two rows
                 ' give "a,b". It returns "" when no table was filled and Nothing when the table
                 ' has no rows.
-                If IsNothing(aa) Then
-                    aa = dr.Item("value")
+                If IsNothing(specification_str) Then
+                    specification_str = dr.Item("value")
                 Else
-                    aa = aa & "," & dr.Item("value")
+                    specification_str = specification_str & "," & dr.Item("value")
 
                 End If
 
 
             Next
-            Return aa
+            Return specification_str
         Else : Return ""
         End If
 

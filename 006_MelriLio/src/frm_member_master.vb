@@ -32,11 +32,11 @@ Public Class frm_member_master
             Dim sqlstr = "select * from sys_member_master;"
             Dim dad As SqlDataAdapter
             Dim sqlcmd As New SqlClient.SqlCommand(sqlstr, Connect)
-            Dim earn_dat As New DataSet
+            Dim dst_members As New DataSet
             dad = New SqlDataAdapter(sqlcmd)
-            dad.Fill(earn_dat, "members")
+            dad.Fill(dst_members, "members")
             ' The grid binds to the "members" table that Fill created above.
-            DataGridView1.DataSource = earn_dat
+            DataGridView1.DataSource = dst_members
             DataGridView1.DataMember = "members"
             dad.Dispose()
             sqlcmd.Dispose()

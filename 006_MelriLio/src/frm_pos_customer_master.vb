@@ -318,8 +318,8 @@ Public Class frm_pos_customer_master
     End Sub
     Public Function check_doublicate_name() As Boolean
         Try
-            Dim frm_code As String = "check_sl_customer_master"
-            Dim cmd As New SqlCommand(frm_code, Connect)
+            Dim procedure_name As String = "check_sl_customer_master"
+            Dim cmd As New SqlCommand(procedure_name, Connect)
             cmd.CommandType = CommandType.StoredProcedure
             cmd.Parameters.Add("@customer_id", customer_id)
             cmd.Parameters.Add("@customer_name_en", txt_customer_name.Text)
@@ -364,8 +364,8 @@ Public Class frm_pos_customer_master
     End Sub
     Public Function check_used() As Boolean
         Try
-            Dim frm_code As String = "check_sl_customer_master"
-            Dim cmd As New SqlCommand(frm_code, Connect)
+            Dim procedure_name As String = "check_sl_customer_master"
+            Dim cmd As New SqlCommand(procedure_name, Connect)
             cmd.CommandType = CommandType.StoredProcedure
             cmd.Parameters.Add("@customer_id", customer_id)
             cmd.Parameters.Add("@customer_name_en", txt_customer_name.Text)
@@ -782,13 +782,13 @@ Public Class frm_pos_customer_master
             Dim connection As SqlConnection = Connect
             Using connection
 
-                Dim frm_code As String
+                Dim procedure_name As String
                 If mobile_no <> "" Then
-                    frm_code = "find_customer_by_mobile"
+                    procedure_name = "find_customer_by_mobile"
                 Else
-                    frm_code = "find_customer_by_id"
+                    procedure_name = "find_customer_by_id"
                 End If
-                Using cmd As New SqlCommand(frm_code, connection)
+                Using cmd As New SqlCommand(procedure_name, connection)
                     cmd.CommandType = CommandType.StoredProcedure
                     cmd.Parameters.Add("@mobile_no", mobile_no)
                     cmd.Parameters.Add("@customer_id", IsNull(customer_id, ""))

@@ -213,8 +213,8 @@ Public Class frm_pos_modifires_groups
         frm.company_master_id = company_master_id
         frm.branch_master_id = branch_master_id
         If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            Dim list__ As Hashtable = get_tree_selected_items(frm.TreeView1)
-            For Each item As TreeNode In list__.Values
+            Dim selected_items As Hashtable = get_tree_selected_items(frm.TreeView1)
+            For Each item As TreeNode In selected_items.Values
                 ' With an unsaved group, lbl_id is 0, so the items get group 0.
                 update_item_modifiers(item.Name, lbl_id.Text)
             Next
