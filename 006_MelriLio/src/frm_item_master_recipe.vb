@@ -98,9 +98,7 @@ Public Class frm_item_master_recipe
 
 
 
-            Dim str As String = strsql
-
-            Dim cmd As New SqlCommand(str, Connect)
+            Dim cmd As New SqlCommand(strsql, Connect)
             cmd.CommandType = CommandType.Text
 
             cmd.Parameters.Add("@main_item_master_id", main_item_master_id)
@@ -522,9 +520,7 @@ Public Class frm_item_master_recipe
             strsql = Get_Sql()
 
 
-            Dim str As String = strsql
-
-            Dim cmd As New SqlCommand(str, Connect)
+            Dim cmd As New SqlCommand(strsql, Connect)
             cmd.CommandType = CommandType.Text
 
             cmd.Parameters.Add("@main_item_master_id", item_master_id)
