@@ -12,7 +12,7 @@ Public Class frm_multi_payment
 
             Ctn_payment_types1.DataSource = typet
             Ctn_payment_types1.ValueMember = "branch_payment_type_id"
-            If default_language_master_id = 1 Then
+            If default_language_master_id = language_master.Arabic Then
                 Ctn_payment_types1.DisplayMember = "branch_payment_type_ar_name"
             Else
                 Ctn_payment_types1.DisplayMember = "branch_payment_type_en_name"

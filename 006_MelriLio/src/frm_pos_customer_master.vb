@@ -55,7 +55,7 @@ Public Class frm_pos_customer_master
 
             cmb_member.DataSource = ds.Tables(0)
             ' Language id 1 shows the Arabic names; any other id shows the English names.
-            If default_language_master_id = 1 Then
+            If default_language_master_id = language_master.Arabic Then
                 cmb_member.DisplayMember = "member_ar_name"
             Else
                 cmb_member.DisplayMember = "member_en_name"

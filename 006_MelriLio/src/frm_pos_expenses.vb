@@ -72,7 +72,7 @@ Public Class frm_pos_expenses
             cmb_payment.ValueMember = "branch_payment_type_id"
             ' The display language here follows default_language_master_id, not Selected_Language
             ' as in the branch and supplier lists.
-            If default_language_master_id = 1 Then
+            If default_language_master_id = language_master.Arabic Then
                 cmb_payment.DisplayMember = "branch_payment_type_ar_name"
             Else
                 cmb_payment.DisplayMember = "branch_payment_type_en_name"
@@ -479,7 +479,7 @@ Public Class frm_pos_expenses
             dg_grn_details.Columns("actual_price").HeaderText = "Last Price"
             dg_grn_details.Columns("actual_price").DefaultCellStyle.Format = "0.00000"
 
-            If mymodule.default_language_master_id = 1 Then
+            If mymodule.default_language_master_id = language_master.Arabic Then
                 dg_grn_details.Columns("item_master_ar_name").Visible = True
                 dg_grn_details.Columns("item_master_ar_name").Width = 300
                 dg_grn_details.Columns("item_master_ar_name").HeaderText = "Item Name"

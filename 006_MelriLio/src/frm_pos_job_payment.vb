@@ -41,7 +41,7 @@ Public Class frm_pos_job_payment
         If IsNothing(dst_sys_branch_payment_type_master) OrElse dst_sys_branch_payment_type_master.Tables.Count = 0 Then Exit Sub
         Ctn_payment_types1.DataSource = dst_sys_branch_payment_type_master.Tables(0).Copy
         Ctn_payment_types1.ValueMember = "branch_payment_type_id"
-        If default_language_master_id = 1 Then
+        If default_language_master_id = language_master.Arabic Then
             Ctn_payment_types1.DisplayMember = "branch_payment_type_ar_name"
         Else
             Ctn_payment_types1.DisplayMember = "branch_payment_type_en_name"

@@ -9,7 +9,7 @@ Public Class frm_pos_price_list
         Try
             If IsNothing(dst_price_list) OrElse Not dst_price_list.Tables.Contains("inv_price_list_master") Then Exit Sub
             ListBox1.DataSource = dst_price_list.Tables("inv_price_list_master")
-            ListBox1.DisplayMember = If(default_language_master_id = 1, "price_list_master_ar_name", "price_list_master_en_name")
+            ListBox1.DisplayMember = If(default_language_master_id = language_master.Arabic, "price_list_master_ar_name", "price_list_master_en_name")
             ListBox1.ValueMember = "price_list_master_id"
             ListBox1.SelectedValue = Price_list_id
         Catch ex As Exception

@@ -39,7 +39,7 @@ Public Class frm_print_sticker
 
             ' A language id of 1 selects the _ar_ caption column for the mode buttons; any other
             ' value selects the _en_ one.
-            If default_language_master_id = 1 Then
+            If default_language_master_id = language_master.Arabic Then
                 column_name = "job_order_mode_ar_name"
             Else
                 column_name = "job_order_mode_en_name"
