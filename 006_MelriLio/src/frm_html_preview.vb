@@ -12,8 +12,8 @@ Public Class frm_html_preview
     ''' number reads zero. Rows without such an element stay visible.
     ''' </summary>
     Private Sub btn_action_Click(sender As Object, e As EventArgs) Handles btn_action.Click
-        Dim doc = WebBrowser1.Document.GetElementsByTagName("tr")
-        For Each val As HtmlElement In doc
+        Dim table_rows = WebBrowser1.Document.GetElementsByTagName("tr")
+        For Each val As HtmlElement In table_rows
             Dim bals = val.Children.GetElementsByName("balance")
             If IsNothing(val.Id) = False AndAlso val.Id.Contains("row") = True Then
                 ' Whatever is left after removing "row" must be numeric, e.g. "row12" gives 12, or
