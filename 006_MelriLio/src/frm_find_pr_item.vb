@@ -154,7 +154,7 @@ Public Class frm_find_pr_item
     ''' This is set only by a double-click and stays Nothing when the dialog is cancelled.
     ''' </summary>
     Public selected_record As DataGridViewRow
-    Private Sub frm_add_pr_item_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frm_find_pr_item_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' This keeps the designer from opening a database connection.
         If Not Me.DesignMode Then
             load_units_master()

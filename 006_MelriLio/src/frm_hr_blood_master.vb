@@ -59,7 +59,7 @@ Public Class frm_hr_blood_master
 
     End Sub
 
-    Private Sub frm_units_master_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frm_hr_blood_master_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' Stops the designer from calling the database while the form is being designed.
         If Me.DesignMode Then
             Exit Sub

@@ -52,7 +52,7 @@ Public Class frm_hr_contact_type_master
     End Sub
 
 
-    Private Sub frm_units_master_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frm_hr_contact_type_master_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Keeps the designer from running the database load.
         If Not Me.DesignMode Then load_contact_type_master()
     End Sub

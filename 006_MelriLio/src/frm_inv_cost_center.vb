@@ -55,7 +55,7 @@ Public Class frm_inv_cost_center
         Call Clear()
     End Sub
 
-    Private Sub frm_menu_category_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frm_inv_cost_center_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Call loadall()
         Call Clear()
     End Sub

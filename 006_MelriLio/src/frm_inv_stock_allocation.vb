@@ -394,7 +394,7 @@ Public Class frm_inv_stock_allocation
         End Try
     End Sub
 
-    Private Sub frm_pu_inv_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frm_inv_stock_allocation_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         If Not DesignMode Then
             clear_document()
 

@@ -471,7 +471,7 @@ Public Class frm_inv_transfer
     End Sub
 
 
-    Private Sub frm_pu_grn_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm_inv_transfer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' In the designer there is no database connection, so nothing is loaded.
         If DesignMode Then
             Exit Sub

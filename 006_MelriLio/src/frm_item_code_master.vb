@@ -7,7 +7,7 @@ Public Class frm_item_code_master
     ''' <summary>
     ''' dst_codes must hold an "itemcodes" table before the form is shown.
     ''' </summary>
-    Private Sub frm_edit_barcode_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frm_item_code_master_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         If Not Me.DesignMode Then
             DataGridView1.DataSource = dst_codes
             DataGridView1.DataMember = "itemcodes"

@@ -190,7 +190,7 @@ Public Class frm_item_master_recipe
         End If
     End Sub
 
-    Private Sub frm_items_master_assembly_Load(sender As Object, e As System.EventArgs) Handles Me.Load
+    Private Sub frm_item_master_recipe_Load(sender As Object, e As System.EventArgs) Handles Me.Load
         ' Skips database calls when the form is opened in the designer.
         If DesignMode = True Then Exit Sub
 

@@ -144,7 +144,7 @@ Public Class frm_item_price_list
             lst_barcode_specific.ValueMember = "specifications_id"
         End If
     End Sub
-    Private Sub frm_items_master_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frm_item_price_list_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Keeps the designer from opening database connections.
         If Not Me.DesignMode Then
             load_units_master()

@@ -123,7 +123,7 @@ Public Class frm_list_of_store
 #End Region
 
 #Region "Form Load"
-    Private Sub frm_sys_branch_master_payment_types_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frm_list_of_store_Load(sender As Object, e As EventArgs) Handles Me.Load
         If Not Me.DesignMode Then
             Clear_form()
             load_sys_company_master()

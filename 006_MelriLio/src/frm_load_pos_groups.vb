@@ -63,7 +63,7 @@ Public Class frm_load_pos_groups
         End If
     End Function
 
-    Private Sub frm_select_specification_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frm_load_pos_groups_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' Keeps the designer from querying the database.
         If Not Me.DesignMode Then
             load_specific_tree()

@@ -48,7 +48,7 @@ Public Class frm_multi_item_discount
             End Select
         End Set
     End Property
-    Private Sub frm_return_job_order_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frm_multi_item_discount_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Select Case Return_type
             Case ReturnType.Paid
                 btn_submite.Visible = False

@@ -134,7 +134,7 @@ Public Class frm_new_pos
     ''' <summary>
     ''' Loading companies also loads the first company's branches.
     ''' </summary>
-    Private Sub frm_day_report_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frm_new_pos_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         load_sys_company_master()
     End Sub
 End Class

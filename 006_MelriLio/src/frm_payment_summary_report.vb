@@ -176,7 +176,7 @@ FROM     dbo.pos_job_order_payment INNER JOIN
         Me.Close()
     End Sub
 
-    Private Sub frm_day_report_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frm_payment_summary_report_Load(sender As Object, e As EventArgs) Handles Me.Load
         load_sys_company_master()
         ' When branch_master_id is negative, the "All Branches" row is selected. Its change event
         ' clears the checkbox, and the next line clears it again.

@@ -174,7 +174,7 @@ Public Class frm_payment_vs_order_details_report
     ''' Loading companies also fills the branches through SelectedValueChanged. The payment list
     ''' does not depend on either.
     ''' </summary>
-    Private Sub frm_day_report_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
+    Private Sub frm_payment_vs_order_details_report_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
         load_sys_company_master()
         load_sys_payment_list()
     End Sub

@@ -985,7 +985,7 @@ end_price_check:
             allow_edit_after_post = IsNull(get_emp_privilage(Privilage_parameters.Allow_Edit_GRN_After_Post, Nothing)(0).Item("sys_privilage_value"), False)
         End If
     End Sub
-    Private Sub frm_pu_grn_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frm_pos_expenses_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         load_data()
         ' Payment methods are bound after load_data, from the shared module DataSet rather than a
         ' query.

@@ -134,7 +134,7 @@ Public Class frm_pos_modifires_report
         Me.Close()
     End Sub
 
-    Private Sub frm_day_report_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frm_pos_modifires_report_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         load_sys_company_master()
     End Sub
 End Class

@@ -178,7 +178,7 @@ Public Class frm_price_list_names
 #End Region
 
 #Region "Events"
-    Private Sub frm_units_master_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm_price_list_names_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If Not Me.DesignMode Then
             load_price_list_types()
             load_price_list_master()

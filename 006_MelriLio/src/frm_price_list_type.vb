@@ -57,7 +57,7 @@ Public Class frm_price_list_type
 
     End Sub
 
-    Private Sub frm_units_master_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm_price_list_type_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' This skips the database call while the form is opened in the designer.
         If DesignMode = False Then
             load_price_list_type()

@@ -3,7 +3,7 @@ Public Class frm_pu_LPO_qoutation
     Dim dst_doc As DataSet
     Dim myTrans As SqlClient.SqlTransaction
 
-    Private Sub frm_pu_LPO_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frm_pu_LPO_qoutation_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         If Me.DesignMode = True Then
             Exit Sub
         End If
