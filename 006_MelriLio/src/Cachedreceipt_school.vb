@@ -10,8 +10,7 @@ Public Class Cachedreceipt_school
     ''' into a key here. The method is Overridable, so a subclass can supply a key.
     ''' </summary>
     Public Overridable Function GetCustomizedCacheKey(ByVal request As CrystalDecisions.[Shared].RequestContext) As String Implements CrystalDecisions.ReportSource.ICachedReport.GetCustomizedCacheKey
-        Dim key As String = Nothing
-        Return key
+        Return Nothing
     End Function
     ''' <summary>
     ''' Builds a fresh receipt_school on every call and copies this component's Site onto it. The

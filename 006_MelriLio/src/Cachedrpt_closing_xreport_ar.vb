@@ -10,8 +10,7 @@ Public Class Cachedrpt_closing_xreport_ar
     ''' Overridable, so a subclass can supply one.
     ''' </summary>
     Public Overridable Function GetCustomizedCacheKey(ByVal request As CrystalDecisions.[Shared].RequestContext) As String Implements CrystalDecisions.ReportSource.ICachedReport.GetCustomizedCacheKey
-        Dim key As String = Nothing
-        Return key
+        Return Nothing
     End Function
     ''' <summary>
     ''' A new rpt_closing_xreport_ar is built for every call. Only Site is copied from this

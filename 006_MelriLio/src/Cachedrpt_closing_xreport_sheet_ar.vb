@@ -10,8 +10,7 @@ Public Class Cachedrpt_closing_xreport_sheet_ar
     ''' key at this point. Override this in a subclass to change that.
     ''' </summary>
     Public Overridable Function GetCustomizedCacheKey(ByVal request As CrystalDecisions.[Shared].RequestContext) As String Implements CrystalDecisions.ReportSource.ICachedReport.GetCustomizedCacheKey
-        Dim key As String = Nothing
-        Return key
+        Return Nothing
     End Function
     ''' <summary>
     ''' Creates a separate rpt_closing_xreport_sheet_ar per call and copies Site, so the report sits

@@ -10,8 +10,7 @@ Public Class Cachedrpt_customer_statement_en
     ''' of a key here. Override this in a subclass to supply one.
     ''' </summary>
     Public Overridable Function GetCustomizedCacheKey(ByVal request As CrystalDecisions.[Shared].RequestContext) As String Implements CrystalDecisions.ReportSource.ICachedReport.GetCustomizedCacheKey
-        Dim key As String = Nothing
-        Return key
+        Return Nothing
     End Function
     ''' <summary>
     ''' Each call returns a new rpt_customer_statement_en carrying this component's Site, which is

@@ -58,8 +58,6 @@ Public Class Cachedrpt_delivery_report_by_branch
 
     Public Overridable Function GetCustomizedCacheKey(ByVal request As RequestContext) As String Implements ICachedReport.GetCustomizedCacheKey
         ' Always Nothing: requests get no customized cache key.
-        Dim key As String = Nothing
-
-        Return key
+        Return Nothing
     End Function
 End Class

@@ -60,8 +60,6 @@ Public Class Cachedrpt_delivery_report_by_city
 
     Public Overridable Function GetCustomizedCacheKey(ByVal request As RequestContext) As String Implements ICachedReport.GetCustomizedCacheKey
         ' Always Nothing, so no request-specific cache key is supplied.
-        Dim key As String = Nothing
-
-        Return key
+        Return Nothing
     End Function
 End Class

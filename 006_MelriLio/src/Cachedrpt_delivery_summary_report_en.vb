@@ -57,7 +57,6 @@ Public Class Cachedrpt_delivery_summary_report_en
     ''' Every request gets Nothing, so no custom cache key is supplied.
     ''' </summary>
     Public Overridable Function GetCustomizedCacheKey(request As RequestContext) As String Implements ICachedReport.GetCustomizedCacheKey
-        Dim key As String = Nothing
-        Return key
+        Return Nothing
     End Function
 End Class

@@ -56,10 +56,8 @@ Public Class Cachedrpt_load_pos_delivery_report
     ''' logic.
     ''' </summary>
     Public Overridable Function GetCustomizedCacheKey(ByVal request As CrystalDecisions.Shared.RequestContext) As String Implements CrystalDecisions.ReportSource.ICachedReport.GetCustomizedCacheKey
-        Dim key As String = Nothing
-
         '*** If key is Nothing, Cachemanager will use the default 
         'Key generation logic ***
-        Return key
+        Return Nothing
     End Function
 End Class

@@ -57,7 +57,6 @@ Public Class Cachedrpt_payment_vs_orders_summary_en
     ''' Nothing for every request, so no request-specific key is supplied.
     ''' </summary>
     Public Overridable Function GetCustomizedCacheKey(request As RequestContext) As String Implements ICachedReport.GetCustomizedCacheKey
-        Dim key As String = Nothing
-        Return key
+        Return Nothing
     End Function
 End Class

@@ -21,9 +21,7 @@ Public Class Cachedrpt_pos_staff_food_report
 
     Public Overridable Function GetCustomizedCacheKey(ByVal request As CrystalDecisions.Shared.RequestContext) As String Implements CrystalDecisions.ReportSource.ICachedReport.GetCustomizedCacheKey
         ' Returns Nothing for every request; no request-specific key is built.
-        Dim key As String = Nothing
-
-        Return key
+        Return Nothing
 
     End Function
 

@@ -49,9 +49,8 @@ Public Class Cachedrpt_purchase_header_report
 
   Public Overridable Function GetCustomizedCacheKey(ByVal request As CrystalDecisions.Shared.RequestContext) As String _
       Implements CrystalDecisions.ReportSource.ICachedReport.GetCustomizedCacheKey
-    Dim key As String = Nothing
     'The key is default to null, if you don't want to use the ReportName+ParameterFields as the key
-    Return key
+    Return Nothing
   End Function
 
 End Class

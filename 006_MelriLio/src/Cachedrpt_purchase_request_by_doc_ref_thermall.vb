@@ -48,9 +48,8 @@ Public Class Cachedrpt_purchase_request_by_doc_ref_thermall
   Public Overridable Function GetCustomizedCacheKey(ByVal request As CrystalDecisions.Shared.RequestContext) As String _
       Implements CrystalDecisions.ReportSource.ICachedReport.GetCustomizedCacheKey
     ' The request argument is not read, so every request gets the same customised key, Nothing.
-    Dim key As String = Nothing
     'The key is default to null, if you don't want to use the ReportName+ParameterFields as the key
-    Return key
+    Return Nothing
   End Function
 
 End Class

@@ -22,9 +22,7 @@ Public Class Cachedrpt_sales_item_summary_timewise
 
     Public Overridable Function GetCustomizedCacheKey(ByVal request As CrystalDecisions.Shared.RequestContext) As String Implements CrystalDecisions.ReportSource.ICachedReport.GetCustomizedCacheKey
         ' Returns Nothing for every request; no request-specific key is built.
-        Dim key As String = Nothing
-
-        Return key
+        Return Nothing
 
     End Function
 

@@ -10,8 +10,7 @@ Public Class Cachedrpt_sales_orders
     ''' override this to build one.
     ''' </summary>
     Public Overridable Function GetCustomizedCacheKey(ByVal request As CrystalDecisions.[Shared].RequestContext) As String Implements CrystalDecisions.ReportSource.ICachedReport.GetCustomizedCacheKey
-        Dim key As String = Nothing
-        Return key
+        Return Nothing
     End Function
     ''' <summary>
     ''' Nothing is held on this object itself. Each call constructs a new rpt_sales_orders and hands
