@@ -175,8 +175,7 @@ Public Class cls_new_day_end
     Public Function GetHTML() As String
         Try
             Dim myds As DataSet = GetDataSet()
-            Dim report_data As String = GetData(myds)
-            Return report_data
+            Return GetData(myds)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
             Return Nothing

@@ -233,8 +233,7 @@ Public Class cls_new_shift_report
     Function GetHTML(open_drawer_master_id As Integer, branch_master_id As Integer, branch_name As String) As String
         Try
             Dim ds As DataSet = GetDataSet(branch_master_id, open_drawer_master_id)
-            Dim HTML As String = GetData(ds, branch_name)
-            Return HTML
+            Return GetData(ds, branch_name)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
         End Try

@@ -196,8 +196,7 @@ FROM     pos_job_order_mode_list INNER JOIN
     Function GetHTML(open_drawer_master_id As Integer, branch_master_id As Integer, sale_date As String, sysposid As Integer) As String
         Try
             Dim dt = GetDataSet(branch_master_id, open_drawer_master_id, sale_date, sysposid)
-            Dim html_content = GetData(dt, sale_date)
-            Return html_content
+            Return GetData(dt, sale_date)
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
