@@ -134,14 +134,14 @@ Public Class frm_translations
                         Case "MenuStrip"
                         ' The form itself is registered as well as these controls.
                         Case "Label", "LinkLabel", "Button", "RadioButton", "GroupBox", "Form"
-                            My.Forms.myform.check_control_information(newframe.Name, ctrl.Name, ctrl.GetType.Name.ToString, ctrl.Text)
+                            My.Forms.myform.check_control_information(newframe.Name, ctrl.Name, ctrl.GetType.Name, ctrl.Text)
                         ' Only ToolStripButton items of a ToolStrip are registered. Other item
                         ' kinds are skipped.
                         Case "ToolStrip"
 
                             For Each Item In CType(ctrl, ToolStrip).Items
                                 If TypeOf Item Is ToolStripButton Then
-                                    My.Forms.myform.check_control_information(newframe.Name, Item.Name, Item.GetType.Name.ToString, Item.Text)
+                                    My.Forms.myform.check_control_information(newframe.Name, Item.Name, Item.GetType.Name, Item.Text)
                                 End If
                             Next
                     End Select

@@ -40,7 +40,7 @@ Module conn
             cmd.Parameters.Add("@doc_ref", "")
             cmd.Parameters.Add("@emp_id", emp_id)
             cmd.Parameters.Add("@description", description)
-            cmd.Parameters.Add("@version", Application.ProductVersion.ToString)
+            cmd.Parameters.Add("@version", Application.ProductVersion)
             Dim da As SqlDataAdapter = New SqlDataAdapter(cmd)
             Dim ds As DataSet = New DataSet()
             da.Fill(ds, "check_login_user")

@@ -64,7 +64,7 @@ Public Class frm_cash_transaction_report
                 dst_cash_trans.Tables("reportparameters").Columns.Add("todate", GetType(DateTime))
 
                 ' The date text is converted to DateTime by the typed columns.
-                dst_cash_trans.Tables("reportparameters").Rows.Add(New Object() {DateTimePicker1.Text.ToString, DateTimePicker2.Text.ToString})
+                dst_cash_trans.Tables("reportparameters").Rows.Add(New Object() {DateTimePicker1.Text, DateTimePicker2.Text})
 
             End If
 

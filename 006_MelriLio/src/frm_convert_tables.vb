@@ -220,10 +220,10 @@ Public Class frm_convert_tables
                 Dim text As String
 
                 If i = dst_columns.Tables(0).Rows.Count - 1 Then
-                    text = (vbCrLf & "@" & currow("column_name").ToString & "                 " & get_column_type(currow("data_type").ToString, currow("lenght"))).ToString
+                    text = vbCrLf & "@" & currow("column_name").ToString & "                 " & get_column_type(currow("data_type").ToString, currow("lenght"))
                     txtupdateboard.AppendText(text)
                 Else
-                    text = (vbCrLf & "@" & currow("column_name").ToString & "                 " & get_column_type(currow("data_type").ToString, currow("lenght")) & ",").ToString
+                    text = vbCrLf & "@" & currow("column_name").ToString & "                 " & get_column_type(currow("data_type").ToString, currow("lenght")) & ","
                     txtupdateboard.AppendText(text)
                 End If
 
@@ -264,7 +264,7 @@ Public Class frm_convert_tables
                     Dim text As String
                     ' The load procedure takes only the key column as its parameter.
                     If currow("column_name") = primary_column Then
-                        text = (vbCrLf & "@" & currow("column_name").ToString & "                 " & get_column_type(currow("data_type").ToString, currow("lenght"))).ToString
+                        text = vbCrLf & "@" & currow("column_name").ToString & "                 " & get_column_type(currow("data_type").ToString, currow("lenght"))
                         .AppendText(text)
                     End If
 
