@@ -118,8 +118,8 @@ Public Class frm_closing_day
             salesrpt.Database.Tables("modifiy").SetDataSource(ds.Tables(2))
             salesrpt.Subreports("staff_food").SetDataSource(ds.Tables(3))
 
-            salesrpt.SetParameterValue("fromdate", CDate(from_date))
-            salesrpt.SetParameterValue("todate", CDate(to_date))
+            salesrpt.SetParameterValue("fromdate", from_date)
+            salesrpt.SetParameterValue("todate", to_date)
             salesrpt.SetParameterValue("company", company_name)
 
 
