@@ -602,7 +602,7 @@ Public Class cls_new_day_end
             Dim Receipt_Settings As cls_receipt_settings = code.Receipt_Settings
             ' Only language id 1 switches to Arabic. Any other id gives English, and this
             ' overwrites any value set on is_arabic beforehand.
-            If default_language_master_id = 1 Then
+            If default_language_master_id = language_master.Arabic Then
                 is_arabic = True
             Else
                 is_arabic = False

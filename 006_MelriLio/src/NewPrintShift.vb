@@ -15,7 +15,7 @@ Public Class NewPrintShift
 
     Public Sub New(printerName As String)
         ' A language id of 1 selects Arabic headings and, in the summaries, the *_ar_name columns.
-        If default_language_master_id = 1 Then
+        If default_language_master_id = language_master.Arabic Then
             isArabic = True
         Else
             isArabic = False

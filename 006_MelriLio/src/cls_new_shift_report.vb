@@ -357,7 +357,7 @@ Public Class cls_new_shift_report
         Dim setting As cls_receipt_settings = Receipt_Settings
         ' Language id 1 selects the Arabic labels, right-to-left layout and Arabic payment and
         ' order mode names.
-        If default_language_master_id = 1 Then
+        If default_language_master_id = language_master.Arabic Then
             is_arabic = True
         Else
             is_arabic = False

@@ -15,7 +15,7 @@ Public Class fnd_item_master
         Try
             If Not IsNothing(dst_price_list) AndAlso dst_price_list.Tables.Contains("inv_price_list_master") Then
                 cmb_price_list.DataSource = dst_price_list.Tables("inv_price_list_master")
-                cmb_price_list.DisplayMember = If(default_language_master_id = 1, "price_list_master_ar_name", "price_list_master_en_name")
+                cmb_price_list.DisplayMember = If(default_language_master_id = language_master.Arabic, "price_list_master_ar_name", "price_list_master_en_name")
                 cmb_price_list.ValueMember = "price_list_master_id"
             End If
         Catch ex As Exception
