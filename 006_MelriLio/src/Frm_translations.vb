@@ -2,18 +2,18 @@ Public Class frm_translations
     Dim dst_controls As DataSet = Nothing
     Public Sub Load_project_forms()
         On Error Resume Next
-        Dim askm As System.Reflection.Assembly = System.Reflection.Assembly.GetExecutingAssembly()
-        Dim t() As System.Type = askm.GetTypes
-        Dim abc As System.Type
+        Dim assm As System.Reflection.Assembly = System.Reflection.Assembly.GetExecutingAssembly()
+        Dim t() As System.Type = assm.GetTypes
+        Dim assembly_type As System.Type
 
         ' Only the direct base type is checked, so a form derived from a subclass of myform is not
         ' listed.
-        For Each abc In t
-            Select Case abc.BaseType.Name
+        For Each assembly_type In t
+            Select Case assembly_type.BaseType.Name
                 Case "myform"
-                    cmbformname.Items.Add(abc.Name)
+                    cmbformname.Items.Add(assembly_type.Name)
                 Case "Form"
-                    cmbformname.Items.Add(abc.Name)
+                    cmbformname.Items.Add(assembly_type.Name)
                 Case Else
             End Select
         Next
