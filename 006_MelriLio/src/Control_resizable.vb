@@ -67,7 +67,7 @@ Public Class Control_resizable
 
     End Sub
    
-    Private Sub UserControl1_Control_Picked(ByVal c As System.Windows.Forms.Control) Handles Me.Control_Picked
+    Private Sub Control_resizable_Control_Picked(ByVal c As System.Windows.Forms.Control) Handles Me.Control_Picked
         pn.DashStyle = System.Drawing.Drawing2D.DashStyle.Solid
         pn.Brush = Brushes.Transparent
         pn.Width = 6
@@ -89,11 +89,11 @@ Public Class Control_resizable
         c.Refresh()
         Me.Refresh()
     End Sub
-    Private Sub UserControl1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
+    Private Sub Control_resizable_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
 
         ms_down = True
     End Sub
-    Private Sub UserControl1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
+    Private Sub Control_resizable_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
 
 
         Me.Refresh()
@@ -159,7 +159,7 @@ Public Class Control_resizable
         End If
     End Function
 
-    Private Sub UserControl1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
+    Private Sub Control_resizable_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
         ms_down = False
         If Not IsNothing(c) Then
             c.Size = Me.Size
@@ -173,7 +173,7 @@ Public Class Control_resizable
 
 
     End Sub
-    Private Sub UserControl1_SizeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.SizeChanged
+    Private Sub Control_resizable_SizeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.SizeChanged
 
         If Not IsNothing(c) Then
             ' Keeps the picked control the same size during every resize.
@@ -182,7 +182,7 @@ Public Class Control_resizable
         End If
 
     End Sub
-    Private Sub UserControl1_LocationChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.LocationChanged
+    Private Sub Control_resizable_LocationChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.LocationChanged
         If Not IsNothing(c) Then
             c.Location = Me.Location
         End If

@@ -128,7 +128,7 @@ Public Class fnd_multi_item_master
     Private Sub DataGridView1_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
     End Sub
 
-    Private Sub fnd_item_master_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+    Private Sub fnd_multi_item_master_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
 
         Select Case e.KeyCode
             Case Keys.Down

@@ -112,7 +112,7 @@ Public Class fnd_multi_supplier_master
     ''' KeyPreview is on, so this sees keys first; any other key sends focus to the search box with
     ''' the caret at the end.
     ''' </summary>
-    Private Sub fnd_item_master_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+    Private Sub fnd_multi_supplier_master_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         Select Case e.KeyCode
             Case Keys.Down
                 DataGridView1.Focus()
@@ -138,7 +138,7 @@ Public Class fnd_multi_supplier_master
         txt_find.Text = frm.txt_item_name.Text
     End Sub
 
-    Private Sub fnd_multi_item_master_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub fnd_multi_supplier_master_Load(sender As Object, e As EventArgs) Handles Me.Load
         selected_item_dataset = New DataSet
         selected_item_dataset.Tables.Add("selected")
         selected_item_dataset.Tables("selected").Columns.Add("supplier_id")

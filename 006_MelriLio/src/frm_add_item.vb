@@ -184,7 +184,7 @@ Public Class frm_add_item
     ''' <summary>
     ''' KeyPreview is on, so this runs before the focused control's own KeyDown handler.
     ''' </summary>
-    Private Sub fnd_item_master_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+    Private Sub frm_add_item_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         Select Case e.KeyCode()
             Case Keys.Escape
                 Me.DialogResult = DialogResult.Cancel
@@ -200,7 +200,7 @@ Public Class frm_add_item
     ''' <summary>
     ''' Keeps the designer from querying the database when the form is opened for editing.
     ''' </summary>
-    Private Sub frm_add_pr_item_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frm_add_item_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         If Not Me.DesignMode Then
             load_units_master()
         End If

@@ -114,7 +114,7 @@ Public Class frm_add_item_price_list
         End Select
     End Sub
 
-    Private Sub frm_edit_barcode_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm_add_item_price_list_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If Me.DesignMode Then
             Exit Sub
         End If

@@ -30,7 +30,7 @@ Public Class frm_add_new_item_code_master
         End Try
     End Sub
 
-    Private Sub frm_edit_barcode_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frm_add_new_item_code_master_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         If Not Me.DesignMode Then
             load_item_code_types()
 

@@ -270,7 +270,7 @@ Public Class frm_advanced_item_specific
     ''' <summary>
     ''' Database calls are skipped when the form is opened in the designer.
     ''' </summary>
-    Private Sub frm_pu_grn_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frm_advanced_item_specific_Load(sender As Object, e As EventArgs) Handles Me.Load
         If Not Me.DesignMode Then
             clear_document()
             load_branch_master()

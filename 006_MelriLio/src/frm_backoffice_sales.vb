@@ -1056,7 +1056,7 @@ Public Class frm_backoffice_sales
         End If
     End Sub
 
-    Private Sub frm_pu_grn_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frm_backoffice_sales_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         load_data()
 
     End Sub

@@ -132,7 +132,7 @@ Public Class frm_canceled_tran_report
         Me.Close()
     End Sub
 
-    Private Sub frm_day_report_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frm_canceled_tran_report_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         load_sys_company_master()
     End Sub
 End Class

@@ -224,7 +224,7 @@ FROM            inventory_close_document LEFT OUTER JOIN
         Me.Close()
     End Sub
 
-    Private Sub frm_daily_market_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frm_close_store_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         LoadGroups()
         ' IsLoaded turns True only after the combos are bound. The grid stays empty until the
         ' date, category or warehouse changes.

@@ -536,7 +536,7 @@ Public Class frm_closing_stock
     ''' Branches must be bound before clear_document. Selecting the user's branch afterwards loads
     ''' its warehouses.
     ''' </summary>
-    Private Sub frm_pu_grn_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frm_closing_stock_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         If Not Me.DesignMode Then
             load_branch_master()
             clear_document()

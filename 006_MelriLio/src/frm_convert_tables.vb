@@ -56,7 +56,7 @@ Public Class frm_convert_tables
         End Try
 
     End Sub
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frm_convert_tables_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Skips the database queries when the form is hosted in the designer.
         If Me.DesignMode = True Then Exit Sub
         load_tables()

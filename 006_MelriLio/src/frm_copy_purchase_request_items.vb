@@ -111,7 +111,7 @@ Public Class frm_copy_purchase_request_items
         End If
     End Sub
 
-    Private Sub fnd_item_master_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+    Private Sub frm_copy_purchase_request_items_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         Select Case e.KeyCode
             Case Keys.Enter
                 btn_select_Click(sender, New EventArgs)

@@ -141,7 +141,7 @@ Public Class frm_customer_statement
         Me.Close()
     End Sub
 
-    Private Sub frm_sales_item_summary_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frm_customer_statement_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         load_sys_company_master()
     End Sub
 End Class

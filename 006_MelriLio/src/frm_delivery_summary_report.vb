@@ -146,7 +146,7 @@ Public Class frm_delivery_summary_report
         Me.Close()
     End Sub
 
-    Private Sub frm_day_report_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frm_delivery_summary_report_Load(sender As Object, e As EventArgs) Handles Me.Load
 
         load_sys_company_master()
     End Sub

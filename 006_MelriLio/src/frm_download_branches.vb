@@ -324,7 +324,7 @@ Public Class frm_download_branches
 
     Function is_selected(id As Task_list) As Boolean
         ' The enum value is put into the filter as its number. The result is false until
-        ' Form1_Load has added the task rows.
+        ' frm_download_branches_Load has added the task rows.
         If dst_task.Tables(0).Select("id=" & id & " and checked=1").Length > 0 Then
             Return True
 
@@ -333,7 +333,7 @@ Public Class frm_download_branches
         End If
 
     End Function
-    Private Sub Form1_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm_download_branches_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Me.Text = "Grapes Head Office Version " & Application.ProductVersion
         ' The range defaults to the last day, from this moment yesterday to the to-picker's
         ' initial value.

@@ -115,11 +115,11 @@ Public Class frm_download_inventory
             RichTextBox1.AppendText(vbNewLine & ex.Message)
         End Try
     End Sub
-    Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frm_download_inventory_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frm_download_inventory_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Me.Text = "Grapes HQ Download Inventory Version " & Application.ProductVersion
         ' The window starts five hours before now. dtto keeps its own default value.
         dtfrom.Value = DateAdd(DateInterval.Hour, -5, Now)

@@ -119,7 +119,7 @@ Public Class frm_find_allocation_doc
         End If
     End Sub
 
-    Private Sub fnd_item_master_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+    Private Sub frm_find_allocation_doc_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         Select Case e.KeyCode
             Case Keys.Enter
                 btn_select_Click(sender, New System.EventArgs)

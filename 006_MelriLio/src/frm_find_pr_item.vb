@@ -139,7 +139,7 @@ Public Class frm_find_pr_item
     ''' <summary>
     ''' KeyPreview is on, so the form sees these keys before the focused control does.
     ''' </summary>
-    Private Sub fnd_item_master_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub frm_find_pr_item_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
         Select Case (e.KeyCode)
             Case Keys.Enter
                 btn_select_Click(sender, New System.EventArgs)

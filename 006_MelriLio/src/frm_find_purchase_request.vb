@@ -95,7 +95,7 @@ Public Class frm_find_purchase_request
 
     End Sub
 
-    Private Sub fnd_item_master_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+    Private Sub frm_find_purchase_request_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
 
     End Sub
     Public Sub select_transfere_document()

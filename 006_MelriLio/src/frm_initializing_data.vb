@@ -60,7 +60,7 @@ Public Class frm_initializing_data
     }
     End Function
 
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frm_initializing_data_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim tableTitles As Object = GetTableTitles()
 
         ' Items are anonymous objects, and Key and Value are read late-bound here and in

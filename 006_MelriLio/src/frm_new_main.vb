@@ -13,7 +13,7 @@ Public Class frm_new_main
     End Sub
     Public Sub Load_system_language()
     End Sub
-    Private Sub frmmain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frm_new_main_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         lbl_version.Text = "Version." + Application.ProductVersion
         ' In the designer, stop after the version label.
         If DesignMode Then

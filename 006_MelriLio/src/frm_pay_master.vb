@@ -32,7 +32,7 @@ Public Class frm_pay_master
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
         End Try
     End Sub
-    Private Sub UNITS_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frm_pay_master_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         load_pos_cash_master()
         load_assign_to()
 

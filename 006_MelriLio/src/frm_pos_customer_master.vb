@@ -253,7 +253,7 @@ Public Class frm_pos_customer_master
         End If
     End Sub
 
-    Private Sub frm_customer_master_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frm_pos_customer_master_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             If DesignMode Then Exit Sub
             ' The mode decides what is shown: the duration panel with Save, the pick-up and

@@ -173,7 +173,7 @@ Public Class frm_pu_supplier_master
 
     End Function
 
-    Private Sub frm_supplier_master_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frm_pu_supplier_master_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' The guard keeps the designer from running the database loads.
         If Not Me.DesignMode Then
             load_contact_kind()

@@ -134,7 +134,7 @@ Public Class frm_sl_customer_master
 
     End Function
 
-    Private Sub frm_customer_master_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frm_sl_customer_master_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Load also runs when the form is opened in the designer, where there is no database
         ' connection.
         If DesignMode Then Exit Sub
