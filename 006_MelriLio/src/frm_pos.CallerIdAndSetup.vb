@@ -316,7 +316,7 @@ Partial Public Class frm_pos
             job_order_mode_rows = job_order_mode_list.Tables(0).Select("job_order_mode_id=" & jobordermodeid)
             If job_order_mode_rows.Length > 0 Then
                 ' Language id 1 shows the Arabic mode name; any other id shows the English name.
-                If default_language_master_id = 1 Then
+                If default_language_master_id = language_master.Arabic Then
                     btn_job_order_mode.Text = IsNull(job_order_mode_rows(0)("job_order_mode_ar_name"), "")
                 Else
                     btn_job_order_mode.Text = IsNull(job_order_mode_rows(0)("job_order_mode_en_name"), "")

@@ -110,7 +110,7 @@ Partial Public Class frm_pos
             Usr_menu_groups.Pos_menu_button1.Column_Count = POS_Design_Settings.Group_Columns
             Usr_menu_groups.Pos_menu_button1.Row_Count = POS_Design_Settings.Group_Rows
             ' Language 1 shows the Arabic names, and any other language shows the English names.
-            If default_language_master_id = 1 Then
+            If default_language_master_id = language_master.Arabic Then
                 Usr_menu_groups.Pos_menu_button1.Set_DataSource(dst_selected_group, "specifications_ar_name", Color.WhiteSmoke, pos_menu_button.Browsmode.Groups, Nothing)
             Else
                 Usr_menu_groups.Pos_menu_button1.Set_DataSource(dst_selected_group, "specifications_en_name", Color.WhiteSmoke, pos_menu_button.Browsmode.Groups, Nothing)
@@ -168,7 +168,7 @@ Partial Public Class frm_pos
                 Usr_menu1.Pos_menu_button1.Row_Count = menu_cl.ItemsRowsCount
             End If
 
-            If default_language_master_id = 1 Then
+            If default_language_master_id = language_master.Arabic Then
                 Usr_menu1.Pos_menu_button1.Set_DataSource(items_dst, "item_master_ar_name", Color.White, pos_menu_button.Browsmode.Items, menu_design)
             Else
                 Usr_menu1.Pos_menu_button1.Set_DataSource(items_dst, "item_master_en_name", Color.White, pos_menu_button.Browsmode.Items, menu_design)

@@ -125,7 +125,7 @@ load_error:
     ''' </summary>
     Public Sub fill_mode_list()
         Dim mode_descrip_field As String
-        If default_language_master_id = 1 Then
+        If default_language_master_id = language_master.Arabic Then
             mode_descrip_field = "job_order_mode_ar_name"
         Else
             mode_descrip_field = "job_order_mode_en_name"

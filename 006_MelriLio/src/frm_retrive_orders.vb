@@ -26,7 +26,7 @@ Public Class frm_retrive_orders
             Dim disp_mem As String
             ' Language id 1 selects the Arabic mode names. Any other value shows the English
             ' names.
-            If default_language_master_id = 1 Then
+            If default_language_master_id = language_master.Arabic Then
                 disp_mem = "job_order_mode_ar_name"
             Else
                 disp_mem = "job_order_mode_en_name"

@@ -87,7 +87,7 @@ Public Class frm_section_components
             Dim display_language As String
             ' default_language_master_id 1 shows the Arabic name; any other value shows the
             ' English name.
-            If default_language_master_id = 1 Then
+            If default_language_master_id = language_master.Arabic Then
                 display_language = "company_diagram_ar_name"
             Else
                 display_language = "company_diagram_en_name"

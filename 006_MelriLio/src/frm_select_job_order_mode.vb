@@ -58,7 +58,7 @@ Public Class frm_select_job_order_mode
             Usr_functions1.pos_function_button1.Row_Count = 2
             Dim disp_mem As String
             ' Language id 1 shows the Arabic mode names; any other id shows the English ones.
-            If default_language_master_id = 1 Then
+            If default_language_master_id = language_master.Arabic Then
                 disp_mem = "job_order_mode_ar_name"
             Else
                 disp_mem = "job_order_mode_en_name"

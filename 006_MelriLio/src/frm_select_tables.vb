@@ -113,7 +113,7 @@ Public Class frm_select_tables
             Dim dname As String
 
             ' Language id 1 selects the Arabic caption column for section buttons.
-            If default_language_master_id = 1 Then
+            If default_language_master_id = language_master.Arabic Then
                 dname = "company_diagram_ar_name"
             Else
                 dname = "company_diagram_en_name"
