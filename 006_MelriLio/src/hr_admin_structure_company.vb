@@ -171,7 +171,7 @@ Public Class hr_admin_structure_company
 
             If MsgBox("are you sure saving", MsgBoxStyle.YesNo, MessageBoxIcon.None) <> DialogResult.Yes Then Exit Sub
             Dim name As String
-            name = txtname.Text.ToString
+            name = txtname.Text
             Dim query As String
             query = "Update_hr_admin_structure_company"
             Dim cmd As New SqlCommand(query, Connect)

@@ -317,11 +317,11 @@ Module mymodule
     ''' The time pickers (format HH:mm) read only this form: Mono refuses "0:0".
     ''' </summary>
     Public Function SetTime(ByVal vl As Integer) As String
-        Dim e = Format(CDec(vl / 60), "0.00").ToString
+        Dim e = Format(CDec(vl / 60), "0.00")
         Dim h As Integer, m As Integer
-        If e.ToString.Contains(".") Then
+        If e.Contains(".") Then
             Dim n = e.IndexOf(".")
-            h = CInt(e.ToString.Substring(0, n))
+            h = CInt(e.Substring(0, n))
             Dim frac As String = e.Replace(h & ".", "")
             m = Convert.ToInt32(CDec("." & frac) * 60)
 
@@ -407,7 +407,7 @@ Module mymodule
         If IsNumeric(vl) Then
             total = Nothing
         End If
-        Dim ii = vl.ToString
+        Dim ii = vl
         For I = 0 To ii.Length - 1
             Dim char0 As String = ii.Chars(I)
             If IsNumeric(char0) Then

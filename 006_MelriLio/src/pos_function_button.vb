@@ -128,7 +128,7 @@ Public Class pos_function_button
             dtItems = dt_items
             Load_Page(0)
         Catch ex As Exception
-            MsgBox(ex.StackTrace.ToString)
+            MsgBox(ex.StackTrace)
         End Try
     End Sub
     Public Property Page_No() As Integer
@@ -189,7 +189,7 @@ Public Class pos_function_button
                 SelectedCell = Items(0)
             End If
         Catch ex As Exception
-            MsgBox(ex.StackTrace.ToString)
+            MsgBox(ex.StackTrace)
         End Try
     End Sub
     ''' <summary>
@@ -201,7 +201,7 @@ Public Class pos_function_button
             Dim spl As String() = vl.Split(",")
             Return Color.FromArgb(spl(0), spl(1), spl(2), spl(3))
         Catch ex As Exception
-            MsgBox(ex.StackTrace.ToString)
+            MsgBox(ex.StackTrace)
         End Try
     End Function
     Public Function Set_Color(ByVal vl As Color) As String
@@ -316,7 +316,7 @@ Public Class pos_function_button
 
             Refresh()
         Catch ex As Exception
-            MsgBox(ex.StackTrace.ToString)
+            MsgBox(ex.StackTrace)
         End Try
     End Sub
     Public Sub Init_Items()
@@ -346,7 +346,7 @@ Public Class pos_function_button
             Next
             Draw_Items()
         Catch ex As Exception
-            MsgBox(ex.StackTrace.ToString)
+            MsgBox(ex.StackTrace)
         End Try
     End Sub
     Public ReadOnly Property Item_Count_Per_Page() As Integer

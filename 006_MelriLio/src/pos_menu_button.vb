@@ -187,7 +187,7 @@ Public Class pos_menu_button
             dtItems = dt_items
             Load_Page(0)
         Catch ex As Exception
-            MsgBox(ex.StackTrace.ToString)
+            MsgBox(ex.StackTrace)
         End Try
     End Sub
 
@@ -254,7 +254,7 @@ Public Class pos_menu_button
                 End If
             End If
         Catch ex As Exception
-            MsgBox(ex.StackTrace.ToString)
+            MsgBox(ex.StackTrace)
         End Try
 
     End Sub
@@ -269,7 +269,7 @@ Public Class pos_menu_button
             Dim vls As String() = vl.Split(",")
             Return Color.FromArgb(CInt(vls(0)), CInt(vls(1)), CInt(vls(2)), CInt(vls(3)))
         Catch ex As Exception
-            MsgBox(ex.StackTrace.ToString)
+            MsgBox(ex.StackTrace)
         End Try
     End Function
 
@@ -327,7 +327,7 @@ Public Class pos_menu_button
                                         Dim imgb() As Byte = Items(i).Item_Data("img")
                                         If imgb.Length > 0 Then
                                             Dim strm As New MemoryStream(imgb, True)
-                                            strm.Write(CType(imgb, Byte()), 0, imgb.Length())
+                                            strm.Write(imgb, 0, imgb.Length())
                                             If Not IsNothing(Items(i).Item_Image) Then Items(i).Item_Image.Dispose()
                                             Items(i).Item_Image = New Bitmap(strm)
                                             ' The picture takes the top 60% of the cell. For
@@ -367,7 +367,7 @@ Public Class pos_menu_button
             End If
             Refresh()
         Catch ex As Exception
-            MsgBox(ex.StackTrace.ToString)
+            MsgBox(ex.StackTrace)
         End Try
 
     End Sub
@@ -399,7 +399,7 @@ Public Class pos_menu_button
                 Draw_Items()
             End If
         Catch ex As Exception
-            MsgBox(ex.StackTrace.ToString)
+            MsgBox(ex.StackTrace)
         End Try
     End Sub
 #End Region

@@ -54,7 +54,7 @@ Public Class usr_grid
     Public ReadOnly Property Item_Count As Integer
         Get
             If Not IsNothing(dst_rows) Then
-                Return CInt(dst_rows.Tables(0).Rows.Count - 1)
+                Return dst_rows.Tables(0).Rows.Count - 1
             End If
             Return 0
         End Get
