@@ -290,7 +290,6 @@ Public Class hr_admin_structure_company
         End If
         If MsgBox("Are you sure you want to delete this account ?", MsgBoxStyle.YesNo, MessageBoxIcon.None) = DialogResult.Yes Then
             Get_subaccounts(TreeView1.SelectedNode)
-            Dim ss As String = function_id
             Dim query As String
 
             query = "acc_chart_of_account_delete"

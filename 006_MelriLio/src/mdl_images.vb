@@ -23,7 +23,6 @@ Module mdl_images
         ms.Write(imageBytes, 0, imageBytes.Length)
         ' The stream stays open because GDI+ may read image data from it for as long as the
         ' returned Image is alive.
-        Dim image As Image = Image.FromStream(ms, True)
-        Return image
+        Return Image.FromStream(ms, True)
     End Function
 End Module

@@ -1092,9 +1092,7 @@ where pos_job_order_master.job_order_id=@job_order_id and drawer_branch_master_i
         }
 
         ' Generate the QR code
-        Dim qrCodeBitmap As System.Drawing.Bitmap = qrCodeGenerator.Write(base64Tlv)
-
-        Return qrCodeBitmap
+        Return qrCodeGenerator.Write(base64Tlv)
     End Function
     ''' <summary>
     ''' Builds the tag, one length byte, then the UTF-8 bytes of the value. The length counts bytes,
