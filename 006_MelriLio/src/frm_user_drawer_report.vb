@@ -31,7 +31,7 @@ Public Class frm_user_drawer_report
             Dim str As String
             ' BETWEEN is inclusive, so the end date is pushed to the last millisecond of its day;
             ' a drawer opened at 18:30 on the chosen end day still matches.
-            Dim xx As String = Format(dt_to.Value, date_frmt) & " 23:59:59.000"
+            Dim to_date As String = Format(dt_to.Value, date_frmt) & " 23:59:59.000"
             str = "SELECT pos_open_drawer_master.pos_shift_id, pos_open_drawer_master.open_drawer_master_id, pos_open_drawer_master.branch_master_id,
                       (SELECT emp_name
                        FROM      hr_employee_master
@@ -52,7 +52,7 @@ FROM     pos_open_drawer_master INNER JOIN
             ' both values with CONVERT(datetime), so date_frmt must yield text the server can
             ' read.
             cmd.Parameters.AddWithValue("@from_date", Format(dt_from.Value, date_frmt))
-            cmd.Parameters.AddWithValue("@to_date", xx)
+            cmd.Parameters.AddWithValue("@to_date", to_date)
             Dim da As New SqlClient.SqlDataAdapter(cmd)
             da.Fill(ds, "drawers")
             Dim f As New frm_browse_xreport

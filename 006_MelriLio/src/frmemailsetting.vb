@@ -164,9 +164,9 @@ Public Class frmemailsetting
                 If Not IsNothing(desc) Then
                     ' The receivers go as one comma-joined string; the sender, host, port and SSL
                     ' fields on this form are not passed to this call.
-                    Dim seoming As maxmail.MaxEmail.MailResult = Await e_mail.SendMail(frmsplash.Device_Id, "REST", desc, "Test Mail From Contoso", "Test Mail From Contoso", "Fabrikam Auto Mail Service", Nothing, "html")
+                    Dim mail_result As maxmail.MaxEmail.MailResult = Await e_mail.SendMail(frmsplash.Device_Id, "REST", desc, "Test Mail From Contoso", "Test Mail From Contoso", "Fabrikam Auto Mail Service", Nothing, "html")
 
-                    If seoming.success Then
+                    If mail_result.success Then
                         MsgBox("Email Sent successfully", MsgBoxStyle.OkOnly, MessageBoxIcon.None)
                     Else
                         MsgBox("sending mail error", MsgBoxStyle.OkOnly, MessageBoxIcon.None)

@@ -240,15 +240,15 @@ Module mymodule
                         ' comma-separated schedule times, then comma-separated recipients, as
                         ' Mail Settings' Ok writes them. Fewer than eight fields throws
                         ' and ends in the catch.
-                        Dim junk() = d.Split(";")
-                        m_set.id = junk(0)
-                        m_set.pass = junk(1)
-                        m_set.host = junk(2)
-                        m_set.port = junk(3)
-                        m_set.SSL = junk(4)
-                        m_set.Send = junk(5)
-                        m_set.Sch = junk(6).Split(",")
-                        m_set.T_mail = junk(7).Split(",")
+                        Dim fields() = d.Split(";")
+                        m_set.id = fields(0)
+                        m_set.pass = fields(1)
+                        m_set.host = fields(2)
+                        m_set.port = fields(3)
+                        m_set.SSL = fields(4)
+                        m_set.Send = fields(5)
+                        m_set.Sch = fields(6).Split(",")
+                        m_set.T_mail = fields(7).Split(",")
                     End If
                 End If
             End If

@@ -177,17 +177,17 @@ Public Class pop_find
                 RR.Width = 110
                 RR.Height = 30
 
-                Dim tts As String() = Columns(i).Split(":")
-                If tts.Length > 1 Then
-                    RR.Text = tts(1)
-                    RR.Tag = tts(0)
+                Dim column_parts As String() = Columns(i).Split(":")
+                If column_parts.Length > 1 Then
+                    RR.Text = column_parts(1)
+                    RR.Tag = column_parts(0)
                     ' The grid must already hold a column with this field name, which Find's fill
                     ' provides.
-                    DataGridView1.Columns(tts(0)).HeaderText = tts(1)
+                    DataGridView1.Columns(column_parts(0)).HeaderText = column_parts(1)
                 Else
-                    RR.Text = tts(0)
-                    RR.Tag = tts(0)
-                    DataGridView1.Columns(tts(0)).HeaderText = tts(0)
+                    RR.Text = column_parts(0)
+                    RR.Tag = column_parts(0)
+                    DataGridView1.Columns(column_parts(0)).HeaderText = column_parts(0)
 
 
                 End If

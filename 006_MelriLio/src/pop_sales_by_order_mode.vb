@@ -7,9 +7,9 @@ Public Class pop_sales_by_order_mode
     Function load_sys_company_master()
         Try
             Dim sql = "load_sys_company_master"
-            Dim da6 As New SqlCommand(sql, Connect)
-            da6.CommandType = CommandType.StoredProcedure
-            Dim sda6 As New SqlDataAdapter(da6)
+            Dim cmd As New SqlCommand(sql, Connect)
+            cmd.CommandType = CommandType.StoredProcedure
+            Dim sda6 As New SqlDataAdapter(cmd)
             Dim ds6 As New DataSet
             sda6.Fill(ds6, "load_sys_company_master")
             cmb_company_master.DataSource = ds6.Tables("load_sys_company_master")
