@@ -176,7 +176,7 @@ Module mdl_order
                                      pos_job_order_type_id As pos_job_order_type_id,
                                      open_drawer_master_id As Integer, Optional Re_settle As Boolean = False,
                                      Optional original_invoice As Original_invoice_details = Nothing, Optional Delete_Old_Tran As Boolean = False,
-                                     Optional _SubmitMode As SubmitMode = 0) As Submit_status
+                                     Optional _SubmitMode As SubmitMode = SubmitMode.None) As Submit_status
         'this function update job order information and settled 
 
         Using cn
@@ -708,7 +708,7 @@ where pos_job_order_master.job_order_id=@job_order_id and drawer_branch_master_i
     End Function
 
     Public Sub update_pos_job_order_tran(ByVal transaction As SqlClient.SqlTransaction, ByVal cmd As SqlClient.SqlCommand, ByVal dr As DataRow, job_order_id As Integer, ByVal dst_job_order As DataSet, tran_mode As pos_job_order_type_id,
-                                         Optional original_invoice As Original_invoice_details = Nothing, Optional ByVal _SubmitMode As mdl_order.SubmitMode = 0)
+                                         Optional original_invoice As Original_invoice_details = Nothing, Optional ByVal _SubmitMode As mdl_order.SubmitMode = mdl_order.SubmitMode.None)
         'this function update pos_job_order_tran  pos_job_order_modifiers records
 
         Try
