@@ -165,7 +165,7 @@ Public Class frm_user_master
     Sub Load_Jos_departments(branch_id As Int32)
     End Sub
 
-    Private Sub frmemployee_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frm_user_master_Load(sender As Object, e As EventArgs) Handles Me.Load
         If Not Me.DesignMode Then
             Me.btn_update_record.Enabled = IsNull(get_emp_privilage(Privilage_parameters.Allow_To_Create_Or_Modifiy_Empoyee_Information, Nothing)(0).Item("sys_privilage_value"), 0)
             load_sys_company_master()

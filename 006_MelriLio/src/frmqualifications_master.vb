@@ -52,7 +52,7 @@ Public Class frmqualifications_master
     Public Function Valid() As Boolean
 
     End Function
-    Private Sub frmprinters_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frmqualifications_master_Load(sender As Object, e As EventArgs) Handles Me.Load
         Fill_Grid()
         ' The id box is disabled: it changes only here, on clear, on double-click and on a new save.
         txtQualification_id.Text = 0

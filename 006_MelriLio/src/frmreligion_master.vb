@@ -28,7 +28,7 @@ Public Class frmreligion_master
     Function Valid() As Boolean
 
     End Function
-    Private Sub frmprinters_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frmreligion_master_Load(sender As Object, e As EventArgs) Handles Me.Load
         Fill_Grid()
         ' Loading ends with cleared fields, so the form starts on a new entry with ID "0".
         btn_clear_record_Click(sender, New System.EventArgs())

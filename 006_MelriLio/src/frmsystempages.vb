@@ -151,7 +151,7 @@ Public Class frmsystempages
         End If
 
     End Function
-    Private Sub frmchartofaccount_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frmsystempages_Load(sender As Object, e As EventArgs) Handles Me.Load
         If Not Me.DesignMode Then
             ' Binding cmb_parent in Load_Tree fires TextChanged, which can select a node and set
             ' cmbparenticon. The parent list must therefore be filled first.

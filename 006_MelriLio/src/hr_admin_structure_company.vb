@@ -97,7 +97,7 @@ Public Class hr_admin_structure_company
 
     End Function
 
-    Private Sub frmchartofaccount_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub hr_admin_structure_company_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         If Me.DesignMode Then Return
 
         Fill_company()

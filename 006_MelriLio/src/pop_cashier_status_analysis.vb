@@ -113,7 +113,7 @@ Public Class pop_cashier_status_analysis
         Me.Close()
     End Sub
 
-    Private Sub frm_sales_item_summary_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub pop_cashier_status_analysis_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Call load_sys_company_master()
     End Sub
 End Class

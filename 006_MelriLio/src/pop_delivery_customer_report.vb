@@ -121,7 +121,7 @@ Public Class pop_delivery_customer_report
         Me.Close()
     End Sub
 
-    Private Sub frm_sales_item_summary_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub pop_delivery_customer_report_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         load_sys_company_master()
     End Sub
 

@@ -132,7 +132,7 @@ Public Class pop_inventory_item_status_report
         Me.Close()
     End Sub
 
-    Private Sub frm_sales_item_summary_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub pop_inventory_item_status_report_Load(sender As Object, e As EventArgs) Handles Me.Load
         load_sys_company_master()
     End Sub
 

@@ -141,7 +141,7 @@ Public Class pop_modify_orders_report
     Private Sub Button5_Click(sender As System.Object, e As System.EventArgs) Handles Button5.Click
         Me.Close()
     End Sub
-    Private Sub frm_sales_item_summary_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub pop_modify_orders_report_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
 
         ' Loading the companies cascades into loading branches for the first company.
         load_sys_company_master()

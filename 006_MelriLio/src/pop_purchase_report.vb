@@ -147,7 +147,7 @@ Public Class pop_purchase_report
             MsgBox(ex, MsgBoxStyle.OkOnly, MessageBoxIcon.Error)
         End Try
     End Sub
-    Private Sub pop_lpo_report_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub pop_purchase_report_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Keeps the designer from querying the database.
         If Not Me.DesignMode Then
             load_sys_company_master()

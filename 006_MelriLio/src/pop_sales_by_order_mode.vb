@@ -139,7 +139,7 @@ FROM     pos_job_order_master INNER JOIN
         Me.Close()
     End Sub
 
-    Private Sub frm_sales_item_summary_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub pop_sales_by_order_mode_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         load_sys_company_master()
     End Sub
 End Class

@@ -129,7 +129,7 @@ FROM     sys_branch_master INNER JOIN
         Me.Close()
     End Sub
 
-    Private Sub frm_sales_item_summary_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub pop_sales_by_payment_method_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         load_sys_company_master()
     End Sub
 End Class

@@ -188,7 +188,7 @@ FROM            pos_job_order_master INNER JOIN
     ''' <summary>
     ''' Only the company list is loaded here. The branch list follows from the company selection.
     ''' </summary>
-    Private Sub frm_sales_item_summary_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub pop_sales_orders_report_Load(sender As Object, e As EventArgs) Handles Me.Load
         load_sys_company_master()
     End Sub
 End Class

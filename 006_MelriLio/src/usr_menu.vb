@@ -42,7 +42,7 @@ Public Class usr_menu
 
     End Sub
 
-    Private Sub usr_functions_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub usr_menu_Load(sender As Object, e As EventArgs) Handles Me.Load
 
     End Sub
 
