@@ -73,9 +73,7 @@ Public Class frmemailsetting
         If obj.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' 24-hour text, e.g. 2:05 PM becomes "14:05"; there is no duplicate check, so one time
             ' can be listed twice.
-            Dim vl_ As String = Format(obj.DateTimePicker1.Value, "HH:mm")
-
-            ListBox1.Items.Add(vl_)
+            ListBox1.Items.Add(Format(obj.DateTimePicker1.Value, "HH:mm"))
         End If
     End Sub
 
@@ -93,8 +91,7 @@ Public Class frmemailsetting
                     ' Ctrl+T reaches the form even with a control focused because KeyPreview is
                     ' on; 0 To 10 gives 11 entries, from the current minute to ten minutes ahead.
                     For i As Integer = 0 To 10
-                        Dim vl_ As String = Format(DateAdd(DateInterval.Minute, i, Now), "HH:mm")
-                        ListBox1.Items.Add(vl_)
+                        ListBox1.Items.Add(Format(DateAdd(DateInterval.Minute, i, Now), "HH:mm"))
                     Next
 
             End Select
