@@ -41,10 +41,10 @@ Public Class pop_sales_by_order_mode
         Try
 
             Dim sql = "load_sys_branch_master"
-            Dim da As New SqlCommand(sql, Connect)
-            da.CommandType = CommandType.StoredProcedure
-            da.Parameters.Add("@company_master_id", company_master_id)
-            Dim sda As New SqlDataAdapter(da)
+            Dim cmd As New SqlCommand(sql, Connect)
+            cmd.CommandType = CommandType.StoredProcedure
+            cmd.Parameters.Add("@company_master_id", company_master_id)
+            Dim sda As New SqlDataAdapter(cmd)
             sda.Fill(dt, "load_sys_branch_master")
             If dt.Tables.Count > 0 Then
                 ' The "All Branches" row uses id 0, which Button6_Click reads as "no branch

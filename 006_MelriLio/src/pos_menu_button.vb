@@ -455,9 +455,9 @@ Public Class pos_menu_button
             If rec_width > 0 AndAlso rec_height > 0 Then
                 ' X picks the Column_Index and Y the Row_Index. A point in the rounding strip
                 ' matches no cell and gives Nothing.
-                Dim row As Integer = e.X \ rec_width
-                Dim col As Integer = e.Y \ rec_height
-                FocusedCell = Me.Items.Find(Function(m) m.Column_Index = row AndAlso m.Row_Index = col)
+                Dim col_index As Integer = e.X \ rec_width
+                Dim row_index As Integer = e.Y \ rec_height
+                FocusedCell = Me.Items.Find(Function(m) m.Column_Index = col_index AndAlso m.Row_Index = row_index)
             End If
             Refresh()
         End If
@@ -475,9 +475,9 @@ Public Class pos_menu_button
                 Case MouseButtons.Left
                     If rec_width > 0 AndAlso rec_height > 0 Then
 
-                        Dim row As Integer = e.X \ rec_width
-                        Dim col As Integer = e.Y \ rec_height
-                        SelectedCell = Me.Items.Find(Function(m) m.Column_Index = row AndAlso m.Row_Index = col)
+                        Dim col_index As Integer = e.X \ rec_width
+                        Dim row_index As Integer = e.Y \ rec_height
+                        SelectedCell = Me.Items.Find(Function(m) m.Column_Index = col_index AndAlso m.Row_Index = row_index)
                         ' This is raised even when nothing was hit (Nothing) or when the cell is
                         ' empty (Item_Data is Nothing), so handlers must check both.
                         RaiseEvent Selected_Item(SelectedCell)
