@@ -102,14 +102,14 @@ FROM     pos_job_order_master INNER JOIN
             sql_text = sql_text & " order by  pos_job_order_payment.job_order_id "
 
 
-            Dim da As New SqlCommand(sql_text, Connect)
-            da.CommandType = CommandType.Text
+            Dim cmd As New SqlCommand(sql_text, Connect)
+            cmd.CommandType = CommandType.Text
 
-            da.Parameters.Add("@fromdate", Format((dt_from.Value), date_frmt))
-            da.Parameters.Add("@todate", Format((dt_to.Value), date_frmt))
-            da.Parameters.Add("@branch_master_id", cmb_branch_master.SelectedValue)
-            da.Parameters.Add("@company_master_id", cmb_company_master.SelectedValue)
-            Dim sda As New SqlDataAdapter(da)
+            cmd.Parameters.Add("@fromdate", Format((dt_from.Value), date_frmt))
+            cmd.Parameters.Add("@todate", Format((dt_to.Value), date_frmt))
+            cmd.Parameters.Add("@branch_master_id", cmb_branch_master.SelectedValue)
+            cmd.Parameters.Add("@company_master_id", cmb_company_master.SelectedValue)
+            Dim sda As New SqlDataAdapter(cmd)
             sda.Fill(dt, "sales_order_mode_wise")
             ' The viewer title uses the pickers' and branch combo's display text, not the
             ' formatted query values.
