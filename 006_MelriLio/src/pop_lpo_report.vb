@@ -50,10 +50,10 @@ Public Class pop_lpo_report
     Public Function load_sys_company_master()
         Try
 
-            Dim state_Name As String
-            state_Name = "load_sys_company_master"
+            Dim stored_Name As String
+            stored_Name = "load_sys_company_master"
 
-            Dim cmd As New SqlClient.SqlCommand(state_Name, Connect)
+            Dim cmd As New SqlClient.SqlCommand(stored_Name, Connect)
             cmd.CommandType = CommandType.StoredProcedure
 
 
@@ -93,10 +93,10 @@ Public Class pop_lpo_report
     Public Sub load_sys_company_branches_list(ByVal company_master_id As Integer)
         Try
             Dim ds As New DataSet
-            Dim state_Name As String
-            state_Name = "load_sys_branch_master"
+            Dim stored_Name As String
+            stored_Name = "load_sys_branch_master"
 
-            Dim cmd As New SqlClient.SqlCommand(state_Name, Connect)
+            Dim cmd As New SqlClient.SqlCommand(stored_Name, Connect)
             cmd.CommandType = CommandType.StoredProcedure
             cmd.Parameters.Add("@company_master_id", company_master_id)
             Dim da As New SqlClient.SqlDataAdapter(cmd)
