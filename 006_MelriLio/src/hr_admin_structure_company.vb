@@ -41,7 +41,6 @@ Public Class hr_admin_structure_company
         Dim motherNode As TreeNode
 
         Dim imageindex As Integer = 0
-        Dim node As String
         For t = 0 To ds.Tables(0).Rows.Count - 1
             ' Only rows with a NULL parent become top-level nodes; every other row is placed by
             ' fillchildnodes under its parent.
@@ -67,7 +66,6 @@ Public Class hr_admin_structure_company
     ''' </summary>
     Public Function fillchildnodes(ByVal parentcode As Integer, ByVal ds As DataSet, ByVal counter As Integer, ByVal pTreeNode As TreeNode, ByVal key As Integer) As Long
         Dim imageindex As Integer = 0
-        Dim node As String
         If counter = -1 Then
             fillchildnodes = 1
             Exit Function

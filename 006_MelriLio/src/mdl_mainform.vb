@@ -18,7 +18,6 @@ Module mdl_mainform
         Dim _ResourceSet As System.Resources.ResourceSet = _ResourceManager.GetResourceSet(Globalization.CultureInfo.InvariantCulture, True, False)
         Dim iDict As System.Collections.IDictionaryEnumerator = _ResourceSet.GetEnumerator()
         While iDict.MoveNext()
-            Dim key As Object = iDict.Current
             If TypeOf (iDict.Value) Is System.Drawing.Bitmap Then
                 img_list.Images.Add(CStr(iDict.Key), iDict.Value)
             End If
@@ -127,7 +126,6 @@ Module mdl_mainform
     Public Function filltree(ByVal menu As MenuStrip, ByVal ds As DataSet) As Boolean
         For i As Integer = 0 To ds.Tables(0).Rows.Count - 1
             If IsNull(ds.Tables(0).Rows(i)!parent_page_id, 0) = 1 Then
-                Dim text As String = IsNull(ds.Tables(0).Rows(i)!name, "")
 
 
                 Dim btn_item As New ToolStripMenuItem
@@ -176,7 +174,6 @@ Module mdl_mainform
         Else
 
             If IsNull(ds.Tables(0).Rows(counter)!parent_page_id, 0) = parentcode.ToString Then
-                Dim text As String = IsNull(ds.Tables(0).Rows(counter)!name, "")
             
                 Dim menu_item As New ToolStripMenuItem
                 menu_item.Name = ds.Tables(0).Rows(counter)!page_id
@@ -238,7 +235,6 @@ Module mdl_mainform
             ' unchanged, and each click starts from the bare name.
             Dim s As Page = sender.Tag
             If IsNothing(s.form_name) = False Then
-                Dim Icon_id As Integer = (s.Icon_id)
                 Select Case (s.form_name)
                     Case "frm_pos"
                         Dim foo As New Form
