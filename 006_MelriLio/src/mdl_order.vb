@@ -1045,11 +1045,11 @@ where pos_job_order_master.job_order_id=@job_order_id and drawer_branch_master_i
         Dim sellerNameValue As String = SellerName
         Dim vatRegistrationNumber As String = VatRegistration
         ' Format the invoice date according to specifications
-        Dim egyptCulture As New CultureInfo("en-US")
+        Dim enUsCulture As New CultureInfo("en-US")
         ' T is not a format specifier, so it is copied as a literal. HH is the 24-hour clock, and
         ' no time zone or offset is added. en-US keeps the Gregorian calendar and Western digits
         ' whatever the machine's culture.
-        Dim formattedTimestamp As String = InvoiceDate.ToString("yyyy-MM-ddTHH:mm:ss", egyptCulture)
+        Dim formattedTimestamp As String = InvoiceDate.ToString("yyyy-MM-ddTHH:mm:ss", enUsCulture)
 
         ' Ensure InvoiceTotal and VatTotal are represented as two-digit decimals and format them according to specifications
         Dim invoiceTotalValue As Decimal = CDec(InvoiceTotal)
