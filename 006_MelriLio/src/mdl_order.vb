@@ -580,7 +580,7 @@ where pos_job_order_master.job_order_id=@job_order_id and drawer_branch_master_i
                     ' modifier rows carry the parent's id.
                     dg.Sort(dg.Columns("job_order_tran_id"), System.ComponentModel.ListSortDirection.Ascending)
                     dg.Columns("line_discount").Visible = True
-                    If default_language_master_id = 2 Then dg.Columns("line_discount").HeaderText = "Discount"
+                    If default_language_master_id = language_master.English Then dg.Columns("line_discount").HeaderText = "Discount"
                     dg.Columns("line_discount").DefaultCellStyle.Format = "0.000"
                     ' Places the discount column just before the price column.
                     dg.Columns("line_discount").DisplayIndex = dg.Columns("net_price").Index - 1

@@ -371,10 +371,10 @@ Module mymodule
         Set(ByVal value As String)
             Select Case value
                 Case "English"
-                    default_language_master_id = 2
+                    default_language_master_id = language_master.English
                     Exit Property
                 Case Else
-                    default_language_master_id = 1
+                    default_language_master_id = language_master.Arabic
                     Exit Property
             End Select
         End Set

@@ -61,7 +61,7 @@ Public Class usr_selected_item_modifier
             usr_items.btnnext2.Visible = True
             usr_items.pos_function_button1.Page_No = 0
             ' Both branches bind caption_name, so captions are the same for every language.
-            If default_language_master_id = 1 Then
+            If default_language_master_id = language_master.Arabic Then
                 usr_items.pos_function_button1.Set_DataSource(Me.dst_modifires_details, "caption_name", Color.White, pos_function_button.Browsmode.Modifiers)
             Else
                 'arabic
