@@ -25,8 +25,8 @@ Public Class frm_update_branches
     Private dst_branches As DataSet
 
     ''' <summary>
-    ''' Member order gives the ordinals 0 to 13 that Form1_Load stores in the id column and
-    ''' is_selected filters on. Adding or reordering a member needs the matching row in Form1_Load.
+    ''' Member order gives the ordinals 0 to 13 that frm_update_branches_Load stores in the id column and
+    ''' is_selected filters on. Adding or reordering a member needs the matching row in frm_update_branches_Load.
     ''' </summary>
     Public Enum Task_list
         Branch_Master
@@ -47,7 +47,7 @@ Public Class frm_update_branches
     Public Function get_date_format() As String
         Return date_frmt + " HH:mm"
     End Function
-    Private Sub Form1_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub frm_update_branches_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
     End Sub
 
     ''' <summary>
@@ -61,7 +61,7 @@ Public Class frm_update_branches
             Return False
         End If
     End Function
-    Private Sub Form1_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm_update_branches_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Me.Text &= Application.ProductVersion
         ' The range defaults to the last 24 hours. dtto keeps the picker's initial value, the
         ' current time.
@@ -973,7 +973,7 @@ Public Class frm_update_branches
     Private Sub CheckBox2_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox2.CheckedChanged
         For Each row As DataRow In dst_task.Tables(0).Rows
             ' CheckState converts to the Boolean column as Unchecked (0) to False and Checked (1)
-            ' to True. This handler also runs while the designer sets Checked, before Form1_Load
+            ' to True. This handler also runs while the designer sets Checked, before frm_update_branches_Load
             ' adds the task rows, and the loop then has nothing to change.
             row("checked") = CheckBox2.CheckState
         Next

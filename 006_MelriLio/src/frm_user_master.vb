@@ -404,17 +404,17 @@ Public Class frm_user_master
     End Sub
 
  
-    Private Sub frmemployee_Resize(sender As Object, e As EventArgs) Handles MyBase.Resize
+    Private Sub frm_user_master_Resize(sender As Object, e As EventArgs) Handles MyBase.Resize
         Me.Refresh()
     End Sub
 
-    Private Sub frmemployee_ResizeEnd(sender As Object, e As EventArgs) Handles MyBase.ResizeEnd
+    Private Sub frm_user_master_ResizeEnd(sender As Object, e As EventArgs) Handles MyBase.ResizeEnd
         Me.Refresh()
     End Sub
 
  
 
-    Private Sub frmemployee_StyleChanged(sender As Object, e As EventArgs) Handles MyBase.StyleChanged
+    Private Sub frm_user_master_StyleChanged(sender As Object, e As EventArgs) Handles MyBase.StyleChanged
         Me.Refresh()
     End Sub
 

@@ -55,7 +55,7 @@ Public Class frmgetimage
         End Try
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmgetimage_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         fill_device()
         Call populate_drive()
     End Sub

@@ -158,12 +158,12 @@ Public Class pop_find
 
     End Sub
 
-    Private Sub F_Find_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub pop_find_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         If Me.DesignMode Then Exit Sub
         Connect = conn.Get_Connection
     End Sub
 
-    Private Sub F_Find_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub pop_find_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         Try
 
             TXTFIND.Text = ""

@@ -478,13 +478,13 @@ Public Class usr_grid
         GC.Collect()
     End Sub
 
-    Private Sub usr_doctorlist_MouseLeave(sender As Object, e As EventArgs) Handles MyBase.MouseLeave
+    Private Sub usr_grid_MouseLeave(sender As Object, e As EventArgs) Handles MyBase.MouseLeave
         Hovered_Item = Nothing
         Draw_Rows()
         Me.Refresh()
     End Sub
 
-    Private Sub usr_doctorlist_MouseMove(sender As Object, e As MouseEventArgs) Handles MyBase.MouseMove
+    Private Sub usr_grid_MouseMove(sender As Object, e As MouseEventArgs) Handles MyBase.MouseMove
         Select Case e.Y
             ' Hovering over a header marks it as the selected column, the same as clicking it.
             Case Is < Column_Header_height
