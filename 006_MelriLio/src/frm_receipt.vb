@@ -152,7 +152,7 @@ load_error:
             If Not IsNothing(dst_order) AndAlso dst_order.Tables(0).Rows.Count > 0 Then
                 If get_emp_privilage(Privilage_parameters.Return_Sales, Nothing)(0).Item("sys_privilage_value") = False Then
                     Dim p As New frm_privilage_login
-                    p.Privilage_parameters = 2
+                    p.Privilage_parameters = Privilage_parameters.Return_Sales
                     If p.ShowDialog = Windows.Forms.DialogResult.OK Then
                         p.selectd_emp_id = p.selectd_emp_id
                     Else
