@@ -578,7 +578,7 @@ Partial Public Class frm_pos
         If frm.txt_max_disc.Text = 0 Then
 
             Dim frm_privilage_login As New frm_privilage_login
-            frm_privilage_login.Privilage_parameters = Privilage_parameters.Order_Module_Delete_Item
+            frm_privilage_login.Privilage_parameters = Privilage_parameters.Max_Discount
             If frm_privilage_login.ShowDialog <> Windows.Forms.DialogResult.OK Then
                 frm_privilage_login.Dispose()
                 frm.Dispose()
