@@ -340,9 +340,10 @@ Partial Public Class frm_pos
 
                         print_to_pole(item_master_en_name, item_sales_price)
 
-                        ' The pending quantity applies to one added item only and is reset after
-                        ' each add.
+                        ' The pending quantity and price apply to one added item only and are
+                        ' reset after each add.
                         btn_qty.Text = 1
+                        btn_price.Text = 0
                         select_grid_row(job_order_tran_id)
                         ' Modifiers are loaded for the line just added, because select_grid_row
                         ' has made it the selected line.

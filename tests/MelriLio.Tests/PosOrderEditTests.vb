@@ -226,6 +226,23 @@ Public Class PosOrderEditTests
     End Sub
 
     <Fact>
+    Public Sub A_typed_price_prices_the_next_item_alone()
+        Dim lines As String() = Nothing
+        OnPos(Sub(p)
+                  Answer(Of MelriLio.frm_qty)(Sub(f)
+                                                  f.TextBox1.Text = "7"
+                                                  Find(Of Button)(f, "btn_ok").PerformClick()
+                                              End Sub)
+                  p.btn_price.PerformClick()
+                  Item(p, "Mint tea")
+                  Item(p, "Falafel wrap")
+                  lines = p.dst_job_order.Tables("tran").Rows.Cast(Of DataRow).Select(Function(r) $"{r("item_master_id")} {CDec(r("unit_price")):0.000}").ToArray()
+              End Sub)
+        Assert.Empty(Messages)
+        Assert.Equal({"104 7.000", "101 10.000"}, lines)
+    End Sub
+
+    <Fact>
     Public Sub A_size_cancelled_adds_nothing_and_a_quantity_of_no_number_or_zero_leaves_the_line()
         Dim lines As Integer = -1, total As String = Nothing
         OnPos(Sub(p)
