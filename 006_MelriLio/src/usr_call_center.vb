@@ -480,11 +480,11 @@ Public Class usr_call_center
             If btn_hold.Text = "Un-Hold" Then
                 btn_hold.Text = "Hold"
                 frm_new_main.Call_centre1.phoneCall.Unhold()
-                update_sys_call_history_master(frm_new_main.Call_centre1.phoneCall.DialInfo.CallerID, customer_id, "Hold", frm_new_main.Call_centre1.phoneCall.DialInfo.SIPCallerID.DisplayName, login_emp_id)
+                update_sys_call_history_master(frm_new_main.Call_centre1.phoneCall.DialInfo.CallerID, customer_id, "Un-Hold", frm_new_main.Call_centre1.phoneCall.DialInfo.SIPCallerID.DisplayName, login_emp_id)
             Else
                 frm_new_main.Call_centre1.phoneCall.Hold()
                 btn_hold.Text = "Un-Hold"
-                update_sys_call_history_master(frm_new_main.Call_centre1.phoneCall.DialInfo.CallerID, customer_id, "Un-Hold", frm_new_main.Call_centre1.phoneCall.DialInfo.SIPCallerID.DisplayName, login_emp_id)
+                update_sys_call_history_master(frm_new_main.Call_centre1.phoneCall.DialInfo.CallerID, customer_id, "Hold", frm_new_main.Call_centre1.phoneCall.DialInfo.SIPCallerID.DisplayName, login_emp_id)
             End If
         End If
     End Sub

@@ -238,6 +238,58 @@ Public Class PosDeliveryTests
         Assert.Equal("True 36912345 Sara Ali C1 A1", shown)
     End Sub
 
+    ''' <summary>A call as the softphone hands it over (there is no SIP stack here): it notes what it is asked to do.</summary>
+    Private Class NotedCall
+        Implements Ozeki.VoIP.IPhoneCall
+        Public ReadOnly Done As New List(Of String)
+        Public ReadOnly Property DialInfo As New Ozeki.VoIP.DialInfo With {.CallerID = "36912345", .SIPCallerID = New Ozeki.VoIP.SIPCallerID With {.DisplayName = "201"}} Implements Ozeki.VoIP.IPhoneCall.DialInfo
+        Public ReadOnly Property CallState As Ozeki.VoIP.CallState = Ozeki.VoIP.CallState.InCall Implements Ozeki.VoIP.IPhoneCall.CallState
+        Public Event CallStateChanged As EventHandler(Of Ozeki.VoIP.CallStateChangedArgs) Implements Ozeki.VoIP.IPhoneCall.CallStateChanged
+        Public Event DtmfReceived As EventHandler(Of Ozeki.VoIP.VoIPEventArgs(Of Ozeki.VoIP.DtmfInfo)) Implements Ozeki.VoIP.IPhoneCall.DtmfReceived
+        Public Sub Answer() Implements Ozeki.VoIP.IPhoneCall.Answer
+            Done.Add("Answer")
+        End Sub
+        Public Sub Reject() Implements Ozeki.VoIP.IPhoneCall.Reject
+            Done.Add("Reject")
+        End Sub
+        Public Sub HangUp() Implements Ozeki.VoIP.IPhoneCall.HangUp
+            Done.Add("HangUp")
+        End Sub
+        Public Sub Hold() Implements Ozeki.VoIP.IPhoneCall.Hold
+            Done.Add("Hold")
+        End Sub
+        Public Sub Unhold() Implements Ozeki.VoIP.IPhoneCall.Unhold
+            Done.Add("Unhold")
+        End Sub
+        Public Function Forward(target As String) As Boolean Implements Ozeki.VoIP.IPhoneCall.Forward
+            Return False
+        End Function
+        Public Sub BlindTransfer(target As String) Implements Ozeki.VoIP.IPhoneCall.BlindTransfer
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub Call_centre_logs_a_call_put_on_hold_and_taken_off_it()
+        Dim phone As New NotedCall
+        OnTill(100D, Sub(till)
+                         ' An incoming call on the till's call panel, answered, held and taken off hold.
+                         Pos.Main.Call_centre1.phoneCall = phone
+                         Pos.Main.Call_centre1.inComingCall = True
+                         Dim panel As New MelriLio.usr_call_center()
+                         till.Controls.Add(panel)
+                         panel.BringToFront()
+                         panel.Button13.PerformClick()
+                         panel.btn_hold.PerformClick()
+                         panel.btn_hold.PerformClick()
+                         Pos.Main.Call_centre1.phoneCall = Nothing
+                         panel.Dispose()
+                     End Sub)
+
+        Assert.Empty(Messages)
+        Assert.Equal({"Answer", "Hold", "Unhold"}, phone.Done)
+        Assert.Equal({"36912345 Answered", "36912345 Hold", "36912345 Un-Hold"}, Pos.Query("SELECT phone_no, call_status FROM sys_call_history_master ORDER BY call_history_id").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString() & " " & r(1).ToString()).ToArray())
+    End Sub
+
     Private Shared Function All(c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(All(x)))
     End Function
