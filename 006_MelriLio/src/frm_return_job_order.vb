@@ -275,11 +275,9 @@ Public Class frm_return_job_order
     ''' logged.
     ''' </summary>
     Public Function submit_return_none_paid_order(ByVal joborderid As Integer, ByVal cn As SqlClient.SqlConnection, ByVal dst_job_order As DataSet) As DataSet
-        ' The Using block disposes the connection passed in when this function ends, so when
-        ' called with Connect that shared connection is disposed after the reload below.
-        ' BeginTransaction needs the connection to be open already.
-        Using cn
-            Dim cm As SqlClient.SqlCommand = cn.CreateCommand()
+        ' The connection passed in stays open: it is the caller's (Connect). Only the command made
+        ' here is disposed. BeginTransaction needs the connection to be open already.
+        Using cm As SqlClient.SqlCommand = cn.CreateCommand()
             Dim tr As SqlClient.SqlTransaction
             ' Start the transaction.
             tr = cn.BeginTransaction("submit_return_none_paid_order")
