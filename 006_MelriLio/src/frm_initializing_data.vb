@@ -329,7 +329,7 @@ Public Class frm_initializing_data
             Dim enteredPassword As String = InputBox("Enter your password:", "Password Required")
 
             ' Check if the entered password is correct
-            If enteredPassword = "admin@123" Then
+            If String.Equals(enteredPassword, Configuration.ConfigurationManager.AppSettings("initializing_data_password")) Then
                 MessageBox.Show("Access Granted.", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
                 MessageBox.Show("Incorrect password. Access Denied.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
