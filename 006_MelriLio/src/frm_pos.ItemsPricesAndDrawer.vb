@@ -343,7 +343,7 @@ Partial Public Class frm_pos
                         ' The pending quantity and price apply to one added item only and are
                         ' reset after each add.
                         btn_qty.Text = 1
-                        btn_price.Text = 0
+                        btn_price.Text = "0.000"
                         select_grid_row(job_order_tran_id)
                         ' Modifiers are loaded for the line just added, because select_grid_row
                         ' has made it the selected line.
