@@ -133,6 +133,32 @@ Public Class PosDeliveryTests
     End Sub
 
     <Fact>
+    Public Sub Customer_history_shows_the_table_of_a_dining_order_and_the_car_number_of_a_car_order()
+        Pos.Query("INSERT INTO sl_customer_master (customer_id, customer_name_en, customer_name_ar) VALUES (N'C1', N'Sara Ali', N''), (N'C2', N'Omar Haddad', N'')")
+        ' A dining mode (assign_to 2) and a car mode (assign_to 4), as the back office keeps them.
+        Pos.Query("INSERT INTO pos_job_order_mode_list (job_order_mode_id, job_order_mode_en_name, job_order_mode_ar_name, assign_to, branch_master_id, company_master_id, sort) VALUES (3, N'Dine In', N'Dine In', 2, 1, 1, 3), (4, N'Car', N'Car', 4, 1, 1, 4)")
+        ' Sara's order 1 is booked to table T4, Omar's order 2 has its car number, as the till saves them.
+        DeliveryOrder(1, 12.5D)
+        DeliveryOrder(2, 7.25D)
+        Pos.Query("UPDATE pos_job_order_master SET customer_id = N'C' + CONVERT(nvarchar(10), job_order_id), job_order_mode_id = job_order_id + 2")
+        Pos.Query("INSERT INTO sys_section_component_master (company_diagram_id, section_component_en_caption) VALUES (1, N'T4')")
+        Pos.Query("INSERT INTO pos_book_master (book_master_id, customer_id, section_component_id, branch_master_id, company_master_id) VALUES (N'B1', N'C1', (SELECT MAX(section_component_id) FROM sys_section_component_master), 1, 1)")
+        Pos.Query("INSERT INTO pos_job_order_book (book_master_id, job_order_id, branch_master_id, company_master_id) VALUES (N'B1', 1, 1, 1)")
+        Pos.Query("INSERT INTO pos_job_order_car_no_list (job_order_id, car_no, job_order_ref, branch_master_id, company_master_id) VALUES (2, N'12345', N'D-2', 1, 1)")
+        Dim shown As New List(Of String)
+        For Each customer In {"C1", "C2"}
+            Dim history As New MelriLio.frm_delivery_customer_history
+            history.find_pos_job_order(customer)
+            ' The order count and each column shown for the mode, with its header and the order's value (time and employee left out).
+            shown.Add(history.lbl_order_count.Text & ": " & String.Join(", ", history.dg_orders.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible AndAlso c.Name <> "stamp" AndAlso c.Name <> "emp_name").Select(Function(c) c.HeaderText & " " & Convert.ToString(history.dg_orders.Rows(0).Cells(c.Index).Value))))
+            history.Dispose()
+        Next
+
+        Assert.Empty(Messages)
+        Assert.Equal({"1: job_order_id 1, job_order_ref D-1, Table T4", "1: job_order_id 2, job_order_ref D-2, Car No. 12345"}, shown)
+    End Sub
+
+    <Fact>
     Public Sub Order_status_keeps_the_driver_when_a_later_step_follows()
         Drivers()
         DeliveryOrder(1, 12.5D)
