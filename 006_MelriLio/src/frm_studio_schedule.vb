@@ -56,9 +56,8 @@ Public Class frm_studio_schedule
         End Try
     End Sub
     Private Sub frm_studio_schedule_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Every close runs RejectChanges, even after Ok; Ok has already called AcceptChanges, so
-        ' its edits stay.
-        Button3_Click(sender, New EventArgs)
+        ' Any close but Ok's runs Cancel (RejectChanges), so the caller sees Ok as Ok.
+        If Me.DialogResult <> DialogResult.OK Then Button3_Click(sender, New EventArgs)
     End Sub
 
     Private Sub frm_studio_schedule_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load

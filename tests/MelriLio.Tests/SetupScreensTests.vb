@@ -1045,6 +1045,8 @@ Public Class SetupScreensTests
         Pick(f.cmb_branch_master, 1)
         ' Three times saved together, then a fourth: each new time is stored under its own id. Then Studio B's
         ' Ok sets its own name and hours, not Studio A's (it set them on the branch's every studio).
+        ' Each Ok answers Ok to the diagram screen (closing ran Cancel over it).
+        Dim answers As New List(Of String)
         For Each s In {(30, "Studio A", 9, {10, 12, 14}), (30, "Studio A", 9, {16}), (31, "Studio B", 11, {13})}
             f.TreeView1.SelectedNode = f.TreeView1.Nodes.Find(s.Item1.ToString(), True).Single()
             Assert.Equal("Edit Schedule", f.btn_edit_components.Text)
@@ -1062,11 +1064,13 @@ Public Class SetupScreensTests
                          d.txt_studio_name.Text = s.Item2
                          d.dt_open_time.Value = #2027-01-01#.AddHours(s.Item3)
                          d.dt_close_time.Value = #2027-01-01#.AddHours(s.Item3 + 11)
+                         AddHandler d.FormClosed, Sub() answers.Add(d.DialogResult.ToString())
                          d.Button2.PerformClick()
                      End Sub)
             f.btn_edit_components.PerformClick()
             f.btn_update_record.PerformClick()
         Next
+        Assert.Equal({"OK", "OK", "OK"}, answers)
         ' Studio A's saved 12:00, selected and edited through Edit Schedule to 12:30: stored under its own id.
         f.TreeView1.SelectedNode = f.TreeView1.Nodes.Find("30", True).Single()
         WhenOpen(Function(x) TypeOf x Is MelriLio.frm_studio_schedule,
