@@ -16,7 +16,7 @@ Public Class upgrade_call_centre_data
     End Sub
 
     Private Sub load_call_centre_data()
-        Dim con As SqlClient.SqlConnection
+        Dim con As SqlClient.SqlConnection = conn.Get_Connection
         Try
             Dim cmd As New SqlClient.SqlCommand("load_call_centre_data", con)
 
@@ -59,7 +59,7 @@ Public Class upgrade_call_centre_data
     ''' </summary>
     Function update_call_centre_data()
 
-        Dim con As SqlClient.SqlConnection
+        Dim con As SqlClient.SqlConnection = conn.Get_Connection
         Dim cmd As SqlClient.SqlCommand = con.CreateCommand
         cmd.CommandType = CommandType.StoredProcedure
 

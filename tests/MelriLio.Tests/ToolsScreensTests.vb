@@ -286,6 +286,17 @@ Public Class ToolsScreensTests
         Assert.Equal({"Incorrect password. Access Denied."}, Shown.ToArray())
     End Sub
 
+    <Fact>
+    Public Sub Call_centre_upgrade_reports_a_failed_step_and_answers_false()
+        ' No schema holds load_call_centre_data, so the old data comes without its tables and the first
+        ' step fails on them: the update rolls back, says why and answers False.
+        Dim upgrade As New MelriLio.upgrade_call_centre_data
+        Dim done = upgrade.update_call_centre_data()
+
+        Assert.False(done)
+        Assert.NotEmpty(Shown)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Watch.Stop()
         ' The screens and previews this test opened go, so that no later test finds them open.
