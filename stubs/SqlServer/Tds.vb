@@ -519,6 +519,7 @@ Public Class TdsConnection
       End While
     Catch ex As SqlError
       Fail(sink, ex, &HFE)
+      sink.W.Done(&HFE, 0, 0, 0)
       Return
     End Try
     Dim ret As Long = 0
@@ -539,9 +540,11 @@ Public Class TdsConnection
       End If
     Catch ex As SqlError
       Fail(sink, ex, &HFE)
+      sink.W.Done(&HFE, 0, 0, 0)
       Return
     Catch ex As Exception
       Fail(sink, New SqlError(50000, ex.Message), &HFE)
+      sink.W.Done(&HFE, 0, 0, 0)
       Return
     End Try
     sink.W.B(&H79) : sink.W.I32(CInt(ret))
