@@ -222,6 +222,9 @@ Public Class frm_imports_items
                 Next
                 myTrans.Commit()
             Catch ex As Exception
+                ' The price lists set up so far are rolled back, so that each row can begin its own
+                ' transaction.
+                myTrans.Dispose()
                 MsgBox(ex.Message)
             End Try
 
@@ -230,6 +233,10 @@ Public Class frm_imports_items
                     ' DoEvents lets the progress bar repaint while the loop runs.
                     ProgressBar1.Value += 1
                     Application.DoEvents()
+                    ' Each row runs in its own transaction, so a failure part way through the row
+                    ' undoes its deletes with the rest of it.
+                    myTrans = conn.BeginTransaction()
+                    cmd.Transaction = myTrans
                     If IsNull(dtR.Item("groupname"), "") <> "" Then
                         group_id = 0
                         cmd = conn.CreateCommand()
@@ -413,17 +420,13 @@ Public Class frm_imports_items
                     cmd.Parameters.Add("@specifications_id", CInt(group_id))
                     cmd.ExecuteNonQuery()
                     myTrans.Commit()
+                    dtR.Item("status") = "Imported"
 
                 Catch ex As Exception
-                    ' A row is marked "Imported" only when the caught message is exactly this
-                    ' text. The Commit below raises it once myTrans has already been committed
-                    ' before the loop. Any other message is stored as the row's status, so the
-                    ' match depends on the exact wording of the SqlClient message.
-                    If ex.Message = "This SqlTransaction has completed; it is no longer usable." Then
-                        dtR.Item("status") = "Imported"
-                    Else
-                        dtR.Item("status") = ex.Message
-                    End If
+                    ' A row that failed is rolled back (disposing its uncommitted transaction)
+                    ' and keeps the error as its status.
+                    myTrans.Dispose()
+                    dtR.Item("status") = ex.Message
 
                 End Try
             Next

@@ -273,6 +273,35 @@ UPDATE inv_item_master SET group_id = 2 WHERE item_master_id = 1")
     End Sub
 
     <Fact>
+    Public Sub Import_row_that_fails_keeps_its_item_as_it_was_and_shows_its_error_while_the_next_row_is_imported()
+        ' The burger's price mistyped as a word: its row fails once its sizes and prices are cleared.
+        Dim sheet = IO.Path.Combine(IO.Path.GetTempPath(), "menu-" & Guid.NewGuid().ToString("N") & ".xls")
+        IO.File.WriteAllLines(sheet, {String.Join(vbTab, "ItemID", "ItemenName", "ItemarName", "GroupName", "SizeName", "SizePrice", "Status"),
+                                      String.Join(vbTab, "1", "Burger", "Burger", "Burgers", "Regular", "ten", ""),
+                                      String.Join(vbTab, "5", "Tea", "شاي", "Drinks", "Cup", "1", "")})
+        Dim f = Open(Of MelriLio.frm_items_master)()
+        Dim status As String() = Nothing
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_imports_items,
+                 Sub(x)
+                     Dim import = DirectCast(x, MelriLio.frm_imports_items)
+                     PickFile(sheet)
+                     import.Button10.PerformClick()
+                     import.Button1.PerformClick()
+                     status = import.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) r.Cells("Status").Value.ToString()).ToArray()
+                     import.closebutton.PerformClick()
+                 End Sub)
+        f.ToolStripButton1.PerformClick()
+
+        Assert.Contains("Finished Import Process", Said)
+        Assert.NotEqual("Imported", status(0))
+        Assert.NotEqual("", status(0))
+        Assert.Equal("Imported", status(1))
+        Assert.Equal({"1|Regular|1|10.000", "5|Cup|1|1.000"}, Rows("SELECT b.item_master_id, b.barcode, p.price_list_master_id, p.sales_price FROM inv_barcode_master b INNER JOIN inv_item_price_list p ON p.barcode_master_id = b.barcode_master_id WHERE b.item_master_id IN (1, 5) ORDER BY b.item_master_id"))
+        IO.File.Delete(sheet)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Price_history_asks_before_a_second_pick_and_No_replaces_the_items_picked()
         Dim h = Open(Of MelriLio.frm_item_price_history)()
         PickItems("Burger")
