@@ -209,13 +209,14 @@ Public Class frm_pos_modifires_groups
         End Try
     End Sub
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
+        ' An id of "0" means no group is loaded or saved, so there is no group to give the items.
+        If lbl_id.Text = "0" Then Return
         Dim frm As New frm_load_pos_groups
         frm.company_master_id = company_master_id
         frm.branch_master_id = branch_master_id
         If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Dim selected_items As Hashtable = get_tree_selected_items(frm.TreeView1)
             For Each item As TreeNode In selected_items.Values
-                ' With an unsaved group, lbl_id is 0, so the items get group 0.
                 update_item_modifiers(item.Name, lbl_id.Text)
             Next
             MsgBox("Item Updated")

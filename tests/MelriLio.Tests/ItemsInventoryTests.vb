@@ -247,6 +247,29 @@ INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) V
     End Sub
 
     <Fact>
+    Public Sub Items_ticked_while_no_modifier_group_is_loaded_keep_their_modifier_group()
+        PriceListsAndGroups()
+        Pos.Query("INSERT INTO pos_modifier_groups (modifire_group_id, modifire_group_name, auto_popup) VALUES (N'1', N'Sauces', 0);
+INSERT INTO inv_item_master (item_master_id, item_master_en_name, modifire_group_id) VALUES (1, N'Cheese Burger', 1);
+INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) VALUES (1, 2)")
+        Dim f = Open(Of MelriLio.frm_pos_modifires_groups)()
+        Dim pressed As Boolean
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_load_pos_groups AndAlso Not pressed,
+                 Sub(x)
+                     Dim tree = DirectCast(x, MelriLio.frm_load_pos_groups)
+                     tree.TreeView1.Nodes.Find("2", True)(0).Checked = True
+                     tree.Button1.PerformClick()
+                 End Sub)
+        f.Button4.PerformClick()
+        pressed = True
+
+        Assert.Equal("0", f.lbl_id.Text)
+        Assert.DoesNotContain("Item Updated", Said)
+        Assert.Equal({"1|1"}, Rows("SELECT item_master_id, modifire_group_id FROM inv_item_master"))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Menu_group_is_added_under_its_parent_with_its_cost_centre()
         Pos.Query("INSERT INTO sys_cost_center_master (cost_center_master_en_name, active) VALUES (N'Kitchen', 1)")
         Dim f = Open(Of MelriLio.frm_menu_category)()
