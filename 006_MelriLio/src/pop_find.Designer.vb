@@ -61,7 +61,7 @@ Partial Class pop_find
         Me.btn_select.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.btn_select.BackColor = System.Drawing.SystemColors.Control
         Me.btn_select.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
-        Me.btn_select.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.btn_select.DialogResult = System.Windows.Forms.DialogResult.None
         Me.btn_select.FlatAppearance.BorderColor = System.Drawing.Color.DodgerBlue
         Me.btn_select.FlatAppearance.BorderSize = 2
         Me.btn_select.ForeColor = System.Drawing.Color.Black

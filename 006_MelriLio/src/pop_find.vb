@@ -147,7 +147,7 @@ Public Class pop_find
     End Sub
 
     Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_select.Click
-        If Not IsNothing(DataGridView1) AndAlso Not IsNothing(DataGridRow) Then
+        If Not IsNothing(DataGridView1) AndAlso Not IsNothing(DataGridView1.CurrentRow) Then
             DataGridRow = DataGridView1.CurrentRow
             DialogResult = Windows.Forms.DialogResult.OK
         End If

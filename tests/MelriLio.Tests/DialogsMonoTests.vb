@@ -173,4 +173,30 @@ Public Class DialogsMonoTests
         Assert.Equal({True, True, True}, done)
         Assert.Empty(Messages)
     End Sub
+
+    <Fact>
+    Public Sub Finder_Select_with_no_row_found_stays_open_and_a_row_found_after_it_is_picked()
+        Pos.Query("INSERT INTO sl_customer_master (customer_id, customer_name_en) VALUES (N'7', N'Sara')")
+        ' As the cash transactions screen looks for a customer.
+        Dim p As New MelriLio.pop_find
+        p.Find("select customer_id,customer_name_en", "sl_customer_master", "", "", 1, {"customer_id", "customer_name_en"})
+        ' Select is clicked through its Click event: under Mono it reports CanSelect False in this dialog.
+        Dim pick = Sub() GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(p.btn_select, {EventArgs.Empty})
+        Dim stayed As Boolean
+        WhenOpen(Function(f) f Is p,
+                 Sub(f)
+                     p.TXTFIND.Text = "Nobody"
+                     pick()
+                     stayed = p.DialogResult = DialogResult.None
+                     p.TXTFIND.Text = ""
+                     p.DataGridView1.CurrentCell = p.DataGridView1.Rows(0).Cells("customer_name_en")
+                     pick()
+                 End Sub)
+        Dim result = p.ShowDialog()
+
+        Assert.True(stayed)
+        Assert.Equal(DialogResult.OK, result)
+        Assert.Equal("Sara", p.DataGridRow?.Cells("customer_name_en").Value)
+        Assert.Empty(Messages)
+    End Sub
 End Class
