@@ -69,7 +69,7 @@ Public Class frmgetimage
         For Each Drive As Scripting.Drive In fso.Drives
             trv.SelectedNode = Nothing
             ' Drive.Path has no trailing backslash. The added "\" makes the Tag a root directory,
-            ' and file names are appended straight to it when saving.
+            ' and file names are joined to it when saving.
             Nu = trv.Nodes.Add(Drive.Path & "\")
             Nu.Tag = Drive.Path & "\"
 
@@ -195,8 +195,8 @@ Public Class frmgetimage
         ' In this format string, "mm" is minutes and "hh" is the 12-hour hour. The name is built
         ' from day, minute, year, hour, minute and second, so two captures within the same second
         ' get the same name.
-        Dim path As String = path1.Text & prf & Format(Now, "ddmmyyyyhhmmss") & ".jpg"
-        Dim path_Archeive As String = path1.Text & prf & Format(Now, "ddmmyyyyhhmmss")
+        Dim path As String = IO.Path.Combine(path1.Text, prf & Format(Now, "ddmmyyyyhhmmss") & ".jpg")
+        Dim path_Archeive As String = IO.Path.Combine(path1.Text, prf & Format(Now, "ddmmyyyyhhmmss"))
 
         Try
             If (MsgBox("Your File Will be Saved at " & path1.Text, MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel) Then Exit Sub
@@ -232,7 +232,7 @@ Public Class frmgetimage
     ''' </summary>
     Private Sub btn_Wcam_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Wcam.Click
         Dim prf As String = "Image"
-        Dim path_Archeive As String = path1.Text & prf & Format(Now, "ddmmyyyyhhmmss")
+        Dim path_Archeive As String = IO.Path.Combine(path1.Text, prf & Format(Now, "ddmmyyyyhhmmss"))
         Try
             If (MsgBox("Your File Will be Saved at " & path1.Text, MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel) Then Exit Sub
             Dim com_dialog As New WIA.CommonDialog
