@@ -52,6 +52,7 @@ Public Class pop_closing_inventory_report
             ' The whole comma-separated ID text, trailing comma included, goes to the procedure as
             ' one string.
             cmd.Parameters.Add("@item_master_id_array", TextBox1.Text)
+            cmd.Parameters.Add("@supplier_id_array", txt_supplier.Text)
 
             ' Dates are sent as the typed text, not as parsed values. Text that IsDate rejects is
             ' sent as an empty string.

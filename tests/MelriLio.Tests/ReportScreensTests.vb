@@ -329,6 +329,27 @@ Public Class ReportScreensTests
     End Sub
 
     <Fact>
+    Public Sub Closing_inventory_keeps_to_the_items_bought_from_the_suppliers_picked()
+        Pos.Query("INSERT INTO inv_item_master (item_master_id, item_master_en_name) VALUES (31, N'Rye'), (32, N'Oats'); " &
+                  "INSERT INTO pu_supplier_master (supplier_name_en) VALUES (N'North Mill'), (N'South Mill'); " &
+                  "INSERT INTO purchase_header (doc_ref, document_type_id, doc_date, branch_master_id, status, supplier_id) " &
+                  "SELECT N'G-' + supplier_name_en, 5, '2024-06-06', 1, N'p', supplier_id FROM pu_supplier_master WHERE supplier_name_en LIKE N'% Mill'; " &
+                  "INSERT INTO purchase_details (doc_id, doc_ref, item_master_id, qty) SELECT doc_id, doc_ref, CASE doc_ref WHEN N'G-North Mill' THEN 31 ELSE 32 END, 5 FROM purchase_header WHERE document_type_id = 5; " &
+                  "INSERT INTO purchase_header (doc_ref, document_type_id, doc_date, branch_master_id, status, supplier_id) VALUES (N'CL-11', 9, '2024-07-07', 1, N'p', 0); " &
+                  "INSERT INTO purchase_details (doc_id, doc_ref, item_master_id, qty, net_price) SELECT doc_id, doc_ref, 31, 6, 9 FROM purchase_header WHERE document_type_id = 9; " &
+                  "INSERT INTO purchase_details (doc_id, doc_ref, item_master_id, qty, net_price) SELECT doc_id, doc_ref, 32, 4, 9 FROM purchase_header WHERE document_type_id = 9")
+        Dim f = OpenPage(624, #7/1/2024#, #7/31/2024#)
+        ' what the second Select writes: the suppliers ticked, each followed by a comma
+        Find(Of TextBox)(f, "txt_supplier").Text = Pos.Query("SELECT supplier_id FROM pu_supplier_master WHERE supplier_name_en = N'South Mill'").Rows(0)(0).ToString() & ","
+
+        Dim text = Preview(f, "btn_preview_report")
+
+        Assert.Contains("Table rpt_closing_inventory_report (1 rows)", text)
+        Assert.Contains("| 32 | Oats |", text)
+        Assert.DoesNotContain("Rye", text)
+    End Sub
+
+    <Fact>
     Public Sub Goods_received_lists_the_period_s_posted_notes_with_their_lines()
         Pos.Query("INSERT INTO purchase_header (doc_ref, document_type_id, doc_date, branch_master_id, status) VALUES (N'GRN-7', 5, '2024-09-09', 1, N'p'), (N'GRN-8', 5, '2024-09-10', 1, N'o'); " &
                   "INSERT INTO purchase_details (doc_id, doc_ref, item_master_id, qty, buy_price) SELECT doc_id, doc_ref, 1, 4, 2.5 FROM purchase_header WHERE document_type_id = 5")
