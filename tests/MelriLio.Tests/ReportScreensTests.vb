@@ -420,6 +420,18 @@ Public Class ReportScreensTests
     End Sub
 
     <Fact>
+    Public Sub Sales_orders_details_take_the_line_discount_off_the_net_amount()
+        Order(262, 1, "2024-12-12", amount:=10)
+        Pos.Query("UPDATE pos_job_order_tran SET line_discount = 3, net_price = 7 WHERE job_order_id = 262")
+        Dim f = OpenPage(603, #12/1/2024#, #12/31/2024#)
+
+        Dim details = Preview(f, "Button6")
+
+        Assert.Contains("Table sales_orders (1 rows)", details)
+        Assert.Contains("| Item of 262 | 10.000 | 3.000 | 7.000 |", details)
+    End Sub
+
+    <Fact>
     Public Sub Item_status_gives_each_item_s_last_count_receipts_sales_and_expected_stock()
         Pos.Query("IF NOT EXISTS (SELECT 1 FROM inv_item_master WHERE item_master_id = 1) INSERT INTO inv_item_master (item_master_id, item_master_en_name) VALUES (1, N'Burger'); " &
                   "INSERT INTO purchase_header (doc_ref, document_type_id, doc_date, branch_master_id, status) VALUES (N'CL-2', 9, '2023-02-28', 1, N'p'), (N'GRN-2', 5, '2023-03-05', 1, N'p'); " &
