@@ -96,11 +96,13 @@ Public Class pop_sales_orders_report
             Dim query As String = "SELECT    pos_job_order_tran.vat_mode,    pos_job_order_tran.job_order_id, sl_customer_master.customer_name_en AS cust_name, sl_customer_master.cr_no AS cust_cpr, pos_job_order_tran.item_master_en_name AS item_name,                           pos_job_order_tran.unit_price * pos_job_order_tran.qty AS amt, pos_job_order_tran.line_discount AS disc_amt, pos_job_order_tran.unit_price * pos_job_order_tran.qty - ISNULL(pos_job_order_tran.line_discount, 0) AS net_amt,                           pos_job_order_tran.vat_amt, pos_job_order_tran.qty, pos_job_order_master.sales_date, sys_company_master.company_master_en_name AS company_name,                           sys_address_master.mobile FROM            sl_customer_master RIGHT OUTER JOIN                          pos_job_order_master INNER JOIN                          pos_job_order_tran ON pos_job_order_master.job_order_id = pos_job_order_tran.job_order_id AND pos_job_order_master.branch_master_id = pos_job_order_tran.branch_master_id AND                           pos_job_order_master.company_master_id = pos_job_order_tran.company_master_id INNER JOIN                          sys_company_master ON pos_job_order_master.company_master_id = sys_company_master.company_master_id LEFT OUTER JOIN                          sys_address_master ON pos_job_order_master.address_id = sys_address_master.address_id ON sl_customer_master.customer_id = pos_job_order_master.customer_id   "
             ' BETWEEN includes both ends of the range. Both dates are sent as text in date_frmt
             ' and converted to datetime on the server.
-            query += " where pos_job_order_master.sales_date between convert(datetime,@fromdate) and convert(datetime,@todate) ;"
+            query += " where pos_job_order_master.sales_date between convert(datetime,@fromdate) and convert(datetime,@todate) and pos_job_order_master.company_master_id = @company_master_id and (pos_job_order_master.branch_master_id = @branch_master_id or @branch_master_id = 0) ;"
             Dim dat As New SqlClient.SqlDataAdapter(query, Connect)
             dat.SelectCommand.CommandType = CommandType.Text
             dat.SelectCommand.Parameters.Add("@fromdate", Format(Me.dt_from.Value, date_frmt))
             dat.SelectCommand.Parameters.Add("@todate", Format(Me.dt_to.Value, date_frmt))
+            dat.SelectCommand.Parameters.Add("@company_master_id", Me.cmb_company_master.SelectedValue)
+            dat.SelectCommand.Parameters.Add("@branch_master_id", Me.cmb_branch_master.SelectedValue)
             ' The table name is what the report layout binds to, so it must match the table name
             ' inside rpt_sales_orders.
             dat.Fill(dst, "sales_orders")
@@ -135,12 +137,14 @@ Public Class pop_sales_orders_report
                          pos_job_order_master.vat_amt, pos_job_order_master.sales_date
 FROM            pos_job_order_master INNER JOIN
                          pos_job_order_mode_list ON pos_job_order_master.job_order_mode_id = pos_job_order_mode_list.job_order_mode_id   "
-            query += " where pos_job_order_master.sales_date between convert(datetime,@fromdate) and convert(datetime,@todate) "
+            query += " where pos_job_order_master.sales_date between convert(datetime,@fromdate) and convert(datetime,@todate) and pos_job_order_master.company_master_id = @company_master_id and (pos_job_order_master.branch_master_id = @branch_master_id or @branch_master_id = 0) "
             query += " order by  pos_job_order_master.job_order_id "
             Dim dat As New SqlClient.SqlDataAdapter(query, Connect)
             dat.SelectCommand.CommandType = CommandType.Text
             dat.SelectCommand.Parameters.Add("@fromdate", Format(Me.dt_from.Value, date_frmt))
             dat.SelectCommand.Parameters.Add("@todate", Format(Me.dt_to.Value, date_frmt))
+            dat.SelectCommand.Parameters.Add("@company_master_id", Me.cmb_company_master.SelectedValue)
+            dat.SelectCommand.Parameters.Add("@branch_master_id", Me.cmb_branch_master.SelectedValue)
             ' The table name must match the one used inside rpt_sales_order_summary.
             dat.Fill(dst, "sales_order_summary")
 

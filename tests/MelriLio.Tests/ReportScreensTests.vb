@@ -432,6 +432,31 @@ Public Class ReportScreensTests
     End Sub
 
     <Fact>
+    Public Sub Sales_orders_keep_to_the_company_and_branch_picked()
+        Dim north = CInt(Pos.Query("INSERT INTO sys_branch_master (company_master_id, branch_master_en_name, branch_master_ar_name) VALUES (1, N'North', N'North'); SELECT SCOPE_IDENTITY()").Rows(0)(0))
+        Order(263, 1, "2024-12-12")
+        Order(264, north, "2024-12-12")
+        ' an order of another company's branch (9)
+        Order(265, 9, "2024-12-12")
+        Pos.Query("UPDATE pos_job_order_master SET company_master_id = 2 WHERE job_order_id = 265; UPDATE pos_job_order_tran SET company_master_id = 2 WHERE job_order_id = 265")
+        Dim f = OpenPage(603, #12/1/2024#, #12/31/2024#)
+        Find(Of ComboBox)(f, "cmb_branch_master").SelectedValue = 1
+
+        Dim details = Preview(f, "Button6")
+        Find(Of RadioButton)(f, "rd_summary").Checked = True
+        Dim summary = Preview(f, "Button6")
+        Find(Of ComboBox)(f, "cmb_branch_master").SelectedValue = 0
+        Dim allBranches = Preview(f, "Button6")
+
+        Assert.Contains("Table sales_orders (1 rows)", details)
+        Assert.Contains("| Item of 263 |", details)
+        Assert.Contains("Table sales_order_summary (1 rows)", summary)
+        Assert.Contains("263 | 1 | Take Away |", summary)
+        Assert.Contains("Table sales_order_summary (2 rows)", allBranches)
+        Assert.DoesNotContain("265 | 9 |", allBranches)
+    End Sub
+
+    <Fact>
     Public Sub Item_status_gives_each_item_s_last_count_receipts_sales_and_expected_stock()
         Pos.Query("IF NOT EXISTS (SELECT 1 FROM inv_item_master WHERE item_master_id = 1) INSERT INTO inv_item_master (item_master_id, item_master_en_name) VALUES (1, N'Burger'); " &
                   "INSERT INTO purchase_header (doc_ref, document_type_id, doc_date, branch_master_id, status) VALUES (N'CL-2', 9, '2023-02-28', 1, N'p'), (N'GRN-2', 5, '2023-03-05', 1, N'p'); " &
