@@ -136,16 +136,20 @@ Public Class DayEndTests
     Public Sub Close_day_is_refused_while_a_drawer_with_orders_is_open_and_when_no_day_is_open()
         Pos.Query("UPDATE pos_open_drawer_master SET status = 1")
         Dim listed = -1
+        Dim dayShown = ""
         WhenOpen(Function(x) TypeOf x Is MelriLio.frm_opened_drawers,
                  Sub(x)
                      Dim d = DirectCast(x, MelriLio.frm_opened_drawers)
                      listed = d.DataGridView1.Rows.Count
+                     dayShown = d.txt_system_date.Text
                      d.Button1.PerformClick()
                      d.Button2.PerformClick()
                  End Sub)
         Dim f = Open(Of MelriLio.frm_closing_day)(500)
         f.btn_ok.PerformClick()
         Assert.Equal(1, listed)
+        ' the drawers dialog shows the day being closed
+        Assert.Equal(Today, dayShown)
         Assert.Contains("You can not close the day cause you have some drawers stil open,please close opened drawer.", Said)
         Assert.Equal(1, Pos.Query("SELECT status FROM pos_shift_master WHERE pos_shift_id = 1").Rows(0)(0))
         ' No open day at all.
