@@ -64,6 +64,28 @@ INSERT INTO inv_item_price_list (item_master_id, barcode_master_id, barcode, pri
                  End Sub)
     End Sub
 
+    ''' <summary>Writes the sheet (each row's cells tab-separated, as the export writes them), imports it through the
+    ''' items screen's Import and gives back each row's status as the import screen shows it.</summary>
+    Private Function ImportSheet(ParamArray lines As String()()) As String()
+        Dim sheet = IO.Path.Combine(IO.Path.GetTempPath(), "menu-" & Guid.NewGuid().ToString("N") & ".xls")
+        IO.File.WriteAllLines(sheet, lines.Select(Function(cells) String.Join(vbTab, cells)).ToArray())
+        Dim f = Open(Of MelriLio.frm_items_master)()
+        Dim status As String() = Nothing
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_imports_items,
+                 Sub(x)
+                     Dim import = DirectCast(x, MelriLio.frm_imports_items)
+                     PickFile(sheet)
+                     import.Button10.PerformClick()
+                     import.Button1.PerformClick()
+                     status = import.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) r.Cells("Status").Value.ToString()).ToArray()
+                     import.closebutton.PerformClick()
+                 End Sub)
+        f.ToolStripButton1.PerformClick()
+        IO.File.Delete(sheet)
+        f.Close()
+        Return status
+    End Function
+
     <Fact>
     Public Sub Item_price_added_in_a_second_price_list_is_saved_and_shown_in_the_price_history()
         Dim f = Open(Of MelriLio.frm_item_price_list)()
@@ -163,22 +185,9 @@ UPDATE inv_item_master SET group_id = 2 WHERE item_master_id = 1")
         Pos.Query("INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, active, sort) VALUES (2, 1, N'Burgers', 1, 1);
 UPDATE inv_item_master SET group_id = 2 WHERE item_master_id = 1")
         ' The sheet as the export writes it, edited: the burger's price changed, an item of a new group added.
-        Dim sheet = IO.Path.Combine(IO.Path.GetTempPath(), "menu-" & Guid.NewGuid().ToString("N") & ".xls")
-        IO.File.WriteAllLines(sheet, {String.Join(vbTab, "ItemID", "ItemenName", "ItemarName", "GroupName", "SizeName", "SizePrice", "Status", "group_id"),
-                                      String.Join(vbTab, "1", "Burger", "برجر", "Burgers", "Regular", "11", "", "2"),
-                                      String.Join(vbTab, "4", "Club", "كلوب", "Sandwiches", "Large", "7.5", "", "")})
-        Dim f = Open(Of MelriLio.frm_items_master)()
-        Dim status As String() = Nothing
-        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_imports_items,
-                 Sub(x)
-                     Dim import = DirectCast(x, MelriLio.frm_imports_items)
-                     PickFile(sheet)
-                     import.Button10.PerformClick()
-                     import.Button1.PerformClick()
-                     status = import.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) r.Cells("Status").Value.ToString()).ToArray()
-                     import.closebutton.PerformClick()
-                 End Sub)
-        f.ToolStripButton1.PerformClick()
+        Dim status = ImportSheet({"ItemID", "ItemenName", "ItemarName", "GroupName", "SizeName", "SizePrice", "Status", "group_id"},
+                                 {"1", "Burger", "برجر", "Burgers", "Regular", "11", "", "2"},
+                                 {"4", "Club", "كلوب", "Sandwiches", "Large", "7.5", "", ""})
 
         Assert.Contains("Finished Import Process", Said)
         Assert.Equal({"Imported", "Imported"}, status)
@@ -186,8 +195,6 @@ UPDATE inv_item_master SET group_id = 2 WHERE item_master_id = 1")
         Assert.Equal({"Sandwiches"}, Rows("SELECT specifications_en_name FROM inv_specifications_master WHERE specifications_id = 3"))
         Assert.Equal({"1|2", "4|3"}, Rows("SELECT item_master_id, specifications_id FROM inv_item_master_specifications ORDER BY item_master_id"))
         Assert.Equal({"1|Regular|1|11.000", "4|Large|1|7.500"}, Rows("SELECT b.item_master_id, b.barcode, p.price_list_master_id, p.sales_price FROM inv_barcode_master b INNER JOIN inv_item_price_list p ON p.barcode_master_id = b.barcode_master_id WHERE b.item_master_id IN (1, 4) ORDER BY b.item_master_id"))
-        IO.File.Delete(sheet)
-        f.Close()
     End Sub
 
     <Fact>
@@ -248,57 +255,29 @@ UPDATE inv_item_master SET group_id = 2 WHERE item_master_id = 1")
 
     <Fact>
     Public Sub Import_makes_a_price_list_of_a_new_price_column_and_a_row_without_a_group_takes_the_one_above()
-        Dim sheet = IO.Path.Combine(IO.Path.GetTempPath(), "menu-" & Guid.NewGuid().ToString("N") & ".xls")
-        IO.File.WriteAllLines(sheet, {String.Join(vbTab, "ItemID", "ItemenName", "ItemarName", "GroupName", "SizeName", "SizePrice", "Kiosk Price", "Status"),
-                                      String.Join(vbTab, "5", "Tea", "شاي", "Drinks", "Cup", "1", "1.2", ""),
-                                      String.Join(vbTab, "6", "Coffee", "قهوة", "", "Cup", "2", "2.5", "")})
-        Dim f = Open(Of MelriLio.frm_items_master)()
-        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_imports_items,
-                 Sub(x)
-                     Dim import = DirectCast(x, MelriLio.frm_imports_items)
-                     PickFile(sheet)
-                     import.Button10.PerformClick()
-                     import.Button1.PerformClick()
-                     import.closebutton.PerformClick()
-                 End Sub)
-        f.ToolStripButton1.PerformClick()
+        ImportSheet({"ItemID", "ItemenName", "ItemarName", "GroupName", "SizeName", "SizePrice", "Kiosk Price", "Status"},
+                    {"5", "Tea", "شاي", "Drinks", "Cup", "1", "1.2", ""},
+                    {"6", "Coffee", "قهوة", "", "Cup", "2", "2.5", ""})
 
         Assert.Contains("Finished Import Process", Said)
         Assert.Equal({"3|Kiosk Price"}, Rows("SELECT price_list_master_id, price_list_master_en_name FROM inv_price_list_master WHERE price_list_master_id > 2"))
         Assert.Equal({"5|1|1.000", "5|3|1.200", "6|1|2.000", "6|3|2.500"}, Rows("SELECT item_master_id, price_list_master_id, sales_price FROM inv_item_price_list WHERE item_master_id IN (5, 6) ORDER BY item_master_id, price_list_master_id"))
         Dim drinks = Pos.Query("SELECT specifications_id FROM inv_specifications_master WHERE specifications_en_name = N'Drinks'").Rows(0)(0)
         Assert.Equal({"5|" & drinks.ToString(), "6|" & drinks.ToString()}, Rows("SELECT item_master_id, group_id FROM inv_item_master WHERE item_master_id IN (5, 6) ORDER BY item_master_id"))
-        IO.File.Delete(sheet)
-        f.Close()
     End Sub
 
     <Fact>
     Public Sub Import_row_that_fails_keeps_its_item_as_it_was_and_shows_its_error_while_the_next_row_is_imported()
         ' The burger's price mistyped as a word: its row fails once its sizes and prices are cleared.
-        Dim sheet = IO.Path.Combine(IO.Path.GetTempPath(), "menu-" & Guid.NewGuid().ToString("N") & ".xls")
-        IO.File.WriteAllLines(sheet, {String.Join(vbTab, "ItemID", "ItemenName", "ItemarName", "GroupName", "SizeName", "SizePrice", "Status"),
-                                      String.Join(vbTab, "1", "Burger", "Burger", "Burgers", "Regular", "ten", ""),
-                                      String.Join(vbTab, "5", "Tea", "شاي", "Drinks", "Cup", "1", "")})
-        Dim f = Open(Of MelriLio.frm_items_master)()
-        Dim status As String() = Nothing
-        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_imports_items,
-                 Sub(x)
-                     Dim import = DirectCast(x, MelriLio.frm_imports_items)
-                     PickFile(sheet)
-                     import.Button10.PerformClick()
-                     import.Button1.PerformClick()
-                     status = import.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) r.Cells("Status").Value.ToString()).ToArray()
-                     import.closebutton.PerformClick()
-                 End Sub)
-        f.ToolStripButton1.PerformClick()
+        Dim status = ImportSheet({"ItemID", "ItemenName", "ItemarName", "GroupName", "SizeName", "SizePrice", "Status"},
+                                 {"1", "Burger", "Burger", "Burgers", "Regular", "ten", ""},
+                                 {"5", "Tea", "شاي", "Drinks", "Cup", "1", ""})
 
         Assert.Contains("Finished Import Process", Said)
         Assert.NotEqual("Imported", status(0))
         Assert.NotEqual("", status(0))
         Assert.Equal("Imported", status(1))
         Assert.Equal({"1|Regular|1|10.000", "5|Cup|1|1.000"}, Rows("SELECT b.item_master_id, b.barcode, p.price_list_master_id, p.sales_price FROM inv_barcode_master b INNER JOIN inv_item_price_list p ON p.barcode_master_id = b.barcode_master_id WHERE b.item_master_id IN (1, 5) ORDER BY b.item_master_id"))
-        IO.File.Delete(sheet)
-        f.Close()
     End Sub
 
     <Fact>
