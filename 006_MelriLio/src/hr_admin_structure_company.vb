@@ -199,10 +199,10 @@ Public Class hr_admin_structure_company
             End If
             cmd.ExecuteNonQuery()
             ' Load_Tree rebinds the parent list, which resets its selection, so the selection is
-            ' restored after it.
+            ' restored after it: the saved function's own parent, read back with the function.
             Load_Tree()
             If selected_function_id <> 0 Then
-                cmbparents.SelectedValue = selected_function_id
+                Fill_Acc_informations(selected_function_id)
             Else
                 cmbparents.Text = name
             End If

@@ -318,6 +318,11 @@ Public Class HrScreensTests
         Dim rows = Pos.Query("SELECT function_name, ISNULL(function_parent_id, 0), minimum_salary, max_salary, company_id, branch_id FROM hr_admin_structure_company ORDER BY function_id").Rows
         Assert.Equal({"Kitchen|0|300.000|500.000|1|1", "Chef|1|900.000|1200.000|1|1"}, rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray.Select(Function(v) v.ToString()))).ToArray())
         Assert.Equal("Chef", f.TreeView1.Nodes(0).Nodes(0).Text)
+        ' Chef picked in the tree and saved twice keeps Kitchen as its parent.
+        f.TreeView1.SelectedNode = f.TreeView1.Nodes(0).Nodes(0)
+        f.Button3.PerformClick()
+        f.Button3.PerformClick()
+        Assert.Equal(1, CInt(Pos.Query("SELECT function_parent_id FROM hr_admin_structure_company WHERE function_name = N'Chef'").Rows(0)(0)))
         f.Close()
     End Sub
 
