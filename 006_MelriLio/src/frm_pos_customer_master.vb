@@ -420,8 +420,10 @@ Public Class frm_pos_customer_master
         Dim frm_find_customer As New frm_findcustomer
         frm_find_customer.TextBox1.Text = txt_mobile.Text
         If frm_find_customer.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            Find_Customer(frm_find_customer.DataGridView1.SelectedRows(0).Cells("mobile").Value, frm_find_customer.DataGridView1.SelectedRows(0).Cells("address_id").Value, "")
+            ' The mobile first: its TextChanged resets the ids and runs its own lookup, and the
+            ' lookup below then selects the address picked.
             txt_mobile.Text = frm_find_customer.DataGridView1.SelectedRows(0).Cells("mobile").Value
+            Find_Customer(frm_find_customer.DataGridView1.SelectedRows(0).Cells("mobile").Value, frm_find_customer.DataGridView1.SelectedRows(0).Cells("address_id").Value, "")
         End If
 
     End Sub

@@ -109,6 +109,31 @@ Public Class PosMailSlipsTests
         Assert.Empty(Messages)
     End Sub
     <Fact>
+    Public Sub Customer_found_by_phone_in_the_finder_shows_the_address_picked()
+        ' Layla's older address in Riffa; her newer one in Manama has the phone that is typed.
+        Pos.Query("INSERT INTO sys_city_master (city_id, city_en_name, city_ar_name, branch_master_id, srv_amount, srv_percentage) VALUES (1, N'Manama', N'Manama', 1, 0, 0), (2, N'Riffa', N'Riffa', 1, 0, 0); INSERT INTO sys_parameter_value (company_master_id, branch_master_id, sys_parameter_id, value) VALUES (1, 1, 25, N'1');" &
+                  "INSERT INTO sl_customer_master (customer_id, customer_name_en, customer_name_ar) VALUES (N'5', N'Layla Hassan', N'Layla Hassan'); INSERT INTO sys_address_master (address_id, objectid, address_type_id, city_id, block, mobile, phone, modifiy_date) VALUES (N'A8', N'5', 1, 2, N'221', N'36005566', NULL, DATEADD(day, -1, GETDATE())), (N'A9', N'5', 1, 1, N'300', N'36005566', N'17001122', GETDATE())")
+        MelriLio.My.MyProject.Forms.frmsplash.get_company_sys_parameter_value(1, 1)
+        MelriLio.My.MyProject.Forms.frmsplash.load_cities_master()
+        Dim shown As String() = Nothing
+        OnTill(100D, Sub(till)
+                         OnShown(Of MelriLio.frm_pos_customer_master)(
+                                  Sub(c)
+                                      c.txt_mobile.Text = "17001122"
+                                      OnShown(Of MelriLio.frm_findcustomer)(
+                                               Sub(d)
+                                                   d.DataGridView1.Rows(0).Selected = True
+                                                   d.btn_ok.PerformClick()
+                                               End Sub)
+                                      c.Button4.PerformClick()
+                                      shown = {c.txt_mobile.Text, c.txt_block.Text, c.cmb_city.Text}
+                                      c.Close()
+                                  End Sub)
+                         ModeDelivery(till)
+                     End Sub)
+        Assert.Equal({"36005566", "300", "Manama"}, shown)
+    End Sub
+    <Fact>
     Public Sub Close_day_mails_the_sales_report_under_the_company_name()
         ' The branch's open day and its mail receiver (parameter 38, encrypted as Mail Settings keeps it).
         Dim drop = IO.Path.Combine(Spool, "mail")
