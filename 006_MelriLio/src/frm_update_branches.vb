@@ -234,9 +234,10 @@ Public Class frm_update_branches
             End If
 
             If is_selected(Task_list.Pos_Modifires) Then
-                ' Unlike the inventory tables, createdate is not checked for modifiers. Modifier
-                ' items are picked through their detail row, so an item is fetched only when its
-                ' detail's modifiy_date falls in range.
+                ' Unlike the inventory tables, createdate is not checked for modifiers. A header in
+                ' range brings all its details, as the branch replaces them all. Modifier items are
+                ' picked through their detail row, so an item is fetched only when its detail's
+                ' modifiy_date falls in range.
                 sql = "select * from pos_modifier_header where (modifiy_date between @date_from and @date_to)"
                 cmd = New SqlCommand(sql, cn)
                 cmd.CommandType = CommandType.Text
@@ -245,7 +246,7 @@ Public Class frm_update_branches
                 da = New SqlDataAdapter(cmd)
                 da.Fill(dst_pos_modifier_header, "pos_modifier_header")
 
-                sql = "select * from pos_modifier_details where (modifiy_date between @date_from and @date_to)"
+                sql = "select * from pos_modifier_details where (modifiy_date between @date_from and @date_to) or pos_modifier_id in (select pos_modifier_id from pos_modifier_header where (modifiy_date between @date_from and @date_to))"
                 cmd = New SqlCommand(sql, cn)
                 cmd.CommandType = CommandType.Text
                 cmd.Parameters.AddWithValue("@date_from", date_from)
@@ -919,8 +920,8 @@ Public Class frm_update_branches
             '------------- accualt detail modifires
             cmd.Parameters.Clear()
             ' Every detail of this header is removed from the branch, matched by the source header
-            ' id, before the fetched details are written again. A detail that was not fetched for
-            ' this header is not put back.
+            ' id, before the fetched details are written again. A header in range was fetched with
+            ' all its details, so only those deleted at the head office are not put back.
             cmd.CommandText = "delete pos_modifier_details where pos_modifier_id=@pos_modifier_id"
             cmd.CommandType = CommandType.Text
             cmd.Parameters.AddWithValue("@pos_modifier_id", row("pos_modifier_id"))

@@ -285,6 +285,10 @@ Public Class SchemaSeedsTests
         RunOverPeriod("frm_update_branches", 2)
         Assert.Empty(Messages)
         Assert.Equal({"Extras|1|201|0.750", "Extras|2|202|0.500", "Dips|3|201|1.250", "Dips|4|202|1.000"}, OnBranch(db, "SELECT h.pos_modifier_name, d.pos_modifier_item_id, d.item_master_id, d.price FROM pos_modifier_header h INNER JOIN pos_modifier_details d ON d.pos_modifier_id = h.pos_modifier_id ORDER BY d.pos_modifier_item_id"))
+        ' Extras' header changed again, its items not: the branch keeps them.
+        Pos.Query("UPDATE pos_modifier_header SET modifiy_date = GETDATE() WHERE pos_modifier_name = N'Extras'")
+        RunOverPeriod("frm_update_branches", 1)
+        Assert.Equal({"Extras|1|201|0.750", "Extras|2|202|0.500", "Dips|3|201|1.250", "Dips|4|202|1.000"}, OnBranch(db, "SELECT h.pos_modifier_name, d.pos_modifier_item_id, d.item_master_id, d.price FROM pos_modifier_header h INNER JOIN pos_modifier_details d ON d.pos_modifier_id = h.pos_modifier_id ORDER BY d.pos_modifier_item_id"))
     End Sub
 
     <Fact>
