@@ -8,7 +8,7 @@ Public Class frm_combo_header
     Private myTrans As SqlTransaction
     Private cn As New SqlConnection
 
-    Public Sub Update_Combo()
+    Public Function Update_Combo() As Boolean
         Try
             Dim cn As SqlConnection = Me.Connect
             Dim cmd As SqlCommand = cn.CreateCommand
@@ -82,6 +82,7 @@ Public Class frm_combo_header
                 ' the previous combo.
                 Combo_ID = new_combo_id
                 MsgBox("updated successfully", MsgBoxStyle.OkOnly, MessageBoxIcon.None)
+                Return True
             Catch ex As Exception
 
                 Try
@@ -104,7 +105,7 @@ Public Class frm_combo_header
         Catch exp As Exception
             MsgBox(exp, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
         End Try
-    End Sub
+    End Function
 
     Public Property Connect As SqlConnection
         Get
@@ -190,9 +191,9 @@ Public Class frm_combo_header
     End Sub
 
     Private Sub ToolStripButton2_Click(sender As Object, e As EventArgs) Handles ToolStripButton2.Click
-        Update_Combo()
-        ' The reload reads back the renumbered group ids so the grids match what is stored.
-        Load_Combo()
+        ' The reload reads back the renumbered group ids so the grids match what is stored; a failed
+        ' save reloads nothing, so the edits stay on screen.
+        If Update_Combo() Then Load_Combo()
     End Sub
 
     Private Sub frm_combo_header_Load(sender As Object, e As EventArgs) Handles MyBase.Load

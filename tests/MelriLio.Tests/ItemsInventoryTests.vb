@@ -627,6 +627,27 @@ INSERT INTO inv_barcode_master (barcode_master_id, item_master_id, barcode, barc
     End Sub
 
     <Fact>
+    Public Sub Combo_save_that_fails_keeps_the_edits_on_screen()
+        ' Combo names kept unique, and the name typed is taken: the save fails.
+        Pos.Query("CREATE UNIQUE INDEX ux_combo_name ON inv_item_combo_master (combo_en_name);
+INSERT INTO inv_item_combo_master (combo_en_name, combo_ar_name) VALUES (N'Burger Meal', N'Burger Meal')")
+        Dim f = Open(Of MelriLio.frm_combo_header)()
+        f.txt_en_name.Text = "Burger Meal"
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_combo_groups,
+                 Sub(x)
+                     DirectCast(x, MelriLio.frm_combo_groups).txt_group_en_name.Text = "Drinks"
+                     DirectCast(x, MelriLio.frm_combo_groups).btn_ok.PerformClick()
+                 End Sub)
+        f.Button1.PerformClick()
+        f.ToolStripButton2.PerformClick()
+
+        Assert.DoesNotContain("updated successfully", Said)
+        Assert.Equal("Burger Meal", f.txt_en_name.Text)
+        Assert.Equal(1, f.dg_groups.Rows.Count)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Cost_centre_and_item_code_type_are_added()
         Dim c = Open(Of MelriLio.frm_inv_cost_center)()
         c.txt_en_name.Text = "Kitchen"
