@@ -265,6 +265,7 @@ Public Class frm_combo_header
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
+        If IsNothing(dg_groups.CurrentRow) Then Exit Sub
         Dim frm As New frm_select_specification
         If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' The tree selection is passed to the stored procedure as a single string parameter.

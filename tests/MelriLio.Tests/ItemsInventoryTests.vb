@@ -648,6 +648,25 @@ INSERT INTO inv_item_combo_master (combo_en_name, combo_ar_name) VALUES (N'Burge
     End Sub
 
     <Fact>
+    Public Sub Combo_items_by_specification_wait_for_a_group()
+        Pos.Query("INSERT INTO inv_specifications_master (specifications_id, specifications_parent_id, specifications_en_name, active, sort) VALUES (2, 1, N'Drinks', 1, 1);
+INSERT INTO inv_item_master (item_master_id, item_master_en_name, item_master_ar_name, unit_master_id, active) VALUES (1, N'Cola', N'Cola', 1, 1);
+INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) VALUES (1, 2)")
+        Dim f = Open(Of MelriLio.frm_combo_header)()
+        Dim clicked As Boolean
+        WhenOpen(Function(x) Not clicked AndAlso TypeOf x Is MelriLio.frm_select_specification,
+                 Sub(x)
+                     Find(Of TreeView)(x, "TreeView1").Nodes(0).Checked = True
+                     Find(Of Button)(x, "Button1").PerformClick()
+                 End Sub)
+        f.Button3.PerformClick()
+        clicked = True
+
+        Assert.Equal(0, f.dst_combo.Tables(2).Rows.Count)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Cost_centre_and_item_code_type_are_added()
         Dim c = Open(Of MelriLio.frm_inv_cost_center)()
         c.txt_en_name.Text = "Kitchen"
