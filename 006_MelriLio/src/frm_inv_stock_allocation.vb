@@ -168,6 +168,15 @@ Public Class frm_inv_stock_allocation
             doc_ref = IsNull(cmd.Parameters("@doc_ref").Value, 0)
             doc_id = cmd.Parameters("@doc_id").Value
 
+            ' Stored lines removed on screen (their tran_id is no longer among the "old" rows) are
+            ' deleted first.
+            cmd.CommandText = "delete from inv_stock_allocation_details where doc_id=@doc_id and convert(nvarchar(20), tran_id) not in (select [Value] from dbo.Split(N',', @kept_tran_ids))"
+            cmd.CommandType = CommandType.Text
+            cmd.Parameters.Clear()
+            cmd.Parameters.Add("@doc_id", doc_id)
+            cmd.Parameters.Add("@kept_tran_ids", String.Join(",", dst_doc.Tables("details").Select("status<>'new'").Select(Function(r) r("tran_id").ToString()).Concat({"0"})))
+            cmd.ExecuteNonQuery()
+            cmd.CommandType = CommandType.StoredProcedure
             ' Rows loaded from the database are sent again along with new ones. The "status"
             ' column decides insert or update, not RowState.
             For Each record As DataRow In dst_doc.Tables("details").Rows
@@ -485,7 +494,8 @@ Public Class frm_inv_stock_allocation
             If MsgBox("Are you sure you want to remove selected item from Current Document ?", MsgBoxStyle.YesNo) = DialogResult.Yes Then
                 ' The bound row's DataRow is deleted (Mono's grid, told to remove the row, drops
                 ' only its own); the current cell is let go first, so the edit Add opened is not
-                ' written into the next line. AcceptChanges then drops it from "details".
+                ' written into the next line. AcceptChanges then drops it from "details", and the
+                ' next save deletes the stored line.
                 Dim removed_row = dg_po_details.CurrentRow.DataBoundItem
                 dg_po_details.CurrentCell = Nothing
                 removed_row.Delete()

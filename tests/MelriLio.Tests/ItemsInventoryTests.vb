@@ -547,6 +547,22 @@ INSERT INTO inv_item_price_list (price_list_master_id, item_master_id, barcode_m
     End Sub
 
     <Fact>
+    Public Sub Stock_allocation_line_removed_after_a_save_is_deleted_at_the_next_save()
+        FlourInTheMainStore()
+        Dim f = Open(Of MelriLio.frm_inv_stock_allocation)()
+        AddPicked(f.btn_sub_add, "Flour", "6")
+        AddPicked(f.btn_sub_add, "Flour", "4")
+        Answer = "yes"
+        f.btn_update_record.PerformClick()
+        f.dg_po_details.CurrentCell = f.dg_po_details.Rows(0).Cells("qty")
+        f.btn_sub_delete.PerformClick()
+        f.btn_update_record.PerformClick()
+
+        Assert.Equal({"4.000"}, Rows("SELECT qty FROM inv_stock_allocation_details"))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Recalculated_cost_is_the_average_of_the_receipts_and_a_transfer_carries_the_cost_of_its_date()
         FlourInTheMainStore()
         Pos.Query("INSERT INTO purchase_header (doc_ref, document_type_id, doc_date, branch_master_id, inventory_master_id, status) VALUES (N'1-5-2', 5, @p0, 1, 1, N'p');
