@@ -445,8 +445,9 @@ Public Class frm_imports_items
             MsgBox("Finished Import Process")
         Catch ex As Exception
             Try
-                ' Disposing a transaction that was not committed rolls it back.
-                myTrans.Dispose()
+                ' Disposing a transaction that was not committed rolls it back. There is none when
+                ' Start fails before the first one begins.
+                If Not IsNothing(myTrans) Then myTrans.Dispose()
 
                 MsgBox(ex.Message)
                 GC.Collect()
