@@ -196,7 +196,9 @@ Public Class frmgetimage
         ' from day, minute, year, hour, minute and second, so two captures within the same second
         ' get the same name.
         Dim path As String = IO.Path.Combine(path1.Text, prf & Format(Now, "ddmmyyyyhhmmss") & ".jpg")
-        Dim path_Archeive As String = IO.Path.Combine(path1.Text, prf & Format(Now, "ddmmyyyyhhmmss"))
+        ' The intermediate file's name differs from the JPEG's, so a scanner that gives JPEG does
+        ' not have its file re-saved onto itself and then deleted.
+        Dim path_Archeive As String = IO.Path.Combine(path1.Text, prf & Format(Now, "ddmmyyyyhhmmss") & "_scan")
 
         Try
             If (MsgBox("Your File Will be Saved at " & path1.Text, MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel) Then Exit Sub
