@@ -102,7 +102,7 @@ Public Class frm_select_job_order_mode
     ''' </summary>
     Public Sub ok(sender As Object)
         If check_waiter(sender) = True Then
-            If Not IsNothing(waiter.emp_id) Then
+            If waiter.emp_id <> 0 Then
                 ' The waiter is recorded on order row 0 only, so that row must already exist.
                 dst_job_order.Tables("order").Rows(0)("emp_waiter_id") = waiter.emp_id
                 dst_job_order.Tables("order").Rows(0)("waiter_name") = waiter.emp_name

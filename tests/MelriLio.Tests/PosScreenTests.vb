@@ -489,6 +489,18 @@ Public Class PosScreenTests
         Assert.Empty(Messages)
     End Sub
 
+    <Fact>
+    Public Sub Take_away_picked_as_the_mode_leaves_the_order_without_a_waiter()
+        OnPos(Sub(p)
+                  WhenShown(Function(f) TypeOf f Is MelriLio.frm_select_job_order_mode, Sub(f) Mode(f, "Take Away"))
+                  p.btn_job_order_mode.PerformClick()
+                  Item(p, "Sandwiches", "Mint tea")
+                  Fn(p, 1)
+                  WaitKitchen()
+              End Sub)
+        Assert.IsType(Of DBNull)(Pos.Query("SELECT emp_waiter_id FROM pos_job_order_master").Rows(0)(0))
+    End Sub
+
     ''' <summary>The city Manama (load_sys_city_master, written at login), the branch's default city (parameter 25) and these parameter rows.</summary>
     Private Sub Cities(parameters As String)
         Pos.Query("INSERT INTO sys_city_master (city_id, city_en_name, city_ar_name, branch_master_id, srv_amount, srv_percentage) VALUES (1, N'Manama', N'Manama', 1, 0, 0);
