@@ -114,9 +114,9 @@ Public Class frm_select_job_order_mode
         End If
     End Sub
     ''' <summary>
-    ''' The return value is OK only on the delivery path and the new-booking path; other paths end
-    ''' without Return and yield DialogResult.None (0), so callers should read Me.DialogResult,
-    ''' which ok sets.
+    ''' The return value is OK only on the delivery path, the picked-order path and the new-booking
+    ''' path; other paths end without Return and yield DialogResult.None (0), so callers should read
+    ''' Me.DialogResult, which ok sets.
     ''' </summary>
     Public Function Select_Mode(ByVal sender As Data.DataRow) As DialogResult
         If IsNothing(sender) Then
@@ -237,6 +237,7 @@ Public Class frm_select_job_order_mode
                         frm.Dispose()
 
                         ok(sender)
+                        Return DialogResult.OK
                     End If
                     If dst_job_order.Tables.Count > 0 Then
                         If dst_job_order.Tables("booking").Rows.Count > 0 Then

@@ -501,6 +501,34 @@ Public Class PosScreenTests
         Assert.IsType(Of DBNull)(Pos.Query("SELECT emp_waiter_id FROM pos_job_order_master").Rows(0)(0))
     End Sub
 
+    <Fact>
+    Public Sub Picking_the_table_of_an_open_order_asks_for_the_waiter_once()
+        DineInFloor()
+        Pos.Query("UPDATE pos_job_order_mode_list SET ask_waiter_id = 1 WHERE job_order_mode_id = 3; INSERT INTO hr_employee_master (emp_id, emp_name, active) VALUES (7, N'Sami Waiter', 1)")
+        MelriLio.My.MyProject.Forms.frmsplash.load_pos_job_order_mode_list()
+        ' Each waiter dialog is answered (with the first waiter) until the test is over.
+        Dim asked As New List(Of Form), answer As Action = Nothing, over = False
+        answer = Sub() WhenShown(Function(h) Not over AndAlso TypeOf h Is MelriLio.frm_car_seller_driver AndAlso Not asked.Contains(h), Sub(h)
+                                                                                                                                            asked.Add(h)
+                                                                                                                                            Dim w = CType(h, MelriLio.frm_car_seller_driver)
+                                                                                                                                            w.ListView1.Items(0).Selected = True
+                                                                                                                                            w.btn_ok.PerformClick()
+                                                                                                                                            answer()
+                                                                                                                                        End Sub)
+        answer()
+        OnPos(Sub(p)
+                  AtTable(p)
+                  Item(p, "Sandwiches", "Mint tea")
+                  Fn(p, 1)
+                  WaitKitchen()
+                  ' T1 now holds that order: picking it again opens the order.
+                  AtTable(p)
+              End Sub)
+        over = True
+        Assert.Equal(2, asked.Count)
+        Assert.Empty(Messages)
+    End Sub
+
     ''' <summary>The city Manama (load_sys_city_master, written at login), the branch's default city (parameter 25) and these parameter rows.</summary>
     Private Sub Cities(parameters As String)
         Pos.Query("INSERT INTO sys_city_master (city_id, city_en_name, city_ar_name, branch_master_id, srv_amount, srv_percentage) VALUES (1, N'Manama', N'Manama', 1, 0, 0);
