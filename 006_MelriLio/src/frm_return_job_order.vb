@@ -260,6 +260,8 @@ Public Class frm_return_job_order
                     ''=============================================================
                     Usr_bill1.dst_bill.AcceptChanges()
                     Dim dst As DataSet = submit_return_none_paid_order(IsNull(Usr_bill2.dst_bill.Tables("order").Rows(0).Item("job_order_id"), 0), Connect, Usr_bill1.dst_bill)
+                    ' A failed submit has shown its error; the screen stays open.
+                    If IsNothing(dst) Then Exit Sub
                     PrintBill(Print_Mode.Modifiy_Process, dst, "Modifiy Bill")
                     Me.Close()
                     ''===============================================================
@@ -271,8 +273,8 @@ Public Class frm_return_job_order
 
     ''' <summary>
     ''' Updates the existing unpaid order and writes its returned lines in one transaction. Returns
-    ''' the reloaded order after a commit, and Nothing after a rollback, since the error is only
-    ''' logged.
+    ''' the reloaded order after a commit, and Nothing after a rollback, once the error has been
+    ''' shown.
     ''' </summary>
     Public Function submit_return_none_paid_order(ByVal joborderid As Integer, ByVal cn As SqlClient.SqlConnection, ByVal dst_job_order As DataSet) As DataSet
         ' The connection passed in stays open: it is the caller's (Connect). Only the command made
@@ -375,6 +377,7 @@ Public Class frm_return_job_order
                     Console.WriteLine("Rollback Exception Type: {0}", exRollback.GetType())
                     Console.WriteLine("  Message: {0}", exRollback.Message)
                 End Try
+                MsgBox(ex.Message, MsgBoxStyle.OkOnly, MessageBoxIcon.None)
 
 
             End Try

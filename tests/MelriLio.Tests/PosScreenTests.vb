@@ -661,6 +661,32 @@ Public Class PosScreenTests
     End Sub
 
     <Fact>
+    Public Sub Modify_that_the_database_fails_keeps_the_screen_open()
+        Dim open = False
+        OnPos(Sub(p)
+                  Item(p, "Sandwiches", "Mint tea")
+                  Fn(p, 1)
+                  WaitKitchen()
+                  FromFind(p, "Take Away", Sub(find)
+                                               WhenShown(Function(g) TypeOf g Is MelriLio.frm_return_job_order, Sub(g)
+                                                                                                                 Dim ret = CType(g, MelriLio.frm_return_job_order)
+                                                                                                                 Answer(ret, Sub()
+                                                                                                                                 ret.btn_return.PerformClick()
+                                                                                                                                 ' The server fails the write of the order's lines.
+                                                                                                                                 Pos.Query("DROP TABLE pos_job_order_tran")
+                                                                                                                                 ret.btn_submite.PerformClick()
+                                                                                                                                 open = ret.Visible
+                                                                                                                             End Sub)
+                                                                                                                 ret.Close()
+                                                                                                             End Sub)
+                                               find.Button1.PerformClick()
+                                           End Sub)
+              End Sub)
+        Assert.True(open)
+        Assert.DoesNotContain("header = Modifiy Bill", Printed(Cashier.Name))
+    End Sub
+
+    <Fact>
     Public Sub Customer_mode_saves_the_customer_on_the_order()
         Pos.Query("INSERT INTO pos_job_order_mode_list (job_order_mode_id, job_order_mode_en_name, job_order_mode_ar_name, assign_to, branch_master_id, company_master_id, sort, ask_waiter_id, count_of_receipt_copy, count_of_done_copy) VALUES (7, N'Customer', N'Customer', 7, 1, 1, 7, 0, 1, 1)")
         MelriLio.My.MyProject.Forms.frmsplash.load_pos_job_order_mode_list()
