@@ -171,7 +171,8 @@ Public Class frm_closing_day
             End If
             cmd2.Dispose()
         Catch ex As Exception
-            MsgBox(ex)
+            ' close_day_process shows the error, and neither prints, mails nor reports the day closed.
+            Throw
         End Try
     End Sub
 

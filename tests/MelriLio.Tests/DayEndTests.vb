@@ -122,6 +122,28 @@ Public Class DayEndTests
     End Sub
 
     <Fact>
+    Public Sub Close_day_that_the_database_fails_is_not_reported_closed()
+        ' The server fails the close: its procedure is gone.
+        Pos.Query("DROP PROCEDURE close_pos_shift_master")
+        Dim f = Open(Of MelriLio.frm_closing_day)(500)
+        f.btn_ok.PerformClick()
+        f.Close()
+        Assert.NotEmpty(Said)
+        Assert.DoesNotContain("Day Closed Successfully", Said)
+    End Sub
+
+    <Fact>
+    Public Sub Close_day_that_the_database_fails_is_not_reported_closed()
+        ' The server fails the close: its procedure is gone.
+        Pos.Query("DROP PROCEDURE close_pos_shift_master")
+        Dim f = Open(Of MelriLio.frm_closing_day)(500)
+        f.btn_ok.PerformClick()
+        f.Close()
+        Assert.NotEmpty(Said)
+        Assert.DoesNotContain("Day Closed Successfully", Said)
+    End Sub
+
+    <Fact>
     Public Sub Z_report_keeps_its_sales_summary_with_the_cash_report_section_turned_off()
         ' The branch's report settings (parameter 56) as the settings screen keeps them: the cash report off.
         Pos.Query("DELETE FROM sys_parameter_value WHERE sys_parameter_id = 56;" &
@@ -263,6 +285,22 @@ Public Class DayEndTests
         Dim summary = Pos.Query("SELECT cash_sales, declare_cash FROM pos_drawer_summary WHERE open_drawer_master_id = 1").Rows.Cast(Of DataRow).Single()
         Assert.Equal({12.5D, 12D}, summary.ItemArray.Select(Function(v) CDec(v)).ToArray())
         f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Re_declare_counts_the_VAT_and_service_of_an_order_paid_in_two_rows_once()
+        ' Order 1 (1.500 VAT, 1.000 service) paid 10.000 in cash and 2.500 by card.
+        Pos.Query("UPDATE pos_job_order_master SET vat_amt = 1.5, job_order_service_charge = 1; UPDATE pos_job_order_payment SET net_amt = 10;" &
+                  "INSERT INTO pos_job_order_payment (job_payment_id, job_order_id, net_amt, pos_shift_id, emp_id, branch_payment_type_id, open_drawer_master_id, branch_master_id, company_master_id, drawer_branch_master_id, sys_pos_id) VALUES (2, 1, 2.5, 1, 1, 2, 1, 1, 1, 1, 1)")
+        Dim f = Open(Of MelriLio.frm_re_declare_drawer)(502)
+        PickInFinder("open_drawer_master_id", 1)
+        f.btn_ok.PerformClick()
+        Dim c = Application.OpenForms.OfType(Of MelriLio.frm_closing_drawer)().Single()
+        WaitFor(Function() c.dg_payment_types.Rows.Count > 0)
+        c.Button2.PerformClick()
+        f.Close()
+        Dim summary = Pos.Query("SELECT total_vat_amt, total_service_charge FROM pos_drawer_summary WHERE open_drawer_master_id = 1").Rows(0)
+        Assert.Equal({1.5D, 1D}, summary.ItemArray.Select(Function(v) CDec(v)).ToArray())
     End Sub
 
     <Fact>
