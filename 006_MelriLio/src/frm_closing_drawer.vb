@@ -310,11 +310,13 @@ Public Class frm_closing_drawer
             " and open_drawer_master_id = @open_drawer_master_id)" & _
             " where branch_master_id=@branch_master_id and  company_master_id = @company_master_id and open_drawer_master_id = @open_drawer_master_id;"
         ' _________________________________________________________
+        ' Here and below, the payments are taken one row per order and drawer, so that an order
+        ' paid in several rows counts once.
         sql += "update pos_drawer_summary set total_line_discount = " & _
         "(SELECT   " & _
     "SUM(pos_job_order_master.job_order_discount) " & _
     " FROM    " & _
-    "pos_job_order_payment INNER JOIN" & _
+    "(select distinct job_order_id, company_master_id, branch_master_id, open_drawer_master_id from pos_job_order_payment) pos_job_order_payment INNER JOIN" & _
     "                          pos_job_order_master ON pos_job_order_payment.job_order_id = pos_job_order_master.job_order_id AND " & _
     "                          pos_job_order_payment.company_master_id = pos_job_order_master.company_master_id AND" & _
     " pos_job_order_payment.branch_master_id = pos_job_order_master.branch_master_id AND" & _
@@ -327,7 +329,7 @@ Public Class frm_closing_drawer
         "(SELECT   " & _
     "SUM(pos_job_order_master.job_order_service_charge ) " & _
     " FROM    " & _
-    "pos_job_order_payment INNER JOIN" & _
+    "(select distinct job_order_id, company_master_id, branch_master_id, open_drawer_master_id from pos_job_order_payment) pos_job_order_payment INNER JOIN" & _
     "                          pos_job_order_master ON pos_job_order_payment.job_order_id = pos_job_order_master.job_order_id AND " & _
     "                          pos_job_order_payment.company_master_id = pos_job_order_master.company_master_id AND" & _
     " pos_job_order_payment.branch_master_id = pos_job_order_master.branch_master_id AND" & _
@@ -343,7 +345,7 @@ Public Class frm_closing_drawer
         "(SELECT   " & _
     "SUM(pos_job_order_master.vat_amt) " & _
     " FROM    " & _
-    "pos_job_order_payment INNER JOIN" & _
+    "(select distinct job_order_id, company_master_id, branch_master_id, open_drawer_master_id from pos_job_order_payment) pos_job_order_payment INNER JOIN" & _
     "                          pos_job_order_master ON pos_job_order_payment.job_order_id = pos_job_order_master.job_order_id AND " & _
     "                          pos_job_order_payment.company_master_id = pos_job_order_master.company_master_id AND" & _
     " pos_job_order_payment.branch_master_id = pos_job_order_master.branch_master_id AND" & _
@@ -359,7 +361,7 @@ Public Class frm_closing_drawer
 " FROM            pos_job_order_master INNER JOIN" & _
 "                          pos_job_order_tran ON pos_job_order_master.branch_master_id = pos_job_order_tran.branch_master_id AND" & _
 "                           pos_job_order_master.company_master_id = pos_job_order_tran.company_master_id AND pos_job_order_master.job_order_id = pos_job_order_tran.job_order_id INNER JOIN" & _
-"                          pos_job_order_payment ON pos_job_order_master.branch_master_id = pos_job_order_payment.branch_master_id AND" & _
+"                          (select distinct job_order_id, company_master_id, branch_master_id, open_drawer_master_id from pos_job_order_payment) pos_job_order_payment ON pos_job_order_master.branch_master_id = pos_job_order_payment.branch_master_id AND" & _
 "                           pos_job_order_master.company_master_id = pos_job_order_payment.company_master_id AND pos_job_order_master.job_order_id = pos_job_order_payment.job_order_id" & _
 "     where pos_job_order_master.pos_job_order_type_id = 1 and " & _
 " pos_job_order_master.branch_master_id = @branch_master_id and pos_job_order_master.company_master_id = @company_master_id " & _
@@ -370,7 +372,7 @@ Public Class frm_closing_drawer
 " FROM            pos_job_order_master INNER JOIN" & _
 "                          pos_job_order_tran ON pos_job_order_master.branch_master_id = pos_job_order_tran.branch_master_id AND" & _
 "                           pos_job_order_master.company_master_id = pos_job_order_tran.company_master_id AND pos_job_order_master.job_order_id = pos_job_order_tran.job_order_id INNER JOIN" & _
-"                          pos_job_order_payment ON pos_job_order_master.branch_master_id = pos_job_order_payment.branch_master_id AND" & _
+"                          (select distinct job_order_id, company_master_id, branch_master_id, open_drawer_master_id from pos_job_order_payment) pos_job_order_payment ON pos_job_order_master.branch_master_id = pos_job_order_payment.branch_master_id AND" & _
 "                           pos_job_order_master.company_master_id = pos_job_order_payment.company_master_id AND pos_job_order_master.job_order_id = pos_job_order_payment.job_order_id" & _
 "     where  " & _
 " pos_job_order_master.branch_master_id = @branch_master_id and pos_job_order_master.company_master_id = @company_master_id " & _
@@ -380,7 +382,7 @@ Public Class frm_closing_drawer
         sql += "update pos_drawer_summary set guest_count =	(SELECT        SUM(pos_book_master.guest_count)" & _
 " FROM  pos_book_master INNER JOIN" & _
 "  pos_job_order_book ON pos_book_master.book_master_id = pos_job_order_book.book_master_id INNER JOIN" & _
-"  pos_job_order_payment ON pos_job_order_book.job_order_id = pos_job_order_payment.job_order_id AND" & _
+"  (select distinct job_order_id, company_master_id, branch_master_id, open_drawer_master_id from pos_job_order_payment) pos_job_order_payment ON pos_job_order_book.job_order_id = pos_job_order_payment.job_order_id AND" & _
 "    pos_job_order_book.branch_master_id = pos_job_order_payment.branch_master_id" & _
  " where  pos_job_order_payment.branch_master_id = @branch_master_id and pos_job_order_payment.company_master_id = @company_master_id" & _
  " and pos_job_order_payment.open_drawer_master_id = @open_drawer_master_id" & _

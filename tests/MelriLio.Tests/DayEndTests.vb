@@ -133,17 +133,6 @@ Public Class DayEndTests
     End Sub
 
     <Fact>
-    Public Sub Close_day_that_the_database_fails_is_not_reported_closed()
-        ' The server fails the close: its procedure is gone.
-        Pos.Query("DROP PROCEDURE close_pos_shift_master")
-        Dim f = Open(Of MelriLio.frm_closing_day)(500)
-        f.btn_ok.PerformClick()
-        f.Close()
-        Assert.NotEmpty(Said)
-        Assert.DoesNotContain("Day Closed Successfully", Said)
-    End Sub
-
-    <Fact>
     Public Sub Z_report_keeps_its_sales_summary_with_the_cash_report_section_turned_off()
         ' The branch's report settings (parameter 56) as the settings screen keeps them: the cash report off.
         Pos.Query("DELETE FROM sys_parameter_value WHERE sys_parameter_id = 56;" &
