@@ -358,9 +358,11 @@ Partial Public Class frm_pos
             dr("vat_amt") = 0
             dst_job_order.AcceptChanges()
 
-            ' Recomputes the parent total with a discount of 0 so the new modifier price is
-            ' included.
-            Update_Row_Prices(job_order_tran_id, 0.0, 0.0)
+            ' Recomputes the parent total so the new modifier price is included, keeping the line's
+            ' discount (a promotion line's unit price holds its promotion already, as in
+            ' Apply_Line_Discount).
+            Dim line As DataRow = dst_job_order.Tables("tran").Select("job_order_tran_id=" & job_order_tran_id & " and job_order_tran_type_id=1")(0)
+            Update_Row_Prices(job_order_tran_id, If(Get_Promotion_Price(line("item_master_id"), -1) = -1, IsNull(line("line_discount"), 0), 0.0), 0.0)
 
 
         Catch ex As Exception

@@ -423,6 +423,25 @@ Public Class PosOrderEditTests
     End Sub
 
     <Fact>
+    Public Sub A_modifier_added_to_a_discounted_line_keeps_the_line_discount()
+        Dim shown As String() = Nothing
+        OnPos(Sub(p)
+                  Item(p, "Falafel wrap")
+                  Answer(Of MelriLio.frm_line_discount)(Sub(d)
+                                                            d.txt_disc_perc.Text = "10"
+                                                            d.btn_ok.PerformClick()
+                                                        End Sub)
+                  p.btn_line_discount.PerformClick()
+                  p.Run_Function(3)
+                  Press(p.Usr_selected_item_modifier1.usr_items.pos_function_button1, Function(r) CStr(r("caption_name")) = "Garlic")
+                  shown = {p.txt_total_bill.Text, p.btn_discount.Text}
+              End Sub)
+        Assert.Empty(Messages)
+        ' 10% off the 10.000 wrap (1.000) stays off when garlic (1.500) is added.
+        Assert.Equal({"10.500", "1.000"}, shown)
+    End Sub
+
+    <Fact>
     Public Sub Lines_brought_back_by_Find_keep_their_quantity_and_take_no_modifier()
         Dim shown As Boolean = True, total As String = Nothing, selected As String = Nothing
         OnPos(Sub(p)
