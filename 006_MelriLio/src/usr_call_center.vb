@@ -93,8 +93,8 @@ Public Class usr_call_center
             End If
 
             ' Saves first so customer_id and address_id hold database ids before they are copied
-            ' onto the order.
-            update_customer_master()
+            ' onto the order. A failed save (its message shown) takes no order.
+            If Not update_customer_master() Then Exit Sub
             Dim scr As frm_pos
 
             scr = CType(frm_pos.FromHandle(frmpos), frm_pos)
@@ -157,7 +157,7 @@ Public Class usr_call_center
     End Sub
 
 
-    Public Sub update_customer_master()
+    Public Function update_customer_master() As Boolean
         Dim sql_conn As SqlConnection
         sql_conn = Get_Connection()
         Dim cmd As SqlCommand = sql_conn.CreateCommand
@@ -202,6 +202,7 @@ Public Class usr_call_center
             ' Reloading from the database rebinds the screen to the saved ids, including a
             ' customer id just assigned to a new caller.
             select_customer(customer_id, address_id)
+            Return True
 
         Catch e As Exception
             customer_id = saved_customer_id
@@ -218,7 +219,7 @@ Public Class usr_call_center
         Finally
             myTrans.Dispose()
         End Try
-    End Sub
+    End Function
 
     Public Sub load_cities_master()
         Try

@@ -316,6 +316,38 @@ Public Class PosDeliveryTests
         Assert.Equal({"36912345 Answered", "36912345 Hold", "36912345 Un-Hold"}, Pos.Query("SELECT phone_no, call_status FROM sys_call_history_master ORDER BY call_history_id").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString() & " " & r(1).ToString()).ToArray())
     End Sub
 
+    ''' <summary>The call panel with its cities, on the till, as an incoming call opens it.</summary>
+    Private Shared Function CallPanel(till As MelriLio.frm_pos) As MelriLio.usr_call_center
+        Dim panel As New MelriLio.usr_call_center()
+        panel.load_cities_master()
+        till.Controls.Add(panel)
+        Return panel
+    End Function
+    ''' <summary>Two cities, Manama the branch's default (parameter 25), and these rows (parameter rows first).</summary>
+    Private Sub Cities(parameters As String)
+        Pos.Query("INSERT INTO sys_city_master (city_id, city_en_name, city_ar_name, branch_master_id, srv_amount, srv_percentage) VALUES (1, N'Manama', N'Manama', 1, 0, 0), (2, N'Riffa', N'Riffa', 1, 0, 0); INSERT INTO sys_parameter_value (company_master_id, branch_master_id, sys_parameter_id, value) VALUES (1, 1, 25, N'1')" & parameters)
+        MelriLio.My.MyProject.Forms.frmsplash.get_company_sys_parameter_value(1, 1)
+        MelriLio.My.MyProject.Forms.frmsplash.load_cities_master()
+    End Sub
+
+    <Fact>
+    Public Sub Call_centre_order_is_not_taken_when_the_customer_is_not_saved()
+        Cities("")
+        ' The database refuses the customer (its procedure is gone).
+        Pos.Query("DROP PROCEDURE update_sl_customer_master")
+        Dim kept As Boolean, open As Boolean
+        OnTill(100D, Sub(till)
+                         Dim panel = CallPanel(till), order = till.dst_job_order
+                         panel.txt_customer_name.Text = "Huda Saleh"
+                         panel.Update_call_centre(2)
+                         ' The till's order is left as it was (no new order for the unsaved customer), and the panel stays.
+                         kept = order Is till.dst_job_order : open = Not panel.IsDisposed
+                         panel.Dispose()
+                     End Sub)
+        Assert.StartsWith("Could not find stored procedure 'update_sl_customer_master'.", Messages.Single())
+        Assert.True(kept And open)
+    End Sub
+
     Private Shared Function All(c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(All(x)))
     End Function
