@@ -623,7 +623,7 @@ Public Class usr_call_center
         Try
             ' This runs on every keystroke, and exceptions are swallowed so typing is never
             ' interrupted.
-            If IsNull(get_parameter(BranchParameters.Auto_Deduct_Area_With_Block_No, False), 0) Then
+            If CBool(IsNull(get_parameter(BranchParameters.Auto_Deduct_Area_With_Block_No, False)(0)("value"), 0)) Then
                 get_city(txt_block.Text)
             End If
         Catch ex As Exception
@@ -638,10 +638,11 @@ Public Class usr_call_center
             command1.Parameters.AddWithValue("@block", block)
             Dim dstt As New DataTable()
             ' ExecuteReader needs the connection from Get_Connection to be open already. The first
-            ' matching row's city is the one used.
+            ' matching row's city is the one used, as text: the city list read from XML holds its
+            ' ids as text.
             dstt.Load(command1.ExecuteReader)
             If dstt.Rows.Count > 0 Then
-                Me.cmb_city.SelectedValue = dstt.Rows(0)("city_id")
+                Me.cmb_city.SelectedValue = dstt.Rows(0)("city_id").ToString()
             End If
             conn.Close()
             conn.Dispose()

@@ -331,6 +331,21 @@ Public Class PosDeliveryTests
     End Sub
 
     <Fact>
+    Public Sub Call_centre_takes_the_city_of_a_typed_block_when_the_branch_deducts_the_area()
+        ' The area is taken from the block (parameter 57); block 221 is stored in Riffa.
+        Cities(", (1, 1, 57, N'1'); INSERT INTO sys_address_master (address_id, objectid, address_type_id, city_id, block, modifiy_date) VALUES (N'A8', N'5', 1, 2, N'221', GETDATE())")
+        Dim city As Object = Nothing
+        OnTill(100D, Sub(till)
+                         Dim panel = CallPanel(till)
+                         panel.txt_block.Text = "221"
+                         city = panel.cmb_city.SelectedValue
+                         panel.Dispose()
+                     End Sub)
+        Assert.Empty(Messages)
+        Assert.Equal(2, CInt(city))
+    End Sub
+
+    <Fact>
     Public Sub Call_centre_order_is_not_taken_when_the_customer_is_not_saved()
         Cities("")
         ' The database refuses the customer (its procedure is gone).
