@@ -103,6 +103,7 @@ Partial Public Class frm_pos
                     frm.pos_shift_id = mymodule.pos_shift_id
                     frm.ShowDialog()
                 Else
+                    Timer1.Start()
                     Exit Sub
                 End If
             End If
@@ -126,6 +127,7 @@ Partial Public Class frm_pos
                     frm.ShowDialog()
 
                 Else
+                    Timer1.Start()
                     Exit Sub
                 End If
             End If
@@ -505,6 +507,7 @@ Partial Public Class frm_pos
             If frm_pass.ShowDialog = Windows.Forms.DialogResult.OK Then
                 code.Open_drawer()
             Else
+                Timer1.Start()
                 Exit Sub
             End If
         End If
@@ -523,6 +526,7 @@ Partial Public Class frm_pos
                     ' all lines share one list.
                     If frm.Price_list_id <> Selected_price_list Then
                         mymodule.MsgBox("Sorry,Can not change price list,there is transactions already with diffrent price list!", MsgBoxStyle.OkOnly, MessageBoxIcon.None)
+                        Timer1.Start()
                         Exit Sub
                     End If
                 End If
@@ -587,6 +591,8 @@ Partial Public Class frm_pos
                     End If
                 End If
                 frm.Dispose()
+                Timer1.Start()
+            Else
                 Timer1.Start()
             End If
         End If

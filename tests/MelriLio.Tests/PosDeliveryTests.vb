@@ -363,6 +363,22 @@ Public Class PosDeliveryTests
         Assert.True(kept And open)
     End Sub
 
+    <Fact>
+    Public Sub A_privilege_login_cancelled_keeps_the_idle_logout_running()
+        Dim running As New List(Of Boolean)
+        OnTill(100D, Sub(till)
+                         ' The cashier lacks the rights to a typed price (privilege 3), the opening balance (8) and the cash drawer (25), and cancels each login asked.
+                         Pos.Query("UPDATE sys_privilage_type_value SET sys_privilage_value = N'0' WHERE sys_privilage_type_id = 1 AND sys_privilage_id IN (3, 8, 25)")
+                         MelriLio.My.MyProject.Forms.frmsplash.load_sys_privilage_type_value(1)
+                         For Each act As Action In {Sub() till.Run_Function(8), Sub() till.Run_Function(14), Sub() till.btn_price.PerformClick()}
+                             WhenOpen(Function(f) TypeOf f Is MelriLio.frm_privilage_login, Sub(f) f.Close())
+                             act()
+                             running.Add(till.Timer1.Enabled)
+                         Next
+                     End Sub)
+        Assert.Equal({True, True, True}, running)
+    End Sub
+
     Private Shared Function All(c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(All(x)))
     End Function
