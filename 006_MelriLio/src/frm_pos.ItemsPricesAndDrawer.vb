@@ -150,6 +150,7 @@ Partial Public Class frm_pos
             If TypeOf frm Is frm_call_centre_information Then
                 frm.Show()
                 frm.BringToFront()
+                Timer1.Start()
                 Exit Sub
             End If
         Next

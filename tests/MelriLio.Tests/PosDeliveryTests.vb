@@ -364,6 +364,19 @@ Public Class PosDeliveryTests
     End Sub
 
     <Fact>
+    Public Sub Call_centre_opened_again_keeps_the_idle_logout_running()
+        Dim running As Boolean
+        OnTill(100D, Sub(till)
+                         till.Run_Function(10)
+                         ' Its window is open: it is brought forward.
+                         till.Run_Function(10)
+                         running = till.Timer1.Enabled
+                         Application.OpenForms.OfType(Of MelriLio.frm_call_centre_information)().Single().Close()
+                     End Sub)
+        Assert.True(running)
+    End Sub
+
+    <Fact>
     Public Sub A_privilege_login_cancelled_keeps_the_idle_logout_running()
         Dim running As New List(Of Boolean)
         OnTill(100D, Sub(till)
