@@ -406,7 +406,8 @@ Public Class usr_call_center
                 Me.txt_phone.DataBindings.Add("Text", dr.Table, "phone", True, DataSourceUpdateMode.OnPropertyChanged)
                 Me.txt_website.DataBindings.Add("Text", dr.Table, "website", True, DataSourceUpdateMode.OnPropertyChanged)
 
-                Me.cmb_city.SelectedValue = dr("city_id")
+                ' As text: the city list read from XML holds its ids as text.
+                Me.cmb_city.SelectedValue = dr("city_id").ToString()
                 old_city_id = IsNull(dr("city_id"), 0)
 
                 ' Assigned last on purpose: setting cmb_city.SelectedValue above fires

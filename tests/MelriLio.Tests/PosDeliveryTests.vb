@@ -346,6 +346,28 @@ Public Class PosDeliveryTests
     End Sub
 
     <Fact>
+    Public Sub Call_centre_loads_a_calling_customer_at_the_address_with_the_calling_number()
+        ' Customer 5, as the customer screen saves it, with an address in Manama and one in Riffa (service 1.5) that has the calling number.
+        Cities("; UPDATE sys_city_master SET srv_amount = 1.5 WHERE city_id = 2; INSERT INTO sl_customer_master (customer_id, customer_name_en) VALUES (N'5', N'Sara Ali')")
+        Pos.Query("INSERT INTO sys_address_master (address_id, objectid, address_type_id, city_id, block, mobile, modifiy_date) VALUES (N'A1', N'5', 1, 1, N'101', N'36900000', GETDATE()), (N'A2', N'5', 1, 2, N'221', N'36912345', GETDATE())")
+        Dim shown As String = Nothing
+        OnTill(100D, Sub(till)
+                         Dim panel = CallPanel(till)
+                         panel.find_customer("36912345")
+                         shown = panel.txt_customer_name.Text & " " & panel.txt_block.Text & " " & panel.cmb_city.Text & " " & panel.address_id
+                         ' The order takes the address's service charge and branch.
+                         panel.Update_call_centre(2)
+                         For Each d As DataRow In till.dst_job_order.Tables("delivery").Rows
+                             shown &= " " & CDec(d("srv_amount")) & " " & d("branch_master_en_name").ToString()
+                         Next
+                     End Sub)
+        Assert.Empty(Messages)
+        Assert.Equal("Sara Ali 221 Riffa A2 1.500 Main Branch", shown)
+        ' The other address keeps its city.
+        Assert.Equal("A1 1 A2 2", String.Join(" ", Pos.Query("SELECT address_id, city_id FROM sys_address_master ORDER BY address_id").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString() & " " & r(1).ToString())))
+    End Sub
+
+    <Fact>
     Public Sub Call_centre_order_is_not_taken_when_the_customer_is_not_saved()
         Cities("")
         ' The database refuses the customer (its procedure is gone).
