@@ -385,7 +385,8 @@ Partial Public Class frm_pos
 
         ' Type 1 rows are items: the item and its modifiers are removed from the "tran" table. Other
         ' rows are modifiers: the bound DataRow is deleted (Mono's grid, told to remove the row,
-        ' drops only its own) and the item is priced again through Update_Row_Prices.
+        ' drops only its own) and the item is priced again through Update_Row_Prices, keeping its
+        ' discount as add_pos_job_order_modifier does.
         Select Case row.Cells("job_order_tran_type_id").Value
             Case 1 'item
                 Do
@@ -406,7 +407,8 @@ Partial Public Class frm_pos
             Case Else
                 row.DataBoundItem.Delete()
                 dst_job_order.AcceptChanges()
-                Update_Row_Prices(job_order_tran_id, 0, 0)
+                Dim line As DataRow = dst_job_order.Tables("tran").Select("job_order_tran_id=" & job_order_tran_id & " and job_order_tran_type_id=1")(0)
+                Update_Row_Prices(job_order_tran_id, If(Get_Promotion_Price(line("item_master_id"), -1) = -1, IsNull(line("line_discount"), 0), 0.0), 0)
         End Select
         update_job_total()
         Catch ex As Exception
