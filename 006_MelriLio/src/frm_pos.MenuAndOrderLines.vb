@@ -252,10 +252,11 @@ Partial Public Class frm_pos
             dr("item_master_en_name") = item_master_en_name
             dr("item_master_ar_name") = item_master_ar_name
             dr("qty") = qty
-            ' unit_price is stored less the line discount, while net_price takes the discount off
-            ' once. With qty 2, price 10 and discount 1, unit_price is 9 and net_price is 19.
+            ' line_discount is given for each unit: unit_price is stored less it, and the line's
+            ' discount and net_price take it off every unit. With qty 2, price 10 and discount 1,
+            ' unit_price is 9, line_discount 2 and net_price 18.
             dr("unit_price") = unit_price - line_discount
-            dr("line_discount") = line_discount
+            dr("line_discount") = line_discount * qty
             dr("unit_master_id") = unit_master_id
             dr("job_order_tran_type_id") = job_order_tran_type_id
             dr("job_order_tran_status_id") = job_order_tran_status_id
@@ -263,7 +264,7 @@ Partial Public Class frm_pos
             dr("unit_master_en_name") = unit_master_en_name
             dr("unit_master_ar_name") = unit_master_ar_name
             dr("price_list_master_id") = price_list_master_id
-            dr("net_price") = (qty * unit_price) - line_discount
+            dr("net_price") = qty * (unit_price - line_discount)
             dr("status") = "new"
             ' The order table must already have its header row, because branch and company are
             ' copied from row 0.
@@ -409,10 +410,10 @@ Partial Public Class frm_pos
 
             Next
 
-            ' A non-zero promotion price replaces the whole line total, not the unit price, and
-            ' the discount is ignored.
+            ' A non-zero promotion price is the promoted unit price: the line total is it times the
+            ' qty, and the discount is ignored.
             If promotion_price <> 0.0 Then
-                dr("net_price") = promotion_price
+                dr("net_price") = promotion_price * IsNull(dr("qty"), 1)
             Else
                 dr("net_price") = ((dr("unit_price") + modifier_price) * IsNull(dr("qty"), 1)) - discount_value
             End If

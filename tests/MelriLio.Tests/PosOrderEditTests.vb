@@ -464,6 +464,26 @@ Public Class PosOrderEditTests
     End Sub
 
     <Fact>
+    Public Sub A_promoted_item_added_three_at_once_is_priced_for_the_three()
+        Pos.Query("INSERT INTO pos_promotion_header (from_date, to_date, from_time, to_time, disc_perc, Saturday, Sunday, Monday, Tuesday, Wednesday, Thursday, Friday) VALUES (CONVERT(date, GETDATE() - 1), CONVERT(date, GETDATE() + 1), 0, 1439, 25, 1, 1, 1, 1, 1, 1, 1);
+            INSERT INTO pos_promotion_items (doc_ref, item_master_id) VALUES (1, 104);
+            INSERT INTO pos_promotions_order_mode (doc_ref, job_order_mode_id) VALUES (1, 1);")
+        Dim shown As String() = Nothing
+        OnPos(Sub(p)
+                  Answer(Of MelriLio.frm_qty)(Sub(f)
+                                                  f.TextBox1.Text = "3"
+                                                  Find(Of Button)(f, "btn_ok").PerformClick()
+                                              End Sub)
+                  p.btn_qty.PerformClick()
+                  Item(p, "Mint tea")
+                  shown = {p.txt_total_bill.Text, p.btn_discount.Text}
+              End Sub)
+        Assert.Empty(Messages)
+        ' Three teas at 4.000 promoted 25% off: 3 x 3.000, with 3 x 1.000 off.
+        Assert.Equal({"9.000", "3.000"}, shown)
+    End Sub
+
+    <Fact>
     Public Sub Lines_brought_back_by_Find_keep_their_quantity_and_take_no_modifier()
         Dim shown As Boolean = True, total As String = Nothing, selected As String = Nothing
         OnPos(Sub(p)
