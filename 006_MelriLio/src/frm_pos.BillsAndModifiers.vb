@@ -18,7 +18,7 @@ Partial Public Class frm_pos
         On Error GoTo err
         If dst_job_order.Tables.Count > 0 Then
 ' The mode checks repeat from here after each successful mode dialog, until the customer, car or
-' table is filled in. Cancelling the dialog leaves the sub.
+' table is filled in. Cancelling the dialog leaves the order as it is, through cancelled.
 Back:
             If dst_job_order.Tables("tran").Rows.Count > 0 Then
                 ' If job_order_mode_id is missing from the mode list, (0) throws and control goes
@@ -27,7 +27,7 @@ Back:
                     Case pos_job_order_type_id.Sales_order, pos_job_order_type_id.Table_reservation, pos_job_order_type_id.Sales_return
                         If IsNull(dst_job_order.Tables("order").Rows(0)("customer_id"), "0") = "0" Then
                             If Select_job_order_mode(-1) <> Windows.Forms.DialogResult.OK Then
-                                Exit Sub
+                                GoTo cancelled
                             Else
                                 GoTo Back
                             End If
@@ -36,14 +36,14 @@ Back:
                         If dst_job_order.Tables("car").Rows.Count > 0 Then
                             If IsNull(dst_job_order.Tables("car").Rows(0)("car_no"), "") = "0" Then
                                 If Select_job_order_mode(-1) <> Windows.Forms.DialogResult.OK Then
-                                    Exit Sub
+                                    GoTo cancelled
                                 Else
                                     GoTo back
                                 End If
                             End If
                         Else
                             If Select_job_order_mode(-1) <> Windows.Forms.DialogResult.OK Then
-                                Exit Sub
+                                GoTo cancelled
                             Else
                                 GoTo Back
                             End If
@@ -52,14 +52,14 @@ Back:
                         If dst_job_order.Tables("booking").Rows.Count > 0 Then
                             If IsNull(dst_job_order.Tables("booking").Rows(0)("section_component_id"), 0) = 0 Then
                                 If Select_job_order_mode(-1) <> Windows.Forms.DialogResult.OK Then
-                                    Exit Sub
+                                    GoTo cancelled
                                 Else
                                     GoTo Back
                                 End If
                             End If
                         Else
                             If Select_job_order_mode(-1) <> Windows.Forms.DialogResult.OK Then
-                                Exit Sub
+                                GoTo cancelled
                             Else
                                 GoTo Back
                             End If
@@ -119,6 +119,8 @@ Back:
             ' asked for a mode.
             clear_bill(False, True)
         End If
+' A mode dialog cancelled comes here: the idle logout and the function buttons are given back.
+cancelled:
         Timer1.Start()
 
 
@@ -356,6 +358,7 @@ err:
                 If dst_job_order.Tables.Count > 0 Then
                     If ask_customer_type = True Then
                         If SetCustomer_Member() = False Then
+                            Timer1.Start()
                             Exit Sub
                         End If
                     End If

@@ -484,6 +484,22 @@ Public Class PosOrderEditTests
     End Sub
 
     <Fact>
+    Public Sub Done_with_the_order_mode_cancelled_leaves_the_till_working()
+        Dim state As Boolean() = Nothing
+        OnPos(Sub(p)
+                  ' A delivery (mode 2) with no customer yet: Done asks for the order mode.
+                  p.job_order_mode_id = 2
+                  Item(p, "Mint tea")
+                  Answer(Of MelriLio.frm_select_job_order_mode)(Sub(f) f.Close(), Function(f) f.Usr_functions1.pos_function_button1.Items.Any(Function(i) i.Item_Data IsNot Nothing))
+                  p.Run_Function(1)
+                  state = {p.Timer1.Enabled, p.Usr_functions1.Enabled}
+              End Sub)
+        Assert.Empty(Messages)
+        ' The idle logout runs again and the function buttons answer.
+        Assert.Equal({True, True}, state)
+    End Sub
+
+    <Fact>
     Public Sub Lines_brought_back_by_Find_keep_their_quantity_and_take_no_modifier()
         Dim shown As Boolean = True, total As String = Nothing, selected As String = Nothing
         OnPos(Sub(p)
