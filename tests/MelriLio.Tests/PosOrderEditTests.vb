@@ -423,8 +423,8 @@ Public Class PosOrderEditTests
     End Sub
 
     <Fact>
-    Public Sub A_modifier_added_to_a_discounted_line_keeps_the_line_discount()
-        Dim shown As String() = Nothing
+    Public Sub A_modifier_added_to_or_removed_from_a_discounted_line_keeps_the_line_discount()
+        Dim added As String() = Nothing, removed As String() = Nothing
         OnPos(Sub(p)
                   Item(p, "Falafel wrap")
                   Answer(Of MelriLio.frm_line_discount)(Sub(d)
@@ -434,33 +434,17 @@ Public Class PosOrderEditTests
                   p.btn_line_discount.PerformClick()
                   p.Run_Function(3)
                   Press(p.Usr_selected_item_modifier1.usr_items.pos_function_button1, Function(r) CStr(r("caption_name")) = "Garlic")
-                  shown = {p.txt_total_bill.Text, p.btn_discount.Text}
-              End Sub)
-        Assert.Empty(Messages)
-        ' 10% off the 10.000 wrap (1.000) stays off when garlic (1.500) is added.
-        Assert.Equal({"10.500", "1.000"}, shown)
-    End Sub
-
-    <Fact>
-    Public Sub A_modifier_removed_from_a_discounted_line_keeps_the_line_discount()
-        Dim shown As String() = Nothing
-        OnPos(Sub(p)
-                  Item(p, "Falafel wrap")
-                  Answer(Of MelriLio.frm_line_discount)(Sub(d)
-                                                            d.txt_disc_perc.Text = "10"
-                                                            d.btn_ok.PerformClick()
-                                                        End Sub)
-                  p.btn_line_discount.PerformClick()
-                  p.Run_Function(3)
-                  Press(p.Usr_selected_item_modifier1.usr_items.pos_function_button1, Function(r) CStr(r("caption_name")) = "Garlic")
+                  added = {p.txt_total_bill.Text, p.btn_discount.Text}
                   Dim garlic = p.dg_order_details.GetCellDisplayRectangle(p.dg_order_details.Columns("qty").Index, p.dg_order_details.Rows.Cast(Of DataGridViewRow).First(Function(r) CDec(r.Cells("unit_price").Value) = 1.5D).Index, False)
                   GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(p.dg_order_details, {New MouseEventArgs(MouseButtons.Left, 1, garlic.X + 2, garlic.Y + 2, 0)})
                   p.btn_delete_item.PerformClick()
-                  shown = {p.txt_total_bill.Text, p.btn_discount.Text}
+                  removed = {p.txt_total_bill.Text, p.btn_discount.Text}
               End Sub)
         Assert.Empty(Messages)
+        ' 10% off the 10.000 wrap (1.000) stays off when garlic (1.500) is added.
+        Assert.Equal({"10.500", "1.000"}, added)
         ' The garlic taken off again: the wrap is 9.000, its 1.000 off still off.
-        Assert.Equal({"9.000", "1.000"}, shown)
+        Assert.Equal({"9.000", "1.000"}, removed)
     End Sub
 
     <Fact>
