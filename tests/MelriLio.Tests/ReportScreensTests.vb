@@ -8,6 +8,7 @@ Public Class ReportScreensTests
 
     Private ReadOnly Pos As New PosBehindLicence
     Private ReadOnly Shown As New List(Of String)
+    Private ReadOnly Noted As New HashSet(Of Form)
     Private ReadOnly Watch As New Timer With {.Interval = 100}
     Private ReadOnly Before As List(Of Form) = Application.OpenForms.Cast(Of Form)().ToList()
 
@@ -15,7 +16,7 @@ Public Class ReportScreensTests
         ' The screens report an error in the program's own message form (frmmessage): it is noted and closed.
         AddHandler Watch.Tick, Sub()
                                    For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.GetType().Name = "frmmessage").ToList()
-                                       Shown.Add(Find(Of Control)(f, "LinkLabel1").Text)
+                                       If Noted.Add(f) Then Shown.Add(Find(Of Control)(f, "LinkLabel1").Text)
                                        f.Close()
                                    Next
                                End Sub

@@ -11,6 +11,7 @@ Public Class ToolsScreensTests
 
     Private ReadOnly Pos As New PosBehindLicence
     Private ReadOnly Shown As New List(Of String)
+    Private ReadOnly Noted As New HashSet(Of Form)
     Private ReadOnly Watch As New Timer With {.Interval = 100}
     Private ReadOnly Before As List(Of Form) = Application.OpenForms.Cast(Of Form)().ToList()
 
@@ -18,11 +19,11 @@ Public Class ToolsScreensTests
         ' Messages, in the program's own message form (frmmessage) or a message box, are noted and closed.
         AddHandler Watch.Tick, Sub()
                                    For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.GetType().Name = "frmmessage").ToList()
-                                       Shown.Add(Find(Of Control)(f, "LinkLabel1").Text)
+                                       If Noted.Add(f) Then Shown.Add(Find(Of Control)(f, "LinkLabel1").Text)
                                        f.Close()
                                    Next
                                    For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.GetType().Name = "MessageBoxForm").ToList()
-                                       Shown.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
+                                       If Noted.Add(f) Then Shown.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
                                        f.Controls.OfType(Of Button)().First().PerformClick()
                                    Next
                                End Sub
