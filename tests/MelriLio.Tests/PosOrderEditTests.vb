@@ -55,6 +55,12 @@ Public Class PosOrderEditTests
         GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {New MouseEventArgs(MouseButtons.Left, 1, r.X + 2, r.Y + 2, 0)})
     End Sub
 
+    ''' <summary>A mouse click on the order line (in dg_order_details) whose unit price is this.</summary>
+    Private Shared Sub ClickLine(p As MelriLio.frm_pos, unitPrice As Decimal)
+        Dim r = p.dg_order_details.GetCellDisplayRectangle(p.dg_order_details.Columns("qty").Index, p.dg_order_details.Rows.Cast(Of DataGridViewRow).First(Function(x) CDec(x.Cells("unit_price").Value) = unitPrice).Index, False)
+        GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(p.dg_order_details, {New MouseEventArgs(MouseButtons.Left, 1, r.X + 2, r.Y + 2, 0)})
+    End Sub
+
     Private Shared Sub Item(p As MelriLio.frm_pos, name As String)
         Press(p.Usr_menu_groups.Pos_menu_button1, Function(r) CStr(r("specifications_en_name")) = "Sandwiches")
         Press(p.Usr_menu1.Pos_menu_button1, Function(r) CStr(r("item_master_en_name")) = name)
@@ -97,8 +103,7 @@ Public Class PosOrderEditTests
                   Press(p.Usr_selected_item_modifier1.usr_items.pos_function_button1, Function(r) CStr(r("caption_name")) = "Garlic")
                   Press(p.Usr_selected_item_modifier1.usr_items.pos_function_button1, Function(r) CStr(r("caption_name")) = "Chili")
                   ' The chili line (0.500) clicked and removed: the line and the order keep the garlic only.
-                  Dim chili = p.dg_order_details.GetCellDisplayRectangle(p.dg_order_details.Columns("qty").Index, p.dg_order_details.Rows.Cast(Of DataGridViewRow).First(Function(r) CDec(r.Cells("unit_price").Value) = 0.5D).Index, False)
-                  GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(p.dg_order_details, {New MouseEventArgs(MouseButtons.Left, 1, chili.X + 2, chili.Y + 2, 0)})
+                  ClickLine(p, 0.5D)
                   p.btn_delete_item.PerformClick()
                   total = p.txt_total_bill.Text
                   p.Run_Function(1)
@@ -435,8 +440,7 @@ Public Class PosOrderEditTests
                   p.Run_Function(3)
                   Press(p.Usr_selected_item_modifier1.usr_items.pos_function_button1, Function(r) CStr(r("caption_name")) = "Garlic")
                   added = {p.txt_total_bill.Text, p.btn_discount.Text}
-                  Dim garlic = p.dg_order_details.GetCellDisplayRectangle(p.dg_order_details.Columns("qty").Index, p.dg_order_details.Rows.Cast(Of DataGridViewRow).First(Function(r) CDec(r.Cells("unit_price").Value) = 1.5D).Index, False)
-                  GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(p.dg_order_details, {New MouseEventArgs(MouseButtons.Left, 1, garlic.X + 2, garlic.Y + 2, 0)})
+                  ClickLine(p, 1.5D)
                   p.btn_delete_item.PerformClick()
                   removed = {p.txt_total_bill.Text, p.btn_discount.Text}
               End Sub)
