@@ -246,7 +246,8 @@ Public Class DayEndTests
             r.dg_orders.Rows(0).Selected = True
             r.Button2.PerformClick()
             Dim printed = IO.Path.Combine(spool, cashier.Name & ".txt")
-            WaitFor(Function() IO.File.Exists(printed) AndAlso IO.File.Exists(IO.Path.Combine(spool, ".default-printer")))
+            ' The PrintUI stand-in runs apart (Shell does not wait): its file can be there before its text.
+            WaitFor(Function() IO.File.Exists(printed) AndAlso IO.File.Exists(IO.Path.Combine(spool, ".default-printer")) AndAlso IO.File.ReadAllText(IO.Path.Combine(spool, ".default-printer")) <> "")
             r.Close()
             x.Close()
             f.Close()
