@@ -195,15 +195,15 @@ Public Class frm_initializing_data
             queries.Add("delete From inv_item_master_assembly;")
         End If
 
-        ' Payments are deleted first by date and by any ticked payment methods. Order master and tran rows are then removed whenever
-        ' no payment row with the same job_order_id and branch_master_id remains, whatever their
-        ' own date.
+        ' Payments are deleted first by date and by any ticked payment methods. Order masters of the same dates are then removed when
+        ' no payment row with the same job_order_id and branch_master_id remains, and tran rows
+        ' when their order master is gone; an order of another date is kept.
         If systemSales.Checked Then
             ' Append systemSales-related queries
             queries.AddRange(New String() {
             $"DELETE FROM pos_job_order_payment WHERE CAST(sales_date AS DATE) BETWEEN CONVERT(datetime, '{fromDate}') AND CONVERT(datetime, '{toDate}'){paymentFilter};",
-            "DELETE FROM pos_job_order_master WHERE (job_order_id + '-' + branch_master_id) NOT IN (SELECT job_order_id + '-' + branch_master_id FROM pos_job_order_payment)",
-             "DELETE FROM pos_job_order_tran WHERE (job_order_id + '-' + branch_master_id) NOT IN (SELECT job_order_id + '-' + branch_master_id FROM pos_job_order_payment)",
+            $"DELETE FROM pos_job_order_master WHERE CAST(sales_date AS DATE) BETWEEN CONVERT(datetime, '{fromDate}') AND CONVERT(datetime, '{toDate}') AND (job_order_id + '-' + branch_master_id) NOT IN (SELECT job_order_id + '-' + branch_master_id FROM pos_job_order_payment)",
+             "DELETE FROM pos_job_order_tran WHERE (job_order_id + '-' + branch_master_id) NOT IN (SELECT job_order_id + '-' + branch_master_id FROM pos_job_order_master)",
             "DELETE FROM pos_job_order_modifiers WHERE (job_order_tran_id + '-' + job_order_id + '-' + job_order_tran_id) NOT IN (SELECT (job_order_tran_id + '-' + job_order_id + '-' + job_order_tran_id) FROM pos_job_order_tran)",
             "DELETE FROM pos_job_order_payment_employee WHERE (branch_master_id + '-' + job_order_id + '-' + job_payment_id) NOT IN (SELECT branch_master_id + '-' + job_order_id + '-' + job_payment_id FROM pos_job_order_payment)",
             "DELETE FROM pos_job_order_payment_supplier WHERE (job_order_id + '-' + job_payment_id) NOT IN (SELECT job_order_id + '-' + job_payment_id FROM pos_job_order_payment)",

@@ -265,6 +265,24 @@ Public Class ToolsScreensTests
     End Sub
 
     <Fact>
+    Public Sub Initializing_data_clears_the_period_s_unpaid_order_and_keeps_an_open_order_of_today()
+        ' Neither order has a payment row: 7 in the period chosen, 20 held open today, after it.
+        For Each o In {New With {.id = 7, .day = #1/15/2020#}, New With {.id = 20, .day = Today}}
+            Pos.Query("INSERT INTO pos_job_order_master (job_order_id, branch_master_id, company_master_id, job_order_ref, pos_shift_id, job_order_amt, paid_status, sales_date) VALUES (@p0, 1, 1, N'R', 1, 9, 0, @p1); " &
+                      "INSERT INTO pos_job_order_tran (job_order_tran_id, job_order_id, item_master_id, qty, branch_master_id, company_master_id, drawer_branch_master_id, sales_date) VALUES (@p0, @p0, 1, 1, 1, 1, 1, @p1)", o.id, o.day)
+        Next
+        Dim f = OpenPage(703)
+        Find(Of DateTimePicker)(f, "DateTimePickerFrom").Value = #1/1/2020#
+        Find(Of DateTimePicker)(f, "DateTimePickerTo").Value = #1/31/2020#
+        Find(Of CheckBox)(f, "systemSales").Checked = True
+
+        Assert.Contains("Delete process completed successfully.", StartDelete(f))
+        For Each t In {"pos_job_order_master", "pos_job_order_tran"}
+            Assert.Equal({20}, Pos.Query("SELECT job_order_id FROM " & t).Rows.Cast(Of DataRow)().Select(Function(r) CInt(r(0))).ToArray())
+        Next
+    End Sub
+
+    <Fact>
     Public Sub Initializing_data_clears_only_the_ticked_payment_method_s_sales()
         Dim f = OpenPage(703)
         Dim methods = Find(Of CheckedListBox)(f, "CheckedListBoxPaymentMethods")
