@@ -267,13 +267,20 @@ Public Class frmgetimage
         End With
     End Sub
 
-    Private Sub _PrintDocument_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles _PrintDocument.PrintPage
+    ''' <summary>
+    ''' Raised before each page: a wide image turns the page it prints on to landscape.
+    ''' </summary>
+    Private Sub _PrintDocument_QueryPageSettings(ByVal sender As Object, ByVal e As System.Drawing.Printing.QueryPageSettingsEventArgs) Handles _PrintDocument.QueryPageSettings
         On Error Resume Next
         With PictureBox1.BackgroundImage
             If .Width > .Height Then
-                _PrintDocument.DefaultPageSettings.Landscape = True
+                e.PageSettings.Landscape = True
             End If
         End With
+    End Sub
+
+    Private Sub _PrintDocument_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles _PrintDocument.PrintPage
+        On Error Resume Next
         e.PageSettings.PrinterSettings = _PageSetupDialog.PrinterSettings
         ' The image is scaled to fill the printable area, without keeping its aspect ratio.
         e.Graphics.DrawImage(PictureBox1.BackgroundImage, e.Graphics.VisibleClipBounds)

@@ -957,6 +957,31 @@ Public Class SetupScreensTests
     End Sub
 
     <Fact>
+    Public Sub Picture_dialog_prints_a_wide_image_on_a_landscape_page_and_a_tall_one_after_it_on_an_upright_page()
+        Using New CupsPrinter
+            Dim d As New MelriLio.frmgetimage
+            d.Show()
+            Dim doc As Drawing.Printing.PrintDocument = Nothing
+            WhenOpen(Function(x) TypeOf x Is PrintPreviewDialog,
+                     Sub(x)
+                         doc = DirectCast(x, PrintPreviewDialog).Document
+                         x.Close()
+                     End Sub)
+            d.PrintToolStripButton.PerformClick()
+            ' Each page's margin bounds are taken from the settings it is printed with.
+            Dim across As New List(Of Boolean)
+            AddHandler doc.PrintPage, Sub(s, e) across.Add(e.MarginBounds.Width > e.MarginBounds.Height)
+            For Each image In {New Drawing.Bitmap(60, 30), New Drawing.Bitmap(30, 60)}
+                d.PictureBox1.BackgroundImage = image
+                doc.PrintController = New Drawing.Printing.PreviewPrintController
+                doc.Print()
+            Next
+            Assert.Equal({True, False}, across.ToArray())
+            d.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Terminal_sticker_printer_is_picked_from_the_installed_printers()
         Using printer As New CupsPrinter
             Dim f = Pos.Open(Of MelriLio.frm_sys_pos_master)()
