@@ -37,8 +37,9 @@ Public Class frm_imports_items
     End Sub
     Function Import_To_Grid(ByVal FilePath As String, ByVal Extension As String, ByVal isHDR As String) As DataTable
         ' frm_export_item_master writes the sheet as tab-separated text, which Jet does not open (nor
-        ' Mono, which has no OleDb): a file that is no binary workbook is read as that text.
-        If Not File.ReadAllBytes(FilePath).Take(4).SequenceEqual(New Byte() {&HD0, &HCF, &H11, &HE0}) Then
+        ' Mono, which has no OleDb): a file that is no binary workbook nor .xlsx is read as that text.
+        Dim xlsx As Boolean = Path.GetExtension(FilePath).ToLower() = ".xlsx"
+        If Not xlsx AndAlso Not File.ReadAllBytes(FilePath).Take(4).SequenceEqual(New Byte() {&HD0, &HCF, &H11, &HE0}) Then
             Dim lines = File.ReadAllLines(FilePath)
             dst_items = New DataSet
             dst_items.Tables.Add("items")
@@ -49,10 +50,12 @@ Public Class frm_imports_items
             Return dst_items.Tables("items")
         End If
         Dim conStr As String
-        ' Jet with Excel 8.0 opens only workbooks in the 97-2003 format. It treats the first row
-        ' as headers, which become the column names used below.
+        ' Jet with Excel 8.0 opens only workbooks in the 97-2003 format; an .xlsx workbook is opened
+        ' by ACE with Excel 12.0 Xml. Both treat the first row as headers, which become the column
+        ' names used below.
         conStr = "provider=Microsoft.Jet.OLEDB.4.0;Data Source='" &
   FilePath & "';Extended Properties=Excel 8.0;"
+        If xlsx Then conStr = "provider=Microsoft.ACE.OLEDB.12.0;Data Source='" & FilePath & "';Extended Properties=""Excel 12.0 Xml"";"
         Dim Connection As OleDbConnection = New OleDbConnection(conStr)
         Dim dtexcel As New DataTable()
         Dim oleAdp As OleDbDataAdapter = New OleDbDataAdapter("select * from [Sheet1$]", Connection)
