@@ -84,17 +84,17 @@ Public Class usr_call_center
     Public Event Ok_()
     Dim id As Integer
 
-    Public Sub Update_call_centre(jobordermodeid As Integer)
+    Public Function Update_call_centre(jobordermodeid As Integer) As Boolean
         Try
 
             If IsNothing(Me.cmb_city.SelectedValue) Then
                 MsgBox("Please ,select zone area !!")
-                Exit Sub
+                Exit Function
             End If
 
             ' Saves first so customer_id and address_id hold database ids before they are copied
             ' onto the order. A failed save (its message shown) takes no order.
-            If Not update_customer_master() Then Exit Sub
+            If Not update_customer_master() Then Exit Function
             Dim scr As frm_pos
 
             scr = CType(frm_pos.FromHandle(frmpos), frm_pos)
@@ -144,15 +144,16 @@ Public Class usr_call_center
             ' The screen closes only when the whole order setup succeeds. On an exception it stays
             ' open with the message shown.
             Me.Dispose()
+            Return True
         Catch ex As Exception
             MsgBox(ex)
         End Try
-    End Sub
+    End Function
 
     Private Sub Button18_Click(sender As Object, e As EventArgs) Handles btn_ok.Click
         ' The order mode comes from a branch parameter, with 1 used when the value is null.
         Dim jobordermodeid As Integer = IsNull(get_parameter(BranchParameters.Call_Centre_Screen_Delivery_Order_Mode_ID, False)(0)("value"), 1)
-        Update_call_centre(jobordermodeid)
+        If Not Update_call_centre(jobordermodeid) OrElse IsNothing(frm_new_main.Call_centre1.phoneCall) Then Exit Sub
         update_sys_call_history_master(frm_new_main.Call_centre1.phoneCall.DialInfo.CallerID, customer_id, "Start Take Order", frm_new_main.Call_centre1.phoneCall.DialInfo.SIPCallerID.DisplayName, login_emp_id)
     End Sub
 
@@ -582,7 +583,7 @@ Public Class usr_call_center
 
     Private Sub Button1_Click_1(sender As Object, e As EventArgs) Handles Button1.Click
         Dim jobordermodeid As Integer = IsNull(get_parameter(BranchParameters.Call_Centre_Screen_Pick_up_Order_Mode_ID, False)(0)("value"), 1)
-        Update_call_centre(jobordermodeid)
+        If Not Update_call_centre(jobordermodeid) OrElse IsNothing(frm_new_main.Call_centre1.phoneCall) Then Exit Sub
         update_sys_call_history_master(frm_new_main.Call_centre1.phoneCall.DialInfo.CallerID, customer_id, "Start Take Order", frm_new_main.Call_centre1.phoneCall.DialInfo.SIPCallerID.DisplayName, login_emp_id)
     End Sub
 

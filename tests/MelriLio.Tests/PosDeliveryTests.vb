@@ -386,6 +386,42 @@ Public Class PosDeliveryTests
     End Sub
 
     <Fact>
+    Public Sub Call_centre_order_button_logs_the_order_start_only_for_an_order_taken_on_a_call()
+        ' Delivery orders from the call panel take order mode 2 (parameter 22); customer 5 has the calling number.
+        Cities(", (1, 1, 22, N'2'); INSERT INTO sl_customer_master (customer_id, customer_name_en) VALUES (N'5', N'Sara Ali'); INSERT INTO sys_address_master (address_id, objectid, address_type_id, city_id, block, mobile, modifiy_date) VALUES (N'A1', N'5', 1, 1, N'101', N'36912345', GETDATE())")
+        Dim thrown As Exception = Nothing, taken As String = Nothing
+        OnTill(100D, Sub(till)
+                         ' The panel as a call opens it. On the call, the order is taken and its start logged.
+                         Pos.Main.Call_centre1.phoneCall = New NotedCall
+                         Dim panel = CallPanel(till)
+                         panel.find_customer("36912345")
+                         panel.btn_ok.PerformClick()
+                         ' The caller has hung up: the order is taken all the same, with no call to log.
+                         Pos.Main.Call_centre1.phoneCall = Nothing
+                         panel = CallPanel(till)
+                         panel.find_customer("36912345")
+                         Try
+                             panel.btn_ok.PerformClick()
+                         Catch ex As Exception
+                             thrown = ex
+                         End Try
+                         taken = panel.IsDisposed & " " & till.lbl_customer.Text
+                         ' On a call again, the database refuses the customer: no order, and no start logged.
+                         Pos.Query("DROP PROCEDURE update_sl_customer_master")
+                         Pos.Main.Call_centre1.phoneCall = New NotedCall
+                         panel = CallPanel(till)
+                         panel.find_customer("36912345")
+                         panel.btn_ok.PerformClick()
+                         Pos.Main.Call_centre1.phoneCall = Nothing
+                         panel.Dispose()
+                     End Sub)
+        Assert.Null(thrown)
+        Assert.Equal("True Sara Ali", taken)
+        Assert.StartsWith("Could not find stored procedure 'update_sl_customer_master'.", Messages.Single())
+        Assert.Equal({"36912345 5 Start Take Order"}, Pos.Query("SELECT phone_no, customer_id, call_status FROM sys_call_history_master ORDER BY call_history_id").Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray)).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub Call_centre_opened_again_keeps_the_idle_logout_running()
         Dim running As Boolean
         OnTill(100D, Sub(till)
