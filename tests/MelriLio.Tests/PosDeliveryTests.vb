@@ -386,6 +386,24 @@ Public Class PosDeliveryTests
     End Sub
 
     <Fact>
+    Public Sub Call_centre_saves_a_new_caller_with_the_typed_address()
+        Cities("")
+        OnTill(100D, Sub(till)
+                         ' A number no customer has, as a call opens the panel on it; the agent types the name and the address, and picks the zone.
+                         Dim panel = CallPanel(till)
+                         panel.find_customer("36955555")
+                         panel.txt_mobile.Text = "36955555"
+                         panel.cmb_city.SelectedIndex = 0
+                         panel.txt_customer_name.Text = "Huda Saleh"
+                         panel.txt_block.Text = "305"
+                         panel.txt_road.Text = "12"
+                         panel.Update_call_centre(2)
+                     End Sub)
+        Assert.Empty(Messages)
+        Assert.Equal("1 Huda Saleh 1 305 12 36955555", String.Join(" ", Pos.Query("SELECT c.customer_id, c.customer_name_en, a.city_id, a.block, a.road, a.mobile FROM sl_customer_master c JOIN sys_address_master a ON a.objectid = c.customer_id").Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray))))
+    End Sub
+
+    <Fact>
     Public Sub Call_centre_order_button_logs_the_order_start_only_for_an_order_taken_on_a_call()
         ' Delivery orders from the call panel take order mode 2 (parameter 22); customer 5 has the calling number.
         Cities(", (1, 1, 22, N'2'); INSERT INTO sl_customer_master (customer_id, customer_name_en) VALUES (N'5', N'Sara Ali'); INSERT INTO sys_address_master (address_id, objectid, address_type_id, city_id, block, mobile, modifiy_date) VALUES (N'A1', N'5', 1, 1, N'101', N'36912345', GETDATE())")
