@@ -319,7 +319,7 @@ Public Class frm_sys_branch_master_payment_types
             r.Item("decimal") = IsNull(frm.txt_decimal.Text, 0)
 
             r.Item("payment_type_rate") = frm.txt_rate.Text
-            r.Item("assign_to") = frm.cmb_assign.SelectedIndex
+            r.Item("assign_to") = frm.cmb_assign.SelectedValue
             ' The picture id travels in PictureBox1.Tag. A value of 0 makes Save insert the
             ' picture as a new image row.
             r.Item("img_id") = IsNull(frm.PictureBox1.Tag, 0)

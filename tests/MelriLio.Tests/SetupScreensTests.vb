@@ -260,6 +260,31 @@ Public Class SetupScreensTests
     End Sub
 
     <Fact>
+    Public Sub Branch_payment_type_added_with_an_assignment_keeps_the_assignment_id()
+        Pos.Query("INSERT INTO sys_assign_to_master (assign_to, assign_to_name) VALUES (1, N'Customer'), (2, N'Employee')")
+        Dim f = Pos.Open(Of MelriLio.frm_sys_branch_master_payment_types)()
+        Pick(f.cmb_company, 1)
+        Pick(f.cmb_branches, 1)
+        WhenOpen(Function(x) TypeOf x Is MelriLio.frm_branch_payment_type,
+                 Sub(x)
+                     Dim d = DirectCast(x, MelriLio.frm_branch_payment_type)
+                     d.txt_payment_name.Text = "Staff Meal"
+                     d.txt_other_name.Text = "Staff Meal AR"
+                     d.cmb_payment_type.SelectedValue = 2
+                     d.txt_rate.Text = "1"
+                     d.txt_round.Text = "0"
+                     d.txt_decimal.Text = "3"
+                     d.cmb_assign.SelectedValue = 2
+                     d.Button1.PerformClick()
+                 End Sub)
+        f.btn_sub_add.PerformClick()
+        f.btn_update_record.PerformClick()
+        Assert.Equal("Updated successfully", Said.Last())
+        Assert.Equal(2, Pos.Query("SELECT assign_to FROM sys_branch_payment_type_master WHERE branch_payment_type_en_name = 'Staff Meal'").Rows(0)(0))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Branch_order_mode_is_added_and_edited()
         Dim f = Pos.Open(Of MelriLio.frm_sys_branch_order_mode)()
         Pick(f.cmb_company, 1)
