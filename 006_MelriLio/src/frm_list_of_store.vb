@@ -205,6 +205,8 @@ Public Class frm_list_of_store
         Sql_Query &= "if @check = 0  begin    if @sys_store_id= 0   begin  set @sys_store_id = isnull((select max(sys_store_id) from sys_branch_store_master where branch_master_id=@branch_master_id and company_master_id=@company_master_id),0)+1 end "
         Sql_Query &= "insert into sys_branch_store_master (sys_store_id,company_master_id,branch_master_id,store_en_name,store_ar_name)  values ( @sys_store_id,@company_master_id,@branch_master_id,@store_en_name,@store_ar_name);  end "
         Sql_Query &= "if @check > 0   begin   update sys_branch_store_master set store_en_name= @store_en_name,store_ar_name=@store_ar_name  where sys_store_id=@sys_store_id and branch_master_id=@branch_master_id and company_master_id=@company_master_id ;  end "
+        ' The id the store was saved under comes back to the Store ID box, so a second save renames it.
+        Sql_Query &= "select @sys_store_id"
         Dim cmd As New SqlCommand(Sql_Query, conn)
         cmd.CommandType = CommandType.Text
         cmd.Parameters.Add("@sys_store_id", CObj(txt_depart_id.Text))
@@ -213,7 +215,7 @@ Public Class frm_list_of_store
         cmd.Parameters.Add("@store_en_name", CObj(txt_depart_en_name.Text))
         cmd.Parameters.Add("@store_ar_name", CObj(txt_depart_ar_name.Text))
         Try
-            cmd.ExecuteNonQuery()
+            txt_depart_id.Text = cmd.ExecuteScalar()
         Finally
             If Not (IsNothing(conn)) Then
                 If conn.State = ConnectionState.Open Then

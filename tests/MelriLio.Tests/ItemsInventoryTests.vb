@@ -368,6 +368,19 @@ INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) V
     End Sub
 
     <Fact>
+    Public Sub Store_saved_new_then_renamed_and_saved_again_is_renamed_not_added_twice()
+        Dim s = Open(Of MelriLio.frm_list_of_store)()
+        Pick(s.cmb_company, 1)
+        Pick(s.cmb_branches, 1)
+        s.txt_depart_en_name.Text = "Dry Store"
+        s.btn_update_record.PerformClick()
+        s.txt_depart_en_name.Text = "Cold Store"
+        s.btn_update_record.PerformClick()
+        Assert.Equal({"1|Cold Store"}, Rows("SELECT sys_store_id, store_en_name FROM sys_branch_store_master"))
+        s.Close()
+    End Sub
+
+    <Fact>
     Public Sub Warehouse_added_after_one_was_deleted_takes_a_free_id_and_a_second_save_adds_no_row()
         Pos.Query("INSERT INTO inventory_master (inventory_master_id, inventory_master_name, branch_master_id, company_master_id) VALUES (2, N'Dry Store', 1, 1)")
         Dim w = Open(Of MelriLio.frm_warehouse)()
