@@ -178,7 +178,7 @@ Public Class frm_list_of_store
     End Function
 
 
-    Private Sub cmb_company_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company.SelectedValueChanged
+    Private Sub cmb_company_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_company.SelectedValueChanged, cmb_company.ValueMemberChanged
         ' Binding DataSource before ValueMember is set can raise this event with a non-numeric
         ' SelectedValue. The check skips those calls, so branches load only for a real company id.
         If IsNumeric(cmb_company.SelectedValue) Then

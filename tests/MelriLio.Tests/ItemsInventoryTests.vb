@@ -370,7 +370,6 @@ INSERT INTO inv_item_master_specifications (item_master_id, specifications_id) V
     <Fact>
     Public Sub Store_saved_new_then_renamed_and_saved_again_is_renamed_not_added_twice()
         Dim s = Open(Of MelriLio.frm_list_of_store)()
-        Pick(s.cmb_company, 1)
         Pick(s.cmb_branches, 1)
         s.txt_depart_en_name.Text = "Dry Store"
         s.btn_update_record.PerformClick()
